@@ -1,0 +1,53 @@
+Partial Class SiteList
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblItemList As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents a1 As System.Windows.Forms.RadioButton
+    Friend WithEvents a2 As System.Windows.Forms.RadioButton
+    Friend WithEvents a3 As System.Windows.Forms.RadioButton
+    Friend WithEvents a4 As System.Windows.Forms.RadioButton
+    Friend WithEvents a5 As System.Windows.Forms.RadioButton
+    Friend WithEvents a20 As System.Windows.Forms.RadioButton
+    Friend WithEvents a6 As System.Windows.Forms.RadioButton
+    Friend WithEvents a19 As System.Windows.Forms.RadioButton
+    Friend WithEvents a7 As System.Windows.Forms.RadioButton
+    Friend WithEvents a18 As System.Windows.Forms.RadioButton
+    Friend WithEvents a8 As System.Windows.Forms.RadioButton
+    Friend WithEvents a17 As System.Windows.Forms.RadioButton
+    Friend WithEvents a9 As System.Windows.Forms.RadioButton
+    Friend WithEvents a16 As System.Windows.Forms.RadioButton
+    Friend WithEvents a10 As System.Windows.Forms.RadioButton
+    Friend WithEvents a15 As System.Windows.Forms.RadioButton
+    Friend WithEvents a11 As System.Windows.Forms.RadioButton
+    Friend WithEvents a14 As System.Windows.Forms.RadioButton
+    Friend WithEvents a12 As System.Windows.Forms.RadioButton
+    Friend WithEvents a13 As System.Windows.Forms.RadioButton
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents RefreshEdits As System.Windows.Forms.Button
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents b1 As System.Windows.Forms.RadioButton
+    Friend WithEvents b2 As System.Windows.Forms.RadioButton
+    Friend WithEvents b3 As System.Windows.Forms.RadioButton
+    Friend WithEvents b4 As System.Windows.Forms.RadioButton
+    Friend WithEvents b5 As System.Windows.Forms.RadioButton
+    Friend WithEvents b20 As System.Windows.Forms.RadioButton
+    Friend WithEvents b6 As System.Windows.Forms.RadioButton
+    Friend WithEvents b19 As System.Windows.Forms.RadioButton
+    Friend WithEvents b7 As System.Windows.Forms.RadioButton
+    Friend WithEvents b18 As System.Windows.Forms.RadioButton
+    Friend WithEvents b8 As System.Windows.Forms.RadioButton
+    Friend WithEvents b17 As System.Windows.Forms.RadioButton
+    Friend WithEvents b9 As System.Windows.Forms.RadioButton
+    Friend WithEvents b16 As System.Windows.Forms.RadioButton
+    Friend WithEvents b10 As System.Windows.Forms.RadioButton
+    Friend WithEvents b15 As System.Windows.Forms.RadioButton
+    Friend WithEvents b11 As System.Windows.Forms.RadioButton
+    Friend WithEvents b14 As System.Windows.Forms.RadioButton
+    Friend WithEvents b12 As System.Windows.Forms.RadioButton
+    Friend WithEvents b13 As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,51 @@
+Partial Class SiteList
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents c1 As System.Windows.Forms.RadioButton
+    Friend WithEvents c2 As System.Windows.Forms.RadioButton
+    Friend WithEvents c3 As System.Windows.Forms.RadioButton
+    Friend WithEvents c4 As System.Windows.Forms.RadioButton
+    Friend WithEvents c5 As System.Windows.Forms.RadioButton
+    Friend WithEvents c20 As System.Windows.Forms.RadioButton
+    Friend WithEvents c6 As System.Windows.Forms.RadioButton
+    Friend WithEvents c19 As System.Windows.Forms.RadioButton
+    Friend WithEvents c7 As System.Windows.Forms.RadioButton
+    Friend WithEvents c18 As System.Windows.Forms.RadioButton
+    Friend WithEvents c8 As System.Windows.Forms.RadioButton
+    Friend WithEvents c17 As System.Windows.Forms.RadioButton
+    Friend WithEvents c9 As System.Windows.Forms.RadioButton
+    Friend WithEvents c16 As System.Windows.Forms.RadioButton
+    Friend WithEvents c10 As System.Windows.Forms.RadioButton
+    Friend WithEvents c15 As System.Windows.Forms.RadioButton
+    Friend WithEvents c11 As System.Windows.Forms.RadioButton
+    Friend WithEvents c14 As System.Windows.Forms.RadioButton
+    Friend WithEvents c12 As System.Windows.Forms.RadioButton
+    Friend WithEvents c13 As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents d1 As System.Windows.Forms.RadioButton
+    Friend WithEvents d2 As System.Windows.Forms.RadioButton
+    Friend WithEvents d3 As System.Windows.Forms.RadioButton
+    Friend WithEvents d4 As System.Windows.Forms.RadioButton
+    Friend WithEvents d5 As System.Windows.Forms.RadioButton
+    Friend WithEvents d20 As System.Windows.Forms.RadioButton
+    Friend WithEvents d6 As System.Windows.Forms.RadioButton
+    Friend WithEvents d19 As System.Windows.Forms.RadioButton
+    Friend WithEvents d7 As System.Windows.Forms.RadioButton
+    Friend WithEvents d18 As System.Windows.Forms.RadioButton
+    Friend WithEvents d8 As System.Windows.Forms.RadioButton
+    Friend WithEvents d17 As System.Windows.Forms.RadioButton
+    Friend WithEvents d9 As System.Windows.Forms.RadioButton
+    Friend WithEvents d16 As System.Windows.Forms.RadioButton
+    Friend WithEvents d10 As System.Windows.Forms.RadioButton
+    Friend WithEvents d15 As System.Windows.Forms.RadioButton
+    Friend WithEvents d11 As System.Windows.Forms.RadioButton
+    Friend WithEvents d14 As System.Windows.Forms.RadioButton
+    Friend WithEvents d12 As System.Windows.Forms.RadioButton
+    Friend WithEvents d13 As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents e1 As System.Windows.Forms.RadioButton
+    Friend WithEvents e2 As System.Windows.Forms.RadioButton
+    Friend WithEvents e3 As System.Windows.Forms.RadioButton
+    Friend WithEvents e4 As System.Windows.Forms.RadioButton
+    Friend WithEvents e5 As System.Windows.Forms.RadioButton
+End Class

@@ -1,0 +1,66 @@
+Partial Class SiteList
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents tbxSCSSize1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblService As System.Windows.Forms.Label
+    Friend WithEvents lblAverageCost As System.Windows.Forms.Label
+    Friend WithEvents tbxSCSQuantity1 As System.Windows.Forms.TextBox
+    Friend WithEvents SiteChart1 As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents Label181 As System.Windows.Forms.Label
+    Friend WithEvents tbxSiteCost As System.Windows.Forms.TextBox
+    Friend WithEvents tbxSiteQuantity As System.Windows.Forms.TextBox
+    Friend WithEvents Label180 As System.Windows.Forms.Label
+    Friend WithEvents SiteChart2 As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents tbxSiteChart3 As System.Windows.Forms.TextBox
+    Friend WithEvents btnSavings As System.Windows.Forms.Button
+    Friend WithEvents lblSelect As System.Windows.Forms.Label
+    Friend WithEvents btnMoveEditResults As System.Windows.Forms.Button
+    Friend WithEvents btnSelect As System.Windows.Forms.Button
+    Friend WithEvents btnPopUpProximityMap As System.Windows.Forms.Button
+    Friend WithEvents btnMoveAnalytics As System.Windows.Forms.Button
+    Friend WithEvents Panel24 As System.Windows.Forms.Panel
+    Friend WithEvents lblpnlEditDemandLatLong As System.Windows.Forms.Label
+    Friend WithEvents lblpnlEditDemandMode As System.Windows.Forms.Label
+    Friend WithEvents btnPin As System.Windows.Forms.Button
+    Friend WithEvents pnlOptimizationServiceLevel As System.Windows.Forms.Panel
+    Friend WithEvents lblOptSvclvl4 As System.Windows.Forms.Label
+    Friend WithEvents lblOptSvcLvl3 As System.Windows.Forms.Label
+    Friend WithEvents lblOptSvcLvl2 As System.Windows.Forms.Label
+    Friend WithEvents lblOptSvcLvl1 As System.Windows.Forms.Label
+    Friend WithEvents OptChartService As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents pnlSimulationServiceLevel As System.Windows.Forms.Panel
+    Friend WithEvents lblSimSvcLvl4 As System.Windows.Forms.Label
+    Friend WithEvents lblSimSvcLvl3 As System.Windows.Forms.Label
+    Friend WithEvents lblSimSvcLvl2 As System.Windows.Forms.Label
+    Friend WithEvents lblSimSvcLvl1 As System.Windows.Forms.Label
+    Friend WithEvents SimChartService As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents Label182 As System.Windows.Forms.Label
+    Friend WithEvents lblSimSvcLvl0 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents lblOptSvcLvl0 As System.Windows.Forms.Label
+    Friend WithEvents ScaleBar As System.Windows.Forms.TrackBar
+    Friend WithEvents txtEditTotal As System.Windows.Forms.TextBox
+    Friend WithEvents tbxEditDemandRegion As System.Windows.Forms.TextBox
+    Friend WithEvents txtEditQuantity5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEditQuantity4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEditQuantity3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEditQuantity2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtEditQuantity1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblA As System.Windows.Forms.Label
+    Friend WithEvents cbxStopType As System.Windows.Forms.ComboBox
+    Friend WithEvents Chart1 As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents Label183 As System.Windows.Forms.Label
+    Friend WithEvents Label185 As System.Windows.Forms.Label
+    Friend WithEvents Chart2 As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents Label184 As System.Windows.Forms.Label
+    Friend WithEvents Label186 As System.Windows.Forms.Label
+    Friend WithEvents Label187 As System.Windows.Forms.Label
+    Friend WithEvents btnPopUpMaps As System.Windows.Forms.Button
+    Friend WithEvents SiteChart3 As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents wbsitestatistics As System.Windows.Forms.WebBrowser
+    Friend WithEvents Label188 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+
+End Class

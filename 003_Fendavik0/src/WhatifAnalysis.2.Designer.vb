@@ -1,0 +1,932 @@
+Partial Class WhatifAnalysis
+    Inherits System.Windows.Forms.UserControl
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponentPart3()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(WhatifAnalysis))
+        Dim ChartArea1 As System.Windows.Forms.DataVisualization.Charting.ChartArea = New System.Windows.Forms.DataVisualization.Charting.ChartArea()
+        Dim Legend1 As System.Windows.Forms.DataVisualization.Charting.Legend = New System.Windows.Forms.DataVisualization.Charting.Legend()
+        Dim Series1 As System.Windows.Forms.DataVisualization.Charting.Series = New System.Windows.Forms.DataVisualization.Charting.Series()
+        Dim DataPoint1 As System.Windows.Forms.DataVisualization.Charting.DataPoint = New System.Windows.Forms.DataVisualization.Charting.DataPoint(0.0R, "0,0")
+        Dim DataPoint2 As System.Windows.Forms.DataVisualization.Charting.DataPoint = New System.Windows.Forms.DataVisualization.Charting.DataPoint(0.0R, "0,0")
+        Dim DataPoint3 As System.Windows.Forms.DataVisualization.Charting.DataPoint = New System.Windows.Forms.DataVisualization.Charting.DataPoint(0.0R, "0,0")
+        Dim DataPoint4 As System.Windows.Forms.DataVisualization.Charting.DataPoint = New System.Windows.Forms.DataVisualization.Charting.DataPoint(0.0R, "0,0")
+        Dim DataPoint5 As System.Windows.Forms.DataVisualization.Charting.DataPoint = New System.Windows.Forms.DataVisualization.Charting.DataPoint(0.0R, "0,0")
+        Dim DataPoint6 As System.Windows.Forms.DataVisualization.Charting.DataPoint = New System.Windows.Forms.DataVisualization.Charting.DataPoint(0.0R, "0,0")
+        Dim DataPoint7 As System.Windows.Forms.DataVisualization.Charting.DataPoint = New System.Windows.Forms.DataVisualization.Charting.DataPoint(0.0R, "0,0")
+        Dim DataPoint8 As System.Windows.Forms.DataVisualization.Charting.DataPoint = New System.Windows.Forms.DataVisualization.Charting.DataPoint(0.0R, "0,0")
+        Dim DataPoint9 As System.Windows.Forms.DataVisualization.Charting.DataPoint = New System.Windows.Forms.DataVisualization.Charting.DataPoint(0.0R, "0,0")
+        Dim DataPoint10 As System.Windows.Forms.DataVisualization.Charting.DataPoint = New System.Windows.Forms.DataVisualization.Charting.DataPoint(0.0R, "0,0")
+        Dim DataPoint11 As System.Windows.Forms.DataVisualization.Charting.DataPoint = New System.Windows.Forms.DataVisualization.Charting.DataPoint(0.0R, "0,0")
+        lblUpdateAnalysis.TabIndex = 86
+        lblUpdateAnalysis.Text = "Single Period Future State Analysis (AI)"
+        Label18.AutoSize = True
+        Label18.Location = New System.Drawing.Point(3, 176)
+        Label18.Name = "Label18"
+        Label18.Size = New System.Drawing.Size(31, 13)
+        Label18.TabIndex = 85
+        Label18.Text = "Base"
+        Label16.AutoSize = True
+        Label16.Location = New System.Drawing.Point(3, 190)
+        Label16.Name = "Label16"
+        Label16.Size = New System.Drawing.Size(29, 13)
+        Label16.TabIndex = 84
+        Label16.Text = "New"
+        Label15.AutoSize = True
+        Label15.Location = New System.Drawing.Point(8, 27)
+        Label15.Name = "Label15"
+        Label15.Size = New System.Drawing.Size(27, 13)
+        Label15.TabIndex = 83
+        Label15.Text = "+ / -"
+        RichTextBox10.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        RichTextBox10.BackColor = System.Drawing.SystemColors.ButtonFace
+        RichTextBox10.BorderStyle = System.Windows.Forms.BorderStyle.None
+        RichTextBox10.Location = New System.Drawing.Point(381, 74)
+        RichTextBox10.Name = "RichTextBox10"
+        RichTextBox10.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.None
+        RichTextBox10.Size = New System.Drawing.Size(18, 100)
+        RichTextBox10.TabIndex = 74
+        RichTextBox10.Text = ""
+        rtb10.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        rtb10.Location = New System.Drawing.Point(378, 74)
+        rtb10.Name = "rtb10"
+        rtb10.Size = New System.Drawing.Size(18, 100)
+        rtb10.TabIndex = 79
+        rtb10.Text = ""
+        RichTextBox8.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        RichTextBox8.BackColor = System.Drawing.SystemColors.ButtonFace
+        RichTextBox8.BorderStyle = System.Windows.Forms.BorderStyle.None
+        RichTextBox8.Location = New System.Drawing.Point(308, 74)
+        RichTextBox8.Name = "RichTextBox8"
+        RichTextBox8.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.None
+        RichTextBox8.Size = New System.Drawing.Size(18, 100)
+        RichTextBox8.TabIndex = 72
+        RichTextBox8.Text = ""
+        rtb8.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        rtb8.Location = New System.Drawing.Point(305, 74)
+        rtb8.Name = "rtb8"
+        rtb8.Size = New System.Drawing.Size(18, 100)
+        rtb8.TabIndex = 82
+        rtb8.Text = ""
+        RichTextBox6.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        RichTextBox6.BackColor = System.Drawing.SystemColors.ButtonFace
+        RichTextBox6.BorderStyle = System.Windows.Forms.BorderStyle.None
+        RichTextBox6.Location = New System.Drawing.Point(230, 74)
+        RichTextBox6.Name = "RichTextBox6"
+        RichTextBox6.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.None
+        RichTextBox6.Size = New System.Drawing.Size(18, 100)
+        RichTextBox6.TabIndex = 70
+        RichTextBox6.Text = ""
+        rtb6.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        rtb6.Location = New System.Drawing.Point(227, 74)
+        rtb6.Name = "rtb6"
+        rtb6.Size = New System.Drawing.Size(18, 100)
+        rtb6.TabIndex = 81
+        rtb6.Text = ""
+        RichTextBox9.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        RichTextBox9.BackColor = System.Drawing.SystemColors.ButtonFace
+        RichTextBox9.BorderStyle = System.Windows.Forms.BorderStyle.None
+        RichTextBox9.Location = New System.Drawing.Point(360, 74)
+        RichTextBox9.Name = "RichTextBox9"
+        RichTextBox9.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.None
+        RichTextBox9.Size = New System.Drawing.Size(18, 100)
+        RichTextBox9.TabIndex = 73
+        RichTextBox9.Text = ""
+        rtb9.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        rtb9.BackColor = System.Drawing.Color.Khaki
+        rtb9.Location = New System.Drawing.Point(358, 74)
+        rtb9.Name = "rtb9"
+        rtb9.Size = New System.Drawing.Size(18, 100)
+        rtb9.TabIndex = 80
+        rtb9.Text = ""
+        RichTextBox7.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        RichTextBox7.BackColor = System.Drawing.SystemColors.ButtonFace
+        RichTextBox7.BorderStyle = System.Windows.Forms.BorderStyle.None
+        RichTextBox7.Location = New System.Drawing.Point(288, 74)
+        RichTextBox7.Name = "RichTextBox7"
+        RichTextBox7.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.None
+        RichTextBox7.Size = New System.Drawing.Size(18, 100)
+        RichTextBox7.TabIndex = 71
+        RichTextBox7.Text = ""
+        rtb7.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        rtb7.BackColor = System.Drawing.Color.Khaki
+        rtb7.Location = New System.Drawing.Point(285, 74)
+        rtb7.Name = "rtb7"
+        rtb7.Size = New System.Drawing.Size(18, 100)
+        rtb7.TabIndex = 78
+        rtb7.Text = ""
+        RichTextBox5.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        RichTextBox5.BackColor = System.Drawing.SystemColors.ButtonFace
+        RichTextBox5.BorderStyle = System.Windows.Forms.BorderStyle.None
+        RichTextBox5.Location = New System.Drawing.Point(210, 74)
+        RichTextBox5.Name = "RichTextBox5"
+        RichTextBox5.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.None
+        RichTextBox5.Size = New System.Drawing.Size(18, 100)
+        RichTextBox5.TabIndex = 69
+        RichTextBox5.Text = ""
+        rtb5.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        rtb5.BackColor = System.Drawing.Color.Khaki
+        rtb5.Location = New System.Drawing.Point(207, 74)
+        rtb5.Name = "rtb5"
+        rtb5.Size = New System.Drawing.Size(18, 100)
+        rtb5.TabIndex = 79
+        rtb5.Text = ""
+        RichTextBox4.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        RichTextBox4.BackColor = System.Drawing.SystemColors.ButtonFace
+        RichTextBox4.BorderStyle = System.Windows.Forms.BorderStyle.None
+        RichTextBox4.Location = New System.Drawing.Point(156, 74)
+        RichTextBox4.Name = "RichTextBox4"
+        RichTextBox4.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.None
+        RichTextBox4.Size = New System.Drawing.Size(18, 100)
+        RichTextBox4.TabIndex = 68
+        RichTextBox4.Text = ""
+        rtb4.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        rtb4.Location = New System.Drawing.Point(153, 74)
+        rtb4.Name = "rtb4"
+        rtb4.Size = New System.Drawing.Size(18, 100)
+        rtb4.TabIndex = 78
+        rtb4.Text = ""
+        RichTextBox3.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        RichTextBox3.BackColor = System.Drawing.SystemColors.ButtonFace
+        RichTextBox3.BorderStyle = System.Windows.Forms.BorderStyle.None
+        RichTextBox3.Location = New System.Drawing.Point(136, 74)
+        RichTextBox3.Name = "RichTextBox3"
+        RichTextBox3.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.None
+        RichTextBox3.Size = New System.Drawing.Size(18, 100)
+        RichTextBox3.TabIndex = 67
+        RichTextBox3.Text = ""
+        rtb3.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        rtb3.BackColor = System.Drawing.Color.Khaki
+        rtb3.Location = New System.Drawing.Point(133, 74)
+        rtb3.Name = "rtb3"
+        rtb3.Size = New System.Drawing.Size(18, 100)
+        rtb3.TabIndex = 77
+        rtb3.Text = ""
+        RichTextBox1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        RichTextBox1.BackColor = System.Drawing.SystemColors.ButtonFace
+        RichTextBox1.BorderStyle = System.Windows.Forms.BorderStyle.None
+        RichTextBox1.Location = New System.Drawing.Point(64, 74)
+        RichTextBox1.Multiline = False
+        RichTextBox1.Name = "RichTextBox1"
+        RichTextBox1.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.None
+        RichTextBox1.Size = New System.Drawing.Size(18, 100)
+        RichTextBox1.TabIndex = 58
+        RichTextBox1.Text = ""
+        rtb1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        rtb1.BackColor = System.Drawing.Color.Khaki
+        rtb1.Location = New System.Drawing.Point(61, 74)
+        rtb1.Name = "rtb1"
+        rtb1.Size = New System.Drawing.Size(18, 100)
+        rtb1.TabIndex = 76
+        rtb1.Text = ""
+        RichTextBox2.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        RichTextBox2.BackColor = System.Drawing.SystemColors.Control
+        RichTextBox2.BorderStyle = System.Windows.Forms.BorderStyle.None
+        RichTextBox2.Location = New System.Drawing.Point(84, 74)
+        RichTextBox2.Name = "RichTextBox2"
+        RichTextBox2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        RichTextBox2.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.None
+        RichTextBox2.Size = New System.Drawing.Size(18, 100)
+        RichTextBox2.TabIndex = 59
+        RichTextBox2.Text = ""
+        cbxAdjE.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        cbxAdjE.AutoSize = True
+        cbxAdjE.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        cbxAdjE.Location = New System.Drawing.Point(361, 47)
+        cbxAdjE.Name = "cbxAdjE"
+        cbxAdjE.Size = New System.Drawing.Size(35, 16)
+        cbxAdjE.TabIndex = 57
+        cbxAdjE.Text = "All"
+        cbxAdjE.UseVisualStyleBackColor = True
+        rtb2.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        rtb2.Location = New System.Drawing.Point(81, 74)
+        rtb2.Name = "rtb2"
+        rtb2.Size = New System.Drawing.Size(18, 100)
+        rtb2.TabIndex = 75
+        rtb2.Text = ""
+        Label10.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Label10.AutoSize = True
+        Label10.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label10.ForeColor = System.Drawing.Color.Black
+        Label10.Location = New System.Drawing.Point(400, 32)
+        Label10.Name = "Label10"
+        Label10.Size = New System.Drawing.Size(15, 12)
+        Label10.TabIndex = 40
+        Label10.Text = " %"
+        cbxAdjD.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        cbxAdjD.AutoSize = True
+        cbxAdjD.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        cbxAdjD.Location = New System.Drawing.Point(289, 47)
+        cbxAdjD.Name = "cbxAdjD"
+        cbxAdjD.Size = New System.Drawing.Size(35, 16)
+        cbxAdjD.TabIndex = 56
+        cbxAdjD.Text = "All"
+        cbxAdjD.UseVisualStyleBackColor = True
+        cbxAdjC.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        cbxAdjC.AutoSize = True
+        cbxAdjC.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        cbxAdjC.Location = New System.Drawing.Point(213, 47)
+        cbxAdjC.Name = "cbxAdjC"
+        cbxAdjC.Size = New System.Drawing.Size(35, 16)
+        cbxAdjC.TabIndex = 55
+        cbxAdjC.Text = "All"
+        cbxAdjC.UseVisualStyleBackColor = True
+        Label77.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Label77.AutoSize = True
+        Label77.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label77.ForeColor = System.Drawing.Color.Navy
+        Label77.Location = New System.Drawing.Point(341, 31)
+        Label77.Name = "Label77"
+        Label77.Size = New System.Drawing.Size(11, 12)
+        Label77.TabIndex = 30
+        Label77.Text = "E"
+        Label9.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Label9.AutoSize = True
+        Label9.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label9.ForeColor = System.Drawing.Color.Black
+        Label9.Location = New System.Drawing.Point(326, 32)
+        Label9.Name = "Label9"
+        Label9.Size = New System.Drawing.Size(15, 12)
+        Label9.TabIndex = 39
+        Label9.Text = " %"
+        cbxAdjB.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        cbxAdjB.AutoSize = True
+        cbxAdjB.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        cbxAdjB.Location = New System.Drawing.Point(139, 47)
+        cbxAdjB.Name = "cbxAdjB"
+        cbxAdjB.Size = New System.Drawing.Size(35, 16)
+        cbxAdjB.TabIndex = 54
+        cbxAdjB.Text = "All"
+        cbxAdjB.UseVisualStyleBackColor = True
+        Label8.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Label8.AutoSize = True
+        Label8.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label8.ForeColor = System.Drawing.Color.Black
+        Label8.Location = New System.Drawing.Point(247, 32)
+        Label8.Name = "Label8"
+        Label8.Size = New System.Drawing.Size(15, 12)
+        Label8.TabIndex = 38
+        Label8.Text = " %"
+        Label78.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Label78.AutoSize = True
+        Label78.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label78.ForeColor = System.Drawing.Color.Navy
+        Label78.Location = New System.Drawing.Point(272, 31)
+        Label78.Name = "Label78"
+        Label78.Size = New System.Drawing.Size(12, 12)
+        Label78.TabIndex = 29
+        Label78.Text = "D"
+        cbxAdjA.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        cbxAdjA.AutoSize = True
+        cbxAdjA.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        cbxAdjA.Location = New System.Drawing.Point(67, 47)
+        cbxAdjA.Name = "cbxAdjA"
+        cbxAdjA.Size = New System.Drawing.Size(35, 16)
+        cbxAdjA.TabIndex = 53
+        cbxAdjA.Text = "All"
+        cbxAdjA.UseVisualStyleBackColor = True
+        Label7.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Label7.AutoSize = True
+        Label7.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label7.ForeColor = System.Drawing.Color.Black
+        Label7.Location = New System.Drawing.Point(175, 31)
+        Label7.Name = "Label7"
+        Label7.Size = New System.Drawing.Size(15, 12)
+        Label7.TabIndex = 37
+        Label7.Text = " %"
+        lblNewE.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        lblNewE.AutoSize = True
+        lblNewE.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblNewE.Location = New System.Drawing.Point(360, 189)
+        lblNewE.Name = "lblNewE"
+        lblNewE.Size = New System.Drawing.Size(10, 12)
+        lblNewE.TabIndex = 52
+        lblNewE.Text = "0"
+        Label79.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Label79.AutoSize = True
+        Label79.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label79.ForeColor = System.Drawing.Color.Navy
+        Label79.Location = New System.Drawing.Point(196, 30)
+        Label79.Name = "Label79"
+        Label79.Size = New System.Drawing.Size(12, 12)
+        Label79.TabIndex = 28
+        Label79.Text = "C"
+        lblOrigE.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        lblOrigE.AutoSize = True
+        lblOrigE.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblOrigE.Location = New System.Drawing.Point(360, 175)
+        lblOrigE.Name = "lblOrigE"
+        lblOrigE.Size = New System.Drawing.Size(10, 12)
+        lblOrigE.TabIndex = 51
+        lblOrigE.Text = "0"
+        Label5.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Label5.AutoSize = True
+        Label5.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label5.ForeColor = System.Drawing.Color.Black
+        Label5.Location = New System.Drawing.Point(103, 32)
+        Label5.Name = "Label5"
+        Label5.Size = New System.Drawing.Size(15, 12)
+        Label5.TabIndex = 36
+        Label5.Text = " %"
+        Label80.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Label80.AutoSize = True
+        Label80.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label80.ForeColor = System.Drawing.Color.Navy
+        Label80.Location = New System.Drawing.Point(123, 30)
+        Label80.Name = "Label80"
+        Label80.Size = New System.Drawing.Size(11, 12)
+        Label80.TabIndex = 27
+        Label80.Text = "B"
+        lblNewD.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        lblNewD.AutoSize = True
+        lblNewD.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblNewD.Location = New System.Drawing.Point(286, 189)
+        lblNewD.Name = "lblNewD"
+        lblNewD.Size = New System.Drawing.Size(10, 12)
+        lblNewD.TabIndex = 50
+        lblNewD.Text = "0"
+        lblOrigD.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        lblOrigD.AutoSize = True
+        lblOrigD.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblOrigD.Location = New System.Drawing.Point(286, 175)
+        lblOrigD.Name = "lblOrigD"
+        lblOrigD.Size = New System.Drawing.Size(10, 12)
+        lblOrigD.TabIndex = 49
+        lblOrigD.Text = "0"
+        lblNewC.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        lblNewC.AutoSize = True
+        lblNewC.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblNewC.Location = New System.Drawing.Point(211, 189)
+        lblNewC.Name = "lblNewC"
+        lblNewC.Size = New System.Drawing.Size(10, 12)
+        lblNewC.TabIndex = 48
+        lblNewC.Text = "0"
+        lblorigA.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        lblorigA.AutoSize = True
+        lblorigA.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblorigA.Location = New System.Drawing.Point(62, 175)
+        lblorigA.Name = "lblorigA"
+        lblorigA.Size = New System.Drawing.Size(10, 12)
+        lblorigA.TabIndex = 43
+        lblorigA.Text = "0"
+        Label81.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Label81.AutoSize = True
+        Label81.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label81.ForeColor = System.Drawing.Color.Navy
+        Label81.Location = New System.Drawing.Point(52, 30)
+        Label81.Name = "Label81"
+        Label81.Size = New System.Drawing.Size(12, 12)
+        Label81.TabIndex = 26
+        Label81.Text = "A"
+        lblOrigC.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        lblOrigC.AutoSize = True
+        lblOrigC.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblOrigC.Location = New System.Drawing.Point(211, 175)
+        lblOrigC.Name = "lblOrigC"
+        lblOrigC.Size = New System.Drawing.Size(10, 12)
+        lblOrigC.TabIndex = 47
+        lblOrigC.Text = "0"
+        lblnewA.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        lblnewA.AutoSize = True
+        lblnewA.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblnewA.Location = New System.Drawing.Point(62, 189)
+        lblnewA.Name = "lblnewA"
+        lblnewA.Size = New System.Drawing.Size(10, 12)
+        lblnewA.TabIndex = 44
+        lblnewA.Text = "0"
+        lblnewB.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        lblnewB.AutoSize = True
+        lblnewB.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblnewB.Location = New System.Drawing.Point(136, 189)
+        lblnewB.Name = "lblnewB"
+        lblnewB.Size = New System.Drawing.Size(10, 12)
+        lblnewB.TabIndex = 46
+        lblnewB.Text = "0"
+        lblOrigB.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        lblOrigB.AutoSize = True
+        lblOrigB.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblOrigB.Location = New System.Drawing.Point(136, 175)
+        lblOrigB.Name = "lblOrigB"
+        lblOrigB.Size = New System.Drawing.Size(10, 12)
+        lblOrigB.TabIndex = 45
+        lblOrigB.Text = "0"
+        Label76.AutoSize = True
+        Label76.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label76.Location = New System.Drawing.Point(3, 3)
+        Label76.Name = "Label76"
+        Label76.Size = New System.Drawing.Size(0, 13)
+        Label76.TabIndex = 31
+        AIChart.BackColor = System.Drawing.Color.GhostWhite
+        ChartArea1.AxisX.IsLabelAutoFit = False
+        ChartArea1.AxisX.IsStartedFromZero = False
+        ChartArea1.AxisX.LabelAutoFitStyle = CType((System.Windows.Forms.DataVisualization.Charting.LabelAutoFitStyles.DecreaseFont Or System.Windows.Forms.DataVisualization.Charting.LabelAutoFitStyles.WordWrap), System.Windows.Forms.DataVisualization.Charting.LabelAutoFitStyles)
+        ChartArea1.AxisX.LabelStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.2!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        ChartArea1.AxisX.MajorGrid.Enabled = False
+        ChartArea1.AxisX.TitleFont = New System.Drawing.Font("Microsoft Sans Serif", 7.2!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        ChartArea1.AxisX2.IsLabelAutoFit = False
+        ChartArea1.AxisX2.LabelStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.2!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        ChartArea1.AxisY.IsLabelAutoFit = False
+        ChartArea1.AxisY.LabelStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        ChartArea1.AxisY.MajorGrid.Enabled = False
+        ChartArea1.AxisY.ScaleView.Zoomable = False
+        ChartArea1.AxisY2.Crossing = -1.7976931348623157E+308R
+        ChartArea1.AxisY2.IsLabelAutoFit = False
+        ChartArea1.AxisY2.LabelStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        ChartArea1.Name = "ChartArea1"
+        AIChart.ChartAreas.Add(ChartArea1)
+        Legend1.Enabled = False
+        Legend1.Name = "Legend1"
+        AIChart.Legends.Add(Legend1)
+        AIChart.Location = New System.Drawing.Point(1, 238)
+        AIChart.Margin = New System.Windows.Forms.Padding(2)
+        AIChart.Name = "AIChart"
+        AIChart.Palette = System.Windows.Forms.DataVisualization.Charting.ChartColorPalette.None
+        Series1.BackGradientStyle = System.Windows.Forms.DataVisualization.Charting.GradientStyle.TopBottom
+        Series1.ChartArea = "ChartArea1"
+        Series1.ChartType = System.Windows.Forms.DataVisualization.Charting.SeriesChartType.StackedColumn
+        Series1.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.2!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Series1.IsVisibleInLegend = False
+        Series1.IsXValueIndexed = True
+        Series1.Legend = "Legend1"
+        Series1.MarkerBorderWidth = 2
+        Series1.MarkerColor = System.Drawing.Color.Red
+        Series1.MarkerSize = 3
+        Series1.Name = "Series1"
+        DataPoint1.BackSecondaryColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        DataPoint1.BorderColor = System.Drawing.Color.Transparent
+        DataPoint1.Color = System.Drawing.Color.Yellow
+        DataPoint1.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataPoint2.BackSecondaryColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        DataPoint2.BorderColor = System.Drawing.Color.Transparent
+        DataPoint2.Color = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer))
+        DataPoint3.BackSecondaryColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        DataPoint3.BorderColor = System.Drawing.Color.Transparent
+        DataPoint3.Color = System.Drawing.Color.Blue
+        DataPoint4.BackSecondaryColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        DataPoint4.BorderColor = System.Drawing.Color.Transparent
+        DataPoint4.Color = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        DataPoint5.BackSecondaryColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        DataPoint5.BorderColor = System.Drawing.Color.Transparent
+        DataPoint5.Color = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        DataPoint6.BackSecondaryColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        DataPoint6.BorderColor = System.Drawing.Color.Transparent
+        DataPoint6.Color = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        DataPoint7.BackSecondaryColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        DataPoint7.BorderColor = System.Drawing.Color.Transparent
+        DataPoint7.Color = System.Drawing.Color.Teal
+        DataPoint8.BackSecondaryColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        DataPoint8.BorderColor = System.Drawing.Color.Transparent
+        DataPoint8.Color = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        DataPoint9.BackSecondaryColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        DataPoint9.BorderColor = System.Drawing.Color.Transparent
+        DataPoint9.Color = System.Drawing.Color.Green
+        DataPoint10.BackSecondaryColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        DataPoint10.BorderColor = System.Drawing.Color.Transparent
+        DataPoint10.Color = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer))
+        DataPoint11.BackSecondaryColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        DataPoint11.BorderColor = System.Drawing.Color.Transparent
+        DataPoint11.Color = System.Drawing.Color.Lime
+        Series1.Points.Add(DataPoint1)
+        Series1.Points.Add(DataPoint2)
+        Series1.Points.Add(DataPoint3)
+        Series1.Points.Add(DataPoint4)
+        Series1.Points.Add(DataPoint5)
+        Series1.Points.Add(DataPoint6)
+        Series1.Points.Add(DataPoint7)
+        Series1.Points.Add(DataPoint8)
+        Series1.Points.Add(DataPoint9)
+        Series1.Points.Add(DataPoint10)
+        Series1.Points.Add(DataPoint11)
+        Series1.YValuesPerPoint = 2
+        Series1.YValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.Double
+        AIChart.Series.Add(Series1)
+        AIChart.Size = New System.Drawing.Size(346, 262)
+        AIChart.TabIndex = 90
+        AIChart.Text = "Chart1"
+        AIChart.Visible = False
+        lblRateAnalysis.BackColor = System.Drawing.SystemColors.InactiveBorder
+        lblRateAnalysis.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        lblRateAnalysis.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblRateAnalysis.ForeColor = System.Drawing.Color.DarkSlateBlue
+        lblRateAnalysis.Location = New System.Drawing.Point(2, 236)
+        lblRateAnalysis.Name = "lblRateAnalysis"
+        lblRateAnalysis.Size = New System.Drawing.Size(346, 266)
+        lblRateAnalysis.TabIndex = 81
+        lblRateAnalysis.Text = resources.GetString("lblRateAnalysis.Text")
+        lblRateAnalysis.Visible = False
+        lblDemandAdjustment.BackColor = System.Drawing.SystemColors.InactiveBorder
+        lblDemandAdjustment.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        lblDemandAdjustment.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblDemandAdjustment.ForeColor = System.Drawing.Color.DarkSlateBlue
+        lblDemandAdjustment.Location = New System.Drawing.Point(3, 236)
+        lblDemandAdjustment.Name = "lblDemandAdjustment"
+        lblDemandAdjustment.Size = New System.Drawing.Size(345, 268)
+        lblDemandAdjustment.TabIndex = 79
+        lblDemandAdjustment.Text = resources.GetString("lblDemandAdjustment.Text")
+        lblDemandAdjustment.Visible = False
+        lblEOQ.BackColor = System.Drawing.SystemColors.Window
+        lblEOQ.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        lblEOQ.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblEOQ.ForeColor = System.Drawing.Color.DarkSlateBlue
+        lblEOQ.Location = New System.Drawing.Point(3, 239)
+        lblEOQ.Name = "lblEOQ"
+        lblEOQ.Size = New System.Drawing.Size(346, 261)
+        lblEOQ.TabIndex = 89
+        lblEOQ.Text = resources.GetString("lblEOQ.Text")
+        lblEOQ.Visible = False
+        lblNetworkMilesInstructions.BackColor = System.Drawing.SystemColors.InactiveBorder
+        lblNetworkMilesInstructions.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        lblNetworkMilesInstructions.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblNetworkMilesInstructions.ForeColor = System.Drawing.Color.DarkSlateBlue
+        lblNetworkMilesInstructions.Location = New System.Drawing.Point(2, 238)
+        lblNetworkMilesInstructions.Name = "lblNetworkMilesInstructions"
+        lblNetworkMilesInstructions.Size = New System.Drawing.Size(346, 262)
+        lblNetworkMilesInstructions.TabIndex = 76
+        lblNetworkMilesInstructions.Text = resources.GetString("lblNetworkMilesInstructions.Text")
+        lblNetworkMilesInstructions.Visible = False
+        lblMultiYearInstr.BackColor = System.Drawing.SystemColors.InactiveBorder
+        lblMultiYearInstr.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        lblMultiYearInstr.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblMultiYearInstr.ForeColor = System.Drawing.Color.DarkSlateBlue
+        lblMultiYearInstr.Location = New System.Drawing.Point(2, 238)
+        lblMultiYearInstr.Name = "lblMultiYearInstr"
+        lblMultiYearInstr.Size = New System.Drawing.Size(346, 266)
+        lblMultiYearInstr.TabIndex = 42
+        lblMultiYearInstr.Text = resources.GetString("lblMultiYearInstr.Text")
+        lblMultiYearInstr.Visible = False
+        pnlDemandVariance.BackColor = System.Drawing.Color.GhostWhite
+        pnlDemandVariance.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        pnlDemandVariance.Controls.Add(Label14)
+        pnlDemandVariance.Controls.Add(Panel10)
+        pnlDemandVariance.Controls.Add(Panel9)
+        pnlDemandVariance.Controls.Add(Panel8)
+        pnlDemandVariance.Controls.Add(Panel7)
+        pnlDemandVariance.Controls.Add(Label13)
+        pnlDemandVariance.Controls.Add(Label12)
+        pnlDemandVariance.Controls.Add(Label11)
+        pnlDemandVariance.Controls.Add(Label6)
+        pnlDemandVariance.Controls.Add(Panel6)
+        pnlDemandVariance.Location = New System.Drawing.Point(349, 236)
+        pnlDemandVariance.Name = "pnlDemandVariance"
+        pnlDemandVariance.Size = New System.Drawing.Size(428, 268)
+        pnlDemandVariance.TabIndex = 88
+        pnlDemandVariance.Visible = False
+        Label14.AutoSize = True
+        Label14.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.2!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label14.ForeColor = System.Drawing.SystemColors.ControlText
+        Label14.Location = New System.Drawing.Point(8, 1)
+        Label14.Name = "Label14"
+        Label14.Size = New System.Drawing.Size(405, 13)
+        Label14.TabIndex = 9
+        Label14.Text = "Demand Variance        High, Med, Low - AI Stochastic Model       Fixed - Deter" & _
+            "ministic"
+        Panel10.BackColor = System.Drawing.Color.White
+        Panel10.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Panel10.Controls.Add(radF_DemandVarianceE)
+        Panel10.Controls.Add(radL_DemandVarianceE)
+        Panel10.Controls.Add(radM_DemandVarianceE)
+        Panel10.Controls.Add(radH_DemandVarianceE)
+        Panel10.Location = New System.Drawing.Point(365, 22)
+        Panel10.Name = "Panel10"
+        Panel10.Size = New System.Drawing.Size(38, 65)
+        Panel10.TabIndex = 8
+        radF_DemandVarianceE.AutoSize = True
+        radF_DemandVarianceE.Checked = True
+        radF_DemandVarianceE.Location = New System.Drawing.Point(6, 2)
+        radF_DemandVarianceE.Name = "radF_DemandVarianceE"
+        radF_DemandVarianceE.Size = New System.Drawing.Size(14, 13)
+        radF_DemandVarianceE.TabIndex = 3
+        radF_DemandVarianceE.TabStop = True
+        radF_DemandVarianceE.UseVisualStyleBackColor = True
+        radL_DemandVarianceE.AutoSize = True
+        radL_DemandVarianceE.Location = New System.Drawing.Point(6, 17)
+        radL_DemandVarianceE.Name = "radL_DemandVarianceE"
+        radL_DemandVarianceE.Size = New System.Drawing.Size(14, 13)
+        radL_DemandVarianceE.TabIndex = 2
+        radL_DemandVarianceE.UseVisualStyleBackColor = True
+        radM_DemandVarianceE.AutoSize = True
+        radM_DemandVarianceE.Location = New System.Drawing.Point(6, 32)
+        radM_DemandVarianceE.Name = "radM_DemandVarianceE"
+        radM_DemandVarianceE.Size = New System.Drawing.Size(14, 13)
+        radM_DemandVarianceE.TabIndex = 1
+        radM_DemandVarianceE.UseVisualStyleBackColor = True
+        radH_DemandVarianceE.AutoSize = True
+        radH_DemandVarianceE.Location = New System.Drawing.Point(6, 48)
+        radH_DemandVarianceE.Name = "radH_DemandVarianceE"
+        radH_DemandVarianceE.Size = New System.Drawing.Size(14, 13)
+        radH_DemandVarianceE.TabIndex = 0
+        radH_DemandVarianceE.UseVisualStyleBackColor = True
+        Panel9.BackColor = System.Drawing.Color.White
+        Panel9.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Panel9.Controls.Add(radF_DemandVarianceD)
+        Panel9.Controls.Add(radL_DemandVarianceD)
+        Panel9.Controls.Add(radM_DemandVarianceD)
+        Panel9.Controls.Add(radH_DemandVarianceD)
+        Panel9.Location = New System.Drawing.Point(288, 22)
+        Panel9.Name = "Panel9"
+        Panel9.Size = New System.Drawing.Size(38, 65)
+        Panel9.TabIndex = 7
+        radF_DemandVarianceD.AutoSize = True
+        radF_DemandVarianceD.Checked = True
+        radF_DemandVarianceD.Location = New System.Drawing.Point(4, 2)
+        radF_DemandVarianceD.Name = "radF_DemandVarianceD"
+        radF_DemandVarianceD.Size = New System.Drawing.Size(14, 13)
+        radF_DemandVarianceD.TabIndex = 3
+        radF_DemandVarianceD.TabStop = True
+        radF_DemandVarianceD.UseVisualStyleBackColor = True
+        radL_DemandVarianceD.AutoSize = True
+        radL_DemandVarianceD.Location = New System.Drawing.Point(4, 17)
+        radL_DemandVarianceD.Name = "radL_DemandVarianceD"
+        radL_DemandVarianceD.Size = New System.Drawing.Size(14, 13)
+        radL_DemandVarianceD.TabIndex = 2
+        radL_DemandVarianceD.UseVisualStyleBackColor = True
+        radM_DemandVarianceD.AutoSize = True
+        radM_DemandVarianceD.Location = New System.Drawing.Point(4, 32)
+        radM_DemandVarianceD.Name = "radM_DemandVarianceD"
+        radM_DemandVarianceD.Size = New System.Drawing.Size(14, 13)
+        radM_DemandVarianceD.TabIndex = 1
+        radM_DemandVarianceD.UseVisualStyleBackColor = True
+        radH_DemandVarianceD.AutoSize = True
+        radH_DemandVarianceD.Location = New System.Drawing.Point(4, 48)
+        radH_DemandVarianceD.Name = "radH_DemandVarianceD"
+        radH_DemandVarianceD.Size = New System.Drawing.Size(14, 13)
+        radH_DemandVarianceD.TabIndex = 0
+        radH_DemandVarianceD.UseVisualStyleBackColor = True
+        Panel8.BackColor = System.Drawing.Color.White
+        Panel8.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Panel8.Controls.Add(radF_DemandVarianceC)
+        Panel8.Controls.Add(radL_DemandVarianceC)
+        Panel8.Controls.Add(radM_DemandVarianceC)
+        Panel8.Controls.Add(radH_DemandVarianceC)
+        Panel8.Location = New System.Drawing.Point(210, 22)
+        Panel8.Name = "Panel8"
+        Panel8.Size = New System.Drawing.Size(38, 65)
+        Panel8.TabIndex = 6
+        radF_DemandVarianceC.AutoSize = True
+        radF_DemandVarianceC.Checked = True
+        radF_DemandVarianceC.Location = New System.Drawing.Point(4, 2)
+        radF_DemandVarianceC.Name = "radF_DemandVarianceC"
+        radF_DemandVarianceC.Size = New System.Drawing.Size(14, 13)
+        radF_DemandVarianceC.TabIndex = 3
+        radF_DemandVarianceC.TabStop = True
+        radF_DemandVarianceC.UseVisualStyleBackColor = True
+        radL_DemandVarianceC.AutoSize = True
+        radL_DemandVarianceC.Location = New System.Drawing.Point(4, 17)
+        radL_DemandVarianceC.Name = "radL_DemandVarianceC"
+        radL_DemandVarianceC.Size = New System.Drawing.Size(14, 13)
+        radL_DemandVarianceC.TabIndex = 2
+        radL_DemandVarianceC.UseVisualStyleBackColor = True
+        radM_DemandVarianceC.AutoSize = True
+        radM_DemandVarianceC.Location = New System.Drawing.Point(4, 32)
+        radM_DemandVarianceC.Name = "radM_DemandVarianceC"
+        radM_DemandVarianceC.Size = New System.Drawing.Size(14, 13)
+        radM_DemandVarianceC.TabIndex = 1
+        radM_DemandVarianceC.UseVisualStyleBackColor = True
+        radH_DemandVarianceC.AutoSize = True
+        radH_DemandVarianceC.Location = New System.Drawing.Point(4, 48)
+        radH_DemandVarianceC.Name = "radH_DemandVarianceC"
+        radH_DemandVarianceC.Size = New System.Drawing.Size(14, 13)
+        radH_DemandVarianceC.TabIndex = 0
+        radH_DemandVarianceC.UseVisualStyleBackColor = True
+        Panel7.BackColor = System.Drawing.Color.White
+        Panel7.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Panel7.Controls.Add(radF_DemandVarianceB)
+        Panel7.Controls.Add(radL_DemandVarianceB)
+        Panel7.Controls.Add(radM_DemandVarianceB)
+        Panel7.Controls.Add(radH_DemandVarianceB)
+        Panel7.Location = New System.Drawing.Point(135, 22)
+        Panel7.Name = "Panel7"
+        Panel7.Size = New System.Drawing.Size(38, 65)
+        Panel7.TabIndex = 4
+        radF_DemandVarianceB.AutoSize = True
+        radF_DemandVarianceB.Checked = True
+        radF_DemandVarianceB.Location = New System.Drawing.Point(4, 2)
+        radF_DemandVarianceB.Name = "radF_DemandVarianceB"
+        radF_DemandVarianceB.Size = New System.Drawing.Size(14, 13)
+        radF_DemandVarianceB.TabIndex = 3
+        radF_DemandVarianceB.TabStop = True
+        radF_DemandVarianceB.UseVisualStyleBackColor = True
+        radL_DemandVarianceB.AutoSize = True
+        radL_DemandVarianceB.Location = New System.Drawing.Point(4, 17)
+        radL_DemandVarianceB.Name = "radL_DemandVarianceB"
+        radL_DemandVarianceB.Size = New System.Drawing.Size(14, 13)
+        radL_DemandVarianceB.TabIndex = 2
+        radL_DemandVarianceB.UseVisualStyleBackColor = True
+        radM_DemandVarianceB.AutoSize = True
+        radM_DemandVarianceB.Location = New System.Drawing.Point(4, 32)
+        radM_DemandVarianceB.Name = "radM_DemandVarianceB"
+        radM_DemandVarianceB.Size = New System.Drawing.Size(14, 13)
+        radM_DemandVarianceB.TabIndex = 1
+        radM_DemandVarianceB.UseVisualStyleBackColor = True
+        radH_DemandVarianceB.AutoSize = True
+        radH_DemandVarianceB.Location = New System.Drawing.Point(4, 48)
+        radH_DemandVarianceB.Name = "radH_DemandVarianceB"
+        radH_DemandVarianceB.Size = New System.Drawing.Size(14, 13)
+        radH_DemandVarianceB.TabIndex = 0
+        radH_DemandVarianceB.UseVisualStyleBackColor = True
+        Label13.AutoSize = True
+        Label13.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.2!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label13.ForeColor = System.Drawing.SystemColors.ControlText
+        Label13.Location = New System.Drawing.Point(10, 22)
+        Label13.Name = "Label13"
+        Label13.Size = New System.Drawing.Size(32, 13)
+        Label13.TabIndex = 5
+        Label13.Text = "Fixed"
+        Label12.AutoSize = True
+        Label12.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.2!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label12.ForeColor = System.Drawing.Color.LimeGreen
+        Label12.Location = New System.Drawing.Point(10, 39)
+        Label12.Name = "Label12"
+        Label12.Size = New System.Drawing.Size(27, 13)
+        Label12.TabIndex = 4
+        Label12.Text = "Low"
+        Label11.AutoSize = True
+        Label11.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.2!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label11.ForeColor = System.Drawing.Color.LimeGreen
+        Label11.Location = New System.Drawing.Point(10, 56)
+        Label11.Name = "Label11"
+        Label11.Size = New System.Drawing.Size(28, 13)
+        Label11.TabIndex = 3
+        Label11.Text = "Med"
+        Label6.AutoSize = True
+        Label6.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.2!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Label6.ForeColor = System.Drawing.Color.LimeGreen
+        Label6.Location = New System.Drawing.Point(10, 73)
+        Label6.Name = "Label6"
+        Label6.Size = New System.Drawing.Size(28, 13)
+        Label6.TabIndex = 2
+        Label6.Text = "High"
+        Panel6.BackColor = System.Drawing.Color.White
+        Panel6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Panel6.Controls.Add(radF_DemandVarianceA)
+        Panel6.Controls.Add(radL_DemandVarianceA)
+        Panel6.Controls.Add(radM_DemandVarianceA)
+        Panel6.Controls.Add(radH_DemandVarianceA)
+        Panel6.Location = New System.Drawing.Point(62, 22)
+        Panel6.Name = "Panel6"
+        Panel6.Size = New System.Drawing.Size(38, 65)
+        Panel6.TabIndex = 1
+        radF_DemandVarianceA.AutoSize = True
+        radF_DemandVarianceA.Checked = True
+        radF_DemandVarianceA.Location = New System.Drawing.Point(4, 2)
+        radF_DemandVarianceA.Name = "radF_DemandVarianceA"
+        radF_DemandVarianceA.Size = New System.Drawing.Size(14, 13)
+        radF_DemandVarianceA.TabIndex = 3
+        radF_DemandVarianceA.TabStop = True
+        radF_DemandVarianceA.UseVisualStyleBackColor = True
+        radL_DemandVarianceA.AutoSize = True
+        radL_DemandVarianceA.Location = New System.Drawing.Point(4, 17)
+        radL_DemandVarianceA.Name = "radL_DemandVarianceA"
+        radL_DemandVarianceA.Size = New System.Drawing.Size(14, 13)
+        radL_DemandVarianceA.TabIndex = 2
+        radL_DemandVarianceA.UseVisualStyleBackColor = True
+        radM_DemandVarianceA.AutoSize = True
+        radM_DemandVarianceA.Location = New System.Drawing.Point(4, 32)
+        radM_DemandVarianceA.Name = "radM_DemandVarianceA"
+        radM_DemandVarianceA.Size = New System.Drawing.Size(14, 13)
+        radM_DemandVarianceA.TabIndex = 1
+        radM_DemandVarianceA.UseVisualStyleBackColor = True
+        radH_DemandVarianceA.AutoSize = True
+        radH_DemandVarianceA.Location = New System.Drawing.Point(4, 48)
+        radH_DemandVarianceA.Name = "radH_DemandVarianceA"
+        radH_DemandVarianceA.Size = New System.Drawing.Size(14, 13)
+        radH_DemandVarianceA.TabIndex = 0
+        radH_DemandVarianceA.UseVisualStyleBackColor = True
+        MiscellaneousAnalyses.Controls.Add(TabPage4)
+        MiscellaneousAnalyses.Controls.Add(TabPage2)
+        MiscellaneousAnalyses.Controls.Add(TabPage3)
+        MiscellaneousAnalyses.Controls.Add(TabPage1)
+        MiscellaneousAnalyses.Controls.Add(TabPage5)
+        MiscellaneousAnalyses.Location = New System.Drawing.Point(3, 3)
+        MiscellaneousAnalyses.Name = "MiscellaneousAnalyses"
+        MiscellaneousAnalyses.SelectedIndex = 0
+        MiscellaneousAnalyses.Size = New System.Drawing.Size(1533, 690)
+        MiscellaneousAnalyses.TabIndex = 22
+        TabPage4.BackColor = System.Drawing.Color.Transparent
+        TabPage4.Controls.Add(Panel12)
+        TabPage4.Controls.Add(GroupBox2)
+        TabPage4.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.2!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        TabPage4.Location = New System.Drawing.Point(4, 22)
+        TabPage4.Margin = New System.Windows.Forms.Padding(2)
+        TabPage4.Name = "TabPage4"
+        TabPage4.Size = New System.Drawing.Size(1525, 664)
+        TabPage4.TabIndex = 3
+        TabPage4.Text = "AI Assisted Site Selection"
+        Panel12.BackColor = System.Drawing.Color.GhostWhite
+        Panel12.BackgroundImage = CType(resources.GetObject("Panel12.BackgroundImage"), System.Drawing.Image)
+        Panel12.Controls.Add(tbxNewLaborRate)
+        Panel12.Controls.Add(lblNewLaborRate)
+        Panel12.Controls.Add(lblNewFixedCost)
+        Panel12.Controls.Add(tbxNewFixedCost)
+        Panel12.Controls.Add(tbxNewVariableRate)
+        Panel12.Controls.Add(lblNewVrRate)
+        Panel12.Controls.Add(tbxNewCapacity)
+        Panel12.Controls.Add(lblNewCapacity)
+        Panel12.Controls.Add(lblVariableRate)
+        Panel12.Controls.Add(tbxVariableRate)
+        Panel12.Controls.Add(lblFixedCost)
+        Panel12.Controls.Add(lblCapacity)
+        Panel12.Controls.Add(tbxFixedCost)
+        Panel12.Controls.Add(tbxCapacity)
+        Panel12.Controls.Add(btnAddSite)
+        Panel12.Controls.Add(lblLatitude)
+        Panel12.Controls.Add(lblLongitude)
+        Panel12.Controls.Add(tbxLongitude)
+        Panel12.Controls.Add(tbxLatitude)
+        Panel12.Controls.Add(Panel13)
+        Panel12.Controls.Add(Label45)
+        Panel12.Controls.Add(Label44)
+        Panel12.Controls.Add(Label43)
+        Panel12.Controls.Add(tbxCity)
+        Panel12.Controls.Add(tbxState)
+        Panel12.Controls.Add(tbxLaborRate)
+        Panel12.Controls.Add(Label42)
+        Panel12.Controls.Add(tbxFacilityName)
+        Panel12.Location = New System.Drawing.Point(909, 15)
+        Panel12.Margin = New System.Windows.Forms.Padding(2)
+        Panel12.Name = "Panel12"
+        Panel12.Size = New System.Drawing.Size(226, 547)
+        Panel12.TabIndex = 1
+        tbxNewLaborRate.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        tbxNewLaborRate.Location = New System.Drawing.Point(117, 166)
+        tbxNewLaborRate.Margin = New System.Windows.Forms.Padding(2)
+        tbxNewLaborRate.Name = "tbxNewLaborRate"
+        tbxNewLaborRate.Size = New System.Drawing.Size(90, 22)
+        tbxNewLaborRate.TabIndex = 30
+        lblNewLaborRate.AutoSize = True
+        lblNewLaborRate.BackColor = System.Drawing.Color.Transparent
+        lblNewLaborRate.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblNewLaborRate.ForeColor = System.Drawing.Color.White
+        lblNewLaborRate.Location = New System.Drawing.Point(115, 149)
+        lblNewLaborRate.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        lblNewLaborRate.Name = "lblNewLaborRate"
+        lblNewLaborRate.Size = New System.Drawing.Size(105, 14)
+        lblNewLaborRate.TabIndex = 29
+        lblNewLaborRate.Text = "New Labor Rate"
+        lblNewFixedCost.AutoSize = True
+        lblNewFixedCost.BackColor = System.Drawing.Color.Transparent
+        lblNewFixedCost.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblNewFixedCost.ForeColor = System.Drawing.Color.White
+        lblNewFixedCost.Location = New System.Drawing.Point(117, 310)
+        lblNewFixedCost.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        lblNewFixedCost.Name = "lblNewFixedCost"
+        lblNewFixedCost.Size = New System.Drawing.Size(100, 14)
+        lblNewFixedCost.TabIndex = 28
+        lblNewFixedCost.Text = "New Fixed Cost"
+        tbxNewFixedCost.BackColor = System.Drawing.SystemColors.Window
+        tbxNewFixedCost.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        tbxNewFixedCost.Location = New System.Drawing.Point(117, 328)
+        tbxNewFixedCost.Margin = New System.Windows.Forms.Padding(2)
+        tbxNewFixedCost.Name = "tbxNewFixedCost"
+        tbxNewFixedCost.Size = New System.Drawing.Size(90, 22)
+        tbxNewFixedCost.TabIndex = 27
+        tbxNewVariableRate.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        tbxNewVariableRate.Location = New System.Drawing.Point(117, 274)
+        tbxNewVariableRate.Margin = New System.Windows.Forms.Padding(2)
+        tbxNewVariableRate.Name = "tbxNewVariableRate"
+        tbxNewVariableRate.Size = New System.Drawing.Size(90, 22)
+        tbxNewVariableRate.TabIndex = 26
+        lblNewVrRate.AutoSize = True
+        lblNewVrRate.BackColor = System.Drawing.Color.Transparent
+        lblNewVrRate.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblNewVrRate.ForeColor = System.Drawing.Color.White
+        lblNewVrRate.Location = New System.Drawing.Point(117, 255)
+        lblNewVrRate.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        lblNewVrRate.Name = "lblNewVrRate"
+        lblNewVrRate.Size = New System.Drawing.Size(74, 14)
+        lblNewVrRate.TabIndex = 25
+        lblNewVrRate.Text = "New $Rate"
+        tbxNewCapacity.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        tbxNewCapacity.Location = New System.Drawing.Point(117, 218)
+        tbxNewCapacity.Margin = New System.Windows.Forms.Padding(2)
+        tbxNewCapacity.Name = "tbxNewCapacity"
+        tbxNewCapacity.Size = New System.Drawing.Size(90, 22)
+        tbxNewCapacity.TabIndex = 24
+        lblNewCapacity.AutoSize = True
+        lblNewCapacity.BackColor = System.Drawing.Color.Transparent
+        lblNewCapacity.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblNewCapacity.ForeColor = System.Drawing.Color.White
+        lblNewCapacity.Location = New System.Drawing.Point(116, 200)
+        lblNewCapacity.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        lblNewCapacity.Name = "lblNewCapacity"
+        lblNewCapacity.Size = New System.Drawing.Size(89, 14)
+        lblNewCapacity.TabIndex = 23
+        lblNewCapacity.Text = "New Capacity"
+        lblVariableRate.AutoSize = True
+        lblVariableRate.BackColor = System.Drawing.Color.Transparent
+        lblVariableRate.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        lblVariableRate.ForeColor = System.Drawing.Color.White
+        lblVariableRate.Location = New System.Drawing.Point(23, 255)
+        lblVariableRate.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        lblVariableRate.Name = "lblVariableRate"
+        lblVariableRate.Size = New System.Drawing.Size(76, 14)
+        lblVariableRate.TabIndex = 22
+        lblVariableRate.Text = "$ SqFt/Mtr"
+        tbxVariableRate.BackColor = System.Drawing.SystemColors.Menu
+    End Sub
+
+
+End Class

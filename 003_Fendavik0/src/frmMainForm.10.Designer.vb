@@ -1,0 +1,52 @@
+Partial Class frmMainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cbxMemory As System.Windows.Forms.CheckBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents LineWeight As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblColorPalette As System.Windows.Forms.Label
+    Friend WithEvents lblFrequency As System.Windows.Forms.Label
+    Friend WithEvents nudFreq As System.Windows.Forms.NumericUpDown
+    Friend WithEvents radDefVehicles As System.Windows.Forms.RadioButton
+    Friend WithEvents radFT_LTLFleet As System.Windows.Forms.RadioButton
+    Friend WithEvents SelectSitesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblSelected As System.Windows.Forms.Label
+    Friend WithEvents lblFTorLTL As System.Windows.Forms.Label
+    Friend WithEvents btnSelected As System.Windows.Forms.Button
+    Friend WithEvents btnFTorLTL As System.Windows.Forms.Button
+    Friend WithEvents cbxPCMilerMasterDistanceFile As System.Windows.Forms.CheckBox
+    Friend WithEvents lblDataAvailable As System.Windows.Forms.Label
+    Friend WithEvents lblMainSolutionTime As System.Windows.Forms.Label
+    Friend WithEvents LatitudeNSToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LongitudeEWToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents lbxGeocodeErrors As System.Windows.Forms.ListBox
+    Friend WithEvents gbxGeocodingErrors As System.Windows.Forms.GroupBox
+    Friend WithEvents ConsolidateOrdersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents tbxPUpDeliveryAllowance As System.Windows.Forms.TextBox
+    Friend WithEvents tbxMaxHoursRte As System.Windows.Forms.TextBox
+    Friend WithEvents tbxMaxMilesStops As System.Windows.Forms.TextBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents tsbDeSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DeSelectSitesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents radPreSortB As System.Windows.Forms.RadioButton
+    Friend WithEvents radPreSortA As System.Windows.Forms.RadioButton
+    Friend WithEvents radPreSortOFF As System.Windows.Forms.RadioButton
+    Friend WithEvents lstbxMasterData As System.Windows.Forms.ListBox
+    Friend WithEvents btnEraseMasterData As System.Windows.Forms.Button
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents btnListMasterData As System.Windows.Forms.Button
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents CityToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel19 As System.Windows.Forms.Panel
+    Friend WithEvents radCenter As System.Windows.Forms.RadioButton
+    Friend WithEvents radNWCorner As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel18 As System.Windows.Forms.Panel
+    Friend WithEvents radMinMax As System.Windows.Forms.RadioButton
+    Friend WithEvents radNextMin As System.Windows.Forms.RadioButton
+    Friend WithEvents txtOptIterations As System.Windows.Forms.TextBox
+    Friend WithEvents lblOptIterations As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmMainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents HighlightedDCsOnlyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents grpAI_MachineLearningCenter As System.Windows.Forms.GroupBox
+    Friend WithEvents btnSelectedSitesAreStartingPoints As System.Windows.Forms.Button
+    Friend WithEvents btnGreenfieldAnalysis As System.Windows.Forms.Button
+    Friend WithEvents btnProximityAnalysis As System.Windows.Forms.Button
+    Friend WithEvents btnConsolidateSplitLoads As System.Windows.Forms.Button
+    Friend WithEvents btnOptInventory As System.Windows.Forms.Button
+    Friend WithEvents btnDropShip As System.Windows.Forms.Button
+    Friend WithEvents btnSimultaneousInbOutb As System.Windows.Forms.Button
+    Friend WithEvents lblInventoryOptimization As System.Windows.Forms.Label
+    Friend WithEvents lblNetworkOptimizationOptions As System.Windows.Forms.Label
+    Friend WithEvents btnDCCapacityLimits As System.Windows.Forms.Button
+    Friend WithEvents radGeocodeDB_Japan As System.Windows.Forms.RadioButton
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents tbxRushHourFactor As System.Windows.Forms.TextBox
+    Friend WithEvents lblRushHourFactor As System.Windows.Forms.Label
+    Friend WithEvents SpeedLimit As System.Windows.Forms.PictureBox
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents btnProductPricing As System.Windows.Forms.Button
+    Friend WithEvents btnAdvancedOptions As System.Windows.Forms.Button
+    Friend WithEvents btnOutboundNetworkOnly As System.Windows.Forms.Button
+    Friend WithEvents GroupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CountToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RateDataLTLTLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents radLeastCostMatch As System.Windows.Forms.RadioButton
+    Friend WithEvents lblOptResults As System.Windows.Forms.Label
+    Friend WithEvents lblSimResults As System.Windows.Forms.Label
+    Friend WithEvents lblModelresultsOptServiceLevel As System.Windows.Forms.Label
+    Friend WithEvents lblModelResultsSimServiceLevel As System.Windows.Forms.Label
+    Friend WithEvents btnSourcingOptimization As System.Windows.Forms.Button
+    Friend WithEvents btnlockDisplay As System.Windows.Forms.Button
+    Friend WithEvents grpTurns As System.Windows.Forms.GroupBox
+    Friend WithEvents lblTurns5 As System.Windows.Forms.Label
+    Friend WithEvents lblTurns4 As System.Windows.Forms.Label
+    Friend WithEvents lblTurns3 As System.Windows.Forms.Label
+    Friend WithEvents lblTurns2 As System.Windows.Forms.Label
+    Friend WithEvents lblTurns1 As System.Windows.Forms.Label
+End Class

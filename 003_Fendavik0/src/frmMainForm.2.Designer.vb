@@ -1,0 +1,53 @@
+Partial Class frmMainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents radSimulation As System.Windows.Forms.RadioButton
+    Friend WithEvents grpParameters As System.Windows.Forms.GroupBox
+    Friend WithEvents txtNumberSites As System.Windows.Forms.TextBox
+    Friend WithEvents lblNoSites As System.Windows.Forms.Label
+    Friend WithEvents txtOptWhsFx As System.Windows.Forms.TextBox
+    Friend WithEvents lblSimWhsFx As System.Windows.Forms.Label
+    Friend WithEvents txtSrvRadius As System.Windows.Forms.TextBox
+    Friend WithEvents lblMaxSrvRadius As System.Windows.Forms.Label
+    Friend WithEvents txtOptTransCost As System.Windows.Forms.TextBox
+    Friend WithEvents lblSimTransCost As System.Windows.Forms.Label
+    Friend WithEvents txtDisplayRegion As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents radTryAnotherSolution As System.Windows.Forms.RadioButton
+    Friend WithEvents radOptimize As System.Windows.Forms.RadioButton
+    Friend WithEvents radDataMgmt As System.Windows.Forms.RadioButton
+    Friend WithEvents txtProject As System.Windows.Forms.RichTextBox
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents tsCurrentSolution As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents pnlDataMgmt As System.Windows.Forms.Panel
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SolveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtOptWhsVr As System.Windows.Forms.TextBox
+    Friend WithEvents lblSimWhsVr As System.Windows.Forms.Label
+    Friend WithEvents txtOptPrdtCost As System.Windows.Forms.TextBox
+    Friend WithEvents lblSimPrdtCost As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TrackBar1 As System.Windows.Forms.TrackBar
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblConfidenceLevel As System.Windows.Forms.Label
+    Friend WithEvents grpDistModel As System.Windows.Forms.GroupBox
+    Friend WithEvents radModel3 As System.Windows.Forms.RadioButton
+    Friend WithEvents radCrossDockPooling As System.Windows.Forms.RadioButton
+    Friend WithEvents radSampleData As System.Windows.Forms.RadioButton
+    Friend WithEvents grpConfidenceLevel As System.Windows.Forms.Panel
+    Friend WithEvents btnNew As System.Windows.Forms.Button
+    Friend WithEvents llblDemo As System.Windows.Forms.LinkLabel
+    Friend WithEvents llblDataMgmtNext As System.Windows.Forms.LinkLabel
+    Friend WithEvents lbxProjects As System.Windows.Forms.ListBox
+    Friend WithEvents llblOptimize As System.Windows.Forms.LinkLabel
+    Friend WithEvents TSBCharts As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSBShow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSBAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSBDetails As System.Windows.Forms.ToolStripButton
+    Friend WithEvents AddSiteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveSiteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AnalysisToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSBSupplyChainOptimization As System.Windows.Forms.ToolStripButton
+End Class

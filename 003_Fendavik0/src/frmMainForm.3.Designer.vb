@@ -1,0 +1,55 @@
+Partial Class frmMainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tsbDistributionOptimization As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSBSimulation As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSBSelected As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSummaryModelResults As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSBService As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblSimCost As System.Windows.Forms.Label
+    Friend WithEvents txtOptCost As System.Windows.Forms.TextBox
+    Friend WithEvents CopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSBGeocode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GeoCodeProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents ImportExcelDataDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents Upload_Demo_SampleData As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSBFleetSimulation As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RadFleet As System.Windows.Forms.RadioButton
+    Friend WithEvents lblDisplayRegion As System.Windows.Forms.Label
+    Friend WithEvents lblSimDCs As System.Windows.Forms.Label
+    Friend WithEvents lblSimCustomers As System.Windows.Forms.Label
+    Friend WithEvents lblSimSuppliers As System.Windows.Forms.Label
+    Friend WithEvents lblSimInTrans As System.Windows.Forms.Label
+    Friend WithEvents lblSimWhses As System.Windows.Forms.Label
+    Friend WithEvents txtOptCustomers As System.Windows.Forms.TextBox
+    Friend WithEvents txtOptWhses As System.Windows.Forms.TextBox
+    Friend WithEvents txtOptInTransPts As System.Windows.Forms.TextBox
+    Friend WithEvents txtOptSuppliers As System.Windows.Forms.TextBox
+    Friend WithEvents cbxMainOptInTransPts As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxMainOptWhses As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxMainOptSuppliers As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxMainSimInTransPts As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxMainSimWhses As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxMainSimSuppliers As System.Windows.Forms.CheckBox
+    Friend WithEvents PBAddSites As System.Windows.Forms.PictureBox
+    Friend WithEvents PBShow As System.Windows.Forms.PictureBox
+    Friend WithEvents PBDetails As System.Windows.Forms.PictureBox
+    Friend WithEvents RadOptimizeNext As System.Windows.Forms.RadioButton
+    Friend WithEvents PBMaps As System.Windows.Forms.PictureBox
+    Friend WithEvents PBAnalytics As System.Windows.Forms.PictureBox
+    Friend WithEvents PBCharts As System.Windows.Forms.PictureBox
+    Friend WithEvents lblManagingYourData As System.Windows.Forms.Label
+    Friend WithEvents lblTryAnotherSolution As System.Windows.Forms.Label
+    Friend WithEvents lblOptimizingYourSupplyChain As System.Windows.Forms.Label
+    Friend WithEvents RadTASOMSC As System.Windows.Forms.RadioButton
+    Friend WithEvents RadTASMMD As System.Windows.Forms.RadioButton
+    Friend WithEvents lbl47 As System.Windows.Forms.Label
+    Friend WithEvents lblDisplayProduct As System.Windows.Forms.Label
+    Friend WithEvents txtDisplayProduct As System.Windows.Forms.TextBox
+    Friend WithEvents llblShow As System.Windows.Forms.LinkLabel
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSBFleetDeploy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents radFleetDeploy As System.Windows.Forms.RadioButton
+    Friend WithEvents TSBGreenfield As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,61 @@
+Partial Class frmMainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SearchBox As System.Windows.Forms.TextBox
+    Friend WithEvents lblBoundary As System.Windows.Forms.Label
+    Friend WithEvents lblMainSimCO2 As System.Windows.Forms.Label
+    Friend WithEvents Label142 As System.Windows.Forms.Label
+    Friend WithEvents lblMainOptCO2 As System.Windows.Forms.Label
+    Friend WithEvents DefaultsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FreightRatesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VehiclesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SuppliersPlantsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PortsInTransitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents XDockToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DistributionCentersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CustomersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblMainOptSourcesCO2 As System.Windows.Forms.Label
+    Friend WithEvents lblMainOptInbTransCO2 As System.Windows.Forms.Label
+    Friend WithEvents lblMainOptDCsCO2 As System.Windows.Forms.Label
+    Friend WithEvents lblMainOptOutTransCO2 As System.Windows.Forms.Label
+    Friend WithEvents lblMainSimInbTransCO2 As System.Windows.Forms.Label
+    Friend WithEvents lblMainSimDCsCO2 As System.Windows.Forms.Label
+    Friend WithEvents lblMainSimOutTransCO2 As System.Windows.Forms.Label
+    Friend WithEvents lblMainSimSourcesCO2 As System.Windows.Forms.Label
+    Friend WithEvents cbx100pt As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxOptOn As System.Windows.Forms.CheckBox
+    Friend WithEvents lblSelectedDC As System.Windows.Forms.Label
+    Friend WithEvents SelectAllRecordsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExternalLinkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InternalLinkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cbxCrossDock As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxInbound As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxBoundary As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxGreenfield As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxProximity As System.Windows.Forms.CheckBox
+    Friend WithEvents lblProximity As System.Windows.Forms.Label
+    Friend WithEvents lblQty As System.Windows.Forms.Label
+    Friend WithEvents cbxDist As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxZip As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxQty As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxRatesDistances As System.Windows.Forms.CheckBox
+    Friend WithEvents lblRates As System.Windows.Forms.Label
+    Friend WithEvents lblDist As System.Windows.Forms.Label
+    Friend WithEvents lblZip As System.Windows.Forms.Label
+    Friend WithEvents lblDetail As System.Windows.Forms.Label
+    Friend WithEvents cbxDetail As System.Windows.Forms.CheckBox
+    Friend WithEvents MergeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class frmMainForm
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmMainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lblSCMHint As System.Windows.Forms.Label
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents btnHideNavigation As System.Windows.Forms.Button
+    Friend WithEvents tsbSearch As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator29 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OptimizeToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NetworkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DCCustomerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SimulationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BestServiceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectedSitesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RouteOptimizationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator23 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FleetSimulationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FleetOptimizationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator31 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cbxSplitORConsolidateLoads As System.Windows.Forms.CheckBox
+    Friend WithEvents DisplayParameters As System.Windows.Forms.TabControl
+    Friend WithEvents Options As System.Windows.Forms.TabPage
+    Friend WithEvents MasterData As System.Windows.Forms.TabPage
+    Friend WithEvents NetworkOptimization As System.Windows.Forms.TabPage
+    Friend WithEvents TransportationOptimization As System.Windows.Forms.TabPage
+    Friend WithEvents radExactMatchOnly As System.Windows.Forms.RadioButton
+    Friend WithEvents radCloseMatch As System.Windows.Forms.RadioButton
+    Friend WithEvents radClosestMatch As System.Windows.Forms.RadioButton
+    Friend WithEvents radNoRates As System.Windows.Forms.RadioButton
+    Friend WithEvents radSvcStrictLimits As System.Windows.Forms.RadioButton
+    Friend WithEvents radSvcOmitSvcViolations As System.Windows.Forms.RadioButton
+    Friend WithEvents radSvcInfoOnly As System.Windows.Forms.RadioButton
+    Friend WithEvents radSvcClosestSite As System.Windows.Forms.RadioButton
+    Friend WithEvents ImportItemMasterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pbDemo As System.Windows.Forms.PictureBox
+    Friend WithEvents pbCurrentProject As System.Windows.Forms.PictureBox
+    Friend WithEvents pbRecentProject As System.Windows.Forms.PictureBox
+    Friend WithEvents llblRecentProject As System.Windows.Forms.LinkLabel
+    Friend WithEvents llblNew As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblGettingStarted As System.Windows.Forms.Label
+    Friend WithEvents Geocoding As System.Windows.Forms.TabPage
+    Friend WithEvents MainForm_SidePanel As System.Windows.Forms.Panel
+    Friend WithEvents Panel10 As System.Windows.Forms.Panel
+    Friend WithEvents lblVehicleCapacity As System.Windows.Forms.Label
+    Friend WithEvents rad42000_2400 As System.Windows.Forms.RadioButton
+    Friend WithEvents rad20000_1200 As System.Windows.Forms.RadioButton
+    Friend WithEvents rad28000_1600 As System.Windows.Forms.RadioButton
+    Friend WithEvents gbxAdvanced As System.Windows.Forms.GroupBox
+End Class

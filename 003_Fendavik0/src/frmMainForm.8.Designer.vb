@@ -1,0 +1,50 @@
+Partial Class frmMainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RegionToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents gbxRouteParameters As System.Windows.Forms.GroupBox
+    Friend WithEvents cbxUpdateRouteData As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxOptimizeDepots As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxMixPickupsandDeliveries As System.Windows.Forms.CheckBox
+    Friend WithEvents grpRouteDisplay As System.Windows.Forms.GroupBox
+    Friend WithEvents cbxAllSites_Routing As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxInsertStopsOnExistingRtes As System.Windows.Forms.CheckBox
+    Friend WithEvents tsbInsertRouter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents radEuropeanFormat As System.Windows.Forms.RadioButton
+    Friend WithEvents radUSFormat As System.Windows.Forms.RadioButton
+    Friend WithEvents cbxRefreshRoutes As System.Windows.Forms.CheckBox
+    Friend WithEvents lblMinTimeBtwnStops As System.Windows.Forms.Label
+    Friend WithEvents txtMinTimeBtwnStops As System.Windows.Forms.TextBox
+    Friend WithEvents cbxIgnoreTmViolations As System.Windows.Forms.CheckBox
+    Friend WithEvents btnGeocodingSearch As System.Windows.Forms.Button
+    Friend WithEvents btnActivate5DigitDataBase As System.Windows.Forms.Button
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlCapLimits As System.Windows.Forms.Panel
+    Friend WithEvents rad0_Overload As System.Windows.Forms.RadioButton
+    Friend WithEvents cbxCapLimits As System.Windows.Forms.CheckBox
+    Friend WithEvents tbxCapOverload As System.Windows.Forms.TextBox
+    Friend WithEvents rad_CapLimit As System.Windows.Forms.RadioButton
+    Friend WithEvents rad20_Overload As System.Windows.Forms.RadioButton
+    Friend WithEvents rad10_Overload As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents gbxNetworkOptimizationOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents OutboundOnlyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InboundAndOutboundToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbxProximityLimit As System.Windows.Forms.TextBox
+    Friend WithEvents lblProximityLimit As System.Windows.Forms.Label
+    Friend WithEvents tbxRestBreakAfterHrs As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents tbxRestBreakMn As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents tbxOffDutyHrs As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents tbxMaxDriveHours As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents tbxMaxWorkHours As System.Windows.Forms.TextBox
+    Friend WithEvents cbxDriverVehicleSchedule As System.Windows.Forms.CheckBox
+    Friend WithEvents tbxTimeWindowAllowance As System.Windows.Forms.TextBox
+    Friend WithEvents lblTimeWindowSlack As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmMainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FleetOptimizationSolutionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportDataTxtFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DriverAndFleetScheduleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents radGMD_500 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblGMD As System.Windows.Forms.Label
+    Friend WithEvents radGMD_250 As System.Windows.Forms.RadioButton
+    Friend WithEvents radGMD_0 As System.Windows.Forms.RadioButton
+    Friend WithEvents radGMD_100 As System.Windows.Forms.RadioButton
+    Friend WithEvents radGMD_2 As System.Windows.Forms.RadioButton
+    Friend WithEvents radGMD_50 As System.Windows.Forms.RadioButton
+    Friend WithEvents radGMD_5 As System.Windows.Forms.RadioButton
+    Friend WithEvents radGMD_25 As System.Windows.Forms.RadioButton
+    Friend WithEvents radGMD_10 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblTaskMonitor As System.Windows.Forms.Label
+    Friend WithEvents tsbDriverSchedule As System.Windows.Forms.ToolStripButton
+    Friend WithEvents radGeocodeDB_Zip5 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents pbxLarge As System.Windows.Forms.PictureBox
+    Friend WithEvents pbxMedium As System.Windows.Forms.PictureBox
+    Friend WithEvents pbxSmall As System.Windows.Forms.PictureBox
+    Friend WithEvents radMediumIcon As System.Windows.Forms.RadioButton
+    Friend WithEvents radLargeIcon As System.Windows.Forms.RadioButton
+    Friend WithEvents radSmallIcons As System.Windows.Forms.RadioButton
+    Friend WithEvents lblZoom As System.Windows.Forms.Label
+    Friend WithEvents txtZoom As System.Windows.Forms.NumericUpDown
+    Friend WithEvents radHeatMap As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel13 As System.Windows.Forms.Panel
+    Friend WithEvents chartMapPalette1 As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents chartMapPalette2 As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents radGeocode_DB_SAmerica As System.Windows.Forms.RadioButton
+    Friend WithEvents radGeocode_DB_NAmerica As System.Windows.Forms.RadioButton
+    Friend WithEvents radGeocode_DB_ASIA As System.Windows.Forms.RadioButton
+    Friend WithEvents radGeocode_DB_Africa As System.Windows.Forms.RadioButton
+    Friend WithEvents SaveProjectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents radGeocodeDB_SydneyAUS As System.Windows.Forms.RadioButton
+    Friend WithEvents radGeocodeDB_Other As System.Windows.Forms.RadioButton
+    Friend WithEvents tsmCustomersDataFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmStopsDataFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectedSitesToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents radUnlVehCap As System.Windows.Forms.RadioButton
+    Friend WithEvents radDoNotAllowOverloads As System.Windows.Forms.RadioButton
+    Friend WithEvents cbxMatchCaseforFreightRates As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripSeparator22 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lblAvailableMemory As System.Windows.Forms.Label
+End Class
