@@ -20,6 +20,7 @@ Public Class Form1
         ' Matches the placeholder total Refresh shows for the launch text.
         ProgressBar1.Maximum = 9999
         checktime = My.Computer.Clock.TickCount
+        speedTime = checktime ' the first speed sample counts from here
 
         If My.Computer.FileSystem.FileExists("c:\LSTemp\taskmonitor.txt") Then
             ' Both branches overwrite the status file with the launch text, which Refresh treats
@@ -246,8 +247,8 @@ Public Class Form1
             startSS = 0
             startChar = 0
 
+            ListBox2.Items.Clear()
             If fromFile.Contains("$") Then
-                ListBox2.Items.Clear()
                 startSS = fromFile.LastIndexOf("$")
                 If startSS <> 0 Then
                     strCheck = fromFile.Substring(startSS)
@@ -353,8 +354,8 @@ Public Class Form1
 
                 Else
 
-                    ' This branch runs while the stored tick is still 0 or negative, as on the
-                    ' first sample. Math.Abs keeps the interval positive.
+                    ' This branch runs while the stored tick is 0 or negative. Math.Abs keeps the
+                    ' interval positive.
                     speedIndex += 1
 
                     If speedIndex > 10 Then
