@@ -3,7 +3,7 @@
 # under mono with the NUnit console runner, inside Xvfb (the forms need a display).
 set -euo pipefail
 cd "$(dirname "$0")"
-projects="tests/TaskMonitor.Tests"
+projects="tests/TaskMonitor.Tests tests/XSLT.Tests"
 for p in $projects; do
   dotnet build "$p" -c Release -nologo -v q
 done

@@ -20,4 +20,20 @@ exe="$root/$src/bin/Release/net48/$name.exe"
 work="$root/run/$name"
 mkdir -p "$work"
 cd "$work"
+case "$name" in
+  XSLT)
+    # No MONO_IOMAP (with it FileStream maps backslashes but File.Exists does not), so
+    # c:\LSTemp\... and c:\Program Files (x86)\... are plain file names here, and C:/LSTemp/ a folder.
+    mkdir -p C:/LSTemp bin
+    # The transform opens "C:/LSTemp/TempCSVFile.csv" as the file named C:\LSTemp\TempCSVFile.csv.
+    ln -sfn C:/LSTemp/TempCSVFile.csv 'C:\LSTemp\TempCSVFile.csv'
+    # Import templates where the code looks first: c:\Program Files (x86)\Logix9.0\Data\Upload\<name>.
+    for f in "$root/$src/bin/Release/net48/Upload/"*.xslt; do
+      ln -sfn "$f" "c:\\Program Files (x86)\\Logix9.0\\Data\\Upload\\${f##*/}"
+    done
+    # "View" starts "Notepad.exe " (trailing blank included); dates are typed dd/mm/yyyy.
+    ln -sfn "$root/stubs/Notepad/Notepad.exe" "bin/Notepad.exe "
+    export PATH="$work/bin:$PATH" LANG=en_GB.UTF-8
+    ;;
+esac
 if [ -n "${DISPLAY:-}" ]; then exec mono "$exe"; else exec xvfb-run -a mono "$exe"; fi

@@ -155,11 +155,11 @@ Partial Public Class MainForm
                         ' comma.
                         strRestOfFile = insertCommas(j, chrFile, tempstrFile, strRestOfFile) ''  inserts commas into empty import file fields -- does not insert 0 in numeric fields.
 
-                        strRestOfFile = strData_Processing(j, chrFile, strData, strRestOfFile, strTemp)    '' builds string 'strTemp" for each field and adds chr to temporary string
+                        strRestOfFile = strData_Processing(j + iCount - removei, chrFile, strData, strRestOfFile, strTemp)    '' builds string 'strTemp" for each field and adds chr to temporary string
 
                         checkSupplierCommaCount(j, strData, tempCount, tempstrFile)
 
-                        strRestOfFile = ErrorChecking(j, chrFile, strRestOfFile)  '' checks for errors in the input file strings
+                        strRestOfFile = ErrorChecking(j + iCount - removei, chrFile, strRestOfFile)  '' checks for errors in the input file strings
 
                         If chrFile = vbLf Then
                             strTemp = ""

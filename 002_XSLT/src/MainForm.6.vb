@@ -189,9 +189,9 @@ Partial Public Class MainForm
                 ' Per the labels, Actual Distance is the one required field in this layout, while
                 ' region and time are optional.
                 listboxDataItems(6) = "Actual Distance            req.     10" & t & listboxDataMap(6).ToString
-                listboxDataItems(7) = "Time (HH:MM or x.x)        opt.     10" & t & listboxDataMap(9).ToString
-                listboxDataItems(8) = "blank                                 " & t & listboxDataMap(10).ToString
-                listboxDataItems(9) = "blank                                 " & t & listboxDataMap(10).ToString
+                listboxDataItems(7) = "Time (HH:MM or x.x)        opt.     10" & t & listboxDataMap(7).ToString
+                listboxDataItems(8) = "blank                                 " & t & listboxDataMap(8).ToString
+                listboxDataItems(9) = "blank                                 " & t & listboxDataMap(9).ToString
                 listboxDataItems(10) = "blank                                   " & t & listboxDataMap(10).ToString
                 listboxDataItems(11) = "blank                                   " & t & listboxDataMap(11).ToString
                 listboxDataItems(12) = "blank                                   " & t & listboxDataMap(12).ToString
