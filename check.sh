@@ -4,7 +4,8 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 projects="tests/TaskMonitor.Tests tests/XSLT.Tests"
-for p in $projects; do
+# Programs whose tests don't build yet are built alone.
+for p in $projects 003_Fendavik0/src; do
   dotnet build "$p" -c Release -nologo -v q
 done
 runner=$(ls ~/.nuget/packages/nunit.consolerunner/*/tools/nunit3-console.exe | tail -n 1)

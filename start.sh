@@ -35,5 +35,22 @@ case "$name" in
     ln -sfn "$root/stubs/Notepad/Notepad.exe" "bin/Notepad.exe "
     export PATH="$work/bin:$PATH" LANG=en_GB.UTF-8
     ;;
+  Fendavik0)
+    # This mono ignores MONO_IOMAP: c:\... names are literal file names here, c:/... folders.
+    # c:/LSTemp/ is the work folder the code writes to; C: is the same drive as c:.
+    mkdir -p c:/LSTemp; [ -e C: ] || ln -s c: C:
+    # Pictures loaded with Image.FromFile from <install root>9.0/Data\ and Data\Markers\: one blank PNG
+    # linked under every name the code uses (Data/Images/names.txt), where each code path looks:
+    # frmMainForm/SiteList "C:\Logix" (and the Program Files roots, linked to it), WhatifAnalysis
+    # "c:/Program Files (x86)/Logix9.0/Data\Markers\".
+    img="$root/$src/Data/Images"; lit='C:\Logix9.0'; wif='c:/Program Files (x86)/Logix9.0'
+    mkdir -p "$lit/Data/Markers" "$wif"
+    ln -sfn "$lit" 'C:\Program Files\Logix9.0'; ln -sfn "$lit" 'C:\Program Files (x86)\Logix9.0'
+    while IFS= read -r n; do
+      for f in "$lit/Data\\$n" "$lit/Data\\Markers\\$n" "$lit/Data/Markers/$n" "$wif/Data\\Markers\\$n"; do
+        [ -e "$f" ] || ln -s "$img/blank.png" "$f"
+      done
+    done < "$img/names.txt"
+    ;;
 esac
 if [ -n "${DISPLAY:-}" ]; then exec mono "$exe"; else exec xvfb-run -a mono "$exe"; fi

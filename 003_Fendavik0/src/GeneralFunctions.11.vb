@@ -9,7 +9,7 @@ Partial Module GeneralFunctions
     ''' Pads and comma-groups a numeric string for column display. The result is intPad + 1
     ''' characters wide unless the text is already longer.
     ''' </summary>
-    Private Function formatValue(ByVal sVar As String, ByVal intPad As Integer) As String
+    Friend Function formatValue(ByVal sVar As String, ByVal intPad As Integer) As String
         formatValue = ""
         Try
             ' Blank input becomes nine spaces. That value takes the grouping branch, trims to

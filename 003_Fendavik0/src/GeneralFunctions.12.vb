@@ -155,6 +155,17 @@ Partial Module GeneralFunctions
             Next
         Next
 
+        ' The file's users join the LSUser table with their own IDs (the owners the sites below
+        ' keep), unless that ID is stored already, so the next export writes them out again.
+        Dim LSUserTA As New Fendavik._0.Database1DataSetTableAdapters.LSUserTableAdapter
+        Dim LSUserStored As New Database1DataSet.LSUserDataTable
+        LSUserTA.Fill(LSUserStored)
+        For Each lsUserRow As Database1DataSet.LSUserRow In lsUserDt.Select
+            If LSUserStored.Select("ID = " & lsUserRow.ID.ToString).Length = 0 Then LSUserStored.Rows.Add(lsUserRow.ItemArray)
+        Next
+        LSUserTA.Update(LSUserStored)
+        LSUserTA.Dispose()
+
         Dim SiteLocationRead As New Database1DataSet.SiteLocationDataTable
 
         ' Site rows come from ImportDataLocation itself, while users came from the derived file

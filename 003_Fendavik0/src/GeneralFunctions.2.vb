@@ -303,7 +303,7 @@ Partial Module GeneralFunctions
 
     End Function
 
-    Private Sub PortofEntry_LatLong(ByVal PortofEntry As String, ByRef txtLatitude As String, ByRef txtLongitude As String)
+    Friend Sub PortofEntry_LatLong(ByVal PortofEntry As String, ByRef txtLatitude As String, ByRef txtLongitude As String)
 
         '20 augustus 2010 - PortofEntry_LatLong
         Dim intCountryPOE As Integer

@@ -201,7 +201,7 @@ Partial Module GeneralFunctions
     ''' Keeps the text after the last "@", skipping one more character. "Depot @ Dallas" gives
     ''' "Dallas". Null or empty gives "".
     ''' </summary>
-    Private Function checkSitename(ByVal strCheck As String) As String
+    Friend Function checkSitename(ByVal strCheck As String) As String
         Dim index As Integer
 
         If Not String.IsNullOrEmpty(strCheck) Then

@@ -551,7 +551,7 @@ Partial Module GeneralFunctions
     ''' returns the hundreds digit, e.g. 315 gives 3. Values of 900 or more, and any other Category
     ''' text, return 0.
     ''' </summary>
-    Private Function ReadSiteCategory(ByVal SiteCategory As Integer, ByVal Category As String) As Integer
+    Friend Function ReadSiteCategory(ByVal SiteCategory As Integer, ByVal Category As String) As Integer
         Dim iSiteCategory As Integer
         If Category = "SiteCategories" Then
             If SiteCategory < 100 Then

@@ -228,6 +228,7 @@ Partial Module GeneralFunctions
                 thisSite.AddSiteName4 = .Item("AddSiteName4").ToString.Trim
                 thisSite.AddSiteName5 = .Item("AddSiteName5").ToString.Trim
                 thisSite.Notes = .Item("Notes").ToString.Trim
+                thisSite.Country = .Item("Country").ToString.Trim
 
             End With
             If Not da Is Nothing Then

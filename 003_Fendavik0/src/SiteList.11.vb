@@ -415,7 +415,7 @@ Partial Public Class SiteList
     End Function
 
     '3/7/13
-    Private Function parsLink(ByVal counter As Integer, ByVal link As String, ByVal strDemand As String) As Long
+    Friend Shared Function parsLink(ByVal counter As Integer, ByVal link As String, ByVal strDemand As String) As Long
 
         Dim i As Integer, j As Integer, temp As String
         Dim indexpointer As Integer = 0

@@ -1532,7 +1532,7 @@ Partial Public Class SiteList
 
                     'If Weight Optimize Fee is on. restart the mode loop at this mode to compare all weight values less than previous price
                     'if mode not equal to previous mode.
-                    If sRateOptimization = True And (mLannoTroVersion = 9 Or mLannoTroVersion = 1) Then
+                    If sRateOptimization = True And (mProLogixVersion = 9 Or mProLogixVersion = 1) Then
                         ' With rate optimization on and version 9 or 1, the scan goes on over
                         ' every row. MatchCount is put back to the chosen row's score so a
                         ' losing row's score does not block later rows.

@@ -9,7 +9,7 @@ Partial Public Class SiteList
     ''' from frmMainForm; and the pie charts and proportional bars that compare simulated with
     ''' optimized results.
     ''' </summary>
-    Private Sub btnAnalysis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnalysis.Click
+    Private Sub btnAnalysis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnalysis.Click, btnAnalytics.Click
 
         Dim ctr0i As String
         Dim sTransCost0 As Double = 0

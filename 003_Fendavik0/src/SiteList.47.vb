@@ -402,12 +402,12 @@ Partial Public Class SiteList
             minradius = 0
         End If
     End Sub
-    Public Property MaxDriveHours As Integer
-    Public Property time As Integer
-    Public Property LatMin As String
-    Public Property LatMax As String
-    Public Property LongMin As String
-    Public Property LongMax As String
+    'Public Property MaxDriveHours As Integer  ' duplicate: full property in SiteList.4.vb
+    'Public Property time As Integer  ' duplicate: full property in SiteList.4.vb
+    'Public Property LatMin As String  ' duplicate: full property in SiteList.4.vb
+    'Public Property LatMax As String  ' duplicate: full property in SiteList.4.vb
+    'Public Property LongMin As String  ' duplicate: full property in SiteList.4.vb
+    'Public Property LongMax As String  ' duplicate: full property in SiteList.4.vb
     ''' <summary>
     ''' A bare number is returned as given and is not divided by MaxDriveHours; CInt rounds it, so
     ''' "12.6" gives "13". The "D'H:M" form counts D as whole units, then divides the H:M minutes by

@@ -7,7 +7,7 @@ Partial Public Class SiteList
     Inherits System.Windows.Forms.UserControl
 
 
-    Private Sub SelectedSites()
+    Friend Sub SelectedSites()
         Dim SiteLocTA As New Database1DataSetTableAdapters.SiteLocationTableAdapter
         Dim dtSiteLoc As New Database1DataSet.SiteLocationDataTable
         SiteLocTA.Fill(dtSiteLoc)

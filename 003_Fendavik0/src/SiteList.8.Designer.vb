@@ -7,7 +7,7 @@ Partial Class SiteList
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
     Friend WithEvents lblChart1_Max As System.Windows.Forms.Label
-    Friend WithEvents LBxProLogix As System.Windows.Forms.ListBox
+    Friend WithEvents LBxLannoTro As System.Windows.Forms.ListBox
     Friend WithEvents LBxLabel As System.Windows.Forms.Label
     Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
     Friend WithEvents lblDriverSchedule As System.Windows.Forms.Label

@@ -424,7 +424,7 @@ Partial Public Class SiteList
     Dim LinksSelected As Boolean
     Dim WhsesON As Boolean
     Dim XDocksON As Boolean
-    Dim intNumberUserSelectedSites As Integer
+    Friend intNumberUserSelectedSites As Integer
     Dim optSourceFound As Integer
     Dim thisoptSourceFound As Integer
     Dim intOptSites As Integer

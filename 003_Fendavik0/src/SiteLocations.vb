@@ -1073,7 +1073,7 @@ Module SiteLocations
     ''' to two-letter ones and back, always in lower case. Unknown codes, and a value other than 2
     ''' or 3, give "".
     ''' </summary>
-    Private Function CountryLookUp(ByVal CountryCode As String, ByVal value As Integer) As String
+    Friend Function CountryLookUp(ByVal CountryCode As String, ByVal value As Integer) As String
         If (value = 3) Then  'See if 3 char county
             If CountryCode = "JPN" Then
                 CountryLookUp = "jp"

@@ -3,7 +3,7 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 Partial Public Class WhatifAnalysis
     Inherits System.Windows.Forms.UserControl
 
-    Private Property objSiteList As SiteList
+    ' Private Property objSiteList As SiteList   (duplicate: the field is WhatifAnalysis.vb Dim WithEvents objSiteList)
 #Region "Selection Options"
     ''' <summary>
     ''' The second set of values is changed in place. If its quantity is blank or "0", it takes the

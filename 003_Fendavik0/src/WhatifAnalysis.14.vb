@@ -1,7 +1,7 @@
 Partial Public Class WhatifAnalysis
     Inherits System.Windows.Forms.UserControl
 
-    Private Property objSiteList As SiteList
+    ' Private Property objSiteList As SiteList   (duplicate: the field is WhatifAnalysis.vb Dim WithEvents objSiteList)
 
     ''' <summary>
     ''' Sets truckload rates (names containing "LTL") to a percentage of their current value, for

@@ -294,7 +294,7 @@ Partial Public Class WhatifAnalysis
 
     End Sub
 
-    Private Sub Reports(ByVal LS_GeocodeFile As String, ByVal txtReport As String)
+    Friend Sub Reports(ByVal LS_GeocodeFile As String, ByVal txtReport As String)
 
         With My.Computer.FileSystem
 

@@ -626,7 +626,7 @@ Partial Public Class frmMainForm
         End Try
     End Sub
 
-    Private Sub Label_RadiusofService_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label26.Click
+    Private Sub Label_RadiusofService_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label26.Click, btnSvcRadius_Options.Click
         ' The hover handler sets "Info OR Limits", so a click right after hovering always selects
         ' Info Only. Label text outside these four leaves the setting unchanged.
         If Label26.Text = "Radius of Service" Or Label26.Text = "Strict Limits" Or Label26.Text = "Info OR Limits" Then

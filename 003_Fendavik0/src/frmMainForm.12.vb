@@ -672,7 +672,7 @@ Partial Public Class frmMainForm
 
     End Sub
 
-    Private Sub SupplierProductPricing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProductPricing.Click
+    Private Sub SupplierProductPricing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProductPricing.Click, cbxSourcing.Click, lblSourcing.Click
 
         If mProductCostOn Then 'if true then turn off the product pricing
             mProductCostOn = False

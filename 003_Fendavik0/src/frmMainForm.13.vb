@@ -229,7 +229,7 @@ Partial Public Class frmMainForm
     ''' Returns 1 inside the box, and 0 when outside or when a value can't be converted. Any
     ''' testType other than 0 or 1 falls through and returns 0.
     ''' </summary>
-    Private Function testBoundaryArea(ByVal testType As Integer, ByVal RowLat As String, ByVal RowLong As String, ByVal BoundaryLat As String, ByVal BoundaryLong As String, ByVal Boundaryarea As String) As Integer
+    Friend Shared Function testBoundaryArea(ByVal testType As Integer, ByVal RowLat As String, ByVal RowLong As String, ByVal BoundaryLat As String, ByVal BoundaryLong As String, ByVal Boundaryarea As String) As Integer
         If testType = 1 Then 'When testType is 1, the program corrects the lat longs.
             Try
                 ' Degrees times 60 gives minutes, and Boundaryarea is a half-width in those

@@ -290,7 +290,7 @@ Partial Public Class frmMainForm
     ''' Each click moves MapPalette through 0..9 and wraps 9 back to 0. HeatMap_changes runs right
     ''' after so the visible palette chart matches the new parity.
     ''' </summary>
-    Private Sub chartMapPalette_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chartMapPalette1.Click, chartMapPalette2.Click
+    Private Sub chartMapPalette_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chartMapPalette1.Click, chartMapPalette2.Click, MapPaletteToolStripMenuItem.Click
 
         If MapPalette < 9 Then
             MapPalette = MapPalette + 1

@@ -17,7 +17,7 @@ Partial Public Class frmMainForm
 #Region " WebBrowser Javascript Sub-Routines "
 
 
-    Private Function WebHeaderInsert() As String
+    Friend Function WebHeaderInsert() As String
 
         Dim LatMin As String = objSiteList.LatMin
         Dim LatMax As String = objSiteList.LatMax
@@ -221,7 +221,7 @@ Partial Public Class frmMainForm
     ''' Declares the shared `image` variable for a depot or xdock marker. Each call redeclares it,
     ''' so the marker from WebOptImageInsert must follow its own call before the next one.
     ''' </summary>
-    Private Function WebOptTextInsert(ByVal WebColor As String, Selected As Integer) As String
+    Friend Function WebOptTextInsert(ByVal WebColor As String, Selected As Integer) As String
         Dim Color As String
         Dim IconSize As String
 
@@ -359,7 +359,7 @@ Partial Public Class frmMainForm
     ''' DC_Counter must be unique on the page or a later marker variable replaces an earlier one.
     ''' The marker takes whichever `image` was declared last.
     ''' </summary>
-    Private Function WebOptImageInsert(ByVal wbLat As String, ByVal wbLong As String, ByVal DC_Counter As Integer) As String
+    Friend Function WebOptImageInsert(ByVal wbLat As String, ByVal wbLong As String, ByVal DC_Counter As Integer) As String
         Dim TextLine As String = ""
 
         TextLine = TextLine & "var DC" & DC_Counter & " = new google.maps.Marker({" & vbCrLf & _

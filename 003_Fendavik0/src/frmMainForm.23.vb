@@ -68,7 +68,7 @@ Partial Public Class frmMainForm
         End If
         Return websnippet
     End Function
-    Private Function WebInfoWindowInsert(ByVal marker As String, ByVal marker_Counter As Integer, ByVal Name As String, ByVal City As String, ByVal State As String, ByVal PostalCode As String, ByVal AddInsert1 As String, ByVal AddInsert2 As String) As String
+    Friend Function WebInfoWindowInsert(ByVal marker As String, ByVal marker_Counter As Integer, ByVal Name As String, ByVal City As String, ByVal State As String, ByVal PostalCode As String, ByVal AddInsert1 As String, ByVal AddInsert2 As String) As String
         ' Inserts Site Attributes into infowindow information if there are any.  Otherwise returns an empty string, "".
         Dim snippet, Site_Units, SName, SCity, SState, SZip, UnitsMapString, AvlMapString As String
         Site_Units = ""
@@ -179,7 +179,7 @@ Partial Public Class frmMainForm
     ''' Closes the function body opened earlier in the page and runs initialize on window load. It
     ''' must come after every marker, line, info window and circle snippet.
     ''' </summary>
-    Private Function WebFooterInsert1() As String
+    Friend Function WebFooterInsert1() As String
         Dim snippet As String
 
         snippet = ""

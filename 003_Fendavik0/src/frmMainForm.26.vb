@@ -3,7 +3,7 @@ Imports System.IO.Path
 Imports System.IO.Directory
 Imports System.IO.File
 Imports System.Environment
-Imports System.Collections.IList
+'Imports System.Collections.IList ' invalid: IList is an interface, not a namespace
 Imports System.Media
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Net.Mail

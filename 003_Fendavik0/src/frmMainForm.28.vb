@@ -8,7 +8,7 @@ Partial Public Class frmMainForm
     ''' shown. Error levels: 0 nothing found, 1 prefix candidate or AUS ZIP match without city,
     ''' 2 city/state candidate, 3 table ZIP match, 5 file ZIP match.
     ''' </summary>
-    Private Sub ToolStripGeocode(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuGeocode.Click
+    Private Sub ToolStripGeocode(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuGeocode.Click, TSBGeocode.Click
 
         Dim intZipErrType As Integer
         Dim boxAnswer As DialogResult

@@ -18,7 +18,7 @@ Partial Public Class frmMainForm
 
     'Background colors
 
-    Public Property Sourcing As Boolean
+    'Public Property Sourcing As Boolean ' duplicate: full property in frmMainForm.2.vb
 
 #End Region
 

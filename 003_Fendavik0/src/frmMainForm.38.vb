@@ -14,11 +14,11 @@ Imports Microsoft.VisualBasic.FileIO
 Partial Public Class frmMainForm
     Inherits System.Windows.Forms.Form
 
-    Public Property strfile As String
-    Public Property Proximity As Boolean
-    Public Property BoundaryOn As Boolean
+    'Public Property strfile As String ' duplicate: full property in frmMainForm.2.vb
+    'Public Property Proximity As Boolean ' duplicate: full property in frmMainForm.2.vb
+    'Public Property BoundaryOn As Boolean ' duplicate: full property in frmMainForm.2.vb
 
-    Private Function CandidateSites(ByRef strMaxLatitude As String, ByRef strMinLatitude As String, _
+    Friend Function CandidateSites(ByRef strMaxLatitude As String, ByRef strMinLatitude As String, _
              ByRef strMaxLongitude As String, ByRef strMinLongitude As String, ByRef MileageFactor As Decimal) As Decimal
         'This function calculates the area of existing DC's 'For Logixs Free Version
         Dim objdataset As New Database1DataSet.SiteLocationDataTable
@@ -334,7 +334,7 @@ Partial Public Class frmMainForm
     Private Sub btnActivate5DigitDataBase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnActivate5DigitDataBase.Click
         Import5DigitZipCodeData_Click()
     End Sub
-    Private Function Distance(ByVal stepx As Decimal, ByVal stepY As Decimal, _
+    Friend Function Distance(ByVal stepx As Decimal, ByVal stepY As Decimal, _
                               ByVal strOptLatitude As String, ByVal strOptLongitude As String, _
                                ByVal strRowLatitude As String, ByVal strRowLongitude As String) As Single
         'Distance function calculates the distance between a Candidate site and an existing DC
@@ -477,7 +477,7 @@ Partial Public Class frmMainForm
             btnGreenfieldAnalysis.BackColor = Color.WhiteSmoke
         End If
     End Sub
-    Private Sub btnCrossDockAnalysis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectedSitesAreStartingPoints.Click
+    Private Sub btnCrossDockAnalysis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectedSitesAreStartingPoints.Click, btnSelected.Click
         ' When this is on, selected DCs serve only as starting points and btnSelected turns
         ' yellow.
         If mUseSelectedSitesAsCandidateDCs Then

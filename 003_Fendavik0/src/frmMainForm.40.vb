@@ -6,7 +6,7 @@ Imports Microsoft.Win32
 Partial Public Class frmMainForm
     Inherits System.Windows.Forms.Form
 
-    Public Property Routing As Boolean
+    'Public Property Routing As Boolean ' duplicate: full property in frmMainForm.2.vb
 
     Private Sub DeleteOrdersToolStripMenuItem(ByVal strItem As String)
 
@@ -203,7 +203,7 @@ Partial Public Class frmMainForm
         End If
 
     End Sub
-    Private Sub btnRecentProjects_Click(sender As Object, e As EventArgs) Handles pbxProjects.Click
+    Private Sub btnRecentProjects_Click(sender As Object, e As EventArgs) Handles pbxProjects.Click, grpSolution.Click
 
         ' The comparisons include the "&" mnemonic prefix, so the caption must keep it for the
         ' toggle to work. The last entry of each list names the other list, after a blank

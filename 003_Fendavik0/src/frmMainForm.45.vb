@@ -23,14 +23,14 @@ Partial Public Class frmMainForm
     ''' missing from the list. The mLastAddedSite fields then hold that missing site, or stay
     ''' empty when none is missing.
     ''' </summary>
-    Private Sub Top_DC_Data_Load()
+    Friend Sub Top_DC_Data_Load(Optional ByVal AliasFieldFileName As String = "US_Top 60 Distribution Facilities_DC Format_v8.0.xml")
         Dim ADOAdaptor As New Database1DataSetTableAdapters.SiteLocationTableAdapter
         Dim Common_Data As New Database1DataSet.SiteLocationDataTable
         ADOAdaptor.Fill(Common_Data)
         Dim MatchSite As Boolean = False
         Dim i, NewSites, intNscount, intNewcount, intOldIndex, intSitecount As Integer
         Dim Top_Data_Table As New Database1DataSet1.Sheet1DataTable
-        Dim AliasFieldFileName As String = "US_Top 60 Distribution Facilities_DC Format_v8.0.xml"
+        ' AliasFieldFileName (parameter; the what-if panel passes the US or European list), default "US_Top 60 Distribution Facilities_DC Format_v8.0.xml"
         ' Rows 0 to 4 hold name, city, state, distance and mode. Columns 1 to 100 take the
         ' listed sites in order. Column 0 is never filled.
         Dim DefineColumnList(5, 100) As String

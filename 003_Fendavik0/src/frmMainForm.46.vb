@@ -652,7 +652,7 @@ Partial Public Class frmMainForm
         End If
     End Sub
 
-    Private Sub DemoDataToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles radDemoProjects.Click, Upload_Demo_SampleData.Click, DemoDataToolStripMenuItem.Click, tsbDemo.Click
+    Private Sub DemoDataToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles radDemoProjects.Click, Upload_Demo_SampleData.Click, DemoDataToolStripMenuItem.Click, tsbDemo.Click, pbDemo.Click
         ' Both lists open in grpSolution at (2, 415) and hide the model options and parameters.
         ' Each list ends with a blank entry followed by the name of the other list.
         Dim loca As New Point(2, 415)

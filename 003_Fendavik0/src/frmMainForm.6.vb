@@ -4,7 +4,7 @@ Partial Public Class frmMainForm
 #Region " Menu Items "
 
 
-    Private Sub OpenToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBOpen.Click
+    Private Sub OpenToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBOpen.Click, pbRecentProject.Click
 
         Dim solutionstrategy As String = ""
 
@@ -505,7 +505,7 @@ Partial Public Class frmMainForm
     ''' The limits are checked here with the "data items" wording. The toolbar handler then checks
     ''' them again before saving.
     ''' </summary>
-    Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
+    Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click, SaveProjectToolStripMenuItem.Click
         Dim intCountSites As Integer
 
         If GeneralFunctions.mDemo = 1 Or GeneralFunctions.mDemo = 3 Then

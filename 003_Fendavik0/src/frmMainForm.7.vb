@@ -93,7 +93,7 @@ Partial Public Class frmMainForm
 
 #Region "  Toolstrip Menu Items "
 
-    Private Sub ToolStripButtonShow_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TSBShow.Click
+    Private Sub ToolStripButtonShow_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TSBShow.Click, siteListToolStripMenuItem.Click, PBShow.Click, pbCurrentProject.Click
 
         Dim strShowList As String
 
@@ -254,7 +254,7 @@ Partial Public Class frmMainForm
     ''' CopySite and addsiteClicked are set before btnAddSites is clicked, so its handler sees add
     ''' mode rather than copy.
     ''' </summary>
-    Private Sub ToolStripButtonAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TSBAdd.Click
+    Private Sub ToolStripButtonAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TSBAdd.Click, AddSiteToolStripMenuItem.Click, PBAddSites.Click
 
         CopySite = False
 
@@ -349,7 +349,7 @@ Partial Public Class frmMainForm
 
     End Sub
 
-    Private Sub DeleteToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TSBDelete.Click
+    Private Sub DeleteToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TSBDelete.Click, deleteSiteToolStripMenuItem.Click
 
         ' With no site list on screen, this button does nothing.
         If pnlMain.Controls.Contains(objSiteList) = True Then
@@ -701,7 +701,7 @@ Partial Public Class frmMainForm
     End Sub
 
 #Region "Show Analytics and Charts"
-    Private Sub ToolStripButtonAnalytics_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbAnalytics.Click
+    Private Sub ToolStripButtonAnalytics_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbAnalytics.Click, AnalysisToolStripMenuItem.Click
 
         ' With no site list, objSiteList is Nothing and reading SolutionID throws, so the ID falls
         ' back to 0. The same fallback is used for Charts.
@@ -798,7 +798,7 @@ Partial Public Class frmMainForm
 
 #Region "Show Maps"
 
-    Private Sub ToolStripButtonMaps_US_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TSBMaps.Click
+    Private Sub ToolStripButtonMaps_US_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TSBMaps.Click, PBMaps.Click
 
         ' These are copied before btnMaps is clicked, so the values are current when its handler
         ' runs. DisplayMaps is set here; MapsSourceOn is not touched.

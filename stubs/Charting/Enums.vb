@@ -9,6 +9,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Enum ChartColorPalette
         None
+        Bright
         BrightPastel
         Excel
         SeaGreen

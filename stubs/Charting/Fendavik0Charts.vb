@@ -26,7 +26,34 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         VerticalCenter
     End Enum
 
+    Public Enum IntervalAutoMode
+        FixedCount
+        VariableCount
+    End Enum
+
+    Public Enum DateTimeIntervalType
+        Auto
+        Number
+        Years
+        Months
+        Weeks
+        Days
+        Hours
+        Minutes
+        Seconds
+        Milliseconds
+        NotSet
+    End Enum
+
+    Public Enum AxisEnabled
+        Auto
+        [True]
+        [False]
+    End Enum
+
     Partial Public Class Chart
+        Public Property BackGradientStyle As GradientStyle
+
         ' The stand-in scales on each paint; resetting the automatic values is a repaint.
         Public Sub ResetAutoValues()
             Invalidate()
@@ -59,6 +86,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Partial Public Class ChartArea
+        Public Property BackColor As Color = Color.Empty
+        Public Property IsSameFontSizeForAllAxes As Boolean
         Public ReadOnly Property AxisX2 As New Axis
         Public ReadOnly Property AxisY2 As New Axis
     End Class
@@ -70,6 +99,16 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property TitleFont As Font
         Public Property Crossing As Double = Double.NaN
         Public ReadOnly Property ScaleView As New AxisScaleView
+        Public Property IntervalAutoMode As IntervalAutoMode
+        Public Property IntervalOffsetType As DateTimeIntervalType = DateTimeIntervalType.Auto
+        Public Property LineWidth As Integer = 1
+        Public Property Enabled As AxisEnabled = AxisEnabled.Auto
+        Public Property IsMarksNextToAxis As Boolean = True
+    End Class
+
+    Partial Public Class Legend
+        Public Property IsDockedInsideChartArea As Boolean = True
+        Public Property Title As String = ""
     End Class
 
     Public Class AxisScaleView
@@ -94,6 +133,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property BorderColor As Color = Color.Empty
         Public Property BackSecondaryColor As Color = Color.Empty
         Public Property Font As Font
+        Public Property LegendText As String = ""
 
         ' The designer writes the Y values as one comma-separated string ("0,0").
         Public Sub New(xValue As Double, yValues As String)

@@ -1,0 +1,391 @@
+Partial Public Class SiteList
+    Inherits System.Windows.Forms.UserControl
+
+#Region "Network optimisation and simulation"
+
+    ''' <summary>
+    ''' One site of a run as read from the SiteLocation table, with its demand for products A to E in
+    ''' slots 1 to 5 (only the products chosen in mProductID; all five when it is blank).
+    ''' </summary>
+    Private Class NetworkSite
+        Public Row As Database1DataSet.SiteLocationRow
+        Public Quantity(5) As Decimal
+        Public Category As Integer
+    End Class
+
+    ''' <summary>The result of one network run: the open DCs, who serves each customer, and the costs.</summary>
+    Private Class NetworkResult
+        Public Open As New List(Of Integer)            ' indices into the candidate list
+        Public ServedBy() As Integer                   ' per customer: index into the candidate list
+        Public Dist() As Single                        ' per customer: distance to its DC
+        Public Trans() As Double                       ' per customer: transport cost
+        Public WhsVar() As Double                      ' per customer: warehouse variable cost
+        Public WhsFixed As Double
+        Public TransCost As Double
+        Public WhsVarCost As Double
+        Public Total As Double
+    End Class
+
+    ' The sites and the result of the last OptimumSolution or simulation run.
+    Private mNetCustomers As List(Of NetworkSite)
+    Private mNetCandidates As List(Of NetworkSite)
+    Private mNetResult As NetworkResult
+
+    ' Sentinel of the callers in SiteList_Load: no feasible solution for this number of sites.
+    Private Const InfeasibleCost As Double = 10000000000009
+
+    ''' <summary>
+    ''' Reads the demand sites (categories 0 and 1, not the DEFAULTS row) and the candidate DCs:
+    ''' selected DCs (17) only, or all DCs (16, 17); with greenfield on, every demand site is a
+    ''' candidate too. Sites outside mRegionID are left out as SelectedSites does.
+    ''' </summary>
+    Private Sub ReadNetwork(ByVal onlySelectedDCs As Boolean)
+        Dim ta As New Database1DataSetTableAdapters.SiteLocationTableAdapter
+        Dim dt As New Database1DataSet.SiteLocationDataTable
+        ta.Fill(dt)
+        ta.Connection.Close()
+        mNetCustomers = New List(Of NetworkSite)
+        mNetCandidates = New List(Of NetworkSite)
+        For Each row As Database1DataSet.SiteLocationRow In dt.Rows
+            Dim s As New NetworkSite With {.Row = row, .Category = ReadSiteCategory(row.SiteCategories, "SiteCategories")}
+            Dim demand As Decimal = 0
+            For k As Integer = 1 To 5
+                Dim v As Object = row("Quantity" & k)
+                If ProductInRun(k) AndAlso Not IsDBNull(v) AndAlso IsNumeric(v) Then s.Quantity(k) = CDec(v)
+                demand += s.Quantity(k)
+            Next
+            Dim region As String = If(IsDBNull(row("Region")), "", CStr(row("Region")).Trim)
+            Dim regionID As String = If(mRegionID, "").Trim
+            If regionID <> "" And regionID <> "*" And region <> "" And region <> "*" And Not region.StartsWith(regionID.TrimEnd("*"c)) Then Continue For
+            Dim newName As String = If(IsDBNull(row("NewSiteName")), "", CStr(row("NewSiteName")))
+            If (s.Category = 0 Or s.Category = 1) And Not newName.Contains("DEFAULTS") Then
+                If demand > 0 Then
+                    mNetCustomers.Add(s)
+                    If mGreenfield And Not onlySelectedDCs Then mNetCandidates.Add(s)
+                End If
+            ElseIf s.Category = 17 Or (s.Category = 16 And Not onlySelectedDCs) Then
+                mNetCandidates.Add(s)
+            End If
+        Next
+    End Sub
+
+    Private Function ProductInRun(ByVal k As Integer) As Boolean
+        Return mProductID Is Nothing OrElse mProductID.Trim = "" OrElse mProductID.Contains("ABCDE".Chars(k - 1))
+    End Function
+
+    ''' <summary>
+    ''' Cost of serving customer c from DC d: the outbound transport of each product (default ship
+    ''' unit, outbound and fixed transport rates, minimum charge) plus the warehouse variable rate
+    ''' (world_Leaders) on each unit handled.
+    ''' </summary>
+    Private Function ServeCost(ByVal d As NetworkSite, ByVal c As NetworkSite, ByRef dist As Single, ByRef trans As Double, ByRef whsVar As Double) As Double
+        If d Is c Then
+            dist = 0
+        Else
+            dist = Distance(0, 0, d.Row.Latitude, d.Row.Longitude, c.Row.Latitude, c.Row.Longitude, d.Row.SiteName, d.Row.City, d.Row.State, d.Row.ZipCode,
+                            c.Row.City, c.Row.State, c.Row.ZipCode, c.Row.SiteName)
+        End If
+        trans = 0
+        whsVar = 0
+        For k As Integer = 1 To 5
+            If c.Quantity(k) > 0 Then
+                trans += OutboundTransCost(k, CStr(c.Quantity(k)), "0", mDefaultShipUnit(k), CDec(dist), CStr(mOutTransRate(k)), CStr(mTransFixedRate(k)),
+                                           c.Category, 0, 0, 0, 0, 0, CStr(mDefaultMinCost(k)))
+                whsVar += CDbl(c.Quantity(k) * mworld_Leaders(k))
+            End If
+        Next
+        Return trans + whsVar
+    End Function
+
+    ''' <summary>
+    ''' Fixed cost of an open DC: its own cost (the Address column, as Sites.Cost reads it) when that
+    ''' is a positive number, otherwise the default fixed rate, the second one once its throughput
+    ''' passes the rate break.
+    ''' </summary>
+    Private Function DCFixedCost(ByVal d As NetworkSite, ByVal throughput As Decimal) As Double
+        Dim own As Object = d.Row("Address")
+        If Not IsDBNull(own) AndAlso IsNumeric(own) AndAlso CDec(own) > 0 Then Return CDbl(own)
+        If mWhsFixedRateBreak > 0 And throughput > mWhsFixedRateBreak Then Return mWhsFixedRate2
+        Return mWhsFixedRate1
+    End Function
+
+    ''' <summary>
+    ''' Serves every customer from the cheapest open DC and adds up the costs. With the strict
+    ''' service radius (mSrvRadiusConstraint 3) a customer no open DC reaches within mSrvRadius makes
+    ''' the network infeasible.
+    ''' </summary>
+    Private Function EvaluateNetwork(ByVal open As List(Of Integer), ByVal cost(,) As Double, ByVal dist(,) As Single) As NetworkResult
+        Dim r As New NetworkResult
+        r.Open.AddRange(open)
+        Dim n As Integer = mNetCustomers.Count
+        ReDim r.ServedBy(n - 1), r.Dist(n - 1), r.Trans(n - 1), r.WhsVar(n - 1)
+        If open.Count = 0 Then r.Total = InfeasibleCost : Return r
+        Dim throughput(mNetCandidates.Count - 1) As Decimal
+        For c As Integer = 0 To n - 1
+            Dim best As Integer = -1
+            For Each d As Integer In open
+                If mSrvRadiusConstraint = 3 And mSrvRadius > 0 And dist(d, c) > mSrvRadius Then Continue For
+                If best = -1 OrElse cost(d, c) < cost(best, c) Then best = d
+            Next
+            If best = -1 Then r.Total = InfeasibleCost : Return r
+            r.ServedBy(c) = best
+            r.Dist(c) = dist(best, c)
+            Dim tr, wv As Double
+            Dim dd As Single
+            ServeCost(mNetCandidates(best), mNetCustomers(c), dd, tr, wv)
+            r.Trans(c) = tr
+            r.WhsVar(c) = wv
+            r.TransCost += tr
+            r.WhsVarCost += wv
+            For k As Integer = 1 To 5
+                throughput(best) += mNetCustomers(c).Quantity(k)
+            Next
+        Next
+        For Each d As Integer In open
+            r.WhsFixed += DCFixedCost(mNetCandidates(d), throughput(d))
+        Next
+        r.Total = r.WhsFixed + r.TransCost + r.WhsVarCost
+        Return r
+    End Function
+
+    Private Sub CostMatrix(ByRef cost(,) As Double, ByRef dist(,) As Single)
+        ReDim cost(mNetCandidates.Count - 1, mNetCustomers.Count - 1)
+        ReDim dist(mNetCandidates.Count - 1, mNetCustomers.Count - 1)
+        For d As Integer = 0 To mNetCandidates.Count - 1
+            For c As Integer = 0 To mNetCustomers.Count - 1
+                Dim tr, wv As Double
+                cost(d, c) = ServeCost(mNetCandidates(d), mNetCustomers(c), dist(d, c), tr, wv)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Chooses mCurrentNumberSites DCs among the candidates that serve the demand sites at least
+    ''' cost: DCs are added one at a time, each time the one that lowers the total most, then open
+    ''' and closed DCs are swapped while a swap lowers the total, for at most OptIterations passes
+    ''' (at least one). The cost goes to mCurrentSolutionCost (10000000000009 when the count cannot
+    ''' be met), the cost parts to CurrentWhsFixedCost, CurrentWhsVarCost and CurrentTransCost, and
+    ''' with DisplayOn the solution is listed and summed up.
+    ''' </summary>
+    Private Sub OptimumSolution()
+        ReadNetwork(intNumberUserSelectedSites > 0 Or mCurrentSolutionID = 4)
+        Dim p As Integer = mCurrentNumberSites
+        If p <= 0 Or p > mNetCandidates.Count Or mNetCustomers.Count = 0 Then
+            mCurrentSolutionCost = InfeasibleCost
+            mNetResult = Nothing
+            Exit Sub
+        End If
+        Dim cost(,) As Double = Nothing
+        Dim dist(,) As Single = Nothing
+        CostMatrix(cost, dist)
+
+        Dim open As New List(Of Integer)
+        Dim best As NetworkResult = Nothing
+        While open.Count < p
+            Dim pick As Integer = -1
+            Dim pickResult As NetworkResult = Nothing
+            For d As Integer = 0 To mNetCandidates.Count - 1
+                If open.Contains(d) Then Continue For
+                open.Add(d)
+                Dim r As NetworkResult = EvaluateNetwork(open, cost, dist)
+                open.RemoveAt(open.Count - 1)
+                If pickResult Is Nothing OrElse r.Total < pickResult.Total Then pick = d : pickResult = r
+            Next
+            open.Add(pick)
+            best = pickResult
+        End While
+
+        For pass As Integer = 1 To Math.Max(1, OptIterations)
+            Dim improved As Boolean = False
+            For i As Integer = 0 To open.Count - 1
+                For d As Integer = 0 To mNetCandidates.Count - 1
+                    If open.Contains(d) Then Continue For
+                    Dim was As Integer = open(i)
+                    open(i) = d
+                    Dim r As NetworkResult = EvaluateNetwork(open, cost, dist)
+                    If r.Total < best.Total Then
+                        best = r
+                        improved = True
+                    Else
+                        open(i) = was
+                    End If
+                Next
+            Next
+            If Not improved Then Exit For
+        Next
+
+        mNetResult = best
+        mCurrentSolutionCost = best.Total
+        If best.Total >= InfeasibleCost Then Exit Sub
+        CurrentWhsFixedCost = CDec(best.WhsFixed)
+        CurrentWhsVarCost = CDec(best.WhsVarCost)
+        CurrentTransCost = CDec(best.TransCost)
+        If DisplayOn Then ShowNetwork("Opt")
+    End Sub
+
+    ''' <summary>
+    ''' Prices the network as it stands: every selected DC (category 17) is open and each demand site
+    ''' is served by its cheapest one. The cost and its parts are set as OptimumSolution sets them,
+    ''' and the result is shown in the simulation column.
+    ''' </summary>
+    Private Sub simulation()
+        ReadNetwork(True)
+        If mNetCandidates.Count = 0 Or mNetCustomers.Count = 0 Then
+            mCurrentSolutionCost = InfeasibleCost
+            mNetResult = Nothing
+            DisplaySummary("Solution is Infeasible", "   ", "   ", "   ", "   ", "   ", "   ")
+            Exit Sub
+        End If
+        Dim cost(,) As Double = Nothing
+        Dim dist(,) As Single = Nothing
+        CostMatrix(cost, dist)
+        Dim open As New List(Of Integer)
+        For d As Integer = 0 To mNetCandidates.Count - 1
+            open.Add(d)
+        Next
+        mNetResult = EvaluateNetwork(open, cost, dist)
+        mCurrentSolutionCost = mNetResult.Total
+        If mNetResult.Total >= InfeasibleCost Then
+            DisplaySummary("Solution is Infeasible", "   ", "   ", "   ", "   ", "   ", "   ")
+            Exit Sub
+        End If
+        CurrentWhsFixedCost = CDec(mNetResult.WhsFixed)
+        CurrentWhsVarCost = CDec(mNetResult.WhsVarCost)
+        CurrentTransCost = CDec(mNetResult.TransCost)
+        ShowNetwork("Sim")
+    End Sub
+
+    ''' <summary>
+    ''' Lists the last run: each open DC with its customers, distance, demand and costs, then the
+    ''' total line; and writes the cost parts into the Opt or Sim labels of the analytics screen.
+    ''' </summary>
+    Private Sub ShowNetwork(ByVal SimOrOpt As String)
+        Dim r As NetworkResult = mNetResult
+        lstSites.Items.Clear()
+        txtSiteList.Text = "*   Site Name".PadRight(41) & "Region".PadLeft(11) & "Distance".PadLeft(13) & "Demand".PadLeft(13) &
+                           "Fixed".PadLeft(13) & "Whs Var".PadLeft(13) & "Transport".PadLeft(13) & "Total".PadLeft(13)
+        txtDisplaySolution = ""
+        Dim totalDemand As Decimal = 0
+        For Each d As Integer In r.Open
+            Dim dc As NetworkSite = mNetCandidates(d)
+            Dim demand As Decimal = 0, trans As Double = 0, whsVar As Double = 0
+            For c As Integer = 0 To mNetCustomers.Count - 1
+                If r.ServedBy(c) <> d Then Continue For
+                For k As Integer = 1 To 5
+                    demand += mNetCustomers(c).Quantity(k)
+                Next
+                trans += r.Trans(c)
+                whsVar += r.WhsVar(c)
+            Next
+            totalDemand += demand
+            Dim fixedCost As Double = DCFixedCost(dc, demand)
+            DisplaySolution(True, "", dc.Row.SiteName, RegionOf(dc), dc.Category, dc.Row.ID, "", CStr(demand), CStr(Math.Round(fixedCost)),
+                            CStr(Math.Round(whsVar)), CStr(Math.Round(trans)), CStr(Math.Round(fixedCost + whsVar + trans)), "")
+            txtDisplaySolution &= dc.Row.SiteName.Trim & vbCrLf
+            For c As Integer = 0 To mNetCustomers.Count - 1
+                If r.ServedBy(c) <> d Then Continue For
+                Dim cu As NetworkSite = mNetCustomers(c)
+                Dim q As Decimal = 0
+                For k As Integer = 1 To 5
+                    q += cu.Quantity(k)
+                Next
+                DisplaySolution(False, "   ", cu.Row.SiteName, RegionOf(cu), cu.Category, cu.Row.ID, CStr(Math.Round(r.Dist(c))), CStr(q), "",
+                                CStr(Math.Round(r.WhsVar(c))), CStr(Math.Round(r.Trans(c))), CStr(Math.Round(r.Trans(c) + r.WhsVar(c))), "")
+                txtDisplaySolution &= "   " & cu.Row.SiteName.Trim & "  " & Math.Round(r.Dist(c)).ToString & " " & dotMiKm & vbCrLf
+            Next
+        Next
+        DisplaySummary("- Total -  " & r.Open.Count & " DCs, " & mNetCustomers.Count & " customers", "", CStr(totalDemand), CStr(Math.Round(r.WhsFixed)),
+                       CStr(Math.Round(r.WhsVarCost)), CStr(Math.Round(r.TransCost)), CStr(Math.Round(r.Total)))
+        Dim f As String = "###,###,###,##0"
+        If SimOrOpt = "Opt" Then
+            lblOptWhs.Text = r.WhsFixed.ToString(f)
+            lblOptInv.Text = r.WhsVarCost.ToString(f)
+            lblOptPrdt.Text = "0"
+            lblOptTrans.Text = r.TransCost.ToString(f)
+            lblOptSolutionCost.Text = r.Total.ToString(f)
+            lblOptDCs.Text = CStr(r.Open.Count)
+            lblOptCustomers.Text = CStr(mNetCustomers.Count)
+        Else
+            lblSimWhs.Text = r.WhsFixed.ToString(f)
+            lblSimInv.Text = r.WhsVarCost.ToString(f)
+            lblSimPrdt.Text = "0"
+            lblSimTrans.Text = r.TransCost.ToString(f)
+            lblSimSolutionCost.Text = r.Total.ToString(f)
+            lblSimDCs.Text = CStr(r.Open.Count)
+            lblSimCustomers.Text = CStr(mNetCustomers.Count)
+        End If
+    End Sub
+
+    Private Shared Function RegionOf(ByVal s As NetworkSite) As String
+        Return If(IsDBNull(s.Row("Region")), "", CStr(s.Row("Region")))
+    End Function
+
+#End Region
+
+#Region "Site list display"
+
+    ''' <summary>
+    ''' Adds one line to the site list: a Sites item built from the columns given (see Sites.New and
+    ''' DisplayName), carrying the row ID so the list's click handlers find the site. Selected lines
+    ''' are highlighted.
+    ''' </summary>
+    Private Sub DisplaySolution(ByVal Selected As Boolean, ByVal Pad As String, ByVal SiteName As String, ByVal Region As String,
+                                ByVal SiteCategories As Integer, ByVal ID As Integer, ByVal DisplayA As String, ByVal DisplayB As String,
+                                ByVal DisplayC As String, ByVal DisplayD As String, ByVal DisplayE As String, ByVal DisplayMsg As String,
+                                ByVal DisplayDetail As String)
+        Dim item As New Sites(Pad, SiteName, Len(Pad) + Len(SiteName.Trim), Region, SiteCategories, DisplayA, DisplayB, DisplayC,
+                              DisplayD, DisplayE, DisplayMsg, DisplayDetail, mSpace)
+        item.ID = ID
+        Dim index As Integer = lstSites.Items.Add(item)
+        If Selected Then lstSites.SetSelected(index, True)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the summary line under the list, in the list's columns: a caption in the name column
+    ''' and six values. The infeasible and terminate messages pass blanks for the values.
+    ''' </summary>
+    Private Sub DisplaySummary(ByVal Caption As String, ByVal Value1 As String, ByVal Value2 As String, ByVal Value3 As String,
+                               ByVal Value4 As String, ByVal Value5 As String, ByVal Value6 As String)
+        Dim line As String = Caption.PadRight(52)
+        For Each v As String In {Value1, Value2, Value3, Value4, Value5, Value6}
+            line &= If(IsNumeric(v), CDec(v).ToString("#,##0"), v.Trim).PadLeft(13) & mSpace
+        Next
+        txtTotals.Text = line
+    End Sub
+
+    ''' <summary>
+    ''' Fills the site list with every site of the table in table order (name, region, quantities
+    ''' A to E, mode), then selects the line whose text is SiteDisplayName and scrolls to TopIndex.
+    ''' </summary>
+    Private Sub LoadListbox(ByVal SiteDisplayName As String, ByVal TopIndex As Integer)
+        Dim ta As New Database1DataSetTableAdapters.SiteLocationTableAdapter
+        Dim dt As New Database1DataSet.SiteLocationDataTable
+        ta.Fill(dt)
+        ta.Connection.Close()
+        lstSites.BeginUpdate()
+        lstSites.Items.Clear()
+        For Each row As Database1DataSet.SiteLocationRow In dt.Rows
+            Dim col(6) As String
+            For k As Integer = 1 To 5
+                col(k) = If(IsDBNull(row("Quantity" & k)), "0", CStr(row("Quantity" & k)))
+            Next
+            col(6) = If(IsDBNull(row("NewSiteName")), "", CStr(row("NewSiteName")))
+            Dim region As String = If(IsDBNull(row("Region")), "", CStr(row("Region")))
+            Dim item As New Sites("", row.SiteName, Len(row.SiteName.Trim), region, row.SiteCategories, col(1), col(2), col(3), col(4), col(5), col(6), "", mSpace)
+            item.ID = row.ID
+            item.Latitude = row.Latitude
+            item.Longitude = row.Longitude
+            lstSites.Items.Add(item)
+        Next
+        If SiteDisplayName <> "" Then
+            For i As Integer = 0 To lstSites.Items.Count - 1
+                If CType(lstSites.Items(i), Sites).DisplayName = SiteDisplayName Then lstSites.SetSelected(i, True) : Exit For
+            Next
+        End If
+        If TopIndex >= 0 And TopIndex < lstSites.Items.Count Then lstSites.TopIndex = TopIndex
+        lstSites.EndUpdate()
+    End Sub
+
+#End Region
+
+End Class
