@@ -51,6 +51,14 @@ case "$name" in
         [ -e "$f" ] || ln -s "$img/blank.png" "$f"
       done
     done < "$img/names.txt"
+    # Data files (ZipLoc5/ZipLoc3 postal codes, top-60 facility lists). With no login the install
+    # folder is "Install Folder": the code tests "Install FolderData\<file>" and reads
+    # "Install FolderData/<file>"; other paths read the bare name in the working folder.
+    mkdir -p "Install FolderData"
+    for f in "$root/$src/Data/"*.xml; do
+      n=${f##*/}
+      for t in "$n" "Install FolderData/$n" "Install FolderData\\$n"; do ln -sfn "$f" "$t"; done
+    done
     ;;
 esac
 if [ -n "${DISPLAY:-}" ]; then exec mono "$exe"; else exec xvfb-run -a mono "$exe"; fi
