@@ -3,9 +3,8 @@
 # under mono with the NUnit console runner, inside Xvfb (the forms need a display).
 set -euo pipefail
 cd "$(dirname "$0")"
-projects="tests/TaskMonitor.Tests tests/XSLT.Tests"
-# Programs whose tests don't build yet are built alone.
-for p in $projects 003_Fendavik0/src; do
+projects="tests/TaskMonitor.Tests tests/XSLT.Tests tests/Fendavik0.Tests"
+for p in $projects; do
   dotnet build "$p" -c Release -nologo -v q
 done
 runner=$(ls ~/.nuget/packages/nunit.consolerunner/*/tools/nunit3-console.exe | tail -n 1)

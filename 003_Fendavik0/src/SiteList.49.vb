@@ -35,7 +35,7 @@ Partial Public Class SiteList
     Private Const InfeasibleCost As Double = 10000000000009
 
     ''' <summary>
-    ''' Reads the demand sites (categories 0 and 1, not the DEFAULTS row) and the candidate DCs:
+    ''' Reads the demand sites (customers and markets, categories 32 and up) and the candidate DCs:
     ''' selected DCs (17) only, or all DCs (16, 17); with greenfield on, every demand site is a
     ''' candidate too. Sites outside mRegionID are left out as SelectedSites does.
     ''' </summary>
@@ -57,8 +57,7 @@ Partial Public Class SiteList
             Dim region As String = If(IsDBNull(row("Region")), "", CStr(row("Region")).Trim)
             Dim regionID As String = If(mRegionID, "").Trim
             If regionID <> "" And regionID <> "*" And region <> "" And region <> "*" And Not region.StartsWith(regionID.TrimEnd("*"c)) Then Continue For
-            Dim newName As String = If(IsDBNull(row("NewSiteName")), "", CStr(row("NewSiteName")))
-            If (s.Category = 0 Or s.Category = 1) And Not newName.Contains("DEFAULTS") Then
+            If s.Category >= 32 Then
                 If demand > 0 Then
                     mNetCustomers.Add(s)
                     If mGreenfield And Not onlySelectedDCs Then mNetCandidates.Add(s)

@@ -339,20 +339,22 @@ Partial Public Class frmMainForm
     ''' The model and mode radios set the solution the next Optimize/Show run solves
     ''' (mCurrentSolution, read by btnShowList and handed to SiteList): 1 simulation, 2 network, 3
     ''' DC-customer, 5 service, 8 route optimization; Optimize or data management ("Show") names
-    ''' the run button.
+    ''' the run button. The network model is chosen by its click: the code checks that radio
+    ''' on its own to reset the options after data jobs, which must not start a network run.
     ''' </summary>
-    Private Sub ModeRadio_Changed(ByVal sender As Object, ByVal e As EventArgs) Handles radOptimize.CheckedChanged, radSimulation.CheckedChanged, radNetworkOptimization.CheckedChanged, radService.CheckedChanged, radModel3.CheckedChanged, RadRouteOpt.CheckedChanged, radTryAnotherSolution.CheckedChanged, RadOptimizeNext.CheckedChanged, radDataMgmt.CheckedChanged, radNetworkOptimization.Click
+    Private Sub ModeRadio_Changed(ByVal sender As Object, ByVal e As EventArgs) Handles radOptimize.CheckedChanged, radSimulation.CheckedChanged, radService.CheckedChanged, radModel3.CheckedChanged, RadRouteOpt.CheckedChanged, RadOptimizeNext.CheckedChanged, radDataMgmt.CheckedChanged, radNetworkOptimization.Click
         Dim radMode As RadioButton = CType(sender, RadioButton)
         If Not radMode.Checked Then Exit Sub
         If radMode Is radDataMgmt Then
             ' The listing itself sets solution 0 when it runs in data management.
             btnShowList.Text = "Show"
-        ElseIf radMode Is radOptimize Or radMode Is radTryAnotherSolution Then
+        ElseIf radMode Is radOptimize Then
             btnShowList.Text = "Optimize"
         ElseIf radMode Is RadOptimizeNext Then
             ' "Next: Optimize" on the start page switches to the model options.
             radOptimize.Checked = True
             radNetworkOptimization.Checked = True
+            mCurrentSolution = 2
             grpDistModel.Visible = True
             grpDistModel.BringToFront()
         ElseIf radMode Is radSimulation Then
@@ -531,6 +533,8 @@ Partial Public Class frmMainForm
             radGeocode_DB_NAmerica.CheckedChanged, radGeocode_DB_SAmerica.CheckedChanged
         Dim radDB As RadioButton = CType(sender, RadioButton)
         If Not radDB.Checked Then Exit Sub
+        ' The Demo and Basic Versions keep the USA 3-digit database, as Open forces it.
+        If (GeneralFunctions.mDemo = 1 Or GeneralFunctions.mDemo = 3) AndAlso radDB IsNot radGeocodeDB_Zip3 Then radGeocodeDB_Zip3.Checked = True : Exit Sub
         Dim strZip As String = ""
         Dim strDB As String = GeocodeDBFile(radDB, strZip)
         GeneralFunctions.mZipLocDB = strDB

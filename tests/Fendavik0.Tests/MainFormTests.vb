@@ -1,0 +1,69 @@
+Imports System.Reflection
+Imports Fendavik._0
+
+''' <summary>
+''' The main window as the program starts it: frmMainForm is created and shown (its Load runs),
+''' and every menu item and tool strip button the form's code and handlers use is on its menu or
+''' tool strip.
+''' </summary>
+<TestFixture>
+Public Class MainFormTests
+
+    Private work As String
+    Private oldDir As String
+    Private main As frmMainForm
+
+    <SetUp>
+    Public Sub SetUp()
+        oldDir = Environment.CurrentDirectory
+        work = Path.Combine(Path.GetTempPath(), "fdk-mainform-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
+        Environment.CurrentDirectory = work
+        AppDomain.CurrentDomain.SetData("DataDirectory", work)
+    End Sub
+
+    <TearDown>
+    Public Sub TearDown()
+        If main IsNot Nothing Then main.Dispose()
+        Environment.CurrentDirectory = oldDir
+        Try
+            Directory.Delete(work, True)
+        Catch
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub Start_MenuAndToolStripHoldEveryItemTheFormUses()
+        main = New frmMainForm
+        main.Show()
+        Application.DoEvents()
+
+        Dim reachable As New HashSet(Of ToolStripItem)
+        Dim walk As Action(Of ToolStripItemCollection) = Nothing
+        walk = Sub(items)
+                   For Each it As ToolStripItem In items
+                       reachable.Add(it)
+                       Dim dd = TryCast(it, ToolStripDropDownItem)
+                       If dd IsNot Nothing Then walk(dd.DropDownItems)
+                   Next
+               End Sub
+        Dim menu As MenuStrip = main.MainMenuStrip
+        Assert.IsNotNull(menu)
+        walk(menu.Items)
+        walk(CType(main.Controls.Find("tbarMainTools", True)(0), ToolStrip).Items)
+
+        Dim missing As New List(Of String)
+        For Each p As PropertyInfo In GetType(frmMainForm).GetProperties(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+            If p.GetIndexParameters().Length = 0 AndAlso
+               (GetType(ToolStripMenuItem).IsAssignableFrom(p.PropertyType) OrElse GetType(ToolStripButton).IsAssignableFrom(p.PropertyType)) Then
+                Dim item = CType(p.GetValue(main), ToolStripItem)
+                If item Is Nothing OrElse Not reachable.Contains(item) Then missing.Add(p.Name)
+            End If
+        Next
+        Assert.IsEmpty(missing, String.Join(", ", missing))
+        Assert.AreEqual("ProjectToolStripMenuItem", reachable.First(Function(i) i.Name = "ExitToolStripMenuItem").OwnerItem.Name)
+        Assert.That(menu.Items.Cast(Of ToolStripItem).Select(Function(i) i.Name),
+                    Does.Contain("HelpToolStripMenuItem").And.Contain("SolveToolStripMenuItem"))
+    End Sub
+
+End Class
