@@ -835,7 +835,7 @@ Partial Class SiteList
         '
         'lstSites
         '
-        Me.lstSites.Location = New System.Drawing.Point(1, 35)
+        Me.lstSites.Location = New System.Drawing.Point(1, 55)
         Me.lstSites.Name = "lstSites"
         Me.lstSites.FormattingEnabled = True
         Me.lstSites.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -843,7 +843,7 @@ Partial Class SiteList
         Me.lstSites.DisplayMember = "DisplayName"
         Me.lstSites.HorizontalScrollbar = True
         Me.lstSites.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
-        Me.lstSites.Size = New System.Drawing.Size(900, 450)
+        Me.lstSites.Size = New System.Drawing.Size(900, 430)
         Me.lstSites.TabIndex = 0
         '
         'btnShowDetails
@@ -879,8 +879,9 @@ Partial Class SiteList
         '
         'txtSiteList
         '
-        Me.txtSiteList.Location = New System.Drawing.Point(1, 490)
+        Me.txtSiteList.Location = New System.Drawing.Point(1, 32)
         Me.txtSiteList.Name = "txtSiteList"
+        Me.txtSiteList.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.txtSiteList.Size = New System.Drawing.Size(900, 20)
         Me.txtSiteList.TabIndex = 3
         '
@@ -926,7 +927,7 @@ Partial Class SiteList
         Me.pnlGraph.Controls.Add(Me.lblGraphN2)
         Me.pnlGraph.Controls.Add(Me.lblGraphN3)
         Me.pnlGraph.Controls.Add(Me.lblGraphN4)
-        Me.pnlGraph.Location = New System.Drawing.Point(3, 545)
+        Me.pnlGraph.Location = New System.Drawing.Point(910, 35)
         Me.pnlGraph.Name = "pnlGraph"
         Me.pnlGraph.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pnlGraph.Size = New System.Drawing.Size(555, 204)
@@ -1107,7 +1108,7 @@ Partial Class SiteList
         Me.grpAnalysis.Controls.Add(Me.lblAnalysisSite)
         Me.grpAnalysis.Controls.Add(Me.lblAnalysisSrvArea)
         Me.grpAnalysis.Controls.Add(Me.lblAnalysisCost)
-        Me.grpAnalysis.Location = New System.Drawing.Point(562, 545)
+        Me.grpAnalysis.Location = New System.Drawing.Point(910, 243)
         Me.grpAnalysis.Name = "grpAnalysis"
         Me.grpAnalysis.Size = New System.Drawing.Size(476, 54)
         Me.grpAnalysis.TabIndex = 6
@@ -1222,15 +1223,16 @@ Partial Class SiteList
         Me.Panel1.Controls.Add(Me.lblSize4)
         Me.Panel1.Controls.Add(Me.lblSize5)
         Me.Panel1.Controls.Add(Me.lblSizeTotal)
-        Me.Panel1.Location = New System.Drawing.Point(3, 753)
+        Me.Panel1.Location = New System.Drawing.Point(910, 301)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(486, 114)
         Me.Panel1.TabIndex = 8
         '
         'txtTotals
         '
-        Me.txtTotals.Location = New System.Drawing.Point(1, 515)
+        Me.txtTotals.Location = New System.Drawing.Point(1, 490)
         Me.txtTotals.Name = "txtTotals"
+        Me.txtTotals.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.txtTotals.Size = New System.Drawing.Size(900, 20)
         Me.txtTotals.TabIndex = 9
         '
@@ -1419,7 +1421,7 @@ Partial Class SiteList
         '
         'grpAnalytics
         '
-        Me.grpAnalytics.Location = New System.Drawing.Point(493, 753)
+        Me.grpAnalytics.Location = New System.Drawing.Point(1400, 301)
         Me.grpAnalytics.Name = "grpAnalytics"
         Me.grpAnalytics.Size = New System.Drawing.Size(60, 40)
         Me.grpAnalytics.TabIndex = 11
@@ -1431,7 +1433,7 @@ Partial Class SiteList
         Me.grpMonitor.Controls.Add(Me.AnalyticsScreen)
         Me.grpMonitor.Controls.Add(Me.Panel10)
         Me.grpMonitor.Controls.Add(Me.Panel9)
-        Me.grpMonitor.Location = New System.Drawing.Point(557, 753)
+        Me.grpMonitor.Location = New System.Drawing.Point(910, 419)
         Me.grpMonitor.Name = "grpMonitor"
         Me.grpMonitor.Size = New System.Drawing.Size(606, 1473)
         Me.grpMonitor.TabIndex = 12
@@ -2032,7 +2034,7 @@ Partial Class SiteList
         Me.pnlEditDemand.Controls.Add(Me.chboxSelectDemand)
         Me.pnlEditDemand.Controls.Add(Me.btnEditSave)
         Me.pnlEditDemand.Controls.Add(Me.btnCloseSelectedSite)
-        Me.pnlEditDemand.Location = New System.Drawing.Point(3, 2230)
+        Me.pnlEditDemand.Location = New System.Drawing.Point(910, 1896)
         Me.pnlEditDemand.Name = "pnlEditDemand"
         Me.pnlEditDemand.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pnlEditDemand.Size = New System.Drawing.Size(555, 478)
@@ -2090,7 +2092,7 @@ Partial Class SiteList
         Me.pnlEdit.Controls.Add(Me.btnMoveEditResults)
         Me.pnlEdit.Controls.Add(Me.tabEdits)
         Me.pnlEdit.Controls.Add(Me.Panel8)
-        Me.pnlEdit.Location = New System.Drawing.Point(562, 2230)
+        Me.pnlEdit.Location = New System.Drawing.Point(910, 2378)
         Me.pnlEdit.Name = "pnlEdit"
         Me.pnlEdit.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pnlEdit.Size = New System.Drawing.Size(628, 769)
@@ -3480,7 +3482,7 @@ Partial Class SiteList
         '
         'wbSitePlot
         '
-        Me.wbSitePlot.Location = New System.Drawing.Point(3, 3003)
+        Me.wbSitePlot.Location = New System.Drawing.Point(910, 3151)
         Me.wbSitePlot.Name = "wbSitePlot"
         Me.wbSitePlot.Size = New System.Drawing.Size(600, 300)
         Me.wbSitePlot.TabIndex = 16
@@ -5556,7 +5558,7 @@ Partial Class SiteList
         '
         'btnTextLeft
         '
-        Me.btnTextLeft.Location = New System.Drawing.Point(607, 3003)
+        Me.btnTextLeft.Location = New System.Drawing.Point(910, 3455)
         Me.btnTextLeft.Name = "btnTextLeft"
         Me.btnTextLeft.Size = New System.Drawing.Size(75, 23)
         Me.btnTextLeft.TabIndex = 18
@@ -5566,7 +5568,7 @@ Partial Class SiteList
         '
         'btnTextRight
         '
-        Me.btnTextRight.Location = New System.Drawing.Point(686, 3003)
+        Me.btnTextRight.Location = New System.Drawing.Point(989, 3455)
         Me.btnTextRight.Name = "btnTextRight"
         Me.btnTextRight.Size = New System.Drawing.Size(75, 23)
         Me.btnTextRight.TabIndex = 19
@@ -6054,7 +6056,7 @@ Partial Class SiteList
         '
         'Panel24
         '
-        Me.Panel24.Location = New System.Drawing.Point(765, 3003)
+        Me.Panel24.Location = New System.Drawing.Point(1068, 3455)
         Me.Panel24.Name = "Panel24"
         Me.Panel24.Size = New System.Drawing.Size(60, 40)
         Me.Panel24.TabIndex = 22
@@ -6397,7 +6399,7 @@ Partial Class SiteList
         'Label187
         '
         Me.Label187.AutoSize = True
-        Me.Label187.Location = New System.Drawing.Point(829, 3003)
+        Me.Label187.Location = New System.Drawing.Point(1132, 3455)
         Me.Label187.Name = "Label187"
         Me.Label187.Size = New System.Drawing.Size(90, 13)
         Me.Label187.TabIndex = 23
@@ -6520,7 +6522,7 @@ Partial Class SiteList
         Me.pnlMetrics.Controls.Add(Me.lblUtil4)
         Me.pnlMetrics.Controls.Add(Me.lblUtil5)
         Me.pnlMetrics.Controls.Add(Me.Panel12)
-        Me.pnlMetrics.Location = New System.Drawing.Point(3, 3307)
+        Me.pnlMetrics.Location = New System.Drawing.Point(910, 3499)
         Me.pnlMetrics.Name = "pnlMetrics"
         Me.pnlMetrics.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pnlMetrics.Size = New System.Drawing.Size(486, 270)
@@ -7194,7 +7196,7 @@ Partial Class SiteList
         'Label53
         '
         Me.Label53.AutoSize = True
-        Me.Label53.Location = New System.Drawing.Point(493, 3307)
+        Me.Label53.Location = New System.Drawing.Point(1400, 3499)
         Me.Label53.Name = "Label53"
         Me.Label53.Size = New System.Drawing.Size(90, 13)
         Me.Label53.TabIndex = 27
@@ -7203,7 +7205,7 @@ Partial Class SiteList
         'Label161
         '
         Me.Label161.AutoSize = True
-        Me.Label161.Location = New System.Drawing.Point(587, 3307)
+        Me.Label161.Location = New System.Drawing.Point(910, 3773)
         Me.Label161.Name = "Label161"
         Me.Label161.Size = New System.Drawing.Size(90, 13)
         Me.Label161.TabIndex = 28
@@ -7273,7 +7275,7 @@ Partial Class SiteList
         '
         'DownMetrics
         '
-        Me.DownMetrics.Location = New System.Drawing.Point(681, 3307)
+        Me.DownMetrics.Location = New System.Drawing.Point(1004, 3773)
         Me.DownMetrics.Name = "DownMetrics"
         Me.DownMetrics.Size = New System.Drawing.Size(75, 23)
         Me.DownMetrics.TabIndex = 29
@@ -7283,7 +7285,7 @@ Partial Class SiteList
         '
         'UpMetrics
         '
-        Me.UpMetrics.Location = New System.Drawing.Point(760, 3307)
+        Me.UpMetrics.Location = New System.Drawing.Point(1083, 3773)
         Me.UpMetrics.Name = "UpMetrics"
         Me.UpMetrics.Size = New System.Drawing.Size(75, 23)
         Me.UpMetrics.TabIndex = 30
@@ -7497,7 +7499,7 @@ Partial Class SiteList
         '
         'PBxSites
         '
-        Me.PBxSites.Location = New System.Drawing.Point(839, 3307)
+        Me.PBxSites.Location = New System.Drawing.Point(1162, 3773)
         Me.PBxSites.Name = "PBxSites"
         Me.PBxSites.Size = New System.Drawing.Size(24, 24)
         Me.PBxSites.TabIndex = 31
@@ -7506,7 +7508,7 @@ Partial Class SiteList
         'Label27
         '
         Me.Label27.AutoSize = True
-        Me.Label27.Location = New System.Drawing.Point(867, 3307)
+        Me.Label27.Location = New System.Drawing.Point(1190, 3773)
         Me.Label27.Name = "Label27"
         Me.Label27.Size = New System.Drawing.Size(90, 13)
         Me.Label27.TabIndex = 32
@@ -7515,7 +7517,7 @@ Partial Class SiteList
         'Label173
         '
         Me.Label173.AutoSize = True
-        Me.Label173.Location = New System.Drawing.Point(961, 3307)
+        Me.Label173.Location = New System.Drawing.Point(1284, 3773)
         Me.Label173.Name = "Label173"
         Me.Label173.Size = New System.Drawing.Size(90, 13)
         Me.Label173.TabIndex = 33
@@ -7524,7 +7526,7 @@ Partial Class SiteList
         'Label172
         '
         Me.Label172.AutoSize = True
-        Me.Label172.Location = New System.Drawing.Point(1055, 3307)
+        Me.Label172.Location = New System.Drawing.Point(1378, 3773)
         Me.Label172.Name = "Label172"
         Me.Label172.Size = New System.Drawing.Size(90, 13)
         Me.Label172.TabIndex = 34
@@ -7532,7 +7534,7 @@ Partial Class SiteList
         '
         'pnlAnalyticsVerticalMask
         '
-        Me.pnlAnalyticsVerticalMask.Location = New System.Drawing.Point(3, 3581)
+        Me.pnlAnalyticsVerticalMask.Location = New System.Drawing.Point(910, 3801)
         Me.pnlAnalyticsVerticalMask.Name = "pnlAnalyticsVerticalMask"
         Me.pnlAnalyticsVerticalMask.Size = New System.Drawing.Size(60, 40)
         Me.pnlAnalyticsVerticalMask.TabIndex = 35
@@ -7540,7 +7542,7 @@ Partial Class SiteList
         '
         'pnlAnalyticsHorizontalMask
         '
-        Me.pnlAnalyticsHorizontalMask.Location = New System.Drawing.Point(67, 3581)
+        Me.pnlAnalyticsHorizontalMask.Location = New System.Drawing.Point(974, 3801)
         Me.pnlAnalyticsHorizontalMask.Name = "pnlAnalyticsHorizontalMask"
         Me.pnlAnalyticsHorizontalMask.Size = New System.Drawing.Size(60, 40)
         Me.pnlAnalyticsHorizontalMask.TabIndex = 36
@@ -7863,7 +7865,7 @@ Partial Class SiteList
         Me.Controls.Add(Me.btnShowDetails)
         Me.Controls.Add(Me.lstSites)
         Me.Name = "SiteList"
-        Me.Size = New System.Drawing.Size(1197, 3627)
+        Me.Size = New System.Drawing.Size(1000, 520)
         CType(Me.PBxSites, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pbChangeCarrier, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pbPlotRoute, System.ComponentModel.ISupportInitialize).EndInit()

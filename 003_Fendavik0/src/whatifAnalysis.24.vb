@@ -94,7 +94,7 @@ Partial Public Class WhatifAnalysis
         tbxTotalGeocodedSites.ForeColor = Color.Red
     End Sub
 
-    Private Sub LoadEuropeanDCs_Click(sender As Object, e As EventArgs)
+    Private Sub LoadEuropeanDCs_Click(sender As Object, e As EventArgs) Handles LoadEuropeanDCs.Click
         FilePath = FilePath_Definition(GrayColor)
         ' Returning here leaves the map and the loaded DC list unchanged. FilePath set here is
         ' also the last fallback folder when the geocode file is looked up.

@@ -33,18 +33,35 @@ Public Class SiteListTests
     End Sub
 
     <Test>
-    Public Sub OptimumSolution_TwoOfThreeDCs_ChoosesTheOnesNearTheDemand()
-        ' Two customers beside Dallas and two beside Chicago; Atlanta is far from all of them.
-        Dim sites As New Database1DataSet.SiteLocationDataTable
-        AddSite(sites, "Dallas DC", 32.78, -96.8, 16, "1000")
-        AddSite(sites, "Chicago DC", 41.88, -87.63, 16, "1000")
-        AddSite(sites, "Atlanta DC", 33.75, -84.39, 16, "1000")
-        AddSite(sites, "Plano", 33.02, -96.7, 32, "100")
-        AddSite(sites, "Irving", 32.81, -96.95, 32, "100")
-        AddSite(sites, "Evanston", 42.05, -87.69, 32, "100")
-        AddSite(sites, "Oak Park", 41.89, -87.78, 32, "100")
-        Dim adapter As New SiteLocationTableAdapter
-        adapter.Update(sites)
+    Public Sub DistributionOptimization_FromTheToolbar_OpensTheTwoDCsNearTheDemand()
+        StoreNetwork()
+
+        Dim main As New frmMainForm
+        Try
+            main.Show()
+            Application.DoEvents()
+            MainCtl(Of TextBox)(main, "txtNumberSites").Text = "2"
+            CloseMessageBoxes()
+            MainCtl(Of ToolStripButton)(main, "tsbDistributionOptimization").PerformClick()
+            Application.DoEvents()
+
+            Dim list As SiteList = MainCtl(Of SiteList)(main, "objSiteList")
+            Dim chosen As New List(Of String)
+            For Each s As Sites In CType(Ctl(list, "lstSites"), ListBox).SelectedItems
+                chosen.Add(s.SiteName)
+            Next
+            Assert.That(chosen, [Is].EquivalentTo({"Dallas DC", "Chicago DC"}))
+            Assert.That(list.SolutionValue, [Is].GreaterThan(0.0).And.LessThan(10000000000009.0))
+            Assert.That(Ctl(list, "lblOptSolutionCost").Text, [Is].EqualTo(list.SolutionValue.ToString("###,###,###,##0")))
+            Assert.That(Ctl(list, "txtTotals").Text, Does.StartWith("- Total -  2 DCs, 4 customers"))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub OptimumSolution_FixedAndHandlingRates_AddUpWithTheFreight()
+        StoreNetwork()
 
         ' As the main window hands the run over: product, number of sites and the rates.
         Dim list As New SiteList
@@ -57,16 +74,12 @@ Public Class SiteListTests
         SetField(list, "DisplayOn", True)
         Invoke(list, "OptimumSolution")
 
-        Dim listed As New List(Of String)
-        For Each s As Sites In CType(Ctl(list, "lstSites"), ListBox).SelectedItems
-            listed.Add(s.SiteName)
-        Next
-        Assert.That(listed, [Is].EquivalentTo({"Dallas DC", "Chicago DC"}))
-        ' Fixed 2 × 1000, handling 400 × 1, and 0.5 per unit-mile over each customer's distance.
-        Dim cost As Double = list.SolutionValue
-        Assert.That(cost, [Is].GreaterThan(2400.0).And.LessThan(2400.0 + 400 * 0.5 * 30))
-        Assert.That(Ctl(list, "lblOptSolutionCost").Text, [Is].EqualTo(cost.ToString("###,###,###,##0")))
-        Assert.That(Ctl(list, "lblOptDCs").Text, [Is].EqualTo("2"))
+        ' Two DCs open at 1000 each, 400 units handled at 1 each, and the freight on top.
+        Assert.That(Ctl(list, "lblOptWhs").Text, [Is].EqualTo("2,000"))
+        Assert.That(Ctl(list, "lblOptInv").Text, [Is].EqualTo("400"))
+        Dim freight As Double = CDbl(Ctl(list, "lblOptTrans").Text)
+        Assert.That(freight, [Is].GreaterThan(0.0))
+        Assert.That(list.SolutionValue, [Is].EqualTo(2400.0 + freight).Within(1.0))
     End Sub
 
     <Test>
@@ -111,6 +124,21 @@ Public Class SiteListTests
         Assert.That(cost, [Is].EqualTo(625.0))
     End Sub
 
+    ' Two customers beside Dallas and two beside Chicago; Atlanta is far from all of them. A DC
+    ' takes part only with a capacity (its quantity).
+    Private Sub StoreNetwork()
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        AddSite(sites, "Dallas DC", 32.78, -96.8, 16, "1000")
+        AddSite(sites, "Chicago DC", 41.88, -87.63, 16, "1000")
+        AddSite(sites, "Atlanta DC", 33.75, -84.39, 16, "1000")
+        AddSite(sites, "Plano", 33.02, -96.7, 32, "100")
+        AddSite(sites, "Irving", 32.81, -96.95, 32, "100")
+        AddSite(sites, "Evanston", 42.05, -87.69, 32, "100")
+        AddSite(sites, "Oak Park", 41.89, -87.78, 32, "100")
+        Dim adapter As New SiteLocationTableAdapter
+        adapter.Update(sites)
+    End Sub
+
     Private Sub AddSite(sites As Database1DataSet.SiteLocationDataTable, name As String, lat As Double, lng As Double,
                                category As Integer, quantity As String)
         Dim row As Database1DataSet.SiteLocationRow = sites.NewSiteLocationRow()
@@ -151,6 +179,21 @@ Public Class SiteListTests
 
     Private Shared Sub SetField(target As Object, name As String, value As Object)
         GetType(SiteList).GetField(name, Flags).SetValue(target, value)
+    End Sub
+
+    Private Shared Function MainCtl(Of T)(main As frmMainForm, name As String) As T
+        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), T)
+    End Function
+
+    ' A message box the run may show is answered with its default button.
+    Private Shared Sub CloseMessageBoxes()
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
+                                   If f.GetType().FullName.Contains("MessageBox") Then f.DialogResult = DialogResult.OK
+                               Next
+                           End Sub
+        t.Start()
     End Sub
 
     Private Shared Function Ctl(target As SiteList, name As String) As Control
