@@ -147,6 +147,37 @@ Partial Public Class SiteList
         Return r
     End Function
 
+    ''' <summary>
+    ''' Counts what the chosen network breaks: customers farther from their DC than the service
+    ''' radius (intViolations(1), read by the service-level search) and DCs whose throughput of a
+    ''' product passes their capacity, the product's quantity at the DC (intViolations(0) and
+    ''' capacityViolation). Returns the highest capacity use in percent.
+    ''' </summary>
+    Private Function CountViolations(ByVal r As NetworkResult) As Double
+        Dim maxUse As Double = 0
+        intViolations(0) = 0
+        intViolations(1) = 0
+        For c As Integer = 0 To mNetCustomers.Count - 1
+            If mSrvRadius > 0 And r.Dist(c) > mSrvRadius Then intViolations(1) += 1
+        Next
+        For Each d As Integer In r.Open
+            Dim over As Boolean = False
+            For k As Integer = 1 To 5
+                Dim capacity As Decimal = mNetCandidates(d).Quantity(k)
+                If capacity <= 0 Then Continue For
+                Dim load As Decimal = 0
+                For c As Integer = 0 To mNetCustomers.Count - 1
+                    If r.ServedBy(c) = d Then load += mNetCustomers(c).Quantity(k)
+                Next
+                maxUse = Math.Max(maxUse, CDbl(load / capacity * 100))
+                If load > capacity Then over = True
+            Next
+            If over Then intViolations(0) += 1
+        Next
+        capacityViolation = intViolations(0) > 0
+        Return maxUse
+    End Function
+
     Private Sub CostMatrix(ByRef cost(,) As Double, ByRef dist(,) As Single)
         ReDim cost(mNetCandidates.Count - 1, mNetCustomers.Count - 1)
         ReDim dist(mNetCandidates.Count - 1, mNetCustomers.Count - 1)
@@ -163,7 +194,8 @@ Partial Public Class SiteList
     ''' cost: DCs are added one at a time, each time the one that lowers the total most, then open
     ''' and closed DCs are swapped while a swap lowers the total, for at most OptIterations passes
     ''' (at least one). The cost goes to mCurrentSolutionCost (10000000000009 when the count cannot
-    ''' be met), the cost parts to CurrentWhsFixedCost, CurrentWhsVarCost and CurrentTransCost, and
+    ''' be met), the cost parts to CurrentWhsFixedCost, CurrentWhsVarCost and CurrentTransCost, the
+    ''' service and capacity violations to intViolations (see CountViolations), and
     ''' with DisplayOn the solution is listed and summed up.
     ''' </summary>
     Private Sub OptimumSolution()
@@ -219,6 +251,8 @@ Partial Public Class SiteList
         CurrentWhsFixedCost = CDec(best.WhsFixed)
         CurrentWhsVarCost = CDec(best.WhsVarCost)
         CurrentTransCost = CDec(best.TransCost)
+        Dim maxUse As Double = CountViolations(best)
+        If capacityViolation Then frmMainForm.lblOptDCViolation.Text = CStr(Math.Round(maxUse))
         If DisplayOn Then ShowNetwork("Opt")
     End Sub
 
@@ -251,6 +285,8 @@ Partial Public Class SiteList
         CurrentWhsFixedCost = CDec(mNetResult.WhsFixed)
         CurrentWhsVarCost = CDec(mNetResult.WhsVarCost)
         CurrentTransCost = CDec(mNetResult.TransCost)
+        Dim maxUse As Double = CountViolations(mNetResult)
+        If capacityViolation Then frmMainForm.lblSimDCViolation.Text = CStr(Math.Round(maxUse))
         ShowNetwork("Sim")
     End Sub
 
