@@ -93,4 +93,14 @@ Partial Module GeneralFunctions
         Next
     End Sub
 
+    ''' <summary>
+    ''' Writes a report file in the working folder through the what-if panel's report writer,
+    ''' for frmMainForm and SiteList, which call Reports as their own.
+    ''' </summary>
+    Friend Sub Reports(ByVal ReportFile As String, ByVal ReportText As String)
+        Using writer As New WhatifAnalysis
+            writer.Reports(ReportFile, ReportText)
+        End Using
+    End Sub
+
 End Module

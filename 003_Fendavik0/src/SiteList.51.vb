@@ -156,6 +156,9 @@ Partial Public Class SiteList
     Private Function CandidateSites(ByRef strMaxLatitude As String, ByRef strMinLatitude As String, ByRef strMaxLongitude As String,
                                     ByRef strMinLongitude As String) As Decimal
         Dim factor As Decimal = CDec(Val(MileageFactor))
+        ' The span stays as passed when no customer site qualifies, so it starts as numeric text, as
+        ' frmMainForm's own caller starts it ("000000").
+        If strMaxLatitude Is Nothing Then strMaxLatitude = "000000" : strMinLatitude = "000000" : strMaxLongitude = "000000" : strMinLongitude = "000000"
         CandidateSites = frmMainForm.CandidateSites(strMaxLatitude, strMinLatitude, strMaxLongitude, strMinLongitude, factor)
         MileageFactor = CStr(factor)
     End Function
@@ -219,13 +222,6 @@ Partial Public Class SiteList
     Private Function WebFooterInsert1() As String
         Return frmMainForm.WebFooterInsert1()
     End Function
-
-    ''' <summary>Writes a report file in the working folder through the what-if panel's report writer.</summary>
-    Private Sub Reports(ByVal ReportFile As String, ByVal ReportText As String)
-        Using writer As New WhatifAnalysis
-            writer.Reports(ReportFile, ReportText)
-        End Using
-    End Sub
 
 #End Region
 

@@ -1109,6 +1109,7 @@ Partial Class frmMainForm
         'mnuMainmenu
         '
         Me.mnuMainmenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HomeToolStripMenuItem, Me.ProjectToolStripMenuItem, Me.EditToolStripMenuItem, Me.DataToolStripMenuItem, Me.ViewToolStripMenuItem, Me.SolveToolStripMenuItem, Me.ReportsToolStripMenuItem, Me.ToolsToolStripMenuItem, Me.HelpToolStripMenuItem})
+        Me.mnuMainmenu.Font = New System.Drawing.Font("Segoe UI", 8.25!)
         Me.mnuMainmenu.Location = New System.Drawing.Point(0, 0)
         Me.mnuMainmenu.Name = "mnuMainmenu"
         Me.mnuMainmenu.Size = New System.Drawing.Size(1021, 24)
@@ -1120,6 +1121,7 @@ Partial Class frmMainForm
         Me.ProjectToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripMenuItem, Me.OpenToolStripMenuItem, Me.toolStripSeparator, Me.SaveToolStripMenuItem, Me.SaveAsToolStripMenuItem, Me.SaveProjectToolStripMenuItem, Me.SaveSelectedOnlyToolStripMenuItem, Me.MergeToolStripMenuItem, Me.toolStripSeparator1, Me.PrintToolStripMenuItem, Me.PrintPreviewToolStripMenuItem, Me.ToolStripSeparator11, Me.DemoDataToolStripMenuItem, Me.SampleDataToolStripMenuItem, Me.Upload_Demo_SampleData, Me.DemoOnlyToolStripMenuItem, Me.toolStripSeparator2, Me.ExitToolStripMenuItem})
         Me.ProjectToolStripMenuItem.Name = "ProjectToolStripMenuItem"
         Me.ProjectToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.ProjectToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.ProjectToolStripMenuItem.Text = "&Project"
         '
         'NewToolStripMenuItem
@@ -1178,6 +1180,7 @@ Partial Class frmMainForm
         Me.EditToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddSiteToolStripMenuItem, Me.SaveSiteToolStripMenuItem, Me.AnySiteToolStripMenuItem, Me.DisplaySiteDetailToolStripMenuItem, Me.siteListToolStripMenuItem, Me.deleteSiteToolStripMenuItem, Me.toolStripSeparator3, Me.CopyToolStripMenuItem, Me.CopyRegionCodeName, Me.CopyRegionToSelectedSitesOnlyToolStripMenuItem, Me.EraseRegionCodeToolStripMenuItem, Me.ToolStripSeparator38, Me.LockSitesToolStripMenuItem, Me.UnLockSitesToolStripMenuItem, Me.toolStripSeparator4, Me.SelectAllToolStripMenuItem, Me.SelectSitesToolStripMenuItem, Me.DeSelectSitesToolStripMenuItem, Me.HighlightedDCsOnlyToolStripMenuItem, Me.SelectDCsCustomersInTheCurrentSolutionToolStripMenuItem, Me.ToolStripSeparator13, Me.SortByToolStripMenuItem, Me.ToolStripSeparator39, Me.ConvertCustomerToStopDataToolStripMenuItem, Me.ClearAllRoutesToolStripMenuItem, Me.DeleteAllCustomerOrderRecordsToolStripMenuItem, Me.DeleteALLDispatchedOrdersToolStripMenuItem1})
         Me.EditToolStripMenuItem.Name = "EditToolStripMenuItem"
         Me.EditToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.EditToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.EditToolStripMenuItem.Text = "&Edit"
         '
         'DataToolStripMenuItem
@@ -1185,6 +1188,7 @@ Partial Class frmMainForm
         Me.DataToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Import_LogixDataImportWizard, Me.Import_ProcessOrders, Me.ExcelDataImportTemplatesToolStripMenuItem, Me.ImportItemMasterToolStripMenuItem, Me.ImportItemMasterDataToolStripMenuItem, Me.ToolStripSeparator12, Me.ExternalLinkToolStripMenuItem, Me.InternalLinkToolStripMenuItem, Me.ToolStripSeparator14, Me.ToolStripMenuGeocode, Me.ToolStripSeparator15, Me.UpdateOrdersToolStripMenuItem, Me.ConsolidateOrdersToolStripMenuItem, Me.ContinuousMovesUpdateToolStripMenuItem, Me.ToolStripSeparator16, Me.ExportDataTxtFile})
         Me.DataToolStripMenuItem.Name = "DataToolStripMenuItem"
         Me.DataToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.DataToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.DataToolStripMenuItem.Text = "&Data"
         '
         'HelpToolStripMenuItem
@@ -1192,6 +1196,7 @@ Partial Class frmMainForm
         Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ContentsToolStripMenuItem, Me.SearchToolStripMenuItem, Me.toolStripSeparator5, Me.AboutToolStripMenuItem, Me.ToolStripSeparator43, Me.RegisteredUserToolStripMenuItem, Me.Logix_ExtendedToolStripMenuItem, Me.Logix_ExtendedDetailToolStripMenuItem, Me.PremiumToolStripMenuItem, Me.ProLogixPremiumVersionToolStripMenuItem})
         Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
         Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.HelpToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.HelpToolStripMenuItem.Text = "&Help"
         '
         'ContentsToolStripMenuItem
@@ -1312,10 +1317,23 @@ Partial Class frmMainForm
         Me.pnlNavigation.Controls.Add(Me.btnFTorLTL)
         Me.pnlNavigation.Controls.Add(Me.lblRateOptimization)
         Me.pnlNavigation.Controls.Add(Me.btnRateOptimization)
+        Me.pnlNavigation.Controls.Add(Me.lblTaskMonitor)
+        Me.pnlNavigation.Controls.Add(Me.lblAvailableMemory)
+        Me.pnlNavigation.Controls.Add(Me.cbxMemory)
+        Me.pnlNavigation.Controls.Add(Me.lblDataAvailable)
+        Me.pnlNavigation.Controls.Add(Me.lblProjectTitle)
+        Me.pnlNavigation.Controls.Add(Me.tbxProjectTitle)
+        Me.pnlNavigation.Controls.Add(Me.cbxMainRememberMe)
+        Me.pnlNavigation.Controls.Add(Me.btnManageMyData_info)
+        Me.pnlNavigation.Controls.Add(Me.lblUserName)
+        Me.pnlNavigation.Controls.Add(Me.lblUSerID)
+        Me.pnlNavigation.Controls.Add(Me.lblUserID2)
+        Me.pnlNavigation.Controls.Add(Me.lblPassword)
+        Me.pnlNavigation.Controls.Add(Me.GroupBox1)
         Me.pnlNavigation.Location = New System.Drawing.Point(0, 49)
         Me.pnlNavigation.Name = "pnlNavigation"
         Me.pnlNavigation.Size = New System.Drawing.Size(130, 572)
-        Me.pnlNavigation.TabIndex = 2
+        Me.pnlNavigation.TabIndex = 4
         Me.pnlNavigation.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pnlNavigation.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.pnlNavigation.AutoScroll = True
@@ -1340,14 +1358,11 @@ Partial Class frmMainForm
         '
         'pnlMain
         '
-        Me.pnlMain.Controls.Add(Me.SearchBox)
         Me.pnlMain.Controls.Add(Me.GeoCodeProgressBar)
         Me.pnlMain.Controls.Add(Me.pnlDisplayParameters)
         Me.pnlMain.Controls.Add(Me.pnlModeler)
         Me.pnlMain.Controls.Add(Me.pnlBoundedArea)
         Me.pnlMain.Controls.Add(Me.grpBoundary)
-        Me.pnlMain.Controls.Add(Me.GroupBox1)
-        Me.pnlMain.Controls.Add(Me.pnlDataMgmt)
         Me.pnlMain.Controls.Add(Me.lblGettingStarted)
         Me.pnlMain.Controls.Add(Me.llblNew)
         Me.pnlMain.Controls.Add(Me.pbDemo)
@@ -1357,33 +1372,21 @@ Partial Class frmMainForm
         Me.pnlMain.Controls.Add(Me.pbRecentProject)
         Me.pnlMain.Controls.Add(Me.llblRecentProject)
         Me.pnlMain.Controls.Add(Me.PBNew)
-        Me.pnlMain.Controls.Add(Me.btnPrevDemo)
-        Me.pnlMain.Controls.Add(Me.btnNextDemo)
         Me.pnlMain.Controls.Add(Me.Panel17)
-        Me.pnlMain.Controls.Add(Me.lblProjectTitle)
-        Me.pnlMain.Controls.Add(Me.tbxProjectTitle)
-        Me.pnlMain.Controls.Add(Me.lblUserName)
-        Me.pnlMain.Controls.Add(Me.lblUSerID)
-        Me.pnlMain.Controls.Add(Me.lblUserID2)
-        Me.pnlMain.Controls.Add(Me.lblPassword)
-        Me.pnlMain.Controls.Add(Me.cbxMainRememberMe)
-        Me.pnlMain.Controls.Add(Me.btnTaskMonitor)
-        Me.pnlMain.Controls.Add(Me.lblTaskMonitor)
-        Me.pnlMain.Controls.Add(Me.lblAvailableMemory)
-        Me.pnlMain.Controls.Add(Me.cbxMemory)
-        Me.pnlMain.Controls.Add(Me.lblDataAvailable)
-        Me.pnlMain.Controls.Add(Me.btnManageMyData_info)
-        Me.pnlMain.Controls.Add(Me.btnMoveDisplayParameters)
-        Me.pnlMain.Controls.Add(Me.GroupBox2)
-        Me.pnlMain.Controls.Add(Me.GroupBox12)
-        Me.pnlMain.Controls.Add(Me.GroupBox15)
-        Me.pnlMain.Controls.Add(Me.lblClearAllCustomers)
+        Me.pnlMain.Controls.Add(Me.PBAddSites)
+        Me.pnlMain.Controls.Add(Me.PBShow)
+        Me.pnlMain.Controls.Add(Me.PBDetails)
+        Me.pnlMain.Controls.Add(Me.PBMaps)
+        Me.pnlMain.Controls.Add(Me.PBAnalytics)
+        Me.pnlMain.Controls.Add(Me.PBCharts)
+        Me.pnlMain.Controls.Add(Me.PBGreenfield)
+        Me.pnlMain.Controls.Add(Me.PBProximity)
         Me.pnlMain.Controls.Add(Me.PbxLogin)
         Me.pnlMain.Controls.Add(Me.PictureBox2)
         Me.pnlMain.Location = New System.Drawing.Point(130, 49)
         Me.pnlMain.Name = "pnlMain"
         Me.pnlMain.Size = New System.Drawing.Size(894, 572)
-        Me.pnlMain.TabIndex = 3
+        Me.pnlMain.TabIndex = 5
         Me.pnlMain.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pnlMain.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         '
@@ -1408,6 +1411,7 @@ Partial Class frmMainForm
         Me.ReportsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DataSummaryToolStripMenuItem, Me.DataDetailToolStripMenuItem, Me.SimulationSummaryToolStripMenuItem, Me.OptimizationSummaryToolStripMenuItem, Me.SimulationDetailToolStripMenuItem, Me.OptimizationDetailToolStripMenuItem, Me.ManifestReportToolStripMenuItem, Me.ToolStripSeparator32, Me.ClipboardSummaryReport, Me.ClipboardDetailReport, Me.ToolStripSeparator33, Me.ExportModelSolution, Me.ExportMapPointSolution})
         Me.ReportsToolStripMenuItem.Name = "ReportsToolStripMenuItem"
         Me.ReportsToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.ReportsToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.ReportsToolStripMenuItem.Text = "&Reports"
         '
         'siteListToolStripMenuItem
@@ -1536,6 +1540,7 @@ Partial Class frmMainForm
         Me.grpParameters.Controls.Add(Me.cbx3)
         Me.grpParameters.Controls.Add(Me.cbx4)
         Me.grpParameters.Controls.Add(Me.cbx5)
+        Me.grpParameters.Controls.Add(Me.lblClearAllCustomers)
         Me.grpParameters.Controls.Add(Me.grpConfidenceLevel)
         Me.grpParameters.Location = New System.Drawing.Point(1, 295)
         Me.grpParameters.Name = "grpParameters"
@@ -1621,26 +1626,26 @@ Partial Class frmMainForm
         Me.GroupBox1.Controls.Add(Me.radOptimize)
         Me.GroupBox1.Controls.Add(Me.radTryAnotherSolution)
         Me.GroupBox1.Controls.Add(Me.txtProject)
-        Me.GroupBox1.Location = New System.Drawing.Point(520, 425)
+        Me.GroupBox1.Location = New System.Drawing.Point(2, 2009)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(264, 87)
-        Me.GroupBox1.TabIndex = 6
+        Me.GroupBox1.Size = New System.Drawing.Size(124, 128)
+        Me.GroupBox1.TabIndex = 63
         Me.GroupBox1.Text = "Group Box1"
         '
         'radTryAnotherSolution
         '
-        Me.radTryAnotherSolution.Location = New System.Drawing.Point(8, 39)
+        Me.radTryAnotherSolution.Location = New System.Drawing.Point(8, 60)
         Me.radTryAnotherSolution.Name = "radTryAnotherSolution"
-        Me.radTryAnotherSolution.Size = New System.Drawing.Size(120, 17)
+        Me.radTryAnotherSolution.Size = New System.Drawing.Size(116, 17)
         Me.radTryAnotherSolution.TabIndex = 2
         Me.radTryAnotherSolution.Text = "Try Another Solution"
         Me.radTryAnotherSolution.UseVisualStyleBackColor = True
         '
         'radOptimize
         '
-        Me.radOptimize.Location = New System.Drawing.Point(134, 18)
+        Me.radOptimize.Location = New System.Drawing.Point(8, 39)
         Me.radOptimize.Name = "radOptimize"
-        Me.radOptimize.Size = New System.Drawing.Size(120, 17)
+        Me.radOptimize.Size = New System.Drawing.Size(116, 17)
         Me.radOptimize.TabIndex = 1
         Me.radOptimize.Text = "Optimize"
         Me.radOptimize.UseVisualStyleBackColor = True
@@ -1649,14 +1654,14 @@ Partial Class frmMainForm
         '
         Me.radDataMgmt.Location = New System.Drawing.Point(8, 18)
         Me.radDataMgmt.Name = "radDataMgmt"
-        Me.radDataMgmt.Size = New System.Drawing.Size(120, 17)
+        Me.radDataMgmt.Size = New System.Drawing.Size(116, 17)
         Me.radDataMgmt.TabIndex = 0
         Me.radDataMgmt.Text = "Data Mgmt"
         Me.radDataMgmt.UseVisualStyleBackColor = True
         '
         'txtProject
         '
-        Me.txtProject.Location = New System.Drawing.Point(134, 39)
+        Me.txtProject.Location = New System.Drawing.Point(8, 81)
         Me.txtProject.Name = "txtProject"
         Me.txtProject.Size = New System.Drawing.Size(110, 40)
         Me.txtProject.TabIndex = 3
@@ -1685,18 +1690,10 @@ Partial Class frmMainForm
         Me.pnlDataMgmt.Controls.Add(Me.btnAddSites)
         Me.pnlDataMgmt.Controls.Add(Me.btnCopySites)
         Me.pnlDataMgmt.Controls.Add(Me.btnMaps)
-        Me.pnlDataMgmt.Controls.Add(Me.PBAddSites)
-        Me.pnlDataMgmt.Controls.Add(Me.PBShow)
-        Me.pnlDataMgmt.Controls.Add(Me.PBDetails)
-        Me.pnlDataMgmt.Controls.Add(Me.PBMaps)
-        Me.pnlDataMgmt.Controls.Add(Me.PBAnalytics)
-        Me.pnlDataMgmt.Controls.Add(Me.PBCharts)
-        Me.pnlDataMgmt.Controls.Add(Me.PBGreenfield)
-        Me.pnlDataMgmt.Controls.Add(Me.PBProximity)
-        Me.pnlDataMgmt.Location = New System.Drawing.Point(4, 536)
+        Me.pnlDataMgmt.Location = New System.Drawing.Point(630, 0)
         Me.pnlDataMgmt.Name = "pnlDataMgmt"
-        Me.pnlDataMgmt.Size = New System.Drawing.Size(560, 28)
-        Me.pnlDataMgmt.TabIndex = 7
+        Me.pnlDataMgmt.Size = New System.Drawing.Size(345, 24)
+        Me.pnlDataMgmt.TabIndex = 1
         '
         'ToolStripSeparator8
         '
@@ -1713,6 +1710,7 @@ Partial Class frmMainForm
         Me.SolveToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OptimizeToolStripMenuItem1, Me.SimulationToolStripMenuItem, Me.ToolStripSeparator23, Me.RouteOptimizationToolStripMenuItem, Me.RouteInsertionToolStripMenuItem, Me.FleetSimulationToolStripMenuItem, Me.FleetOptimizationToolStripMenuItem, Me.DriverAndFleetScheduleToolStripMenuItem, Me.DispatchRoutesToolStripMenuItem1, Me.ToolStripSeparator31, Me.RateOptimizationToolStripMenuItem, Me.ContinuousMoveOptimizationToolStripMenuItem, Me.ToolStripSeparator24, Me.AnalysisToolStripMenuItem, Me.WhatifAnalysisToolStripMenuItem, Me.RLS_Solve, Me.RLS_Analysis})
         Me.SolveToolStripMenuItem.Name = "SolveToolStripMenuItem"
         Me.SolveToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.SolveToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.SolveToolStripMenuItem.Text = "&Solve"
         '
         'txtOptWhsVr
@@ -1837,10 +1835,10 @@ Partial Class frmMainForm
         Me.grpConfidenceLevel.Controls.Add(Me.Label3)
         Me.grpConfidenceLevel.Controls.Add(Me.Label4)
         Me.grpConfidenceLevel.Controls.Add(Me.TrackBar1)
-        Me.grpConfidenceLevel.Location = New System.Drawing.Point(8, 300)
+        Me.grpConfidenceLevel.Location = New System.Drawing.Point(8, 319)
         Me.grpConfidenceLevel.Name = "grpConfidenceLevel"
         Me.grpConfidenceLevel.Size = New System.Drawing.Size(224, 76)
-        Me.grpConfidenceLevel.TabIndex = 24
+        Me.grpConfidenceLevel.TabIndex = 25
         '
         'btnNew
         '
@@ -1856,7 +1854,7 @@ Partial Class frmMainForm
         Me.llblDemo.Location = New System.Drawing.Point(75, 65)
         Me.llblDemo.Name = "llblDemo"
         Me.llblDemo.Size = New System.Drawing.Size(200, 15)
-        Me.llblDemo.TabIndex = 11
+        Me.llblDemo.TabIndex = 8
         Me.llblDemo.Text = "Demo"
         Me.llblDemo.AutoSize = False
         Me.llblDemo.TabStop = True
@@ -2028,7 +2026,7 @@ Partial Class frmMainForm
         Me.GeoCodeProgressBar.Location = New System.Drawing.Point(780, 548)
         Me.GeoCodeProgressBar.Name = "GeoCodeProgressBar"
         Me.GeoCodeProgressBar.Size = New System.Drawing.Size(100, 15)
-        Me.GeoCodeProgressBar.TabIndex = 1
+        Me.GeoCodeProgressBar.TabIndex = 0
         Me.GeoCodeProgressBar.Visible = False
         '
         'ImportExcelDataDialog
@@ -2196,7 +2194,7 @@ Partial Class frmMainForm
         '
         'PBAddSites
         '
-        Me.PBAddSites.Location = New System.Drawing.Point(345, 2)
+        Me.PBAddSites.Location = New System.Drawing.Point(20, 485)
         Me.PBAddSites.Name = "PBAddSites"
         Me.PBAddSites.Size = New System.Drawing.Size(20, 20)
         Me.PBAddSites.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
@@ -2204,7 +2202,7 @@ Partial Class frmMainForm
         '
         'PBShow
         '
-        Me.PBShow.Location = New System.Drawing.Point(367, 2)
+        Me.PBShow.Location = New System.Drawing.Point(44, 485)
         Me.PBShow.Name = "PBShow"
         Me.PBShow.Size = New System.Drawing.Size(20, 20)
         Me.PBShow.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
@@ -2212,7 +2210,7 @@ Partial Class frmMainForm
         '
         'PBDetails
         '
-        Me.PBDetails.Location = New System.Drawing.Point(389, 2)
+        Me.PBDetails.Location = New System.Drawing.Point(68, 485)
         Me.PBDetails.Name = "PBDetails"
         Me.PBDetails.Size = New System.Drawing.Size(20, 20)
         Me.PBDetails.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
@@ -2229,7 +2227,7 @@ Partial Class frmMainForm
         '
         'PBMaps
         '
-        Me.PBMaps.Location = New System.Drawing.Point(411, 2)
+        Me.PBMaps.Location = New System.Drawing.Point(92, 485)
         Me.PBMaps.Name = "PBMaps"
         Me.PBMaps.Size = New System.Drawing.Size(20, 20)
         Me.PBMaps.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
@@ -2237,7 +2235,7 @@ Partial Class frmMainForm
         '
         'PBAnalytics
         '
-        Me.PBAnalytics.Location = New System.Drawing.Point(433, 2)
+        Me.PBAnalytics.Location = New System.Drawing.Point(116, 485)
         Me.PBAnalytics.Name = "PBAnalytics"
         Me.PBAnalytics.Size = New System.Drawing.Size(20, 20)
         Me.PBAnalytics.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
@@ -2245,7 +2243,7 @@ Partial Class frmMainForm
         '
         'PBCharts
         '
-        Me.PBCharts.Location = New System.Drawing.Point(455, 2)
+        Me.PBCharts.Location = New System.Drawing.Point(140, 485)
         Me.PBCharts.Name = "PBCharts"
         Me.PBCharts.Size = New System.Drawing.Size(20, 20)
         Me.PBCharts.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
@@ -2887,7 +2885,7 @@ Partial Class frmMainForm
         Me.llblCurrentProject.Location = New System.Drawing.Point(75, 120)
         Me.llblCurrentProject.Name = "llblCurrentProject"
         Me.llblCurrentProject.Size = New System.Drawing.Size(200, 15)
-        Me.llblCurrentProject.TabIndex = 13
+        Me.llblCurrentProject.TabIndex = 10
         Me.llblCurrentProject.Text = "Current Project"
         Me.llblCurrentProject.AutoSize = False
         Me.llblCurrentProject.TabStop = True
@@ -3020,10 +3018,12 @@ Partial Class frmMainForm
         Me.pnlModeler.Controls.Add(Me.btnMapSCM)
         Me.pnlModeler.Controls.Add(Me.btnMapsRight)
         Me.pnlModeler.Controls.Add(Me.WebBrowserSCM)
+        Me.pnlModeler.Controls.Add(Me.btnPrevDemo)
+        Me.pnlModeler.Controls.Add(Me.btnNextDemo)
         Me.pnlModeler.Location = New System.Drawing.Point(600, 2)
         Me.pnlModeler.Name = "pnlModeler"
         Me.pnlModeler.Size = New System.Drawing.Size(280, 532)
-        Me.pnlModeler.TabIndex = 3
+        Me.pnlModeler.TabIndex = 2
         Me.pnlModeler.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pnlModeler.Visible = False
         '
@@ -3485,6 +3485,7 @@ Partial Class frmMainForm
         Me.Panel8.Controls.Add(Me.Label20)
         Me.Panel8.Controls.Add(Me.btnDisplayClose)
         Me.Panel8.Controls.Add(Me.Button1)
+        Me.Panel8.Controls.Add(Me.btnMoveDisplayParameters)
         Me.Panel8.Location = New System.Drawing.Point(-4, 1)
         Me.Panel8.Name = "Panel8"
         Me.Panel8.Size = New System.Drawing.Size(603, 30)
@@ -3815,7 +3816,7 @@ Partial Class frmMainForm
         Me.llblRecentProject.Location = New System.Drawing.Point(75, 175)
         Me.llblRecentProject.Name = "llblRecentProject"
         Me.llblRecentProject.Size = New System.Drawing.Size(200, 15)
-        Me.llblRecentProject.TabIndex = 15
+        Me.llblRecentProject.TabIndex = 12
         Me.llblRecentProject.Text = "Recent Project"
         Me.llblRecentProject.AutoSize = False
         Me.llblRecentProject.TabStop = True
@@ -3825,7 +3826,7 @@ Partial Class frmMainForm
         Me.llblNew.Location = New System.Drawing.Point(75, 230)
         Me.llblNew.Name = "llblNew"
         Me.llblNew.Size = New System.Drawing.Size(200, 15)
-        Me.llblNew.TabIndex = 9
+        Me.llblNew.TabIndex = 6
         Me.llblNew.Text = "New"
         Me.llblNew.AutoSize = False
         Me.llblNew.TabStop = True
@@ -3835,7 +3836,7 @@ Partial Class frmMainForm
         Me.lblGettingStarted.Location = New System.Drawing.Point(20, 20)
         Me.lblGettingStarted.Name = "lblGettingStarted"
         Me.lblGettingStarted.Size = New System.Drawing.Size(200, 20)
-        Me.lblGettingStarted.TabIndex = 8
+        Me.lblGettingStarted.TabIndex = 5
         Me.lblGettingStarted.Text = "Getting Started"
         Me.lblGettingStarted.AutoSize = False
         '
@@ -3860,7 +3861,7 @@ Partial Class frmMainForm
         Me.MainForm_SidePanel.Location = New System.Drawing.Point(0, 49)
         Me.MainForm_SidePanel.Name = "MainForm_SidePanel"
         Me.MainForm_SidePanel.Size = New System.Drawing.Size(130, 572)
-        Me.MainForm_SidePanel.TabIndex = 1
+        Me.MainForm_SidePanel.TabIndex = 3
         Me.MainForm_SidePanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.MainForm_SidePanel.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         '
@@ -4478,10 +4479,10 @@ Partial Class frmMainForm
         '
         'lblTaskMonitor
         '
-        Me.lblTaskMonitor.Location = New System.Drawing.Point(749, 516)
+        Me.lblTaskMonitor.Location = New System.Drawing.Point(2, 1764)
         Me.lblTaskMonitor.Name = "lblTaskMonitor"
-        Me.lblTaskMonitor.Size = New System.Drawing.Size(100, 15)
-        Me.lblTaskMonitor.TabIndex = 28
+        Me.lblTaskMonitor.Size = New System.Drawing.Size(60, 15)
+        Me.lblTaskMonitor.TabIndex = 51
         Me.lblTaskMonitor.Text = "Task Monitor"
         Me.lblTaskMonitor.AutoSize = False
         '
@@ -4733,19 +4734,19 @@ Partial Class frmMainForm
         '
         'lblAvailableMemory
         '
-        Me.lblAvailableMemory.Location = New System.Drawing.Point(855, 516)
+        Me.lblAvailableMemory.Location = New System.Drawing.Point(2, 1783)
         Me.lblAvailableMemory.Name = "lblAvailableMemory"
-        Me.lblAvailableMemory.Size = New System.Drawing.Size(100, 15)
-        Me.lblAvailableMemory.TabIndex = 29
+        Me.lblAvailableMemory.Size = New System.Drawing.Size(60, 15)
+        Me.lblAvailableMemory.TabIndex = 52
         Me.lblAvailableMemory.Text = "Available Memory"
         Me.lblAvailableMemory.AutoSize = False
         '
         'cbxMemory
         '
-        Me.cbxMemory.Location = New System.Drawing.Point(961, 516)
+        Me.cbxMemory.Location = New System.Drawing.Point(2, 1802)
         Me.cbxMemory.Name = "cbxMemory"
-        Me.cbxMemory.Size = New System.Drawing.Size(120, 17)
-        Me.cbxMemory.TabIndex = 30
+        Me.cbxMemory.Size = New System.Drawing.Size(60, 17)
+        Me.cbxMemory.TabIndex = 53
         Me.cbxMemory.Text = "Memory"
         Me.cbxMemory.UseVisualStyleBackColor = True
         '
@@ -4862,10 +4863,10 @@ Partial Class frmMainForm
         '
         'lblDataAvailable
         '
-        Me.lblDataAvailable.Location = New System.Drawing.Point(1087, 516)
+        Me.lblDataAvailable.Location = New System.Drawing.Point(2, 1823)
         Me.lblDataAvailable.Name = "lblDataAvailable"
-        Me.lblDataAvailable.Size = New System.Drawing.Size(100, 15)
-        Me.lblDataAvailable.TabIndex = 31
+        Me.lblDataAvailable.Size = New System.Drawing.Size(60, 15)
+        Me.lblDataAvailable.TabIndex = 54
         Me.lblDataAvailable.Text = "Data Available"
         Me.lblDataAvailable.AutoSize = False
         '
@@ -5394,7 +5395,7 @@ Partial Class frmMainForm
         Me.Panel17.Location = New System.Drawing.Point(20, 315)
         Me.Panel17.Name = "Panel17"
         Me.Panel17.Size = New System.Drawing.Size(290, 160)
-        Me.Panel17.TabIndex = 19
+        Me.Panel17.TabIndex = 14
         '
         'OrdersOnlyToolStripMenuItem
         '
@@ -5622,9 +5623,12 @@ Partial Class frmMainForm
         Me.pnlResults.Controls.Add(Me.tbxCurrentSavings)
         Me.pnlResults.Controls.Add(Me.lblSites)
         Me.pnlResults.Controls.Add(Me.tbxSites)
+        Me.pnlResults.Controls.Add(Me.GroupBox2)
+        Me.pnlResults.Controls.Add(Me.GroupBox12)
+        Me.pnlResults.Controls.Add(Me.GroupBox15)
         Me.pnlResults.Location = New System.Drawing.Point(8, 18)
         Me.pnlResults.Name = "pnlResults"
-        Me.pnlResults.Size = New System.Drawing.Size(272, 647)
+        Me.pnlResults.Size = New System.Drawing.Size(272, 753)
         Me.pnlResults.TabIndex = 5
         '
         'pbxProjects
@@ -6008,10 +6012,10 @@ Partial Class frmMainForm
         '
         'btnMoveDisplayParameters
         '
-        Me.btnMoveDisplayParameters.Location = New System.Drawing.Point(411, 543)
+        Me.btnMoveDisplayParameters.Location = New System.Drawing.Point(378, 4)
         Me.btnMoveDisplayParameters.Name = "btnMoveDisplayParameters"
         Me.btnMoveDisplayParameters.Size = New System.Drawing.Size(75, 23)
-        Me.btnMoveDisplayParameters.TabIndex = 33
+        Me.btnMoveDisplayParameters.TabIndex = 4
         Me.btnMoveDisplayParameters.Text = "Move Display Parameters"
         Me.btnMoveDisplayParameters.UseVisualStyleBackColor = True
         '
@@ -6029,10 +6033,10 @@ Partial Class frmMainForm
         '
         'btnManageMyData_info
         '
-        Me.btnManageMyData_info.Location = New System.Drawing.Point(330, 543)
+        Me.btnManageMyData_info.Location = New System.Drawing.Point(2, 1906)
         Me.btnManageMyData_info.Name = "btnManageMyData_info"
-        Me.btnManageMyData_info.Size = New System.Drawing.Size(75, 23)
-        Me.btnManageMyData_info.TabIndex = 32
+        Me.btnManageMyData_info.Size = New System.Drawing.Size(60, 23)
+        Me.btnManageMyData_info.TabIndex = 58
         Me.btnManageMyData_info.Text = "Manage My Data info"
         Me.btnManageMyData_info.UseVisualStyleBackColor = True
         '
@@ -6293,6 +6297,7 @@ Partial Class frmMainForm
         Me.HomeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.WhatDoYouWantToDoToolStripMenuItem, Me.LogixDesignCenterToolStripMenuItem, Me.AnalyticsDashboardToolStripMenuItem1, Me.ToolStripSeparator34, Me.NetworkDesignToolStripMenuItem, Me.TransportationOptimizationToolStripMenuItem, Me.ModelScenariosToolStripMenuItem, Me.SourcingOptimizationAndManufacturingToolStripMenuItem})
         Me.HomeToolStripMenuItem.Name = "HomeToolStripMenuItem"
         Me.HomeToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.HomeToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.HomeToolStripMenuItem.Text = "&Home"
         '
         'lblLogixDesignCenter_Label
@@ -7377,30 +7382,30 @@ Partial Class frmMainForm
         '
         Me.GroupBox2.Controls.Add(Me.Button2)
         Me.GroupBox2.Controls.Add(Me.Button3)
-        Me.GroupBox2.Location = New System.Drawing.Point(492, 543)
+        Me.GroupBox2.Location = New System.Drawing.Point(4, 643)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(174, 49)
-        Me.GroupBox2.TabIndex = 34
+        Me.GroupBox2.TabIndex = 67
         Me.GroupBox2.Text = "Group Box2"
         Me.GroupBox2.Visible = False
         '
         'GroupBox12
         '
         Me.GroupBox12.Controls.Add(Me.Button4)
-        Me.GroupBox12.Location = New System.Drawing.Point(672, 543)
+        Me.GroupBox12.Location = New System.Drawing.Point(4, 696)
         Me.GroupBox12.Name = "GroupBox12"
         Me.GroupBox12.Size = New System.Drawing.Size(100, 49)
-        Me.GroupBox12.TabIndex = 35
+        Me.GroupBox12.TabIndex = 68
         Me.GroupBox12.Text = "Group Box12"
         Me.GroupBox12.Visible = False
         '
         'GroupBox15
         '
         Me.GroupBox15.Controls.Add(Me.Button5)
-        Me.GroupBox15.Location = New System.Drawing.Point(778, 543)
+        Me.GroupBox15.Location = New System.Drawing.Point(110, 696)
         Me.GroupBox15.Name = "GroupBox15"
         Me.GroupBox15.Size = New System.Drawing.Size(100, 49)
-        Me.GroupBox15.TabIndex = 36
+        Me.GroupBox15.TabIndex = 69
         Me.GroupBox15.Text = "Group Box15"
         Me.GroupBox15.Visible = False
         '
@@ -7411,13 +7416,14 @@ Partial Class frmMainForm
         Me.PbxLogin.Size = New System.Drawing.Size(540, 400)
         Me.PbxLogin.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.PbxLogin.TabStop = False
+        Me.PbxLogin.Visible = False
         '
         'lblClearAllCustomers
         '
-        Me.lblClearAllCustomers.Location = New System.Drawing.Point(884, 543)
+        Me.lblClearAllCustomers.Location = New System.Drawing.Point(8, 300)
         Me.lblClearAllCustomers.Name = "lblClearAllCustomers"
-        Me.lblClearAllCustomers.Size = New System.Drawing.Size(100, 15)
-        Me.lblClearAllCustomers.TabIndex = 37
+        Me.lblClearAllCustomers.Size = New System.Drawing.Size(62, 15)
+        Me.lblClearAllCustomers.TabIndex = 24
         Me.lblClearAllCustomers.Text = "Clear All Customers"
         Me.lblClearAllCustomers.AutoSize = False
         Me.lblClearAllCustomers.Visible = False
@@ -7683,7 +7689,7 @@ Partial Class frmMainForm
         '
         'PBGreenfield
         '
-        Me.PBGreenfield.Location = New System.Drawing.Point(477, 2)
+        Me.PBGreenfield.Location = New System.Drawing.Point(164, 485)
         Me.PBGreenfield.Name = "PBGreenfield"
         Me.PBGreenfield.Size = New System.Drawing.Size(20, 20)
         Me.PBGreenfield.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
@@ -7754,6 +7760,7 @@ Partial Class frmMainForm
         Me.ToolsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TaskMonitorToolStripMenuItem, Me.StatusToolStripMenuItem, Me.ToolbarToolStripMenuItem, Me.ToolStripSeparator35})
         Me.ToolsToolStripMenuItem.Name = "ToolsToolStripMenuItem"
         Me.ToolsToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.ToolsToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.ToolsToolStripMenuItem.Text = "&Tools"
         '
         'cbxSvcRadius_Options
@@ -7767,49 +7774,49 @@ Partial Class frmMainForm
         '
         'cbxMainRememberMe
         '
-        Me.cbxMainRememberMe.Location = New System.Drawing.Point(542, 516)
+        Me.cbxMainRememberMe.Location = New System.Drawing.Point(2, 1885)
         Me.cbxMainRememberMe.Name = "cbxMainRememberMe"
-        Me.cbxMainRememberMe.Size = New System.Drawing.Size(120, 17)
-        Me.cbxMainRememberMe.TabIndex = 26
+        Me.cbxMainRememberMe.Size = New System.Drawing.Size(60, 17)
+        Me.cbxMainRememberMe.TabIndex = 57
         Me.cbxMainRememberMe.Text = "Main Remember Me"
         Me.cbxMainRememberMe.UseVisualStyleBackColor = True
         '
         'lblUSerID
         '
-        Me.lblUSerID.Location = New System.Drawing.Point(1068, 425)
+        Me.lblUSerID.Location = New System.Drawing.Point(2, 1952)
         Me.lblUSerID.Name = "lblUSerID"
-        Me.lblUSerID.Size = New System.Drawing.Size(100, 15)
-        Me.lblUSerID.TabIndex = 23
+        Me.lblUSerID.Size = New System.Drawing.Size(60, 15)
+        Me.lblUSerID.TabIndex = 60
         Me.lblUSerID.Text = "U Ser ID"
         Me.lblUSerID.AutoSize = False
         Me.lblUSerID.Visible = False
         '
         'lblUserID2
         '
-        Me.lblUserID2.Location = New System.Drawing.Point(330, 516)
+        Me.lblUserID2.Location = New System.Drawing.Point(2, 1971)
         Me.lblUserID2.Name = "lblUserID2"
-        Me.lblUserID2.Size = New System.Drawing.Size(100, 15)
-        Me.lblUserID2.TabIndex = 24
-        Me.lblUserID2.Text = "User ID2"
+        Me.lblUserID2.Size = New System.Drawing.Size(60, 15)
+        Me.lblUserID2.TabIndex = 61
+        Me.lblUserID2.Text = "0"
         Me.lblUserID2.AutoSize = False
         Me.lblUserID2.Visible = False
         '
         'lblPassword
         '
-        Me.lblPassword.Location = New System.Drawing.Point(436, 516)
+        Me.lblPassword.Location = New System.Drawing.Point(2, 1990)
         Me.lblPassword.Name = "lblPassword"
-        Me.lblPassword.Size = New System.Drawing.Size(100, 15)
-        Me.lblPassword.TabIndex = 25
+        Me.lblPassword.Size = New System.Drawing.Size(60, 15)
+        Me.lblPassword.TabIndex = 62
         Me.lblPassword.Text = "Password"
         Me.lblPassword.AutoSize = False
         Me.lblPassword.Visible = False
         '
         'lblUserName
         '
-        Me.lblUserName.Location = New System.Drawing.Point(962, 425)
+        Me.lblUserName.Location = New System.Drawing.Point(2, 1933)
         Me.lblUserName.Name = "lblUserName"
-        Me.lblUserName.Size = New System.Drawing.Size(100, 15)
-        Me.lblUserName.TabIndex = 22
+        Me.lblUserName.Size = New System.Drawing.Size(60, 15)
+        Me.lblUserName.TabIndex = 59
         Me.lblUserName.Text = "User Name"
         Me.lblUserName.AutoSize = False
         Me.lblUserName.Visible = False
@@ -7833,7 +7840,7 @@ Partial Class frmMainForm
         '
         'PBProximity
         '
-        Me.PBProximity.Location = New System.Drawing.Point(499, 2)
+        Me.PBProximity.Location = New System.Drawing.Point(188, 485)
         Me.PBProximity.Name = "PBProximity"
         Me.PBProximity.Size = New System.Drawing.Size(20, 20)
         Me.PBProximity.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
@@ -7853,6 +7860,7 @@ Partial Class frmMainForm
         Me.ViewToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DefaultsToolStripMenuItem, Me.FreightRatesToolStripMenuItem, Me.VehiclesToolStripMenuItem, Me.SuppliersPlantsToolStripMenuItem, Me.PortsInTransitToolStripMenuItem, Me.IntermodalToolStripMenuItem, Me.XDockToolStripMenuItem, Me.WhseRDCsToolStripMenuItem, Me.DistributionCentersToolStripMenuItem, Me.CustomersToolStripMenuItem, Me.ToolStripSeparator18, Me.SelectedSitesToolStripMenuItem1, Me.OrdersOnlyToolStripMenuItem, Me.ToolStripSeparator19, Me.MapsToolStripMenuItem, Me.MapPaletteToolStripMenuItem, Me.BoundaryAreaToolStripMenuItem, Me.ShowProximityToolStripMenuItem, Me.DistanceFromToToolStripMenuItem, Me.ToolStripSeparator20, Me.DisplayParametersToolStripMenuItem, Me.ModelParametersToolStripMenuItem, Me.tsSupplyChainModeler})
         Me.ViewToolStripMenuItem.Name = "ViewToolStripMenuItem"
         Me.ViewToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.ViewToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.ViewToolStripMenuItem.Text = "&View"
         '
         'MapsToolStripMenuItem
@@ -7905,7 +7913,7 @@ Partial Class frmMainForm
         Me.pnlBoundedArea.Location = New System.Drawing.Point(300, 100)
         Me.pnlBoundedArea.Name = "pnlBoundedArea"
         Me.pnlBoundedArea.Size = New System.Drawing.Size(260, 230)
-        Me.pnlBoundedArea.TabIndex = 4
+        Me.pnlBoundedArea.TabIndex = 3
         Me.pnlBoundedArea.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pnlBoundedArea.Visible = False
         '
@@ -8032,7 +8040,7 @@ Partial Class frmMainForm
         Me.grpBoundary.Location = New System.Drawing.Point(330, 425)
         Me.grpBoundary.Name = "grpBoundary"
         Me.grpBoundary.Size = New System.Drawing.Size(184, 46)
-        Me.grpBoundary.TabIndex = 5
+        Me.grpBoundary.TabIndex = 4
         Me.grpBoundary.Text = "Boundary"
         Me.grpBoundary.Visible = False
         '
@@ -8055,7 +8063,7 @@ Partial Class frmMainForm
         Me.btnShowNavigator.Location = New System.Drawing.Point(0, 600)
         Me.btnShowNavigator.Name = "btnShowNavigator"
         Me.btnShowNavigator.Size = New System.Drawing.Size(20, 20)
-        Me.btnShowNavigator.TabIndex = 0
+        Me.btnShowNavigator.TabIndex = 2
         Me.btnShowNavigator.Text = "Show Navigator"
         Me.btnShowNavigator.UseVisualStyleBackColor = True
         Me.btnShowNavigator.Visible = False
@@ -8100,7 +8108,7 @@ Partial Class frmMainForm
         Me.pnlDisplayParameters.Location = New System.Drawing.Point(2, 2)
         Me.pnlDisplayParameters.Name = "pnlDisplayParameters"
         Me.pnlDisplayParameters.Size = New System.Drawing.Size(595, 500)
-        Me.pnlDisplayParameters.TabIndex = 2
+        Me.pnlDisplayParameters.TabIndex = 1
         Me.pnlDisplayParameters.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pnlDisplayParameters.Visible = False
         '
@@ -8547,19 +8555,19 @@ Partial Class frmMainForm
         '
         'lblProjectTitle
         '
-        Me.lblProjectTitle.Location = New System.Drawing.Point(790, 425)
+        Me.lblProjectTitle.Location = New System.Drawing.Point(2, 1842)
         Me.lblProjectTitle.Name = "lblProjectTitle"
-        Me.lblProjectTitle.Size = New System.Drawing.Size(100, 15)
-        Me.lblProjectTitle.TabIndex = 20
+        Me.lblProjectTitle.Size = New System.Drawing.Size(60, 15)
+        Me.lblProjectTitle.TabIndex = 55
         Me.lblProjectTitle.Text = "Project Title"
         Me.lblProjectTitle.AutoSize = False
         '
         'tbxProjectTitle
         '
-        Me.tbxProjectTitle.Location = New System.Drawing.Point(896, 425)
+        Me.tbxProjectTitle.Location = New System.Drawing.Point(2, 1861)
         Me.tbxProjectTitle.Name = "tbxProjectTitle"
         Me.tbxProjectTitle.Size = New System.Drawing.Size(60, 20)
-        Me.tbxProjectTitle.TabIndex = 21
+        Me.tbxProjectTitle.TabIndex = 56
         '
         'tsmCopyLatLong
         '
@@ -8964,6 +8972,7 @@ Partial Class frmMainForm
         Me.gbxModelSettings.Controls.Add(Me.TrackBar4)
         Me.gbxModelSettings.Controls.Add(Me.tbxTargetSvcPerc)
         Me.gbxModelSettings.Controls.Add(Me.lblTargetServiceLevel)
+        Me.gbxModelSettings.Controls.Add(Me.btnTaskMonitor)
         Me.gbxModelSettings.Location = New System.Drawing.Point(1, 668)
         Me.gbxModelSettings.Name = "gbxModelSettings"
         Me.gbxModelSettings.Size = New System.Drawing.Size(128, 250)
@@ -9042,19 +9051,19 @@ Partial Class frmMainForm
         '
         'btnNextDemo
         '
-        Me.btnNextDemo.Location = New System.Drawing.Point(115, 280)
+        Me.btnNextDemo.Location = New System.Drawing.Point(85, 956)
         Me.btnNextDemo.Name = "btnNextDemo"
-        Me.btnNextDemo.Size = New System.Drawing.Size(90, 23)
-        Me.btnNextDemo.TabIndex = 18
+        Me.btnNextDemo.Size = New System.Drawing.Size(75, 23)
+        Me.btnNextDemo.TabIndex = 40
         Me.btnNextDemo.Text = "Next Demo"
         Me.btnNextDemo.UseVisualStyleBackColor = True
         '
         'btnPrevDemo
         '
-        Me.btnPrevDemo.Location = New System.Drawing.Point(20, 280)
+        Me.btnPrevDemo.Location = New System.Drawing.Point(4, 956)
         Me.btnPrevDemo.Name = "btnPrevDemo"
-        Me.btnPrevDemo.Size = New System.Drawing.Size(90, 23)
-        Me.btnPrevDemo.TabIndex = 17
+        Me.btnPrevDemo.Size = New System.Drawing.Size(75, 23)
+        Me.btnPrevDemo.TabIndex = 39
         Me.btnPrevDemo.Text = "Prev Demo"
         Me.btnPrevDemo.UseVisualStyleBackColor = True
         '
@@ -9073,10 +9082,10 @@ Partial Class frmMainForm
         '
         'btnTaskMonitor
         '
-        Me.btnTaskMonitor.Location = New System.Drawing.Point(668, 516)
+        Me.btnTaskMonitor.Location = New System.Drawing.Point(96, 87)
         Me.btnTaskMonitor.Name = "btnTaskMonitor"
-        Me.btnTaskMonitor.Size = New System.Drawing.Size(75, 23)
-        Me.btnTaskMonitor.TabIndex = 27
+        Me.btnTaskMonitor.Size = New System.Drawing.Size(26, 24)
+        Me.btnTaskMonitor.TabIndex = 11
         Me.btnTaskMonitor.Text = "Task Monitor"
         Me.btnTaskMonitor.UseVisualStyleBackColor = True
         '
@@ -9228,6 +9237,8 @@ Partial Class frmMainForm
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(1021, 651)
+        Me.Controls.Add(Me.SearchBox)
+        Me.Controls.Add(Me.pnlDataMgmt)
         Me.Controls.Add(Me.btnShowNavigator)
         Me.Controls.Add(Me.MainForm_SidePanel)
         Me.Controls.Add(Me.pnlNavigation)

@@ -66,4 +66,37 @@ Public Class MainFormTests
                     Does.Contain("HelpToolStripMenuItem").And.Contain("SolveToolStripMenuItem"))
     End Sub
 
+    ' The work panels are added to pnlMain behind its start-page controls (Controls.Add puts them
+    ' last); Show (Edit > Site List) hides the start page, after which the site list and then the
+    ' what-if panel must have no visible control of pnlMain in front of them.
+    <Test>
+    Public Sub ShowThenWhatif_NoControlOfPnlMainCoversThePanels()
+        Dim sites As New Database1DataSetTableAdapters.SiteLocationTableAdapter
+        Dim dt As New Database1DataSet.SiteLocationDataTable
+        sites.Fill(dt)
+        Dim row As Database1DataSet.SiteLocationRow = dt.NewSiteLocationRow()
+        row.LSUserID = 0 : row.LSZipLocID = 0 : row._Region = "" : row.NewSiteName = ""
+        row.SiteName = "DC One" : row.City = "Dallas" : row.State = "TX" : row.ZipCode = "75201"
+        row.Latitude = "32.78" : row.Longitude = "-96.80" : row.SiteCategories = 16 : row.Quantity1 = "100"
+        dt.AddSiteLocationRow(row)
+        sites.Update(dt)
+        main = New frmMainForm
+        main.Show()
+        Application.DoEvents()
+        Dim f As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim pnlMain As Panel = CType(GetType(frmMainForm).GetProperty("pnlMain", f).GetValue(main), Panel)
+
+        GetType(frmMainForm).GetMethod("ToolStripButtonShow_Click", f).Invoke(main, New Object() {Nothing, EventArgs.Empty})
+        AssertUncovered(pnlMain, pnlMain.Controls.OfType(Of SiteList)().Single())
+        GetType(frmMainForm).GetMethod("WhatIfAnalysisToolStripMenuItem_Click", f).Invoke(main, New Object() {Nothing, EventArgs.Empty})
+        AssertUncovered(pnlMain, pnlMain.Controls.OfType(Of WhatifAnalysis)().Single())
+    End Sub
+
+    Private Shared Sub AssertUncovered(ByVal pnlMain As Panel, ByVal panel As Control)
+        Dim covering = pnlMain.Controls.Cast(Of Control)().Where(
+            Function(c) c IsNot panel AndAlso c.Visible AndAlso c.Bounds.IntersectsWith(panel.Bounds) AndAlso
+                        pnlMain.Controls.GetChildIndex(c) < pnlMain.Controls.GetChildIndex(panel)).Select(Function(c) c.Name)
+        Assert.IsEmpty(covering, panel.GetType().Name & " covered by " & String.Join(", ", covering))
+    End Sub
+
 End Class
