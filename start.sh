@@ -6,11 +6,7 @@ set -euo pipefail
 root=$(cd "$(dirname "$0")" && pwd)
 name=${1:?usage: start.sh TaskMonitor|XSLT|Fendavik0}
 case "$name" in
-  TaskMonitor) src=001_TaskMonitor/src
-    # Under Mono the code's c:\LSTemp\... names are relative names ("\" is no separator). A folder
-    # literally named c:\LSTemp makes DirectoryExists("c:\LSTemp") true (Pause, Stop); the files are
-    # then literal names in the working folder, e.g. run/TaskMonitor/c:\LSTemp\LS_taskmonitor.txt.
-    mkdir -p "$root/run/TaskMonitor/c:\\LSTemp" ;;
+  TaskMonitor) src=001_TaskMonitor/src ;;
   XSLT) src=002_XSLT/src ;;
   Fendavik0) src=003_Fendavik0/src ;;
   *) echo "unknown program $name" >&2; exit 2 ;;
@@ -21,6 +17,12 @@ work="$root/run/$name"
 mkdir -p "$work"
 cd "$work"
 case "$name" in
+  TaskMonitor)
+    # Under Mono the code's c:\LSTemp\... names are relative names ("\" is no separator). A folder
+    # literally named c:\LSTemp makes DirectoryExists("c:\LSTemp") true (Pause, Stop); the files are
+    # then literal names in the working folder, e.g. run/TaskMonitor/c:\LSTemp\LS_taskmonitor.txt.
+    mkdir -p 'c:\LSTemp'
+    ;;
   XSLT)
     # No MONO_IOMAP (with it FileStream maps backslashes but File.Exists does not), so
     # c:\LSTemp\... and c:\Program Files (x86)\... are plain file names here, and C:/LSTemp/ a folder.
@@ -36,7 +38,7 @@ case "$name" in
     export PATH="$work/bin:$PATH" LANG=en_GB.UTF-8
     ;;
   Fendavik0)
-    # This mono ignores MONO_IOMAP: c:\... names are literal file names here, c:/... folders.
+    # No MONO_IOMAP (as for XSLT): c:\... names are literal file names here, c:/... folders.
     # c:/LSTemp/ is the work folder the code writes to; C: is the same drive as c:.
     mkdir -p c:/LSTemp; [ -e C: ] || ln -s c: C:
     # Pictures loaded with Image.FromFile from <install root>9.0/Data\ and Data\Markers\: one blank PNG

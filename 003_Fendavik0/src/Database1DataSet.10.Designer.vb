@@ -71,19 +71,6 @@ Partial Public Class Database1DataSet
             End Get
         End Property
         
-        <Global.System.ComponentModel.Browsable(false)>  _
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return Me.Rows.Count
-            End Get
-        End Property
-        
-        Public Default ReadOnly Property Item(ByVal index As Integer) As LSUserRow
-            Get
-                Return CType(Me.Rows(index),LSUserRow)
-            End Get
-        End Property
-        
         Public Overloads Sub AddLSUserRow(ByVal row As LSUserRow)
             Me.Rows.Add(row)
         End Sub
@@ -612,19 +599,6 @@ Partial Public Class Database1DataSet
             End Get
         End Property
         
-        <Global.System.ComponentModel.Browsable(false)>  _
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return Me.Rows.Count
-            End Get
-        End Property
-        
-        Public Default ReadOnly Property Item(ByVal index As Integer) As Sheet1Row
-            Get
-                Return CType(Me.Rows(index),Sheet1Row)
-            End Get
-        End Property
-        
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As Sheet1DataTable = CType(MyBase.Clone,Sheet1DataTable)
             cln.InitVars
@@ -825,14 +799,6 @@ Partial Public Class Database1DataSet
         
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(Sheet1Row)
-        End Function
-    End Class
-    
-    Partial Public Class Sheet1Row
-        Inherits Global.System.Data.DataRow
-        
-        Public Function IsCountryNull() As Boolean
-            Return Me.IsNull(Me.tableSheet1.CountryColumn)
         End Function
     End Class
     

@@ -27,82 +27,12 @@ Partial Public Class Database1DataSet
         Me.EndInit
     End Sub
     
-    <Global.System.ComponentModel.Browsable(false),  _
-     Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
-    Public ReadOnly Property SiteLocation() As SiteLocationDataTable
-        Get
-            Return Me.tableSiteLocation
-        End Get
-    End Property
-    
-    <Global.System.ComponentModel.Browsable(false),  _
-     Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
-    Public ReadOnly Property Rates() As RatesDataTable
-        Get
-            Return Me.tableRates
-        End Get
-    End Property
-    
-    <Global.System.ComponentModel.Browsable(false),  _
-     Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
-    Public ReadOnly Property ZipLoc() As ZipLocDataTable
-        Get
-            Return Me.tableZipLoc
-        End Get
-    End Property
-    
-    <Global.System.ComponentModel.Browsable(false),  _
-     Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
-    Public ReadOnly Property LSUser() As LSUserDataTable
-        Get
-            Return Me.tableLSUser
-        End Get
-    End Property
-    
-    <Global.System.ComponentModel.Browsable(false),  _
-     Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
-    Public ReadOnly Property Sheet1() As Sheet1DataTable
-        Get
-            Return Me.tableSheet1
-        End Get
-    End Property
-    
-    Public Overrides Function Clone() As Global.System.Data.DataSet
-        Dim cln As Database1DataSet = CType(MyBase.Clone,Database1DataSet)
-        cln.InitVars
-        Return cln
-    End Function
-    
     Protected Overrides Function GetSchemaSerializable() As Global.System.Xml.Schema.XmlSchema
         Dim stream As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream()
         Me.WriteXmlSchema(New Global.System.Xml.XmlTextWriter(stream, Nothing))
         stream.Position = 0
         Return Global.System.Xml.Schema.XmlSchema.Read(New Global.System.Xml.XmlTextReader(stream), Nothing)
     End Function
-    
-    Friend Sub InitVars()
-        Me.tableSiteLocation = CType(MyBase.Tables("SiteLocation"),SiteLocationDataTable)
-        If (Not (Me.tableSiteLocation) Is Nothing) Then
-            Me.tableSiteLocation.InitVars
-        End If
-        Me.tableRates = CType(MyBase.Tables("Rates"),RatesDataTable)
-        If (Not (Me.tableRates) Is Nothing) Then
-            Me.tableRates.InitVars
-        End If
-        Me.tableZipLoc = CType(MyBase.Tables("ZipLoc"),ZipLocDataTable)
-        If (Not (Me.tableZipLoc) Is Nothing) Then
-            Me.tableZipLoc.InitVars
-        End If
-        Me.tableLSUser = CType(MyBase.Tables("LSUser"),LSUserDataTable)
-        If (Not (Me.tableLSUser) Is Nothing) Then
-            Me.tableLSUser.InitVars
-        End If
-        Me.tableSheet1 = CType(MyBase.Tables("Sheet1"),Sheet1DataTable)
-        If (Not (Me.tableSheet1) Is Nothing) Then
-            Me.tableSheet1.InitVars
-        End If
-        Me.relationLogix = Me.Relations("Logix")
-    End Sub
     
     Private Sub InitClass()
         Me.DataSetName = "Database1DataSet"

@@ -220,12 +220,6 @@ Partial Public Class Database1DataSet
             End Get
         End Property
         
-        Public Default ReadOnly Property Item(ByVal index As Integer) As RatesRow
-            Get
-                Return CType(Me.Rows(index),RatesRow)
-            End Get
-        End Property
-        
         Public Event RatesRowChanging As RatesRowChangeEventHandler
         
         Public Event RatesRowChanged As RatesRowChangeEventHandler
@@ -451,10 +445,6 @@ Partial Public Class Database1DataSet
             Me.columnLongitudeLoc.MaxLength = 10
             Me.columnLongitudeDirectionLoc.MaxLength = 35
         End Sub
-        
-        Public Function NewZipLocRow() As ZipLocRow
-            Return CType(Me.NewRow,ZipLocRow)
-        End Function
         
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New ZipLocRow(builder)

@@ -4,44 +4,6 @@ Option Explicit On
 Partial Public Class Database1DataSet1
     Inherits Global.System.Data.DataSet
     
-    Private tableSheet1 As Sheet1DataTable
-    
-    Public Sub New()
-        MyBase.New
-        Me.BeginInit
-        Me.InitClass
-        Me.EndInit
-    End Sub
-    
-    <Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
-    Public ReadOnly Property Sheet1() As Sheet1DataTable
-        Get
-            Return Me.tableSheet1
-        End Get
-    End Property
-    
-    Public Overrides Function Clone() As Global.System.Data.DataSet
-        Dim cln As Database1DataSet1 = CType(MyBase.Clone,Database1DataSet1)
-        cln.InitVars
-        Return cln
-    End Function
-    
-    Friend Sub InitVars()
-        Me.tableSheet1 = CType(MyBase.Tables("Sheet1"),Sheet1DataTable)
-        If (Not (Me.tableSheet1) Is Nothing) Then
-            Me.tableSheet1.InitVars
-        End If
-    End Sub
-    
-    Private Sub InitClass()
-        Me.DataSetName = "Database1DataSet1"
-        Me.Prefix = ""
-        Me.Namespace = "http://tempuri.org/Database1DataSet1.xsd"
-        Me.EnforceConstraints = true
-        Me.tableSheet1 = New Sheet1DataTable()
-        MyBase.Tables.Add(Me.tableSheet1)
-    End Sub
-    
     Partial Public Class Sheet1DataTable
         Inherits Global.System.Data.TypedTableBase(Of Sheet1Row)
         
@@ -409,12 +371,6 @@ Partial Public Class Database1DataSet1
         Public ReadOnly Property Count() As Integer
             Get
                 Return Me.Rows.Count
-            End Get
-        End Property
-        
-        Public Default ReadOnly Property Item(ByVal index As Integer) As Sheet1Row
-            Get
-                Return CType(Me.Rows(index),Sheet1Row)
             End Get
         End Property
         
@@ -1229,10 +1185,6 @@ Partial Public Class Database1DataSet1
         
         Public Function IsModeNull() As Boolean
             Return Me.IsNull(Me.tableSheet1.ModeColumn)
-        End Function
-        
-        Public Function IsCountryNull() As Boolean
-            Return Me.IsNull(Me.tableSheet1.CountryColumn)
         End Function
     End Class
     

@@ -56,42 +56,24 @@ Namespace Database1DataSetTableAdapters
 
         Private _connection As Global.Mono.Data.Sqlite.SqliteConnection
 
-        Private _clearBeforeFill As Boolean
-
         Protected Sub New(ByVal tableName As String, ByVal databaseMadeID As Boolean)
             MyBase.New
             Me._tableName = tableName
             Me._databaseMadeID = databaseMadeID
-            Me.ClearBeforeFill = true
         End Sub
 
-        Friend Property Connection() As Global.Mono.Data.Sqlite.SqliteConnection
+        Friend ReadOnly Property Connection() As Global.Mono.Data.Sqlite.SqliteConnection
             Get
                 If (Me._connection Is Nothing) Then
                     Me._connection = New Global.Mono.Data.Sqlite.SqliteConnection(Global.Fendavik._0.My.MySettings.Default.Database1ConnectionString)
                 End If
                 Return Me._connection
             End Get
-            Set
-                Me._connection = value
-                Me._adapter = Nothing
-            End Set
-        End Property
-
-        Public Property ClearBeforeFill() As Boolean
-            Get
-                Return Me._clearBeforeFill
-            End Get
-            Set
-                Me._clearBeforeFill = value
-            End Set
         End Property
 
         Protected Function FillTable(ByVal dataTable As Global.System.Data.DataTable) As Integer
             Dim adapter As Global.Mono.Data.Sqlite.SqliteDataAdapter = Me.Adapter(dataTable)
-            If (Me.ClearBeforeFill = true) Then
-                dataTable.Clear
-            End If
+            dataTable.Clear
             Return adapter.Fill(dataTable)
         End Function
 

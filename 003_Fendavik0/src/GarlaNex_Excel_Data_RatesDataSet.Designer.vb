@@ -4,44 +4,6 @@ Option Explicit On
 Partial Public Class GarlaNex_Excel_Data_RatesDataSet
     Inherits Global.System.Data.DataSet
     
-    Private tableSheet1 As Sheet1DataTable
-    
-    Public Sub New()
-        MyBase.New
-        Me.BeginInit
-        Me.InitClass
-        Me.EndInit
-    End Sub
-    
-    <Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
-    Public ReadOnly Property Sheet1() As Sheet1DataTable
-        Get
-            Return Me.tableSheet1
-        End Get
-    End Property
-    
-    Public Overrides Function Clone() As Global.System.Data.DataSet
-        Dim cln As GarlaNex_Excel_Data_RatesDataSet = CType(MyBase.Clone,GarlaNex_Excel_Data_RatesDataSet)
-        cln.InitVars
-        Return cln
-    End Function
-    
-    Friend Sub InitVars()
-        Me.tableSheet1 = CType(MyBase.Tables("Sheet1"),Sheet1DataTable)
-        If (Not (Me.tableSheet1) Is Nothing) Then
-            Me.tableSheet1.InitVars
-        End If
-    End Sub
-    
-    Private Sub InitClass()
-        Me.DataSetName = "GarlaNex_Excel_Data_RatesDataSet"
-        Me.Prefix = ""
-        Me.Namespace = "http://tempuri.org/GarlaNex_Excel_Data_RatesDataSet.xsd"
-        Me.EnforceConstraints = true
-        Me.tableSheet1 = New Sheet1DataTable()
-        MyBase.Tables.Add(Me.tableSheet1)
-    End Sub
-    
     Partial Public Class Sheet1DataTable
         Inherits Global.System.Data.TypedTableBase(Of Sheet1Row)
         
@@ -314,19 +276,6 @@ Partial Public Class GarlaNex_Excel_Data_RatesDataSet
         Public ReadOnly Property E5Column() As Global.System.Data.DataColumn
             Get
                 Return Me.columnE5
-            End Get
-        End Property
-        
-        <Global.System.ComponentModel.Browsable(false)>  _
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return Me.Rows.Count
-            End Get
-        End Property
-        
-        Public Default ReadOnly Property Item(ByVal index As Integer) As Sheet1Row
-            Get
-                Return CType(Me.Rows(index),Sheet1Row)
             End Get
         End Property
         
@@ -927,34 +876,6 @@ Partial Public Class GarlaNex_Excel_Data_RatesDataSet
                 Me(Me.tableSheet1.E5Column) = value
             End Set
         End Property
-        
-        Public Function IsSiteNameNull() As Boolean
-            Return Me.IsNull(Me.tableSheet1.SiteNameColumn)
-        End Function
-        
-        Public Function IsCityNull() As Boolean
-            Return Me.IsNull(Me.tableSheet1.CityColumn)
-        End Function
-        
-        Public Function IsStateNull() As Boolean
-            Return Me.IsNull(Me.tableSheet1.StateColumn)
-        End Function
-        
-        Public Function IsZipCodeNull() As Boolean
-            Return Me.IsNull(Me.tableSheet1.ZipCodeColumn)
-        End Function
-        
-        Public Function Is_RegionNull() As Boolean
-            Return Me.IsNull(Me.tableSheet1.RegionColumn)
-        End Function
-        
-        Public Function IsDistanceNull() As Boolean
-            Return Me.IsNull(Me.tableSheet1.DistanceColumn)
-        End Function
-        
-        Public Function IsModeNull() As Boolean
-            Return Me.IsNull(Me.tableSheet1.ModeColumn)
-        End Function
     End Class
     
 End Class

@@ -22,15 +22,7 @@ Partial Public Class SiteDetails
         End Set
     End Property
 
-    Private mAddMode As Boolean
-    Public Property AddMode() As Boolean
-        Get
-            Return mAddMode
-        End Get
-        Set(ByVal value As Boolean)
-            mAddMode = value
-        End Set
-    End Property
+    Public Property AddMode As Boolean
 
     ' The three unit names head the Quantity, Size (Prdt) and Count (Trans) columns.
     Public Property Unit1Label() As String

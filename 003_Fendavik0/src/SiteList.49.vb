@@ -30,6 +30,8 @@ Partial Public Class SiteList
     Private mNetCustomers As List(Of NetworkSite)
     Private mNetCandidates As List(Of NetworkSite)
     Private mNetResult As NetworkResult
+    ' Warehouse variable cost of each customer (the same from every DC), set by CostMatrix.
+    Private mNetWhsVar() As Double
 
     ' Sentinel of the callers in SiteList_Load: no feasible solution for this number of sites.
     Private Const InfeasibleCost As Double = 10000000000009
@@ -54,7 +56,7 @@ Partial Public Class SiteList
                 If ProductInRun(k) AndAlso Not IsDBNull(v) AndAlso IsNumeric(v) Then s.Quantity(k) = CDec(v)
                 demand += s.Quantity(k)
             Next
-            Dim region As String = If(IsDBNull(row("Region")), "", CStr(row("Region")).Trim)
+            Dim region As String = RegionOf(s).Trim
             Dim regionID As String = If(mRegionID, "").Trim
             If regionID <> "" And regionID <> "*" And region <> "" And region <> "*" And Not region.StartsWith(regionID.TrimEnd("*"c)) Then Continue For
             If s.Category >= 32 Then
@@ -77,14 +79,14 @@ Partial Public Class SiteList
     ''' unit, outbound and fixed transport rates, minimum charge) plus the warehouse variable rate
     ''' (world_Leaders) on each unit handled.
     ''' </summary>
-    Private Function ServeCost(ByVal d As NetworkSite, ByVal c As NetworkSite, ByRef dist As Single, ByRef trans As Double, ByRef whsVar As Double) As Double
+    Private Function ServeCost(ByVal d As NetworkSite, ByVal c As NetworkSite, ByRef dist As Single, ByRef whsVar As Double) As Double
         If d Is c Then
             dist = 0
         Else
             dist = Distance(0, 0, d.Row.Latitude, d.Row.Longitude, c.Row.Latitude, c.Row.Longitude, d.Row.SiteName, d.Row.City, d.Row.State, d.Row.ZipCode,
                             c.Row.City, c.Row.State, c.Row.ZipCode, c.Row.SiteName)
         End If
-        trans = 0
+        Dim trans As Double = 0
         whsVar = 0
         For k As Integer = 1 To 5
             If c.Quantity(k) > 0 Then
@@ -129,13 +131,10 @@ Partial Public Class SiteList
             If best = -1 Then r.Total = InfeasibleCost : Return r
             r.ServedBy(c) = best
             r.Dist(c) = dist(best, c)
-            Dim tr, wv As Double
-            Dim dd As Single
-            ServeCost(mNetCandidates(best), mNetCustomers(c), dd, tr, wv)
-            r.Trans(c) = tr
-            r.WhsVar(c) = wv
-            r.TransCost += tr
-            r.WhsVarCost += wv
+            r.WhsVar(c) = mNetWhsVar(c)
+            r.Trans(c) = cost(best, c) - mNetWhsVar(c)
+            r.TransCost += r.Trans(c)
+            r.WhsVarCost += r.WhsVar(c)
             For k As Integer = 1 To 5
                 throughput(best) += mNetCustomers(c).Quantity(k)
             Next
@@ -181,10 +180,10 @@ Partial Public Class SiteList
     Private Sub CostMatrix(ByRef cost(,) As Double, ByRef dist(,) As Single)
         ReDim cost(mNetCandidates.Count - 1, mNetCustomers.Count - 1)
         ReDim dist(mNetCandidates.Count - 1, mNetCustomers.Count - 1)
+        ReDim mNetWhsVar(mNetCustomers.Count - 1)
         For d As Integer = 0 To mNetCandidates.Count - 1
             For c As Integer = 0 To mNetCustomers.Count - 1
-                Dim tr, wv As Double
-                cost(d, c) = ServeCost(mNetCandidates(d), mNetCustomers(c), dist(d, c), tr, wv)
+                cost(d, c) = ServeCost(mNetCandidates(d), mNetCustomers(c), dist(d, c), mNetWhsVar(c))
             Next
         Next
     End Sub

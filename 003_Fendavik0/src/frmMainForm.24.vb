@@ -256,7 +256,7 @@ Partial Public Class frmMainForm
     ''' WithEvents variable detaches its handlers, but removing a control from Controls does not
     ''' dispose it.
     ''' </summary>
-    Private Sub objLSWebBrowser_Closerequested() Handles objLSWebBrowser.Closerequested
+    Private Sub objLSWebBrowser_Closerequested() Handles objLSWebBrowser.Closerequested, objWhatifAnalysis.ButtonClicked
 
         If objLSWebBrowser IsNot Nothing Then
             pnlMain.Controls.Remove(objLSWebBrowser)

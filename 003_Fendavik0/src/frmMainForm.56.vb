@@ -123,13 +123,7 @@ Partial Public Class frmMainForm
             pnlMain.Controls.Remove(oldDetails)
             objSiteDetails = Nothing
             Me.BeginInvoke(New MethodInvoker(AddressOf oldDetails.Dispose))
-            If btnShowList.Visible = False Then
-                btnShowList.Visible = True
-                btnShowList.PerformClick()
-                btnShowList.Visible = False
-            Else
-                btnShowList.PerformClick()
-            End If
+            UpdateDisplay()
         End If
     End Sub
 

@@ -74,11 +74,12 @@ Partial Public Class frmMainForm
     ''' Print and Print Preview print the latest report written to LSFileFolder (LS_*.txt).
     ''' </summary>
     Private Sub PrintToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintToolStripMenuItem.Click, PrintPreviewToolStripMenuItem.Click
-        If LatestReport() = "" Then
+        Dim strReport As String = LatestReport()
+        If strReport = "" Then
             tsCurrentSolutionText("Alert", Space(50) & "Alert:  No report to print. Run a Summary or Detail Report first.")
             Exit Sub
         End If
-        LSPrintDoc.DocumentName = Path.GetFileName(LatestReport())
+        LSPrintDoc.DocumentName = Path.GetFileName(strReport)
         If sender Is PrintPreviewToolStripMenuItem Then
             prnprvDialog.Document = LSPrintDoc
             prnprvDialog.ShowDialog()
@@ -284,12 +285,8 @@ Partial Public Class frmMainForm
     ''' <summary>
     ''' Data / Export Data: the customer or stop records are written as a model file to LSFileFolder.
     ''' </summary>
-    Private Sub tsmCustomersDataFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmCustomersDataFile.Click
-        ExportLogixModelDataTxtFile("Customers")
-    End Sub
-
-    Private Sub tsmStopsDataFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmStopsDataFile.Click
-        ExportLogixModelDataTxtFile("Stops")
+    Private Sub ExportDataFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmCustomersDataFile.Click, tsmStopsDataFile.Click
+        ExportLogixModelDataTxtFile(If(sender Is tsmStopsDataFile, "Stops", "Customers"))
     End Sub
 
     ''' <summary>
@@ -330,8 +327,8 @@ Partial Public Class frmMainForm
         radTryAnotherSolution.Checked = True
         radOptimize.Checked = True
         radService.Checked = True
-        ModeRadio_Changed(radService, EventArgs.Empty)
-        ModeRadio_Changed(radOptimize, EventArgs.Empty)
+        ' The service solution, also when radService was checked already (no CheckedChanged).
+        mCurrentSolution = 5
         UpdateDisplay()
     End Sub
 
@@ -465,30 +462,19 @@ Partial Public Class frmMainForm
     End Sub
 
     ''' <summary>
-    ''' The optimization summary shows the optimization report the solver wrote: routes for a
-    ''' routing solution, otherwise the network design.
+    ''' The optimization summary opens the report file the optimization detail item picks (routes
+    ''' or network design); the simulation reports are the summary and detail reports of the
+    ''' current (simulated) solution, written by GenerateReport. The clicked item stays checked.
     ''' </summary>
-    Private Sub OptimizationSummaryToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptimizationSummaryToolStripMenuItem.Click
-        CheckReportItem(OptimizationSummaryToolStripMenuItem)
-        If (mCurrentSolution = 8 And (RoutingOptimizationON Or OptRoutingOn)) Or RateOptimization Then
-            SummaryReports("LS_OptRoutes.txt")
+    Private Sub SummaryOrSimulationReport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptimizationSummaryToolStripMenuItem.Click, SimulationSummaryToolStripMenuItem.Click, SimulationDetailToolStripMenuItem.Click
+        If sender Is SimulationSummaryToolStripMenuItem Then
+            DataSummaryToolStripMenuItem_Click(sender, e)
+        ElseIf sender Is SimulationDetailToolStripMenuItem Then
+            DataDetailToolStripMenuItem_Click(sender, e)
         Else
-            SummaryReports("LS_OptDesign.txt")
+            OptimizationDetailToolStripMenuItem_Click(sender, e)
         End If
-    End Sub
-
-    ''' <summary>
-    ''' The simulation reports are the summary and detail reports of the current (simulated)
-    ''' solution, written by GenerateReport.
-    ''' </summary>
-    Private Sub SimulationSummaryToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SimulationSummaryToolStripMenuItem.Click
-        DataSummaryToolStripMenuItem_Click(sender, e)
-        CheckReportItem(SimulationSummaryToolStripMenuItem)
-    End Sub
-
-    Private Sub SimulationDetailToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SimulationDetailToolStripMenuItem.Click
-        DataDetailToolStripMenuItem_Click(sender, e)
-        CheckReportItem(SimulationDetailToolStripMenuItem)
+        CheckReportItem(CType(sender, ToolStripMenuItem))
     End Sub
 
     ''' <summary>
@@ -660,10 +646,12 @@ Partial Public Class frmMainForm
     End Sub
 
     ''' <summary>
-    ''' View / Supply Chain Modeler opens the modeler, as its demo menu item does.
+    ''' View / Supply Chain Modeler shows the modeler panel. Modeler (TSBModeler) sizes the panel and
+    ''' ends by clicking this item, so it must not call Modeler again; while ModelerVisible is off
+    ''' (pop-up maps, the modeler's Apply) the panel stays hidden and the caller shows it.
     ''' </summary>
     Private Sub tsSupplyChainModeler_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsSupplyChainModeler.Click
-        Modeler(TSBModeler, e)
+        If ModelerVisible Then pnlModeler.Visible = True
     End Sub
 
     ''' <summary>
@@ -794,7 +782,7 @@ Partial Public Class frmMainForm
             Case "Customers" : DesignCenterAddType(32) : Exit Sub
             Case "Settings" : CopySites(TSBCopySites, e)
             Case "Sourcing" : cbxOptimizeDepots.Checked = Not cbxOptimizeDepots.Checked
-            Case "GeocodeDB" : OptimizationSummaryToolStripMenuItem_Click(OptimizationSummaryToolStripMenuItem, e)
+            Case "GeocodeDB" : SummaryOrSimulationReport_Click(OptimizationSummaryToolStripMenuItem, e)
             Case Else : tsbSummary_ModelResults(tsbSummaryModelResults, e)
         End Select
         grpSolution.Visible = False

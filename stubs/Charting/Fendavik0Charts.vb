@@ -6,23 +6,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     <Flags>
     Public Enum LabelAutoFitStyles
         None = 0
-        IncreaseFont = 1
         DecreaseFont = 2
-        OffsetLabels = 4
-        LabelsAngleStep30 = 8
-        LabelsAngleStep45 = 16
-        LabelsAngleStep90 = 32
         WordWrap = 64
     End Enum
 
     Public Enum GradientStyle
         None
-        LeftRight
         TopBottom
-        Center
-        DiagonalLeft
-        DiagonalRight
-        HorizontalCenter
         VerticalCenter
     End Enum
 
@@ -34,15 +24,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     Public Enum DateTimeIntervalType
         Auto
         Number
-        Years
-        Months
-        Weeks
-        Days
-        Hours
-        Minutes
-        Seconds
-        Milliseconds
-        NotSet
     End Enum
 
     Public Enum AxisEnabled

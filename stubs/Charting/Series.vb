@@ -36,7 +36,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         ' converted to Double; a value that is not a number throws.
         Public Sub SetValueXY(xValue As Object, ParamArray yValue As Object())
             Me.XValue = Convert.ToDouble(xValue)
-            YValues = Array.ConvertAll(yValue, Function(v) Convert.ToDouble(v))
+            SetValueY(yValue)
         End Sub
     End Class
 

@@ -60,13 +60,9 @@ Namespace Microsoft.VisualBasic.PowerPacks
         Public Property Y1 As Integer
         Public Property X2 As Integer
         Public Property Y2 As Integer
-        Public Property BorderColor As Color = SystemColors.WindowText
-        Public Property BorderWidth As Integer = 1
 
         Friend Overrides Sub Draw(g As Graphics)
-            Using p As New Pen(BorderColor, BorderWidth)
-                g.DrawLine(p, X1, Y1, X2, Y2)
-            End Using
+            g.DrawLine(SystemPens.WindowText, X1, Y1, X2, Y2)
         End Sub
     End Class
 

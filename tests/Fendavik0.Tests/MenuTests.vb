@@ -134,6 +134,14 @@ Public Class MenuTests
     End Sub
 
     <Test>
+    Public Sub View_ModelerButton_ShowsTheModelerPanel()
+        ' The button sizes the panel and clicks View / Supply Chain Modeler, which shows it.
+        Item("TSBModeler").PerformClick()
+
+        Assert.That(Ctl(Of Panel)("pnlModeler").Visible, [Is].True)
+    End Sub
+
+    <Test>
     Public Sub DesignCentre_ButtonStepsThroughNetworkThenTransport()
         Dim button As ToolStripItem = Item("tsbLogixDesignCenter")
         button.PerformClick()
