@@ -61,6 +61,15 @@ case "$name" in
       n=${f##*/}
       for t in "$n" "Install FolderData/$n" "Install FolderData\\$n"; do ln -sfn "$f" "$t"; done
     done
+    # Task Monitor (001): Task_Monitor_Click finds "C:\Program Files\Logix9.0/Task Monitor.exe";
+    # Process.Start wants that name executable and "C:/Program Files/Logix9.0/Task Monitor.exe" present,
+    # then mono runs the first, beside the Charting stand-in it loads. The monitor runs in this folder,
+    # where the folder c:\LSTemp lets Pause and Stop write their signal files.
+    dotnet build "$root/001_TaskMonitor/src/TaskMonitor.vbproj" -c Release -nologo -v q
+    tm="$root/001_TaskMonitor/src/bin/Release/net48"; mkdir -p 'c:\LSTemp' 'c:/Program Files/Logix9.0'
+    for d in "$lit" 'c:/Program Files/Logix9.0'; do
+      install -m 755 "$tm/TaskMonitor.exe" "$d/Task Monitor.exe"; ln -sfn "$tm/Charting.Stub.dll" "$d/Charting.Stub.dll"
+    done
     ;;
 esac
 if [ -n "${DISPLAY:-}" ]; then exec mono "$exe"; else exec xvfb-run -a mono "$exe"; fi

@@ -195,7 +195,9 @@ Partial Public Class SiteList
     ''' (at least one). The cost goes to mCurrentSolutionCost (10000000000009 when the count cannot
     ''' be met), the cost parts to CurrentWhsFixedCost, CurrentWhsVarCost and CurrentTransCost, the
     ''' service and capacity violations to intViolations (see CountViolations), and
-    ''' with DisplayOn the solution is listed and summed up.
+    ''' with DisplayOn the solution is listed and summed up. Each added DC and each pass is one task
+    ''' for the Task Monitor (see MonitorTask): all DCs and one pass, and one pass more after a pass
+    ''' that improved. The monitor's end signal stops the run with the best found so far.
     ''' </summary>
     Private Sub OptimumSolution()
         ReadNetwork(intNumberUserSelectedSites > 0 Or mCurrentSolutionID = 4)
@@ -211,7 +213,10 @@ Partial Public Class SiteList
 
         Dim open As New List(Of Integer)
         Dim best As NetworkResult = Nothing
-        While open.Count < p
+        Dim task As Integer = 0
+        Dim solutions As New List(Of String)
+        Dim stopped As Boolean = False
+        While open.Count < p And Not stopped
             Dim pick As Integer = -1
             Dim pickResult As NetworkResult = Nothing
             For d As Integer = 0 To mNetCandidates.Count - 1
@@ -223,9 +228,12 @@ Partial Public Class SiteList
             Next
             open.Add(pick)
             best = pickResult
+            task += 1
+            stopped = MonitorTask(task, p + 1, solutions, best)
         End While
 
         For pass As Integer = 1 To Math.Max(1, OptIterations)
+            If stopped Then Exit For
             Dim improved As Boolean = False
             For i As Integer = 0 To open.Count - 1
                 For d As Integer = 0 To mNetCandidates.Count - 1
@@ -241,6 +249,8 @@ Partial Public Class SiteList
                     End If
                 Next
             Next
+            task += 1
+            stopped = MonitorTask(task, If(improved And pass < OptIterations, task + 1, task), solutions, best)
             If Not improved Then Exit For
         Next
 
@@ -254,6 +264,42 @@ Partial Public Class SiteList
         If capacityViolation Then frmMainForm.lblOptDCViolation.Text = CStr(Math.Round(maxUse))
         If DisplayOn Then ShowNetwork("Opt")
     End Sub
+
+    ' The Task Monitor (001_TaskMonitor) reads its status file and writes its signals under these
+    ' names; it runs in the working folder of this program, which starts it.
+    Private Const MonitorStatusFile As String = "c:\LSTemp\LS_taskmonitor.txt"
+    Private Const MonitorPauseFile As String = "c:\LSTemp\taskmonitorpause.txt"
+    Private Const MonitorEndFile As String = "c:\LSTemp\taskmonitorend.txt"
+
+    ''' <summary>
+    ''' With the Task Monitor on, adds the task's solution to the run's list and writes the status
+    ''' file as the monitor reads it: current task, total tasks, then one line per solution, "$cost"
+    ''' followed by a space and "(task)", fields ended by Chr(133). The monitor charts ten costs, so
+    ''' the last ten solutions are written. The monitor writes its pause file on every Pause click,
+    ''' so one file pauses the run here and the next resumes it. Its end file stops the run
+    ''' (StopNow 2, the sweeps' stop request). Signal files are deleted once read. Returns True when
+    ''' the run is to stop.
+    ''' </summary>
+    Private Function MonitorTask(ByVal task As Integer, ByVal tasks As Integer, ByVal solutions As List(Of String), ByVal r As NetworkResult) As Boolean
+        If Not mTaskMonitor Then Return False
+        solutions.Add("Task " & task & ": " & r.Open.Count & " DCs $" & r.Total.ToString("0.00") & " (" & task & ")")
+        If solutions.Count > 10 Then solutions.RemoveAt(0)
+        My.Computer.FileSystem.WriteAllText(MonitorStatusFile, task & Chr(133) & tasks & Chr(133) & String.Join(Chr(133), solutions) & Chr(133), False)
+        Dim paused As Boolean = False
+        Do
+            If My.Computer.FileSystem.FileExists(MonitorEndFile) Then
+                My.Computer.FileSystem.DeleteFile(MonitorEndFile)
+                StopNow = 2
+                Return True
+            End If
+            If My.Computer.FileSystem.FileExists(MonitorPauseFile) Then
+                My.Computer.FileSystem.DeleteFile(MonitorPauseFile)
+                paused = Not paused
+            End If
+            If paused Then Threading.Thread.Sleep(250)
+        Loop While paused
+        Return False
+    End Function
 
     ''' <summary>
     ''' Prices the network as it stands: every selected DC (category 17) is open and each demand site

@@ -589,9 +589,9 @@ Partial Public Class frmMainForm
         If TaskMonitorOn Then
             If UseAppPath Then
                 TaskMonitorOn = True
-                ' The status file is written before the launch. Its fields are separated by
-                ' Chr(133) and it is overwritten rather than appended to.
-                My.Computer.FileSystem.WriteAllText(LSFileFolder & "sysmonitor.dll", "1" & Chr(133) & "9999" & Chr(133) & "Task Monitor launched ... " & Chr(133), False)
+                ' The status file the monitor reads is written before the launch. Its fields are
+                ' separated by Chr(133) and it is overwritten rather than appended to.
+                My.Computer.FileSystem.WriteAllText("c:\LSTemp\LS_taskmonitor.txt", "1" & Chr(133) & "9999" & Chr(133) & "Task Monitor launched ... " & Chr(133), False)
                 start.WindowStyle = ProcessWindowStyle.Normal
                 start.ErrorDialog = False
                 start.FileName = M
