@@ -287,6 +287,8 @@ Partial Public Class SiteList
         Dim maxUse As Double = CountViolations(mNetResult)
         If capacityViolation Then frmMainForm.lblSimDCViolation.Text = CStr(Math.Round(maxUse))
         ShowNetwork("Sim")
+        ' With routing on, Transport Optimization routes the sites from the DCs just assigned.
+        If mRouting And mCurrentSolutionID = 8 Then OptimumRoutes()
     End Sub
 
     ''' <summary>

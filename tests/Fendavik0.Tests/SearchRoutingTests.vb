@@ -1,0 +1,150 @@
+Imports System.Reflection
+Imports Fendavik._0
+Imports Fendavik._0.Database1DataSetTableAdapters
+
+''' <summary>
+''' The site list's search term, the proximity limit of the network solver, and the routing run
+''' behind its package check, each started on the main window as the program joins it.
+''' </summary>
+<TestFixture>
+Public Class SearchRoutingTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+    Private work As String
+    Private oldDir As String
+    Private main As frmMainForm
+    Private userID As Integer
+    Private boxes As New List(Of String)
+
+    <SetUp>
+    Public Sub SetUp()
+        oldDir = Environment.CurrentDirectory
+        work = Path.Combine(Path.GetTempPath(), "fdk-searchroute-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
+        Environment.CurrentDirectory = work
+        AppDomain.CurrentDomain.SetData("DataDirectory", work)
+        boxes.Clear()
+    End Sub
+
+    <TearDown>
+    Public Sub TearDown()
+        If main IsNot Nothing Then main.Dispose()
+        Environment.CurrentDirectory = oldDir
+        Try
+            Directory.Delete(work, True)
+        Catch
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub Routing_BehindThePackageCheck_RoutesEveryStopOnceWithinCapacity()
+        ' A DC, its fleet depot (the quantity is the vehicle capacity) and five stops around Atlanta.
+        StoreSites({Site("Atlanta DC", "Atlanta", 33.749, -84.388, 17, "1000"),
+                    Site("Atlanta Fleet", "Atlanta", 33.749, -84.388, 25, "100"),
+                    Site("Marietta", "Marietta", 33.9526, -84.5499, 32, "40"),
+                    Site("Decatur", "Decatur", 33.7748, -84.2963, 32, "30"),
+                    Site("Smyrna", "Smyrna", 33.884, -84.5144, 32, "30"),
+                    Site("Roswell", "Roswell", 34.0232, -84.3616, 32, "40"),
+                    Site("Alpharetta", "Alpharetta", 34.0754, -84.2941, 32, "30")})
+        ' The package check reads what Load derives from the Transportation Optimization item.
+        main = New frmMainForm
+        Item("Logix_ExtendedToolStripMenuItem").Enabled = True
+        main.Show()
+        Application.DoEvents()
+        Ctl(Of TextBox)("txtNumberSites").Text = "1"
+        ' Out of Route Mileage (Tools/Parameters/Transportation Optimization): up to 50% deadhead.
+        Ctl(Of TextBox)("txtOutofRouteMileage").Text = "50"
+        AnswerBoxes()
+        Item("TSBRouting").PerformClick()
+
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        Dim ta As New SiteLocationTableAdapter : ta.Fill(sites)
+        Dim load As New Dictionary(Of String, Integer)
+        Dim places As New HashSet(Of String)
+        For Each r As Database1DataSet.SiteLocationRow In sites.Where(Function(x) x.SiteCategories >= 32)
+            Dim route As String = r.SiteName1.Remove(r.SiteName1.LastIndexOf("-"))
+            Assert.That(route, Does.StartWith("Rte "), r.SiteName)
+            Assert.That(places.Add(r.SiteName1), [Is].True, "two stops in one place: " & r.SiteName1)
+            load(route) = If(load.ContainsKey(route), load(route), 0) + CInt(r.Quantity1)
+        Next
+        Assert.That(load.Values.Sum, [Is].EqualTo(170))
+        Assert.That(load.Values, [Has].All.LessThanOrEqualTo(100))
+        Assert.That(load.Count, [Is].LessThan(5), "no two stops were joined")
+        Dim report As String = IO.File.ReadAllText(Path.Combine(work, "c:/LSTemp/LS_OptRoutes.txt"))
+        For Each town As String In {"Marietta", "Decatur", "Smyrna", "Roswell", "Alpharetta"}
+            Assert.That(report.Split({town}, StringSplitOptions.None).Length, [Is].EqualTo(2), town)
+        Next
+        Assert.That(boxes, [Is].Empty)
+    End Sub
+
+    <Test>
+    Public Sub Routing_WithoutThePackage_IsRefused()
+        StoreSites({Site("Atlanta DC", "Atlanta", 33.749, -84.388, 17, "1000")})
+        StartMain()
+        AnswerBoxes()
+        Item("TSBRouting").PerformClick()
+
+        Assert.That(boxes, [Has].Some.Contains("REQUIRES THE TRANSPORTATION OPTIMIZATION PACKAGE"))
+        Assert.That(IO.File.Exists(Path.Combine(work, "c:/LSTemp/LS_OptRoutes.txt")), [Is].False)
+    End Sub
+
+    Private Sub StartMain()
+        main = New frmMainForm
+        main.Show()
+        Application.DoEvents()
+    End Sub
+
+    Private Function Site(name As String, city As String, lat As Double, lng As Double, category As Integer, quantity As String) As Object()
+        Return {name, city, lat, lng, category, quantity}
+    End Function
+
+    ' A user and the sites, with "0" in every unused text field as imported data holds them.
+    Private Sub StoreSites(list As Object()())
+        Dim users As New Database1DataSet.LSUserDataTable
+        Dim user As Database1DataSet.LSUserRow = users.NewLSUserRow()
+        user.Name = "tester" : user.Password = "secret" : user.DisplayName = "tester"
+        user.DateCreated = Today : user.DateLastLogin = Today.AddDays(-1) : user.FailedLoginAttempts = 0
+        users.AddLSUserRow(user)
+        Dim taUsers As New LSUserTableAdapter : taUsers.Update(users)
+        userID = user.ID
+
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        For Each s As Object() In list
+            Dim row As Database1DataSet.SiteLocationRow = sites.NewSiteLocationRow()
+            For Each c As System.Data.DataColumn In sites.Columns
+                If c.DataType Is GetType(String) Then row(c) = "0"
+            Next
+            row.LSUserID = user.ID : row.LSZipLocID = 0 : row._Region = "" : row.NewSiteName = ""
+            row.SiteName = CStr(s(0)) : row.City = CStr(s(1)) : row.State = "GA" : row.ZipCode = "30303" : row.Country = "USA"
+            row.Latitude = CDbl(s(2)).ToString(Globalization.CultureInfo.InvariantCulture)
+            row.Longitude = CDbl(s(3)).ToString(Globalization.CultureInfo.InvariantCulture)
+            row.SiteCategories = CInt(s(4)) : row.Quantity1 = CStr(s(5))
+            sites.AddSiteLocationRow(row)
+        Next
+        Dim taSites As New SiteLocationTableAdapter : taSites.Update(sites)
+    End Sub
+
+    Private Function Item(ByVal name As String) As ToolStripItem
+        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), ToolStripItem)
+    End Function
+
+    Private Function Ctl(Of T As Control)(ByVal name As String) As T
+        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), T)
+    End Function
+
+    ' Every message box is answered with its default button; its text is kept in boxes.
+    Private Sub AnswerBoxes()
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
+                                   If f.GetType().FullName.Contains("MessageBox") Then
+                                       Dim fi = f.GetType().GetField("msgbox_text", Flags)
+                                       boxes.Add(f.Text & ": " & If(fi Is Nothing, "", CStr(fi.GetValue(f))))
+                                       f.DialogResult = DialogResult.OK
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+End Class
