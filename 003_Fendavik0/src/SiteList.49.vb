@@ -390,17 +390,22 @@ Partial Public Class SiteList
     End Sub
 
     ''' <summary>
-    ''' Fills the site list with every site of the table in table order (name, region, quantities
+    ''' Fills the site list with the sites of the table in table order (name, region, quantities
     ''' A to E, mode), then selects the line whose text is SiteDisplayName and scrolls to TopIndex.
+    ''' A search term (SearchName) lists only the sites whose name, city or state contains it; an
+    ''' empty box, its placeholder "Search (Ctrl+F)" or "*" lists them all.
     ''' </summary>
     Private Sub LoadListbox(ByVal SiteDisplayName As String, ByVal TopIndex As Integer)
         Dim ta As New Database1DataSetTableAdapters.SiteLocationTableAdapter
         Dim dt As New Database1DataSet.SiteLocationDataTable
         ta.Fill(dt)
         ta.Connection.Close()
+        Dim term As String = If(sName, "").Trim.ToLower
+        If term = "search (ctrl+f)" Or term = "*" Then term = ""
         lstSites.BeginUpdate()
         lstSites.Items.Clear()
         For Each row As Database1DataSet.SiteLocationRow In dt.Rows
+            If term <> "" AndAlso Not (row.SiteName.ToLower.Contains(term) Or row.City.ToLower.Contains(term) Or row.State.ToLower.Contains(term)) Then Continue For
             Dim col(6) As String
             For k As Integer = 1 To 5
                 col(k) = If(IsDBNull(row("Quantity" & k)), "0", CStr(row("Quantity" & k)))

@@ -88,14 +88,42 @@ Public Class SearchRoutingTests
         Assert.That(IO.File.Exists(Path.Combine(work, "c:/LSTemp/LS_OptRoutes.txt")), [Is].False)
     End Sub
 
+    <Test>
+    Public Sub Search_ListsOnlyTheSitesThatMatch_AndStarListsAll()
+        StoreSites({Site("Atlanta DC", "Atlanta", 33.749, -84.388, 16, "1000"),
+                    Site("Dallas DC", "Dallas", 32.78, -96.8, 16, "1000", "TX"),
+                    Site("Marietta", "Marietta", 33.9526, -84.5499, 32, "40")})
+        StartMain()
+
+        Ctl(Of TextBox)("SearchBox").Text = "atlanta"
+        Item("tsbSearch").PerformClick()
+        Assert.That(Listed(), [Is].EqualTo({"Atlanta DC"}))
+
+        ' The state matches too.
+        Ctl(Of TextBox)("SearchBox").Text = "TX"
+        Item("tsbSearch").PerformClick()
+        Assert.That(Listed(), [Is].EqualTo({"Dallas DC"}))
+
+        Ctl(Of TextBox)("SearchBox").Text = "*"
+        Item("tsbSearch").PerformClick()
+        Assert.That(Listed(), [Is].EquivalentTo({"Atlanta DC", "Dallas DC", "Marietta"}))
+    End Sub
+
+    Private Function Listed() As String()
+        Dim list As SiteList = CType(GetType(frmMainForm).GetProperty("objSiteList", Flags).GetValue(main), SiteList)
+        Dim lst As ListBox = CType(GetType(SiteList).GetProperty("lstSites", Flags).GetValue(list), ListBox)
+        Return lst.Items.Cast(Of Sites).Select(Function(s) s.SiteName.Trim).ToArray
+    End Function
+
     Private Sub StartMain()
         main = New frmMainForm
         main.Show()
         Application.DoEvents()
     End Sub
 
-    Private Function Site(name As String, city As String, lat As Double, lng As Double, category As Integer, quantity As String) As Object()
-        Return {name, city, lat, lng, category, quantity}
+    Private Function Site(name As String, city As String, lat As Double, lng As Double, category As Integer, quantity As String,
+                          Optional state As String = "GA") As Object()
+        Return {name, city, lat, lng, category, quantity, state}
     End Function
 
     ' A user and the sites, with "0" in every unused text field as imported data holds them.
@@ -115,7 +143,7 @@ Public Class SearchRoutingTests
                 If c.DataType Is GetType(String) Then row(c) = "0"
             Next
             row.LSUserID = user.ID : row.LSZipLocID = 0 : row._Region = "" : row.NewSiteName = ""
-            row.SiteName = CStr(s(0)) : row.City = CStr(s(1)) : row.State = "GA" : row.ZipCode = "30303" : row.Country = "USA"
+            row.SiteName = CStr(s(0)) : row.City = CStr(s(1)) : row.State = CStr(s(6)) : row.ZipCode = "30303" : row.Country = "USA"
             row.Latitude = CDbl(s(2)).ToString(Globalization.CultureInfo.InvariantCulture)
             row.Longitude = CDbl(s(3)).ToString(Globalization.CultureInfo.InvariantCulture)
             row.SiteCategories = CInt(s(4)) : row.Quantity1 = CStr(s(5))
