@@ -113,7 +113,8 @@ Partial Public Class SiteList
     ''' <summary>
     ''' Serves every customer from the cheapest open DC and adds up the costs. With the strict
     ''' service radius (mSrvRadiusConstraint 3) a customer no open DC reaches within mSrvRadius makes
-    ''' the network infeasible.
+    ''' the network infeasible; so does, with proximity on, a customer farther than the proximity
+    ''' limit (mProximityLimit, 0 for none) from every open DC.
     ''' </summary>
     Private Function EvaluateNetwork(ByVal open As List(Of Integer), ByVal cost(,) As Double, ByVal dist(,) As Single) As NetworkResult
         Dim r As New NetworkResult
@@ -126,6 +127,7 @@ Partial Public Class SiteList
             Dim best As Integer = -1
             For Each d As Integer In open
                 If mSrvRadiusConstraint = 3 And mSrvRadius > 0 And dist(d, c) > mSrvRadius Then Continue For
+                If mProximity And mProximityLimit <> 0 And dist(d, c) > mProximityLimit Then Continue For
                 If best = -1 OrElse cost(d, c) < cost(best, c) Then best = d
             Next
             If best = -1 Then r.Total = InfeasibleCost : Return r

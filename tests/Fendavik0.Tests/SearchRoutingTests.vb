@@ -109,10 +109,42 @@ Public Class SearchRoutingTests
         Assert.That(Listed(), [Is].EquivalentTo({"Atlanta DC", "Dallas DC", "Marietta"}))
     End Sub
 
-    Private Function Listed() As String()
+    <Test>
+    Public Sub Proximity_CustomerBeyondTheLimit_IsServedFromAnotherDC()
+        ' Marietta's few units ride from Dallas (about 720 miles) while Houston opens for Sugar Land.
+        StoreSites({Site("Dallas DC", "Dallas", 32.7767, -96.797, 16, "1000", "TX"),
+                    Site("Houston DC", "Houston", 29.7604, -95.3698, 16, "1000", "TX"),
+                    Site("Atlanta DC", "Atlanta", 33.749, -84.388, 16, "1000"),
+                    Site("Plano", "Plano", 33.0198, -96.6989, 32, "100", "TX"),
+                    Site("Irving", "Irving", 32.814, -96.9489, 32, "100", "TX"),
+                    Site("Sugar Land", "Sugar Land", 29.6197, -95.6349, 32, "100", "TX"),
+                    Site("Marietta", "Marietta", 33.9526, -84.5499, 32, "5")})
+        StartMain()
+        Ctl(Of TextBox)("txtNumberSites").Text = "2"
+        AnswerBoxes()
+        Item("tsbDistributionOptimization").PerformClick()
+        Assert.That(Chosen(), [Is].EquivalentTo({"Dallas DC", "Houston DC"}))
+
+        ' Proximity on with a limit of 300 miles: no DC farther than that serves a customer.
+        Item("TSBProximity").PerformClick()
+        Ctl(Of TextBox)("tbxProximityLimit").Text = "300"
+        Ctl(Of TextBox)("txtNumberSites").Text = "2"
+        Item("tsbDistributionOptimization").PerformClick()
+        Assert.That(Chosen(), [Is].EquivalentTo({"Dallas DC", "Atlanta DC"}))
+    End Sub
+
+    ' The open DCs: the selected lines of the solution list.
+    Private Function Chosen() As String()
+        Return SiteListBox().SelectedItems.Cast(Of Sites).Select(Function(s) s.SiteName.Trim).ToArray
+    End Function
+
+    Private Function SiteListBox() As ListBox
         Dim list As SiteList = CType(GetType(frmMainForm).GetProperty("objSiteList", Flags).GetValue(main), SiteList)
-        Dim lst As ListBox = CType(GetType(SiteList).GetProperty("lstSites", Flags).GetValue(list), ListBox)
-        Return lst.Items.Cast(Of Sites).Select(Function(s) s.SiteName.Trim).ToArray
+        Return CType(GetType(SiteList).GetProperty("lstSites", Flags).GetValue(list), ListBox)
+    End Function
+
+    Private Function Listed() As String()
+        Return SiteListBox().Items.Cast(Of Sites).Select(Function(s) s.SiteName.Trim).ToArray
     End Function
 
     Private Sub StartMain()
