@@ -881,6 +881,7 @@ Partial Class SiteList
         '
         Me.txtSiteList.Location = New System.Drawing.Point(1, 32)
         Me.txtSiteList.Name = "txtSiteList"
+        Me.txtSiteList.Font = New System.Drawing.Font("Courier New", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSiteList.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.txtSiteList.Size = New System.Drawing.Size(900, 20)
         Me.txtSiteList.TabIndex = 3
@@ -1232,6 +1233,7 @@ Partial Class SiteList
         '
         Me.txtTotals.Location = New System.Drawing.Point(1, 490)
         Me.txtTotals.Name = "txtTotals"
+        Me.txtTotals.Font = New System.Drawing.Font("Courier New", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTotals.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.txtTotals.Size = New System.Drawing.Size(900, 20)
         Me.txtTotals.TabIndex = 9
