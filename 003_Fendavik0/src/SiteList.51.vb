@@ -279,6 +279,14 @@ Partial Public Class SiteList
             Dim site As Sites = CType(lstSites.SelectedItems(0), Sites)
             lblLatLong.Text = site.Latitude & ", " & site.Longitude
         End If
+        ' The first selected site is the stop the route edits (Remove, Before, After, New Route) work
+        ' on; a second one is the stop it goes before or after.
+        If lstSites.SelectedItems.Count > 0 Then
+            intSelectedID = CType(lstSites.SelectedItems(0), Sites).ID
+            RouteSlot(intSelectedID, selectedRoute, selectedSeq)
+            targetRoute = "" : targetSeq = ""
+            If lstSites.SelectedItems.Count = 2 Then RouteSlot(CType(lstSites.SelectedItems(1), Sites).ID, targetRoute, targetSeq)
+        End If
     End Sub
 
 #End Region

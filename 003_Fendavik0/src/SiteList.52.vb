@@ -211,6 +211,29 @@ Partial Public Class SiteList
         CWRoutes(5, 0) = 9999
     End Sub
 
+    ''' <summary>
+    ''' The route and stop of a site: its first route slot (SiteName1 to 5) holding "route-stop",
+    ''' split at the last hyphen; both empty when the site is on no route.
+    ''' </summary>
+    Private Sub RouteSlot(ByVal ID As Integer, ByRef Route As String, ByRef StopNo As String)
+        Route = "" : StopNo = ""
+        Dim ta As New Database1DataSetTableAdapters.SiteLocationTableAdapter
+        Dim dt As New Database1DataSet.SiteLocationDataTable
+        ta.Fill(dt)
+        ta.Connection.Close()
+        For Each row As Database1DataSet.SiteLocationRow In dt.Rows
+            If row.ID <> ID Then Continue For
+            For k As Integer = 1 To 5
+                Dim slot As String = If(IsDBNull(row("SiteName" & k)), "", CStr(row("SiteName" & k)))
+                If slot.Contains("-") Then
+                    Route = slot.Remove(slot.LastIndexOf("-"))
+                    StopNo = slot.Substring(slot.LastIndexOf("-") + 1)
+                    Exit Sub
+                End If
+            Next
+        Next
+    End Sub
+
 #End Region
 
 End Class

@@ -75,6 +75,22 @@ Public Class SearchRoutingTests
             Assert.That(report.Split({town}, StringSplitOptions.None).Length, [Is].EqualTo(2), town)
         Next
         Assert.That(boxes, [Is].Empty)
+
+        ' Route edit: the first stop of a joined route is picked in the list and removed; the next
+        ' stop moves up to stop 1.
+        Dim first As Database1DataSet.SiteLocationRow = sites.First(Function(x) x.SiteName1.EndsWith("-2"))
+        Dim route1 As String = first.SiteName1.Remove(first.SiteName1.LastIndexOf("-"))
+        Dim firstID As Integer = sites.First(Function(x) x.SiteName1 = route1 & "-1").ID
+        Dim lst As ListBox = SiteListBox()
+        lst.ClearSelected()
+        lst.SetSelected(lst.Items.Cast(Of Sites).ToList.FindIndex(Function(s) s.ID = firstID), True)
+        GetType(Control).GetMethod("OnClick", Flags).Invoke(lst, {EventArgs.Empty})
+        Dim list As SiteList = CType(GetType(frmMainForm).GetProperty("objSiteList", Flags).GetValue(main), SiteList)
+        ' Remove sits on the Routes tab of the site edit panel: its Click is raised as a click would.
+        GetType(Control).GetMethod("OnClick", Flags).Invoke(GetType(SiteList).GetProperty("btnDeleteStopfromRoute", Flags).GetValue(list), {EventArgs.Empty})
+        sites.Clear() : ta.Fill(sites)
+        Assert.That(sites.First(Function(x) x.ID = firstID).SiteName1, [Is].EqualTo("0"))
+        Assert.That(sites.Where(Function(x) x.SiteName1 = route1 & "-1").Count, [Is].EqualTo(1))
     End Sub
 
     <Test>
