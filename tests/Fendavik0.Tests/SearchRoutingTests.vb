@@ -15,6 +15,7 @@ Public Class SearchRoutingTests
     Private main As frmMainForm
     Private userID As Integer
     Private boxes As New List(Of String)
+    Private answering As Timer
 
     <SetUp>
     Public Sub SetUp()
@@ -28,6 +29,7 @@ Public Class SearchRoutingTests
 
     <TearDown>
     Public Sub TearDown()
+        If answering IsNot Nothing Then answering.Dispose()
         If main IsNot Nothing Then main.Dispose()
         Environment.CurrentDirectory = oldDir
         Try
@@ -210,8 +212,8 @@ Public Class SearchRoutingTests
 
     ' Every message box is answered with its default button; its text is kept in boxes.
     Private Sub AnswerBoxes()
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
+        answering = New Timer With {.Interval = 100}
+        AddHandler answering.Tick, Sub()
                                For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
                                    If f.GetType().FullName.Contains("MessageBox") Then
                                        Dim fi = f.GetType().GetField("msgbox_text", Flags)
@@ -220,7 +222,7 @@ Public Class SearchRoutingTests
                                    End If
                                Next
                            End Sub
-        t.Start()
+        answering.Start()
     End Sub
 
 End Class
