@@ -212,7 +212,7 @@ Partial Public Class WhatifAnalysis
     End Sub
 #End Region
 #Region "Copy Lat Long"
-    Private Sub btnLatLong_Click(sender As Object, e As EventArgs)
+    Private Sub btnLatLong_Click(sender As Object, e As EventArgs) Handles btnCopyLatLong.Click
         'create fresh instances
         Dim SiteYesNo As Integer
         Dim STATransAdapter As New SiteLocationTableAdapter
@@ -373,7 +373,7 @@ Partial Public Class WhatifAnalysis
 #End Region
 #Region "Copy Dates"
 
-    Private Sub btnCopyDates_Click(sender As Object, e As EventArgs)
+    Private Sub btnCopyDates_Click(sender As Object, e As EventArgs) Handles btnCopyDates.Click
         ' LateDate runs before EarlyDate. Both rewrite their text boxes before CopyDates_Times
         ' reads the range.
         Call LateDate()

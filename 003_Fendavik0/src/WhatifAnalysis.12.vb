@@ -216,13 +216,13 @@ Partial Public Class WhatifAnalysis
 #End Region
 
 #Region "Show DateTimePicker"
-    Private Sub tbxEarlyDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tbxEarlyDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbxEarlyDate.MouseClick
         ' The placeholder is cleared on click so it is not read as a date. The copy code also
         ' treats "MM/DD/YYYY" and "" alike as no value.
         If tbxEarlyDate.Text = "MM/DD/YYYY" Then tbxEarlyDate.Text = ""
         tbxEarlyDate.Focus()
     End Sub
-    Private Sub tbxLateDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tbxLateDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbxLateDate.MouseClick
         If tbxLateDate.Text = "MM/DD/YYYY" Then tbxLateDate.Text = ""
         tbxLateDate.Focus()
     End Sub
@@ -232,12 +232,12 @@ Partial Public Class WhatifAnalysis
         If tbxEarlyTime.Text = "HH:MM" Then tbxEarlyTime.Text = ""
         tbxEarlyTime.Focus()
     End Sub
-    Private Sub tbxLateTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tbxLateTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbxLateTime.MouseClick
         If tbxLateTime.Text = "HH:MM" Then tbxLateTime.Text = ""
         tbxLateTime.Focus()
     End Sub
 
-    Private Sub DateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged
 
         ' CStr of a Date follows the current culture. The text is cut just after the four-digit
         ' year, e.g. "M/D/YYYY h:mm:ss AM" becomes "M/D/YYYY". If the culture's date separator is
@@ -254,7 +254,7 @@ Partial Public Class WhatifAnalysis
 
     End Sub
 
-    Private Sub DateTimePicker2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DateTimePicker2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker2.ValueChanged
         ' Same cut as the early date picker, written to the late date box.
         If CStr(DateTimePicker2.Value).Contains("/") Then
             If CStr(DateTimePicker2.Value).Length > CStr(DateTimePicker2.Value).LastIndexOf("/") + 5 Then
@@ -274,7 +274,7 @@ Partial Public Class WhatifAnalysis
     ''' Normalises both time boxes to 24-hour HH:MM, then copies them to the highlighted stops. With
     ''' no highlight, it first asks whether to update all stops or only the selected ones.
     ''' </summary>
-    Private Sub CopyTimes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CopyTimes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopyTimes.Click
         Dim intRes As Integer
 
         Try
@@ -364,7 +364,7 @@ Partial Public Class WhatifAnalysis
     ''' and Address, and the matching digit to index 0 of NewSiteName5. No region filter applies
     ''' here.
     ''' </summary>
-    Private Sub btnCopyStopType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCopyStopType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopyStopType.Click
         Dim intSiteCat As Integer
 
         Dim xtblSites As New Database1DataSetTableAdapters.SiteLocationTableAdapter

@@ -277,7 +277,8 @@ Partial Public Class WhatifAnalysis
     'LTL_TL_NMFC_Code
     '-----------------------------------------------------
     Private Sub btnChangeNMFCCode_Click(sender As System.Object, _
-                                        e As System.EventArgs)
+                                        e As System.EventArgs) _
+                                    Handles btnCopyNMFCCode.Click
 
         'Local copy of the site locations
         Dim SiteLocationTableAdapter1 As New Fendavik._0.Database1DataSetTableAdapters.SiteLocationTableAdapter

@@ -497,7 +497,7 @@ Partial Public Class WhatifAnalysis
     End Sub
 
 
-    Private Sub CheckBox200_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox200_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox200.MouseHover
         FacilityMapping(200)
         CheckBox200.Visible = True
 
@@ -564,7 +564,7 @@ Partial Public Class WhatifAnalysis
         CheckBox210.Visible = True
 
     End Sub
-    Private Sub CheckBox211_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox211_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox211.MouseHover
         FacilityMapping(211)
         CheckBox211.Visible = True
 
@@ -616,7 +616,7 @@ Partial Public Class WhatifAnalysis
         CheckBox219.Visible = True
 
     End Sub
-    Private Sub CheckBox220_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox220_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox220.MouseHover
         FacilityMapping(220)
         CheckBox220.Visible = True
 
@@ -631,7 +631,7 @@ Partial Public Class WhatifAnalysis
         CheckBox222.Visible = True
 
     End Sub
-    Private Sub CheckBox223_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox223_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox223.MouseHover
         FacilityMapping(223)
         CheckBox223.Visible = True
 
@@ -641,7 +641,7 @@ Partial Public Class WhatifAnalysis
         CheckBox224.Visible = True
 
     End Sub
-    Private Sub CheckBox225_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox225_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox225.MouseHover
         FacilityMapping(225)
         CheckBox225.Visible = True
 
@@ -706,7 +706,7 @@ Partial Public Class WhatifAnalysis
         CheckBox237.Visible = True
 
     End Sub
-    Private Sub CheckBox238_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox238_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox238.MouseHover
         FacilityMapping(238)
         CheckBox238.Visible = True
 
@@ -746,7 +746,7 @@ Partial Public Class WhatifAnalysis
         CheckBox245.Visible = True
 
     End Sub
-    Private Sub CheckBox246_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox246_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox246.MouseHover
         FacilityMapping(246)
         CheckBox246.Visible = True
 
@@ -771,7 +771,7 @@ Partial Public Class WhatifAnalysis
         CheckBox250.Visible = True
 
     End Sub
-    Private Sub CheckBox251_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox251_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox251.MouseHover
         FacilityMapping(251)
         CheckBox251.Visible = True
 
@@ -781,7 +781,7 @@ Partial Public Class WhatifAnalysis
         CheckBox252.Visible = True
 
     End Sub
-    Private Sub CheckBox253_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox253_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox253.MouseHover
         FacilityMapping(253)
         CheckBox253.Visible = True
 
@@ -841,7 +841,7 @@ Partial Public Class WhatifAnalysis
         CheckBox263.Visible = True
 
     End Sub
-    Private Sub CheckBox264_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox264_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox264.MouseHover
         FacilityMapping(264)
         CheckBox264.Visible = True
 
@@ -854,7 +854,7 @@ Partial Public Class WhatifAnalysis
 
 #Region "Mouse Leave "
 
-    Private Sub Checkbox200_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Checkbox200_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox200.MouseLeave
         CheckBox200.Visible = False
     End Sub
     ''' <summary>
@@ -895,7 +895,7 @@ Partial Public Class WhatifAnalysis
     Private Sub Checkbox210_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox210.MouseLeave
         CheckBox210.Visible = False
     End Sub
-    Private Sub Checkbox211_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Checkbox211_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox211.MouseLeave
         CheckBox211.Visible = False
     End Sub
     Private Sub Checkbox212_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox212.MouseLeave
@@ -922,7 +922,7 @@ Partial Public Class WhatifAnalysis
     Private Sub Checkbox219_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox219.MouseLeave
         CheckBox219.Visible = False
     End Sub
-    Private Sub Checkbox220_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Checkbox220_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox220.MouseLeave
         CheckBox220.Visible = False
     End Sub
     Private Sub Checkbox221_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox221.MouseLeave
@@ -931,13 +931,13 @@ Partial Public Class WhatifAnalysis
     Private Sub Checkbox222_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox222.MouseLeave
         CheckBox222.Visible = False
     End Sub
-    Private Sub Checkbox223_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Checkbox223_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox223.MouseLeave
         CheckBox223.Visible = False
     End Sub
     Private Sub Checkbox224_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox224.MouseLeave
         CheckBox224.Visible = False
     End Sub
-    Private Sub Checkbox225_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Checkbox225_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox225.MouseLeave
         CheckBox225.Visible = False
     End Sub
     Private Sub Checkbox226_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox226.MouseLeave
@@ -976,7 +976,7 @@ Partial Public Class WhatifAnalysis
     Private Sub Checkbox237_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox237.MouseLeave
         CheckBox237.Visible = False
     End Sub
-    Private Sub Checkbox238_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Checkbox238_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox238.MouseLeave
         CheckBox238.Visible = False
     End Sub
     Private Sub Checkbox239_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox239.MouseLeave
@@ -1000,7 +1000,7 @@ Partial Public Class WhatifAnalysis
     Private Sub Checkbox245_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox245.MouseLeave
         CheckBox245.Visible = False
     End Sub
-    Private Sub Checkbox246_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Checkbox246_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox246.MouseLeave
         CheckBox246.Visible = False
     End Sub
     Private Sub Checkbox247_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox247.MouseLeave
@@ -1015,13 +1015,13 @@ Partial Public Class WhatifAnalysis
     Private Sub Checkbox250_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox250.MouseLeave
         CheckBox250.Visible = False
     End Sub
-    Private Sub Checkbox251_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Checkbox251_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox251.MouseLeave
         CheckBox251.Visible = False
     End Sub
     Private Sub Checkbox252_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox252.MouseLeave
         CheckBox252.Visible = False
     End Sub
-    Private Sub Checkbox253_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Checkbox253_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox253.MouseLeave
         CheckBox253.Visible = False
     End Sub
     Private Sub Checkbox254_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox254.MouseLeave

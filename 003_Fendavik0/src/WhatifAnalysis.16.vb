@@ -17,7 +17,7 @@ Partial Public Class WhatifAnalysis
     Private Sub Checkbox263_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox263.MouseLeave
         CheckBox263.Visible = False
     End Sub
-    Private Sub Checkbox264_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Checkbox264_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox264.MouseLeave
         CheckBox264.Visible = False
     End Sub
     Private Sub Checkbox265_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox265.MouseLeave

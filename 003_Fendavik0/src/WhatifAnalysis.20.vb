@@ -64,7 +64,7 @@ Partial Public Class WhatifAnalysis
     ''' EU candidate 200 uses the same toggle as site 60. Index 200 goes to foundCityState and
     ''' AddDCs, with the region "EU". Every marker from 200 to 228 in this file uses "EU".
     ''' </summary>
-    Private Sub PictureBox200_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox200_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox200.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
             If CheckBox200.Checked = True Then
@@ -336,7 +336,7 @@ Partial Public Class WhatifAnalysis
     ''' <summary>
     ''' EU candidate 211 uses the same toggle steps as site 60, with index 211 and region "EU".
     ''' </summary>
-    Private Sub PictureBox211_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox211_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox211.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
             If CheckBox211.Checked = True Then
@@ -556,7 +556,7 @@ Partial Public Class WhatifAnalysis
     ''' <summary>
     ''' EU candidate 220 uses the same toggle steps as site 60, with index 220 and region "EU".
     ''' </summary>
-    Private Sub PictureBox220_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox220_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox220.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
             If CheckBox220.Checked = True Then
@@ -631,7 +631,7 @@ Partial Public Class WhatifAnalysis
     ''' <summary>
     ''' EU candidate 223 uses the same toggle steps as site 60, with index 223 and region "EU".
     ''' </summary>
-    Private Sub PictureBox223_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox223_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox223.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
             If CheckBox223.Checked = True Then
@@ -680,7 +680,7 @@ Partial Public Class WhatifAnalysis
     ''' <summary>
     ''' EU candidate 225 uses the same toggle steps as site 60, with index 225 and region "EU".
     ''' </summary>
-    Private Sub PictureBox225_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox225_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox225.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
             If CheckBox225.Checked = True Then

@@ -266,7 +266,7 @@ Partial Public Class WhatifAnalysis
         End If
     End Sub
     ''reactivate European DCs
-    Private Sub PictureBox238_Click(ByVal sender As Object, ByVal e As EventArgs) ''Category: European DC
+    Private Sub PictureBox238_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox238.Click ''Category: European DC
         ' This is the same toggle for DC 238. The index must match in the controls, in
         ' foundCityState and in AddDCs.
         FilePath = FilePath_Definition(BlueColor)
@@ -475,7 +475,7 @@ Partial Public Class WhatifAnalysis
         End If
     End Sub
     ''reactivate European DCs
-    Private Sub PictureBox246_Click(ByVal sender As Object, ByVal e As EventArgs) ''Category: European DC
+    Private Sub PictureBox246_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox246.Click ''Category: European DC
         ' This is the same toggle for DC 246. The index must match in the controls, in
         ' foundCityState and in AddDCs.
         FilePath = FilePath_Definition(BlueColor)
@@ -606,7 +606,7 @@ Partial Public Class WhatifAnalysis
         End If
     End Sub
     ''reactivate European DCs
-    Private Sub PictureBox251_Click(ByVal sender As Object, ByVal e As EventArgs) ''Category: European DC
+    Private Sub PictureBox251_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox251.Click ''Category: European DC
         ' This is the same toggle for DC 251. The index must match in all four places.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
@@ -658,7 +658,7 @@ Partial Public Class WhatifAnalysis
         End If
     End Sub
     ''reactivate European DCs
-    Private Sub PictureBox253_Click(ByVal sender As Object, ByVal e As EventArgs) ''Category: European DC
+    Private Sub PictureBox253_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox253.Click ''Category: European DC
         ' This is the same toggle for DC 253. The index must match in the controls, in
         ' foundCityState and in AddDCs.
         FilePath = FilePath_Definition(BlueColor)

@@ -183,7 +183,7 @@ Partial Public Class WhatifAnalysis
     ''' <summary>
     ''' Same toggle as PictureBox259_Click, for site 264.
     ''' </summary>
-    Private Sub PictureBox264_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub PictureBox264_Click(sender As System.Object, e As System.EventArgs) Handles PictureBox264.Click
         FilePath = FilePath_Definition(BlueColor)
 
         If FilePath <> "" Then

@@ -436,7 +436,7 @@ Partial Public Class WhatifAnalysis
     ''' <summary>
     ''' Counts sites in the counted categories and splits them into geocoded and ungeocoded.
     ''' </summary>
-    Private Sub btnRefresh_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnRefresh_Click(sender As System.Object, e As System.EventArgs) Handles btnRefresh.Click
         Dim locations As New Database1DataSetTableAdapters.SiteLocationTableAdapter
         Dim data As New Database1DataSet.SiteLocationDataTable
         locations.Fill(data)

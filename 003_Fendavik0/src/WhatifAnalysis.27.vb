@@ -149,11 +149,39 @@ Partial Public Class WhatifAnalysis
     End Sub
 
     ''' <summary>
-    ''' The DC reference list (US or European file) is read by the main form that hosts the panel.
+    ''' The DC reference list (US or European file) is checked against the company sites by the main
+    ''' form that hosts the panel. The panel keeps each listed DC in the Top_DC_Data column of the
+    ''' marker whose box names it ("City State" or the city alone): name, city, state, latitude
+    ''' (Distance), longitude (Mode), then the labor rate, capacity, variable rate and fixed cost
+    ''' that AddDCs starts from.
     ''' </summary>
     Private Sub Top_DC_Data_Load(ByVal AliasFieldFileName As String)
         Dim Host As frmMainForm = TryCast(FindForm(), frmMainForm)
         If Host IsNot Nothing Then Host.Top_DC_Data_Load(AliasFieldFileName)
+
+        Dim FileName As String = AliasFieldFileName
+        If My.Computer.FileSystem.FileExists(strInstallFolder & "Data\" & AliasFieldFileName) Then FileName = strInstallFolder & "Data\" & AliasFieldFileName
+        If Not My.Computer.FileSystem.FileExists(FileName) Then Exit Sub
+        Dim Top_Data_Table As New Database1DataSet1.Sheet1DataTable
+        Top_Data_Table.ReadXml(FileName)
+        For Each Marker As Integer In Enumerable.Range(1, 60).Concat(Enumerable.Range(201, 65))
+            Dim Box As Control() = Controls.Find("CheckBox" & Marker.ToString, True)
+            If Box.Length = 0 Then Continue For
+            For Each Row As Database1DataSet1.Sheet1Row In Top_Data_Table
+                If Box(0).Text = Row.City.Trim & " " & Row.State.Trim Or Box(0).Text = Row.City.Trim Then
+                    Top_DC_Data(0, Marker) = Row.Sitename.Trim
+                    Top_DC_Data(1, Marker) = Row.City.Trim
+                    Top_DC_Data(2, Marker) = Row.State.Trim
+                    Top_DC_Data(3, Marker) = Row.Distance.Trim
+                    Top_DC_Data(4, Marker) = Row.Mode.Trim
+                    Top_DC_Data(5, Marker) = "0"
+                    Top_DC_Data(6, Marker) = "Unlimited"
+                    Top_DC_Data(7, Marker) = "0"
+                    Top_DC_Data(8, Marker) = "0"
+                    Exit For
+                End If
+            Next
+        Next
     End Sub
 
 End Class

@@ -121,7 +121,7 @@ Partial Public Class WhatifAnalysis
     ''' Writes the saved quantities, sizes and counts back into hub and dc rows, rebuilds the base
     ''' totals from them and clears the adjusted figures.
     ''' </summary>
-    Private Sub btnUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUndo.Click
         Dim SiteLocationTA As New Database1DataSetTableAdapters.SiteLocationTableAdapter
         Dim SiteLocationDT As New Database1DataSet.SiteLocationDataTable()
         SiteLocationTA.Fill(SiteLocationDT)

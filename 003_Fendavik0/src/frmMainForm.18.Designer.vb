@@ -4084,7 +4084,7 @@ Partial Class frmMainForm
         '
         'btnActivate5DigitDataBase
         '
-        Me.btnActivate5DigitDataBase.Location = New System.Drawing.Point(495, 4)
+        Me.btnActivate5DigitDataBase.Location = New System.Drawing.Point(4, 228)
         Me.btnActivate5DigitDataBase.Name = "btnActivate5DigitDataBase"
         Me.btnActivate5DigitDataBase.Size = New System.Drawing.Size(75, 23)
         Me.btnActivate5DigitDataBase.TabIndex = 3
@@ -4790,6 +4790,7 @@ Partial Class frmMainForm
         Me.nudFreq.Name = "nudFreq"
         Me.nudFreq.Size = New System.Drawing.Size(50, 20)
         Me.nudFreq.TabIndex = 3
+        Me.nudFreq.Value = New Decimal(New Integer() {5, 0, 0, 0})
         '
         'radDefVehicles
         '

@@ -254,6 +254,8 @@ Partial Public Class frmMainForm
             objWhatifAnalysis.AddMode = True
             pnlMain.Controls.Add(objWhatifAnalysis)
             objWhatifAnalysis.Dock = DockStyle.Fill
+            ' In front of the start page, whose top item is lblGettingStarted, and behind the overlay panels.
+            pnlMain.Controls.SetChildIndex(objWhatifAnalysis, pnlMain.Controls.GetChildIndex(lblGettingStarted))
             ' SelectTab throws ArgumentOutOfRangeException if tab index 3 does not exist.
             objWhatifAnalysis.MiscellaneousAnalyses.SelectTab(3)
 

@@ -19,7 +19,7 @@ Partial Public Class WhatifAnalysis
     'Site data
     ' Geocodes----------------------------------------------
 
-    Private Sub btnShowUngeocodedSites_Click(sender As Object, e As EventArgs)
+    Private Sub btnShowUngeocodedSites_Click(sender As Object, e As EventArgs) Handles btnShowUngeocodedSites.Click
 
         ' Fill reads the whole SiteLocation table again on each click.
         Dim TableAdapter As New Database1DataSetTableAdapters.SiteLocationTableAdapter
@@ -77,7 +77,7 @@ Partial Public Class WhatifAnalysis
         Next
     End Sub
 
-    Private Sub tbxTotalSites_TextChanged(sender As Object, e As EventArgs)
+    Private Sub tbxTotalSites_TextChanged(sender As Object, e As EventArgs) Handles tbxTotalSites.TextChanged
         ' The chosen mode takes effect only on the next click of the show button. Red marks the
         ' chosen total.
         intShowWhat = 1
@@ -87,7 +87,7 @@ Partial Public Class WhatifAnalysis
     End Sub
 
 
-    Private Sub tbxTotalgeocodedSites_TextChanged(sender As Object, e As EventArgs)
+    Private Sub tbxTotalgeocodedSites_TextChanged(sender As Object, e As EventArgs) Handles tbxTotalGeocodedSites.TextChanged
         intShowWhat = 2
         tbxTotalSites.ForeColor = Color.Black
         tbxTotalUngeocodedSites.ForeColor = Color.Black
@@ -111,10 +111,10 @@ Partial Public Class WhatifAnalysis
         Exit Sub
 
     End Sub
-    Private Sub Button4_Click(sender As Object, e As EventArgs)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Panel12.Visible = True
     End Sub
-    Private Sub tbxTotalUnGeocodedSites_TextChanged(sender As Object, e As EventArgs)
+    Private Sub tbxTotalUnGeocodedSites_TextChanged(sender As Object, e As EventArgs) Handles tbxTotalUngeocodedSites.TextChanged
         intShowWhat = 3
         tbxTotalSites.ForeColor = Color.Black
         tbxTotalUngeocodedSites.ForeColor = Color.Red
@@ -122,7 +122,7 @@ Partial Public Class WhatifAnalysis
     End Sub
 
 
-    Private Sub btnClear_Click_1(sender As Object, e As EventArgs)
+    Private Sub btnClear_Click_1(sender As Object, e As EventArgs) Handles btnClear.Click
         lbxGeocodeData.Items.Clear()
     End Sub
 

@@ -3,8 +3,9 @@ Imports Fendavik._0
 Imports Fendavik._0.Database1DataSetTableAdapters
 
 ''' <summary>
-''' The what-if panel as the main window opens it (What-if Analysis menu): a demand update and
-''' moving/erasing demand between the groups of a highlighted site, checked in SiteLocation.
+''' The what-if panel as the main window opens it (What-if Analysis menu): a demand update and its
+''' undo, moving/erasing demand between the groups of a highlighted site, the copy tools and the
+''' reference DC maps, checked in SiteLocation.
 ''' </summary>
 <TestFixture>
 Public Class WhatifTests
@@ -103,6 +104,151 @@ Public Class WhatifTests
         Assert.That(GetType(frmMainForm).GetProperty("objWhatifAnalysis", Flags).GetValue(main), [Is].Null)
     End Sub
 
+    <Test>
+    Public Sub Undo_RestoresTheDemandBeforeTheUpdate()
+        Dim site As Integer = StoreSite("Cust 1", 33, "200", "")
+        Dim panel As WhatifAnalysis = OpenPanel()
+        Ctl(Of TextBox)(panel, "txtAdjustA").Text = "10"
+        AnswerMessageBox("", DialogResult.OK)
+        Click(Ctl(Of Button)(panel, "btnUpdateDemand"))
+        Assert.That(ReadSite(site)("Quantity1").ToString.Trim, [Is].EqualTo("220"))
+
+        AnswerMessageBox("", DialogResult.OK)
+        Click(Ctl(Of Button)(panel, "btnUndo"))
+
+        Assert.That(ReadSite(site)("Quantity1").ToString.Trim, [Is].EqualTo("200"))
+        Assert.That(ReadSite(site)("Prdt1").ToString.Trim, [Is].EqualTo("20"))
+        Assert.That(Ctl(Of Button)(panel, "btnUndo").Enabled, [Is].False)
+    End Sub
+
+    ' Lat/long, dates, times and stop type go to the highlighted stop only; a stop that already
+    ' has coordinates is overwritten after the question is answered Yes.
+    <Test>
+    Public Sub CopyTools_WriteIntoTheHighlightedStopOnly()
+        Dim stop1 As Integer = StoreSite("Stop 1", 33, "10", "")
+        Dim other As Integer = StoreSite("Stop 2", 33, "10", "")
+        Dim panel As WhatifAnalysis = OpenPanel()
+        panel.SelectedItems_Start = stop1
+        panel.SelectedItems_Finish = stop1
+        Ctl(Of TextBox)(panel, "txtCopyLat").Text = "40.7128"
+        Ctl(Of TextBox)(panel, "txtCopyLong").Text = "-74.0060"
+        Ctl(Of TextBox)(panel, "tbxEarlyDate").Text = "01/15/2024"
+        Ctl(Of TextBox)(panel, "tbxLateDate").Text = "01/20/2024"
+        Ctl(Of TextBox)(panel, "tbxEarlyTime").Text = "08:00"
+        Ctl(Of TextBox)(panel, "tbxLateTime").Text = "5:30 pm"
+        Ctl(Of RadioButton)(panel, "radPickUp").Checked = True
+
+        AnswerMessageBox("Lat/Long Notification", DialogResult.Yes)
+        AnswerMessageBox("", DialogResult.OK)
+        Click(Ctl(Of Button)(panel, "btnCopyLatLong"))
+        For Each tool As String In {"btnCopyDates", "btnCopyTimes", "btnCopyStopType"}
+            AnswerMessageBox("", DialogResult.OK)
+            Click(Ctl(Of Button)(panel, tool))
+        Next
+
+        Dim copied As System.Data.DataRow = ReadSite(stop1)
+        Assert.That(copied("Latitude").ToString & " " & copied("Longitude").ToString, [Is].EqualTo("40.7128 -74.0060"))
+        Assert.That(copied("Notes").ToString, [Is].EqualTo("01/15/2024"))
+        Assert.That(copied("NewSiteName5").ToString, [Is].EqualTo("208:0017:3001/20/2024"))
+        Assert.That(copied("NewSiteName2").ToString, [Is].EqualTo("Pickup"))
+        Dim untouched As System.Data.DataRow = ReadSite(other)
+        Assert.That(untouched("Latitude").ToString & untouched("Notes").ToString & untouched("NewSiteName5").ToString & untouched("NewSiteName2").ToString,
+                    [Is].EqualTo("32.78"))
+    End Sub
+
+    ' The NMFC code goes to the highlighted LTL rate rows; a blank code is asked for and changes nothing.
+    <Test>
+    Public Sub CopyNMFCCode_BlankIsAskedFor_ThenTheHighlightedLTLRowTakesIt()
+        Dim rate As Integer = StoreSite("Rate 1", 1, "0", "", "LTL Dallas")
+        Dim other As Integer = StoreSite("Rate 2", 1, "0", "", "LTL Houston")
+        Dim panel As WhatifAnalysis = OpenPanel()
+        panel.SelectedItems_Start = rate
+        panel.SelectedItems_Finish = rate
+        Dim code As TextBox = Ctl(Of TextBox)(panel, "tbxLTL_TL_NMFC_Code")
+
+        code.Text = " "
+        AnswerMessageBox("", DialogResult.OK)
+        AnswerMessageBox("", DialogResult.OK)
+        Click(Ctl(Of Button)(panel, "btnCopyNMFCCode"))
+        Assert.That(ReadSite(rate)("Address").ToString, [Is].EqualTo(""))
+
+        code.Text = "100"
+        AnswerMessageBox("", DialogResult.OK)
+        Click(Ctl(Of Button)(panel, "btnCopyNMFCCode"))
+        Assert.That(ReadSite(rate)("Address").ToString, [Is].EqualTo("100"))
+        Assert.That(ReadSite(other)("Address").ToString, [Is].EqualTo(""))
+    End Sub
+
+    ' Hovering a reference DC of the US and of the European map shows its listed data; clicking
+    ' it stores it as a site at those coordinates.
+    <Test>
+    Public Sub ReferenceDCs_HoverShowsTheListedData_ClickAddsTheSite()
+        Dim markers As String = Path.Combine(work, "c:/Program Files (x86)/Logix9.0")
+        Directory.CreateDirectory(markers)
+        For Each png As String In {"blue-small.png", "green-small.png", "gray-small.png"}
+            Using b As New Drawing.Bitmap(2, 2)
+                b.Save(Path.Combine(markers, "Data\Markers\" & png), Drawing.Imaging.ImageFormat.Png)
+            End Using
+        Next
+        Dim data As String = Path.Combine(TestContext.CurrentContext.TestDirectory, "..", "..", "..", "..", "..", "003_Fendavik0", "src", "Data")
+        For Each list As String In {"US_Top 60 Distribution Facilities_DC Format_v8.0.xml", "EUROPE Top 60 DCs.xml"}
+            File.Copy(Path.Combine(data, list), Path.Combine(work, list))
+        Next
+        Dim panel As WhatifAnalysis = OpenPanel()
+
+        Click(Ctl(Of Button)(panel, "btnShowAllDCs"))
+        Hover(Ctl(Of PictureBox)(panel, "PictureBox5"))
+        Assert.That(Ctl(Of TextBox)(panel, "tbxFacilityName").Text, [Is].EqualTo("Dallas DC"))
+        Assert.That(Ctl(Of TextBox)(panel, "tbxLatitude").Text, [Is].EqualTo("32.7767"))
+        Click(Ctl(Of PictureBox)(panel, "PictureBox5"))
+
+        Click(Ctl(Of Button)(panel, "LoadEuropeanDCs"))
+        Hover(Ctl(Of PictureBox)(panel, "PictureBox238"))
+        Assert.That(Ctl(Of TextBox)(panel, "tbxCity_EU").Text, [Is].EqualTo("Madrid"))
+        Assert.That(Ctl(Of TextBox)(panel, "tbxLongitude_EU").Text, [Is].EqualTo("-3.7038"))
+        Click(Ctl(Of PictureBox)(panel, "PictureBox238"))
+
+        Dim dt As New Database1DataSet.SiteLocationDataTable
+        Call New SiteLocationTableAdapter().Fill(dt)
+        Assert.That(dt.Select(Function(r) r.SiteName & " " & r.Latitude & " " & r.Longitude),
+                    [Is].EquivalentTo({"Dallas DC 32.7767 -96.7970", "Madrid DC 40.4168 -3.7038"}))
+    End Sub
+
+    ' From the start page the panel is opened with the start backdrop and links still on pnlMain;
+    ' none of them may stay in front of it.
+    <Test>
+    Public Sub FromTheStartPage_NothingOfPnlMainCoversThePanel()
+        main.Show()
+        Application.DoEvents()
+        Dim panel As WhatifAnalysis = OpenPanel()
+        Dim pnlMain As Panel = CType(GetType(frmMainForm).GetProperty("pnlMain", Flags).GetValue(main), Panel)
+        Dim covering = pnlMain.Controls.Cast(Of Control)().Where(
+            Function(c) c IsNot panel AndAlso c.Visible AndAlso c.Bounds.IntersectsWith(panel.Bounds) AndAlso
+                        pnlMain.Controls.GetChildIndex(c) < pnlMain.Controls.GetChildIndex(panel)).Select(Function(c) c.Name)
+        Assert.IsEmpty(covering, "covered by " & String.Join(", ", covering))
+    End Sub
+
+    ' Data > Display Parameters opens the narrow parameter panel over the site list: the Geocoding
+    ' tab's Activate button lies inside it and works, and shipments start from a five-day week.
+    <Test>
+    Public Sub DisplayParameters_ActivateIsInView_FrequencyIsAFiveDayWeek()
+        StoreSite("DC One", 16, "100", "")
+        main.Show()
+        Application.DoEvents()
+        For Each item As String In {"ToolStripButtonShow_Click", "DisplayParametersToolStripMenuItem_Click"}
+            GetType(frmMainForm).GetMethod(item, Flags).Invoke(main, New Object() {Nothing, EventArgs.Empty})
+        Next
+        Ctl(Of TabControl)(main, "DisplayParameters").SelectTab("Geocoding")
+        Application.DoEvents()
+        Dim pnl As Panel = Ctl(Of Panel)(main, "pnlDisplayParameters")
+        Dim activate As Button = Ctl(Of Button)(main, "btnActivate5DigitDataBase")
+        Assert.That(pnl.RectangleToScreen(pnl.ClientRectangle).Contains(activate.RectangleToScreen(activate.ClientRectangle)), [Is].True)
+
+        Click(activate)
+        Assert.That(Ctl(Of RadioButton)(main, "radGeocodeDB_Zip5").Checked, [Is].True)
+        Assert.That(GetType(frmMainForm).GetField("intFreqPerWeek", Flags).GetValue(main), [Is].EqualTo(5))
+    End Sub
+
     ' What-if Analysis on the menu / toolbar of the main window.
     Private Function OpenPanel() As WhatifAnalysis
         GetType(frmMainForm).GetMethod("WhatIfAnalysisToolStripMenuItem_Click", Flags).Invoke(main, New Object() {Nothing, EventArgs.Empty})
@@ -111,7 +257,7 @@ Public Class WhatifTests
         Return panel
     End Function
 
-    Private Shared Function StoreSite(ByVal name As String, ByVal category As Integer, ByVal quantity1 As String, ByVal quantity2 As String) As Integer
+    Private Shared Function StoreSite(ByVal name As String, ByVal category As Integer, ByVal quantity1 As String, ByVal quantity2 As String, Optional ByVal newSiteName As String = "") As Integer
         Dim adapter As New SiteLocationTableAdapter
         Dim sites As New Database1DataSet.SiteLocationDataTable
         adapter.Fill(sites)
@@ -130,6 +276,7 @@ Public Class WhatifTests
         row.Prdt1 = CStr(CInt(quantity1) \ 10)
         row.Trans1 = "1"
         row.Quantity2 = quantity2
+        row.NewSiteName = newSiteName
         sites.AddSiteLocationRow(row)
         adapter.Update(sites)
         Dim stored As New Database1DataSet.SiteLocationDataTable
@@ -148,6 +295,10 @@ Public Class WhatifTests
     Private Shared Function Ctl(Of T As Control)(ByVal panel As Control, ByVal name As String) As T
         Return CType(panel.Controls.Find(name, True)(0), T)
     End Function
+
+    Private Shared Sub Hover(ByVal c As Control)
+        GetType(Control).GetMethod("OnMouseHover", Flags).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
 
     ' Raises Click as a user click does; the form is not shown, so PerformClick would not.
     Private Shared Sub Click(ByVal c As Control)
