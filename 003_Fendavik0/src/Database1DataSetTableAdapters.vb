@@ -8,7 +8,8 @@ Namespace Database1DataSetTableAdapters
     '''My.Settings.Database1ConnectionString (|DataDirectory| is the program's folder unless the
     '''AppDomain sets "DataDirectory"); its tables are created on first use when missing. Fill returns
     '''the rows in ID order. Update writes added, changed and deleted rows; a row added to a table with
-    '''a database-made ID gets that ID back.
+    '''a database-made ID gets that ID back. Text is stored as the database the code was written for
+    '''stores it: blanks past a column's length are dropped.
     '''</summary>
     <Global.System.ComponentModel.DesignerCategoryAttribute("code"),  _
      Global.System.ComponentModel.ToolboxItem(false)>  _
@@ -106,8 +107,27 @@ Namespace Database1DataSetTableAdapters
             Dim sets As Global.System.Collections.Generic.List(Of String) = written.ConvertAll(Function(n) "[" & n & "] = @" & n)
             Me._adapter.UpdateCommand = Me.Command("UPDATE [" & Me._tableName & "] SET " & String.Join(", ", sets) & " WHERE [ID] = @Original_ID", written)
             Me._adapter.DeleteCommand = Me.Command("DELETE FROM [" & Me._tableName & "] WHERE [ID] = @Original_ID", New Global.System.Collections.Generic.List(Of String))
+            AddHandler Me._adapter.RowUpdating, AddressOf FitText
             Return Me._adapter
         End Function
+
+        ' A text longer than its column (the column's MaxLength) whose excess is only blanks is
+        ' written cut to the column's length.
+        Private Shared Sub FitText(ByVal sender As Object, ByVal e As Global.System.Data.Common.RowUpdatingEventArgs)
+            If (e.Command Is Nothing) Then
+                Return
+            End If
+            For Each p As Global.System.Data.Common.DbParameter In e.Command.Parameters
+                Dim text As String = TryCast(p.Value, String)
+                If (text Is Nothing) OrElse Not e.Row.Table.Columns.Contains(p.SourceColumn) Then
+                    Continue For
+                End If
+                Dim length As Integer = e.Row.Table.Columns(p.SourceColumn).MaxLength
+                If (length > 0) AndAlso (text.Length > length) AndAlso (text.Substring(length).Trim(" "c) = "") Then
+                    p.Value = text.Remove(length)
+                End If
+            Next
+        End Sub
 
         Private Function Command(ByVal text As String, ByVal columns As Global.System.Collections.Generic.List(Of String)) As Global.Mono.Data.Sqlite.SqliteCommand
             Dim cmd As New Global.Mono.Data.Sqlite.SqliteCommand(text, Me.Connection)
