@@ -84,9 +84,15 @@ Partial Module GeneralFunctions
                 ' Changes the in-memory sheet row only; the file is not rewritten.
                 .SiteCategory = 99999
 
+                If bolInvalid = False Then
+                    ZipLocDataTable.AddZipLocRow(intLoop, .City, .State, .ZipCode, .A, .B, .C, .D)
+                End If
+
             End With
 
         Next
+
+        ZipLocTableAdapter.Update(ZipLocDataTable)
 
 
         If Not ZipLocTableAdapter Is Nothing Then
