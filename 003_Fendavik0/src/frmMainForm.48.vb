@@ -306,16 +306,24 @@ Partial Public Class frmMainForm
                 Exit Sub
             End If
 
-            If mPopUpMaps = True Then
-                RunMaps(LSFileFolder & "MapFile.html")
-            ElseIf mPopUpMaps = False Then
-                Dim startInfo As New System.Diagnostics.ProcessStartInfo()
-                startInfo.WindowStyle = ProcessWindowStyle.Hidden
-                startInfo.ErrorDialog = False
-                startInfo.FileName = ""
-                startInfo.Arguments = ""
-                System.Diagnostics.Process.Start(startInfo)
-            End If
+            ' The browser opens MapFile.html, which sends it on to the request. The reply, saved
+            ' as json.json, is what Read Distance reads.
+            Dim strRequest As String = System.Net.WebUtility.HtmlEncode(CombinedWebInput)
+            My.Computer.FileSystem.WriteAllText(LSFileFolder & "MapFile.html", "<html><head><meta http-equiv=""refresh"" content=""0; url=" & strRequest & """></head><body><a href=""" & strRequest & """>" & strRequest & "</a></body></html>", False)
+            Try
+                If mPopUpMaps = True Then
+                    RunMaps(LSFileFolder & "MapFile.html")
+                ElseIf mPopUpMaps = False Then
+                    Dim startInfo As New System.Diagnostics.ProcessStartInfo()
+                    startInfo.WindowStyle = ProcessWindowStyle.Hidden
+                    startInfo.ErrorDialog = False
+                    startInfo.FileName = LSFileFolder & "MapFile.html"
+                    startInfo.Arguments = ""
+                    System.Diagnostics.Process.Start(startInfo)
+                End If
+            Catch ex As Exception
+                tsCurrentSolutionText("Msg", "                                                  Msg:  Google Maps may not be available in your area or the Google Maps website may not be available at this time.")
+            End Try
         End If
     End Sub
     '--------------------' --------------------' --------------------' --------------------' --------------------' --------------------' --------------------'
