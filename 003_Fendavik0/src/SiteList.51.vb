@@ -270,7 +270,8 @@ Partial Public Class SiteList
 
     ''' <summary>
     ''' A click on the list offers the buttons for the selection (clear, delete) and shows the
-    ''' coordinates of a single selected site.
+    ''' coordinates of a single selected site. The DC (category 16 or 17) and the customer
+    ''' (category 32 and up) among the selected sites are the pair that Distance From/To blocks.
     ''' </summary>
     Private Sub lstSites_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lstSites.Click
         btnClearSelected.Visible = lstSites.SelectedItems.Count > 0
@@ -279,6 +280,13 @@ Partial Public Class SiteList
             Dim site As Sites = CType(lstSites.SelectedItems(0), Sites)
             lblLatLong.Text = site.Latitude & ", " & site.Longitude
         End If
+        SelectedDCSiteName = ""
+        SelectedCustomerSiteName = ""
+        For Each picked As Sites In lstSites.SelectedItems
+            Dim intCategory As Integer = ReadSiteCategory(picked.SiteCategories, "SiteCategories")
+            If intCategory = 16 Or intCategory = 17 Then SelectedDCSiteName = picked.SiteName.Trim
+            If intCategory >= 32 Then SelectedCustomerSiteName = picked.SiteName.Trim
+        Next
     End Sub
 
 #End Region
