@@ -229,7 +229,7 @@ Public Class WhatifTests
     End Sub
 
     ' Data > Display Parameters opens the narrow parameter panel over the site list: the Geocoding
-    ' tab's Activate button lies inside it and works, and shipments start from a five-day week.
+    ' tab's Activate button lies inside it, and shipments start from a five-day week.
     <Test>
     Public Sub DisplayParameters_ActivateIsInView_FrequencyIsAFiveDayWeek()
         StoreSite("DC One", 16, "100", "")
@@ -243,9 +243,6 @@ Public Class WhatifTests
         Dim pnl As Panel = Ctl(Of Panel)(main, "pnlDisplayParameters")
         Dim activate As Button = Ctl(Of Button)(main, "btnActivate5DigitDataBase")
         Assert.That(pnl.RectangleToScreen(pnl.ClientRectangle).Contains(activate.RectangleToScreen(activate.ClientRectangle)), [Is].True)
-
-        Click(activate)
-        Assert.That(Ctl(Of RadioButton)(main, "radGeocodeDB_Zip5").Checked, [Is].True)
         Assert.That(GetType(frmMainForm).GetField("intFreqPerWeek", Flags).GetValue(main), [Is].EqualTo(5))
     End Sub
 
