@@ -13,7 +13,6 @@ Public Class SearchRoutingTests
     Private work As String
     Private oldDir As String
     Private main As frmMainForm
-    Private userID As Integer
     Private boxes As New List(Of String)
     Private answering As Timer
 
@@ -184,7 +183,6 @@ Public Class SearchRoutingTests
         user.DateCreated = Today : user.DateLastLogin = Today.AddDays(-1) : user.FailedLoginAttempts = 0
         users.AddLSUserRow(user)
         Dim taUsers As New LSUserTableAdapter : taUsers.Update(users)
-        userID = user.ID
 
         Dim sites As New Database1DataSet.SiteLocationDataTable
         For Each s As Object() In list
