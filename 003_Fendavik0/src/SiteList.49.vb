@@ -113,7 +113,8 @@ Partial Public Class SiteList
     ''' <summary>
     ''' Serves every customer from the cheapest open DC and adds up the costs. With the strict
     ''' service radius (mSrvRadiusConstraint 3) a customer no open DC reaches within mSrvRadius makes
-    ''' the network infeasible.
+    ''' the network infeasible; so does, with proximity on, a customer farther than the proximity
+    ''' limit (mProximityLimit, 0 for none) from every open DC.
     ''' </summary>
     Private Function EvaluateNetwork(ByVal open As List(Of Integer), ByVal cost(,) As Double, ByVal dist(,) As Single) As NetworkResult
         Dim r As New NetworkResult
@@ -126,6 +127,7 @@ Partial Public Class SiteList
             Dim best As Integer = -1
             For Each d As Integer In open
                 If mSrvRadiusConstraint = 3 And mSrvRadius > 0 And dist(d, c) > mSrvRadius Then Continue For
+                If mProximity And mProximityLimit <> 0 And dist(d, c) > mProximityLimit Then Continue For
                 If best = -1 OrElse cost(d, c) < cost(best, c) Then best = d
             Next
             If best = -1 Then r.Total = InfeasibleCost : Return r
@@ -333,6 +335,8 @@ Partial Public Class SiteList
         Dim maxUse As Double = CountViolations(mNetResult)
         If capacityViolation Then frmMainForm.lblSimDCViolation.Text = CStr(Math.Round(maxUse))
         ShowNetwork("Sim")
+        ' With routing on, Transport Optimization routes the sites from the DCs just assigned.
+        If mRouting And mCurrentSolutionID = 8 Then OptimumRoutes()
     End Sub
 
     ''' <summary>
@@ -434,17 +438,22 @@ Partial Public Class SiteList
     End Sub
 
     ''' <summary>
-    ''' Fills the site list with every site of the table in table order (name, region, quantities
+    ''' Fills the site list with the sites of the table in table order (name, region, quantities
     ''' A to E, mode), then selects the line whose text is SiteDisplayName and scrolls to TopIndex.
+    ''' A search term (SearchName) lists only the sites whose name, city or state contains it; an
+    ''' empty box, its placeholder "Search (Ctrl+F)" or "*" lists them all.
     ''' </summary>
     Private Sub LoadListbox(ByVal SiteDisplayName As String, ByVal TopIndex As Integer)
         Dim ta As New Database1DataSetTableAdapters.SiteLocationTableAdapter
         Dim dt As New Database1DataSet.SiteLocationDataTable
         ta.Fill(dt)
         ta.Connection.Close()
+        Dim term As String = If(sName, "").Trim.ToLower
+        If term = "search (ctrl+f)" Or term = "*" Then term = ""
         lstSites.BeginUpdate()
         lstSites.Items.Clear()
         For Each row As Database1DataSet.SiteLocationRow In dt.Rows
+            If term <> "" AndAlso Not (row.SiteName.ToLower.Contains(term) Or row.City.ToLower.Contains(term) Or row.State.ToLower.Contains(term)) Then Continue For
             Dim col(6) As String
             For k As Integer = 1 To 5
                 col(k) = If(IsDBNull(row("Quantity" & k)), "0", CStr(row("Quantity" & k)))

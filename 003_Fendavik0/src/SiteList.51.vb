@@ -270,7 +270,8 @@ Partial Public Class SiteList
 
     ''' <summary>
     ''' A click on the list offers the buttons for the selection (clear, delete) and shows the
-    ''' coordinates of a single selected site.
+    ''' coordinates of a single selected site. The DC (category 16 or 17) and the customer
+    ''' (category 32 and up) among the selected sites are the pair that Distance From/To blocks.
     ''' </summary>
     Private Sub lstSites_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lstSites.Click
         btnClearSelected.Visible = lstSites.SelectedItems.Count > 0
@@ -278,6 +279,21 @@ Partial Public Class SiteList
         If lstSites.SelectedItems.Count = 1 Then
             Dim site As Sites = CType(lstSites.SelectedItems(0), Sites)
             lblLatLong.Text = site.Latitude & ", " & site.Longitude
+        End If
+        SelectedDCSiteName = ""
+        SelectedCustomerSiteName = ""
+        For Each picked As Sites In lstSites.SelectedItems
+            Dim intCategory As Integer = ReadSiteCategory(picked.SiteCategories, "SiteCategories")
+            If intCategory = 16 Or intCategory = 17 Then SelectedDCSiteName = picked.SiteName.Trim
+            If intCategory >= 32 Then SelectedCustomerSiteName = picked.SiteName.Trim
+        Next
+        ' The first selected site is the stop the route edits (Remove, Before, After, New Route) work
+        ' on; a second one is the stop it goes before or after.
+        If lstSites.SelectedItems.Count > 0 Then
+            intSelectedID = CType(lstSites.SelectedItems(0), Sites).ID
+            RouteSlot(intSelectedID, selectedRoute, selectedSeq)
+            targetRoute = "" : targetSeq = ""
+            If lstSites.SelectedItems.Count = 2 Then RouteSlot(CType(lstSites.SelectedItems(1), Sites).ID, targetRoute, targetSeq)
         End If
     End Sub
 
