@@ -7797,7 +7797,7 @@ Partial Class frmMainForm
         Me.lblUserID2.Name = "lblUserID2"
         Me.lblUserID2.Size = New System.Drawing.Size(60, 15)
         Me.lblUserID2.TabIndex = 61
-        Me.lblUserID2.Text = "0"
+        Me.lblUserID2.Text = "1"
         Me.lblUserID2.AutoSize = False
         Me.lblUserID2.Visible = False
         '
@@ -7807,7 +7807,7 @@ Partial Class frmMainForm
         Me.lblPassword.Name = "lblPassword"
         Me.lblPassword.Size = New System.Drawing.Size(60, 15)
         Me.lblPassword.TabIndex = 62
-        Me.lblPassword.Text = "Password"
+        Me.lblPassword.Text = ""
         Me.lblPassword.AutoSize = False
         Me.lblPassword.Visible = False
         '
@@ -7817,7 +7817,7 @@ Partial Class frmMainForm
         Me.lblUserName.Name = "lblUserName"
         Me.lblUserName.Size = New System.Drawing.Size(60, 15)
         Me.lblUserName.TabIndex = 59
-        Me.lblUserName.Text = "User Name"
+        Me.lblUserName.Text = "user"
         Me.lblUserName.AutoSize = False
         Me.lblUserName.Visible = False
         '

@@ -58,6 +58,18 @@ Partial Public Class frmMainForm
         strCompanyName = Login.txtCompanyName.Text
         If Not String.IsNullOrEmpty(Login.txtProjectName.Text) Then strProjectName = Login.txtProjectName.Text
 
+        ' The signed-in user (lblUserID2, lblUserName, lblPassword) is the current user, who owns the
+        ' sites that are added, imported and saved. A database without that user gets its LSUser row.
+        mCurrentUserID = CInt(lblUserID2.Text)
+        Dim taUsers As New Database1DataSetTableAdapters.LSUserTableAdapter
+        Dim dtUsers As New Database1DataSet.LSUserDataTable
+        taUsers.Fill(dtUsers)
+        If dtUsers.Select("ID = " & mCurrentUserID.ToString).Length = 0 Then
+            dtUsers.Rows.Add(mCurrentUserID, lblUserName.Text, lblPassword.Text, lblUserName.Text, Now, Now, 0)
+            taUsers.Update(dtUsers)
+        End If
+        taUsers.Dispose()
+
         radSmallIcons.Checked = True
         Label26.Cursor = Cursors.Hand
 
