@@ -53,11 +53,12 @@ case "$name" in
         [ -e "$f" ] || ln -s "$img/blank.png" "$f"
       done
     done < "$img/names.txt"
-    # Data files (ZipLoc5/ZipLoc3 postal codes, top-60 facility lists). With no login the install
+    # Data files (ZipLoc5/ZipLoc3 postal codes, top-60 facility lists, Sample Data lists, demo
+    # projects .per with their users .pou). With no login the install
     # folder is "Install Folder": the code tests "Install FolderData\<file>" and reads
     # "Install FolderData/<file>"; other paths read the bare name in the working folder.
     mkdir -p "Install FolderData"
-    for f in "$root/$src/Data/"*.xml; do
+    for f in "$root/$src/Data/"*.xml "$root/$src/Data/"*.per "$root/$src/Data/"*.pou; do
       n=${f##*/}
       for t in "$n" "Install FolderData/$n" "Install FolderData\\$n"; do ln -sfn "$f" "$t"; done
     done

@@ -709,6 +709,42 @@ Partial Public Class frmMainForm
         lbxProjects.Items.Add("Projects and Demos")
     End Sub
 
+    ''' <summary>
+    ''' Loads a Sample Data list, an upload sheet named as the item in the Data folders that
+    ''' ProjectImport searches ("US Top 60 DCs" is the top 60 list Top_DC_Data_Load reads). Freight
+    ''' rates go to the Rates table as Rate Data LTL/TL does them; DC, port and warehouse lists are
+    ''' added as those sites, and the city and market lists as customers, as the data imports do.
+    ''' </summary>
+    Private Sub SampleDataImport(ByVal strItem As String)
+        Dim strList As String = strItem & ".xml"
+        If strItem = "US Top 60 DCs" Then strList = "US_Top 60 Distribution Facilities_DC Format_v8.0.xml"
+        Dim strFile As String = ""
+        For Each strFolder As String In New String() {FilePath_32bit & FilePathFolder & "Data\", FilePath_64bit & FilePathFolder & "Data\", FilePath & FilePathFolder & "Data\", strInstallFolder & "Data/"}
+            If strFile = "" AndAlso My.Computer.FileSystem.FileExists(strFolder & strList) Then strFile = strFolder & strList
+        Next
+        If strFile = "" Then
+            tsCurrentSolutionText("Msg", Space(50) & "Msg:  Sample data " & strList & " not found.")
+        ElseIf strItem.EndsWith("Rates") Then
+            If ImportRatesData(mCurrentUserID, strFile, 2, cbxDisplayOptions.GetItemChecked(7)) = 1 Then
+                Dim dtRates As New Database1DataSet.RatesDataTable
+                Call New Database1DataSetTableAdapters.RatesTableAdapter().Fill(dtRates)
+                lblDataAvailable.Text = "(" & dtRates.Count.ToString & " available)"
+                tsCurrentSolutionText("Msg", Space(50) & "Msg:  Sample data ... " & strItem & ", " & dtRates.Count.ToString & " rate records.")
+            End If
+        Else
+            Dim intType As Integer = 64
+            If strItem.EndsWith("DCs") Then intType = 96
+            If strItem.EndsWith("Ports") Then intType = 84
+            If strItem.Contains("Whse") Then intType = 80
+            If ImportExcelData(mCurrentUserID, strFile, intType, cbxDisplayOptions.GetItemChecked(7)) = -1 Then
+                tsCurrentSolutionText("Alert", Space(50) & "Alert:  Data Import Error .... " & strFile & " was not imported.")
+            Else
+                ToolStripButtonShow_Click(TSBShow, EventArgs.Empty)
+                tsCurrentSolutionText("Msg", Space(50) & "Msg:  Sample data ... " & strItem)
+            End If
+        End If
+    End Sub
+
     Private Sub lblShipmentsPerPeriod_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles txtShipmentsPerPeriod.MouseHover, lblShipmentsPerPeriod.MouseHover
         tsCurrentSolutionText("Msg", "                                                  Msg:  Number of shipments per period used in LTL/TL average weight calculations = Delivery days per 'Default Demand Period' x 'Frequency per week'.")
     End Sub

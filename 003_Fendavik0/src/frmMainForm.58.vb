@@ -119,9 +119,9 @@ Partial Public Class frmMainForm
     End Sub
 
     ''' <summary>
-    ''' A pick from the projects list: the named demo or sample project is imported
-    ''' (ProjectImport), "Recent Projects" opens a project file, and the last entry switches to the
-    ''' other list.
+    ''' A pick from the projects list: the named demo project is imported (ProjectImport), a Sample
+    ''' Data item is loaded (SampleDataImport), "Recent Projects" opens a project file, and the last
+    ''' entry switches to the other list.
     ''' </summary>
     Private Sub lbxProjects_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lbxProjects.SelectedIndexChanged
         If lbxProjects.SelectedItem Is Nothing Then Exit Sub
@@ -134,6 +134,8 @@ Partial Public Class frmMainForm
             DemoDataToolStripMenuItem_Click(sender, e)
         ElseIf strItem = "Recent Projects" Then
             OpenToolStripButton_Click(sender, e)
+        ElseIf grpSolution.Text = "&Sample Data" Then
+            SampleDataImport(strItem)
         ElseIf strItem = "How to Routing/Transport" Then
             ProjectImport("Routing and Scheduling.per", mCurrentUserID)
         Else
