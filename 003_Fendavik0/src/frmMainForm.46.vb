@@ -656,6 +656,8 @@ Partial Public Class frmMainForm
         ' Both lists open in grpSolution at (2, 415) and hide the model options and parameters.
         ' Each list ends with a blank entry followed by the name of the other list.
         Dim loca As New Point(2, 415)
+        ' The design centre side panel covers the navigation panel that holds the list.
+        MainForm_SidePanel.Visible = False
         grpSolution.Location = loca
         grpSolution.BringToFront()
         grpSolution.Visible = True
@@ -683,6 +685,8 @@ Partial Public Class frmMainForm
     Private Sub SampleDataToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles radSampleData.Click, SampleDataToolStripMenuItem.Click
 
         Dim loca As New Point(2, 415)
+        ' The design centre side panel covers the navigation panel that holds the list.
+        MainForm_SidePanel.Visible = False
         grpSolution.Location = loca
         grpSolution.BringToFront()
         grpSolution.Visible = True
