@@ -4122,7 +4122,7 @@ Partial Class SiteList
         Me.Label156.Name = "Label156"
         Me.Label156.Size = New System.Drawing.Size(90, 13)
         Me.Label156.TabIndex = 7
-        Me.Label156.Text = "Label156"
+        Me.Label156.Text = ""
         '
         'Label62
         '
@@ -4131,7 +4131,7 @@ Partial Class SiteList
         Me.Label62.Name = "Label62"
         Me.Label62.Size = New System.Drawing.Size(90, 13)
         Me.Label62.TabIndex = 8
-        Me.Label62.Text = "Label62"
+        Me.Label62.Text = ""
         '
         'Label155
         '
@@ -4140,7 +4140,7 @@ Partial Class SiteList
         Me.Label155.Name = "Label155"
         Me.Label155.Size = New System.Drawing.Size(90, 13)
         Me.Label155.TabIndex = 9
-        Me.Label155.Text = "Label155"
+        Me.Label155.Text = ""
         '
         'Label63
         '
@@ -4149,7 +4149,7 @@ Partial Class SiteList
         Me.Label63.Name = "Label63"
         Me.Label63.Size = New System.Drawing.Size(90, 13)
         Me.Label63.TabIndex = 10
-        Me.Label63.Text = "Label63"
+        Me.Label63.Text = ""
         '
         'Label154
         '
@@ -4158,7 +4158,7 @@ Partial Class SiteList
         Me.Label154.Name = "Label154"
         Me.Label154.Size = New System.Drawing.Size(90, 13)
         Me.Label154.TabIndex = 11
-        Me.Label154.Text = "Label154"
+        Me.Label154.Text = ""
         '
         'Label64
         '
@@ -4167,7 +4167,7 @@ Partial Class SiteList
         Me.Label64.Name = "Label64"
         Me.Label64.Size = New System.Drawing.Size(90, 13)
         Me.Label64.TabIndex = 12
-        Me.Label64.Text = "Label64"
+        Me.Label64.Text = ""
         '
         'Label153
         '
@@ -4176,7 +4176,7 @@ Partial Class SiteList
         Me.Label153.Name = "Label153"
         Me.Label153.Size = New System.Drawing.Size(90, 13)
         Me.Label153.TabIndex = 13
-        Me.Label153.Text = "Label153"
+        Me.Label153.Text = ""
         '
         'Label65
         '
@@ -4185,7 +4185,7 @@ Partial Class SiteList
         Me.Label65.Name = "Label65"
         Me.Label65.Size = New System.Drawing.Size(90, 13)
         Me.Label65.TabIndex = 14
-        Me.Label65.Text = "Label65"
+        Me.Label65.Text = ""
         '
         'Label152
         '
@@ -4194,7 +4194,7 @@ Partial Class SiteList
         Me.Label152.Name = "Label152"
         Me.Label152.Size = New System.Drawing.Size(90, 13)
         Me.Label152.TabIndex = 15
-        Me.Label152.Text = "Label152"
+        Me.Label152.Text = ""
         '
         'Label66
         '
@@ -4203,7 +4203,7 @@ Partial Class SiteList
         Me.Label66.Name = "Label66"
         Me.Label66.Size = New System.Drawing.Size(90, 13)
         Me.Label66.TabIndex = 16
-        Me.Label66.Text = "Label66"
+        Me.Label66.Text = ""
         '
         'Label67
         '
@@ -4375,7 +4375,7 @@ Partial Class SiteList
         Me.Label126.Name = "Label126"
         Me.Label126.Size = New System.Drawing.Size(90, 13)
         Me.Label126.TabIndex = 6
-        Me.Label126.Text = "Label126"
+        Me.Label126.Text = "0"
         '
         'Label125
         '
@@ -4393,7 +4393,7 @@ Partial Class SiteList
         Me.Label124.Name = "Label124"
         Me.Label124.Size = New System.Drawing.Size(90, 13)
         Me.Label124.TabIndex = 8
-        Me.Label124.Text = "Label124"
+        Me.Label124.Text = "0"
         '
         'Label123
         '
@@ -4657,7 +4657,7 @@ Partial Class SiteList
         Me.Label130.Name = "Label130"
         Me.Label130.Size = New System.Drawing.Size(90, 13)
         Me.Label130.TabIndex = 7
-        Me.Label130.Text = "Label130"
+        Me.Label130.Text = "0"
         '
         'Label129
         '
@@ -4666,7 +4666,7 @@ Partial Class SiteList
         Me.Label129.Name = "Label129"
         Me.Label129.Size = New System.Drawing.Size(90, 13)
         Me.Label129.TabIndex = 8
-        Me.Label129.Text = "Label129"
+        Me.Label129.Text = "0"
         '
         'Label128
         '
@@ -5014,7 +5014,7 @@ Partial Class SiteList
         Me.Label137.Name = "Label137"
         Me.Label137.Size = New System.Drawing.Size(90, 13)
         Me.Label137.TabIndex = 17
-        Me.Label137.Text = "Label137"
+        Me.Label137.Text = "Cost"
         '
         'Label136
         '
@@ -5032,7 +5032,7 @@ Partial Class SiteList
         Me.Label134.Name = "Label134"
         Me.Label134.Size = New System.Drawing.Size(90, 13)
         Me.Label134.TabIndex = 19
-        Me.Label134.Text = "Label134"
+        Me.Label134.Text = "0"
         '
         'Label133
         '
@@ -5041,7 +5041,7 @@ Partial Class SiteList
         Me.Label133.Name = "Label133"
         Me.Label133.Size = New System.Drawing.Size(90, 13)
         Me.Label133.TabIndex = 20
-        Me.Label133.Text = "Label133"
+        Me.Label133.Text = "0"
         '
         'RTBOptSrvLevel
         '
@@ -5064,7 +5064,7 @@ Partial Class SiteList
         Me.Label132.Name = "Label132"
         Me.Label132.Size = New System.Drawing.Size(90, 13)
         Me.Label132.TabIndex = 23
-        Me.Label132.Text = "Label132"
+        Me.Label132.Text = "-"
         '
         'Label131
         '
@@ -7200,7 +7200,7 @@ Partial Class SiteList
         Me.Label53.Name = "Label53"
         Me.Label53.Size = New System.Drawing.Size(90, 13)
         Me.Label53.TabIndex = 27
-        Me.Label53.Text = "Label53"
+        Me.Label53.Text = "0%"
         '
         'Label161
         '

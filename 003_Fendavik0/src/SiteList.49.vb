@@ -348,7 +348,95 @@ Partial Public Class SiteList
             lblSimDCs.Text = CStr(r.Open.Count)
             lblSimCustomers.Text = CStr(mNetCustomers.Count)
         End If
+        PublishRun(SimOrOpt)
     End Sub
+
+    ' Road CO2 of one shipment per mile, in pounds: 22.4 lb of CO2 per gallon of diesel at 6.5 miles
+    ' a gallon.
+    Private Const RoadCO2PerMile As Double = 22.4 / 6.5
+
+    ''' <summary>
+    ''' Hands the last run to the analytics view as the run's own figures: per open DC (slots 1 to
+    ''' intOptSites) its name, demand, size, cost, demand × distance, demand within the service
+    ''' radius, load and capacity for Metrics; per product the demand and outbound freight for the
+    ''' cost table; and on the main window the Opt or Sim column: DCs, customers, radius
+    ''' violations, service bands, CO2 and (Sim) the cost parts.
+    ''' </summary>
+    Private Sub PublishRun(ByVal SimOrOpt As String)
+        Dim r As NetworkResult = mNetResult
+        Dim speed As Double = If(ModeSpeed(4) > 0, ModeSpeed(4), 600)
+        Dim band(3) As Decimal, demandAll As Decimal = 0, co2 As Double = 0
+        intOptSites = r.Open.Count
+        For k As Integer = 0 To 5
+            CurrentTotalQuantityAtoE(k) = 0 : CurrentTotalTransCost(k) = 0 : CurrentTotalSourcingCost(k) = 0 : CurrentTotalProductCost(k) = 0
+        Next
+        For i As Integer = 1 To r.Open.Count
+            Dim d As Integer = r.Open(i - 1)
+            Dim dc As NetworkSite = mNetCandidates(d)
+            TotalSitename(i) = dc.Row.SiteName.Trim
+            TotalQuantityperDC(i) = 0 : TotalPrdtperDC(i) = 0 : TotalDistanceperDC(i) = 0 : TotalSvcperDC(i) = 0 : TotalCapacityperDC(i) = 0
+            Dim cost As Double = 0
+            For k As Integer = 1 To 5
+                TotalCapacityperDC(i) += CDbl(dc.Quantity(k))
+            Next
+            For c As Integer = 0 To mNetCustomers.Count - 1
+                If r.ServedBy(c) <> d Then Continue For
+                Dim cu As NetworkSite = mNetCustomers(c)
+                cost += r.Trans(c) + r.WhsVar(c)
+                For k As Integer = 1 To 5
+                    Dim q As Decimal = cu.Quantity(k)
+                    If q <= 0 Then Continue For
+                    Dim size As Double = Val(CStr(cu.Row("Prdt" & k)))
+                    TotalQuantityperDC(i) += CDbl(q)
+                    TotalPrdtperDC(i) += If(size > 0, size, CDbl(q * mDefaultSizeFactor(k)))
+                    TotalDistanceperDC(i) += q * CDec(r.Dist(c))
+                    If mSrvRadius <= 0 Or r.Dist(c) <= mSrvRadius Then TotalSvcperDC(i) += CDbl(q)
+                    CurrentTotalQuantityAtoE(k) += CDbl(q)
+                    CurrentTotalTransCost(k) += CDec(OutboundTransCost(k, CStr(q), "0", mDefaultShipUnit(k), CDec(r.Dist(c)), CStr(mOutTransRate(k)),
+                                                                        CStr(mTransFixedRate(k)), cu.Category, 0, 0, 0, 0, 0, CStr(mDefaultMinCost(k))))
+                    co2 += CDbl(q) / If(mDefaultShipUnit(k) > 0, CDbl(mDefaultShipUnit(k)), 1) * r.Dist(c) * RoadCO2PerMile
+                    band(ServiceBand(r.Dist(c), speed)) += q
+                    demandAll += q
+                Next
+            Next
+            TotalInvperDC(i) = TotalQuantityperDC(i)
+            TotalMetricperDC(i) = cost + DCFixedCost(dc, CDec(TotalQuantityperDC(i)))
+        Next
+        For k As Integer = 1 To 5
+            CurrentTotalQuantityAtoE(0) += CurrentTotalQuantityAtoE(k)
+            CurrentTotalTransCost(0) += CurrentTotalTransCost(k)
+        Next
+
+        Dim f As frmMainForm = frmMainForm
+        Dim svc() As Label = If(SimOrOpt = "Opt", {f.lblOptSvc0, f.lblOptSvc1, f.lblOptSvc2, f.lblOptSvc3}, {f.lblSimSvc0, f.lblSimSvc1, f.lblSimSvc2, f.lblSimSvc3})
+        For b As Integer = 0 To 3
+            svc(b).Text = If(demandAll > 0, CStr(Math.Round(band(b) / demandAll * 100)), "0")
+        Next
+        Dim total As String = CStr(CLng(co2))
+        If SimOrOpt = "Opt" Then
+            f.lblOptDCs.Text = CStr(r.Open.Count)
+            f.txtOptCustomers.Text = CStr(mNetCustomers.Count)
+            f.lblOptDisViolNo.Text = CStr(intViolations(1))
+            f.lblMainOptSourcesCO2.Text = "0" : f.lblMainOptInbTransCO2.Text = "0" : f.lblMainOptDCsCO2.Text = "0"
+            f.lblMainOptOutTransCO2.Text = total : f.lblMainOptCO2.Text = total
+        Else
+            f.lblSimDCs.Text = CStr(r.Open.Count)
+            f.lblSimCustomers.Text = CStr(mNetCustomers.Count)
+            f.lblSimDisViolNo.Text = CStr(intViolations(1))
+            f.lblSimWhsFx.Text = CStr(CLng(r.WhsFixed)) : f.lblSimWhsVr.Text = CStr(CLng(r.WhsVarCost)) : f.lblSimPrdtCost.Text = "0"
+            f.lblSimTransCost.Text = CStr(CLng(r.TransCost)) : f.lblSimCost.Text = CStr(CLng(r.Total))
+            f.lblMainSimSourcesCO2.Text = "0" : f.lblMainSimInbTransCO2.Text = "0" : f.lblMainSimDCsCO2.Text = "0"
+            f.lblMainSimOutTransCO2.Text = total : f.lblMainSimCO2.Text = total
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Delivery band of a lane at speed miles a day: 0 under one day, 1 for one to two days, 2 for two
+    ''' to three, 3 beyond.
+    ''' </summary>
+    Private Shared Function ServiceBand(ByVal dist As Double, ByVal speed As Double) As Integer
+        Return CInt(Math.Min(3, Math.Floor(dist / speed)))
+    End Function
 
     Private Shared Function RegionOf(ByVal s As NetworkSite) As String
         Return If(IsDBNull(s.Row("Region")), "", CStr(s.Row("Region")))

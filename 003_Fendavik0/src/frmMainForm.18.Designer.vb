@@ -1577,7 +1577,7 @@ Partial Class frmMainForm
         Me.lblSimWhsFx.Name = "lblSimWhsFx"
         Me.lblSimWhsFx.Size = New System.Drawing.Size(62, 15)
         Me.lblSimWhsFx.TabIndex = 6
-        Me.lblSimWhsFx.Text = "Sim Whs Fx"
+        Me.lblSimWhsFx.Text = "0"
         Me.lblSimWhsFx.AutoSize = False
         '
         'txtSrvRadius
@@ -1609,7 +1609,7 @@ Partial Class frmMainForm
         Me.lblSimTransCost.Name = "lblSimTransCost"
         Me.lblSimTransCost.Size = New System.Drawing.Size(62, 15)
         Me.lblSimTransCost.TabIndex = 10
-        Me.lblSimTransCost.Text = "Sim Trans Cost"
+        Me.lblSimTransCost.Text = "0"
         Me.lblSimTransCost.AutoSize = False
         '
         'txtDisplayRegion
@@ -1726,7 +1726,7 @@ Partial Class frmMainForm
         Me.lblSimWhsVr.Name = "lblSimWhsVr"
         Me.lblSimWhsVr.Size = New System.Drawing.Size(62, 15)
         Me.lblSimWhsVr.TabIndex = 8
-        Me.lblSimWhsVr.Text = "Sim Whs Vr"
+        Me.lblSimWhsVr.Text = "0"
         Me.lblSimWhsVr.AutoSize = False
         '
         'txtOptPrdtCost
@@ -1742,7 +1742,7 @@ Partial Class frmMainForm
         Me.lblSimPrdtCost.Name = "lblSimPrdtCost"
         Me.lblSimPrdtCost.Size = New System.Drawing.Size(62, 15)
         Me.lblSimPrdtCost.TabIndex = 12
-        Me.lblSimPrdtCost.Text = "Sim Prdt Cost"
+        Me.lblSimPrdtCost.Text = "0"
         Me.lblSimPrdtCost.AutoSize = False
         '
         'Label3
@@ -1996,7 +1996,7 @@ Partial Class frmMainForm
         Me.lblSimCost.Name = "lblSimCost"
         Me.lblSimCost.Size = New System.Drawing.Size(100, 15)
         Me.lblSimCost.TabIndex = 2
-        Me.lblSimCost.Text = "Sim Cost"
+        Me.lblSimCost.Text = "0"
         Me.lblSimCost.AutoSize = False
         '
         'txtOptCost
@@ -2071,7 +2071,7 @@ Partial Class frmMainForm
         Me.lblSimDCs.Name = "lblSimDCs"
         Me.lblSimDCs.Size = New System.Drawing.Size(100, 15)
         Me.lblSimDCs.TabIndex = 4
-        Me.lblSimDCs.Text = "Sim DCs"
+        Me.lblSimDCs.Text = "0"
         Me.lblSimDCs.AutoSize = False
         '
         'lblSimCustomers
@@ -2080,7 +2080,7 @@ Partial Class frmMainForm
         Me.lblSimCustomers.Name = "lblSimCustomers"
         Me.lblSimCustomers.Size = New System.Drawing.Size(100, 15)
         Me.lblSimCustomers.TabIndex = 6
-        Me.lblSimCustomers.Text = "Sim Customers"
+        Me.lblSimCustomers.Text = "0"
         Me.lblSimCustomers.AutoSize = False
         '
         'lblSimSuppliers
@@ -2383,7 +2383,7 @@ Partial Class frmMainForm
         Me.lblMainSimCO2.Name = "lblMainSimCO2"
         Me.lblMainSimCO2.Size = New System.Drawing.Size(100, 15)
         Me.lblMainSimCO2.TabIndex = 20
-        Me.lblMainSimCO2.Text = "Main Sim CO2"
+        Me.lblMainSimCO2.Text = "0"
         Me.lblMainSimCO2.AutoSize = False
         '
         'Label142
@@ -2401,7 +2401,7 @@ Partial Class frmMainForm
         Me.lblMainOptCO2.Name = "lblMainOptCO2"
         Me.lblMainOptCO2.Size = New System.Drawing.Size(100, 15)
         Me.lblMainOptCO2.TabIndex = 22
-        Me.lblMainOptCO2.Text = "Main Opt CO2"
+        Me.lblMainOptCO2.Text = "0"
         Me.lblMainOptCO2.AutoSize = False
         '
         'DefaultsToolStripMenuItem
@@ -2458,7 +2458,7 @@ Partial Class frmMainForm
         Me.lblMainOptSourcesCO2.Name = "lblMainOptSourcesCO2"
         Me.lblMainOptSourcesCO2.Size = New System.Drawing.Size(100, 15)
         Me.lblMainOptSourcesCO2.TabIndex = 23
-        Me.lblMainOptSourcesCO2.Text = "Main Opt Sources CO2"
+        Me.lblMainOptSourcesCO2.Text = "0"
         Me.lblMainOptSourcesCO2.AutoSize = False
         '
         'lblMainOptInbTransCO2
@@ -2467,7 +2467,7 @@ Partial Class frmMainForm
         Me.lblMainOptInbTransCO2.Name = "lblMainOptInbTransCO2"
         Me.lblMainOptInbTransCO2.Size = New System.Drawing.Size(100, 15)
         Me.lblMainOptInbTransCO2.TabIndex = 24
-        Me.lblMainOptInbTransCO2.Text = "Main Opt Inb Trans CO2"
+        Me.lblMainOptInbTransCO2.Text = "0"
         Me.lblMainOptInbTransCO2.AutoSize = False
         '
         'lblMainOptDCsCO2
@@ -2476,7 +2476,7 @@ Partial Class frmMainForm
         Me.lblMainOptDCsCO2.Name = "lblMainOptDCsCO2"
         Me.lblMainOptDCsCO2.Size = New System.Drawing.Size(100, 15)
         Me.lblMainOptDCsCO2.TabIndex = 25
-        Me.lblMainOptDCsCO2.Text = "Main Opt DCs CO2"
+        Me.lblMainOptDCsCO2.Text = "0"
         Me.lblMainOptDCsCO2.AutoSize = False
         '
         'lblMainOptOutTransCO2
@@ -2485,7 +2485,7 @@ Partial Class frmMainForm
         Me.lblMainOptOutTransCO2.Name = "lblMainOptOutTransCO2"
         Me.lblMainOptOutTransCO2.Size = New System.Drawing.Size(100, 15)
         Me.lblMainOptOutTransCO2.TabIndex = 26
-        Me.lblMainOptOutTransCO2.Text = "Main Opt Out Trans CO2"
+        Me.lblMainOptOutTransCO2.Text = "0"
         Me.lblMainOptOutTransCO2.AutoSize = False
         '
         'lblMainSimInbTransCO2
@@ -2494,7 +2494,7 @@ Partial Class frmMainForm
         Me.lblMainSimInbTransCO2.Name = "lblMainSimInbTransCO2"
         Me.lblMainSimInbTransCO2.Size = New System.Drawing.Size(100, 15)
         Me.lblMainSimInbTransCO2.TabIndex = 27
-        Me.lblMainSimInbTransCO2.Text = "Main Sim Inb Trans CO2"
+        Me.lblMainSimInbTransCO2.Text = "0"
         Me.lblMainSimInbTransCO2.AutoSize = False
         '
         'lblMainSimDCsCO2
@@ -2503,7 +2503,7 @@ Partial Class frmMainForm
         Me.lblMainSimDCsCO2.Name = "lblMainSimDCsCO2"
         Me.lblMainSimDCsCO2.Size = New System.Drawing.Size(100, 15)
         Me.lblMainSimDCsCO2.TabIndex = 28
-        Me.lblMainSimDCsCO2.Text = "Main Sim DCs CO2"
+        Me.lblMainSimDCsCO2.Text = "0"
         Me.lblMainSimDCsCO2.AutoSize = False
         '
         'lblMainSimOutTransCO2
@@ -2512,7 +2512,7 @@ Partial Class frmMainForm
         Me.lblMainSimOutTransCO2.Name = "lblMainSimOutTransCO2"
         Me.lblMainSimOutTransCO2.Size = New System.Drawing.Size(100, 15)
         Me.lblMainSimOutTransCO2.TabIndex = 29
-        Me.lblMainSimOutTransCO2.Text = "Main Sim Out Trans CO2"
+        Me.lblMainSimOutTransCO2.Text = "0"
         Me.lblMainSimOutTransCO2.AutoSize = False
         '
         'lblMainSimSourcesCO2
@@ -2521,7 +2521,7 @@ Partial Class frmMainForm
         Me.lblMainSimSourcesCO2.Name = "lblMainSimSourcesCO2"
         Me.lblMainSimSourcesCO2.Size = New System.Drawing.Size(100, 15)
         Me.lblMainSimSourcesCO2.TabIndex = 30
-        Me.lblMainSimSourcesCO2.Text = "Main Sim Sources CO2"
+        Me.lblMainSimSourcesCO2.Text = "0"
         Me.lblMainSimSourcesCO2.AutoSize = False
         '
         'cbx100pt
@@ -2818,7 +2818,7 @@ Partial Class frmMainForm
         Me.lblShowOrHide.Name = "lblShowOrHide"
         Me.lblShowOrHide.Size = New System.Drawing.Size(60, 15)
         Me.lblShowOrHide.TabIndex = 31
-        Me.lblShowOrHide.Text = "Show Or Hide"
+        Me.lblShowOrHide.Text = "111111111"
         Me.lblShowOrHide.AutoSize = False
         '
         'MapPaletteToolStripMenuItem
@@ -2850,7 +2850,7 @@ Partial Class frmMainForm
         Me.lblOptSrcViolation.Name = "lblOptSrcViolation"
         Me.lblOptSrcViolation.Size = New System.Drawing.Size(100, 15)
         Me.lblOptSrcViolation.TabIndex = 31
-        Me.lblOptSrcViolation.Text = "Opt Src Violation"
+        Me.lblOptSrcViolation.Text = "0"
         Me.lblOptSrcViolation.AutoSize = False
         '
         'lblOptDCViolation
@@ -2859,7 +2859,7 @@ Partial Class frmMainForm
         Me.lblOptDCViolation.Name = "lblOptDCViolation"
         Me.lblOptDCViolation.Size = New System.Drawing.Size(100, 15)
         Me.lblOptDCViolation.TabIndex = 32
-        Me.lblOptDCViolation.Text = "Opt DC Violation"
+        Me.lblOptDCViolation.Text = "0"
         Me.lblOptDCViolation.AutoSize = False
         '
         'lblSimSrcViolation
@@ -2868,7 +2868,7 @@ Partial Class frmMainForm
         Me.lblSimSrcViolation.Name = "lblSimSrcViolation"
         Me.lblSimSrcViolation.Size = New System.Drawing.Size(100, 15)
         Me.lblSimSrcViolation.TabIndex = 33
-        Me.lblSimSrcViolation.Text = "Sim Src Violation"
+        Me.lblSimSrcViolation.Text = "0"
         Me.lblSimSrcViolation.AutoSize = False
         '
         'lblSimDCViolation
@@ -2877,7 +2877,7 @@ Partial Class frmMainForm
         Me.lblSimDCViolation.Name = "lblSimDCViolation"
         Me.lblSimDCViolation.Size = New System.Drawing.Size(100, 15)
         Me.lblSimDCViolation.TabIndex = 34
-        Me.lblSimDCViolation.Text = "Sim DC Violation"
+        Me.lblSimDCViolation.Text = "0"
         Me.lblSimDCViolation.AutoSize = False
         '
         'llblCurrentProject
@@ -3157,7 +3157,7 @@ Partial Class frmMainForm
         Me.lblPorts.Name = "lblPorts"
         Me.lblPorts.Size = New System.Drawing.Size(100, 15)
         Me.lblPorts.TabIndex = 9
-        Me.lblPorts.Text = "Ports"
+        Me.lblPorts.Text = "___0"
         Me.lblPorts.AutoSize = False
         '
         'lblSuppliers
@@ -3166,7 +3166,7 @@ Partial Class frmMainForm
         Me.lblSuppliers.Name = "lblSuppliers"
         Me.lblSuppliers.Size = New System.Drawing.Size(100, 15)
         Me.lblSuppliers.TabIndex = 6
-        Me.lblSuppliers.Text = "Suppliers"
+        Me.lblSuppliers.Text = "_______0"
         Me.lblSuppliers.AutoSize = False
         '
         'lblCustomers
@@ -3175,7 +3175,7 @@ Partial Class frmMainForm
         Me.lblCustomers.Name = "lblCustomers"
         Me.lblCustomers.Size = New System.Drawing.Size(100, 15)
         Me.lblCustomers.TabIndex = 24
-        Me.lblCustomers.Text = "Customers"
+        Me.lblCustomers.Text = "__0"
         Me.lblCustomers.AutoSize = False
         '
         'lblVehicles
@@ -3184,7 +3184,7 @@ Partial Class frmMainForm
         Me.lblVehicles.Name = "lblVehicles"
         Me.lblVehicles.Size = New System.Drawing.Size(100, 15)
         Me.lblVehicles.TabIndex = 27
-        Me.lblVehicles.Text = "Vehicles"
+        Me.lblVehicles.Text = "_______0"
         Me.lblVehicles.AutoSize = False
         '
         'lblIntermodals
@@ -3193,7 +3193,7 @@ Partial Class frmMainForm
         Me.lblIntermodals.Name = "lblIntermodals"
         Me.lblIntermodals.Size = New System.Drawing.Size(100, 15)
         Me.lblIntermodals.TabIndex = 12
-        Me.lblIntermodals.Text = "Intermodals"
+        Me.lblIntermodals.Text = "__0"
         Me.lblIntermodals.AutoSize = False
         '
         'lblCrossDocks
@@ -3202,7 +3202,7 @@ Partial Class frmMainForm
         Me.lblCrossDocks.Name = "lblCrossDocks"
         Me.lblCrossDocks.Size = New System.Drawing.Size(100, 15)
         Me.lblCrossDocks.TabIndex = 15
-        Me.lblCrossDocks.Text = "Cross Docks"
+        Me.lblCrossDocks.Text = "____0"
         Me.lblCrossDocks.AutoSize = False
         '
         'lblDCs
@@ -3211,7 +3211,7 @@ Partial Class frmMainForm
         Me.lblDCs.Name = "lblDCs"
         Me.lblDCs.Size = New System.Drawing.Size(100, 15)
         Me.lblDCs.TabIndex = 21
-        Me.lblDCs.Text = "DCs"
+        Me.lblDCs.Text = "____0"
         Me.lblDCs.AutoSize = False
         '
         'lblWhses
@@ -3220,7 +3220,7 @@ Partial Class frmMainForm
         Me.lblWhses.Name = "lblWhses"
         Me.lblWhses.Size = New System.Drawing.Size(100, 15)
         Me.lblWhses.TabIndex = 18
-        Me.lblWhses.Text = "Whses"
+        Me.lblWhses.Text = "__0"
         Me.lblWhses.AutoSize = False
         '
         'pbIntermodal
@@ -3324,7 +3324,7 @@ Partial Class frmMainForm
         Me.lblMiKm.Name = "lblMiKm"
         Me.lblMiKm.Size = New System.Drawing.Size(60, 15)
         Me.lblMiKm.TabIndex = 32
-        Me.lblMiKm.Text = "Mi Km"
+        Me.lblMiKm.Text = "Mi"
         Me.lblMiKm.AutoSize = False
         '
         'tsbSelect
@@ -4393,7 +4393,7 @@ Partial Class frmMainForm
         Me.radGMD_500.Name = "radGMD_500"
         Me.radGMD_500.Size = New System.Drawing.Size(120, 17)
         Me.radGMD_500.TabIndex = 9
-        Me.radGMD_500.Text = "GMD 500"
+        Me.radGMD_500.Text = "500"
         Me.radGMD_500.UseVisualStyleBackColor = True
         '
         'lblGMD
@@ -4402,7 +4402,7 @@ Partial Class frmMainForm
         Me.lblGMD.Name = "lblGMD"
         Me.lblGMD.Size = New System.Drawing.Size(100, 15)
         Me.lblGMD.TabIndex = 0
-        Me.lblGMD.Text = "GMD"
+        Me.lblGMD.Text = "0"
         Me.lblGMD.AutoSize = False
         '
         'radGMD_250
@@ -4411,7 +4411,7 @@ Partial Class frmMainForm
         Me.radGMD_250.Name = "radGMD_250"
         Me.radGMD_250.Size = New System.Drawing.Size(120, 17)
         Me.radGMD_250.TabIndex = 8
-        Me.radGMD_250.Text = "GMD 250"
+        Me.radGMD_250.Text = "250"
         Me.radGMD_250.UseVisualStyleBackColor = True
         '
         'radGMD_0
@@ -4429,7 +4429,7 @@ Partial Class frmMainForm
         Me.radGMD_100.Name = "radGMD_100"
         Me.radGMD_100.Size = New System.Drawing.Size(120, 17)
         Me.radGMD_100.TabIndex = 7
-        Me.radGMD_100.Text = "GMD 100"
+        Me.radGMD_100.Text = "100"
         Me.radGMD_100.UseVisualStyleBackColor = True
         '
         'radGMD_2
@@ -4438,7 +4438,7 @@ Partial Class frmMainForm
         Me.radGMD_2.Name = "radGMD_2"
         Me.radGMD_2.Size = New System.Drawing.Size(120, 17)
         Me.radGMD_2.TabIndex = 2
-        Me.radGMD_2.Text = "GMD 2"
+        Me.radGMD_2.Text = "2"
         Me.radGMD_2.UseVisualStyleBackColor = True
         '
         'radGMD_50
@@ -4447,7 +4447,7 @@ Partial Class frmMainForm
         Me.radGMD_50.Name = "radGMD_50"
         Me.radGMD_50.Size = New System.Drawing.Size(120, 17)
         Me.radGMD_50.TabIndex = 6
-        Me.radGMD_50.Text = "GMD 50"
+        Me.radGMD_50.Text = "50"
         Me.radGMD_50.UseVisualStyleBackColor = True
         '
         'radGMD_5
@@ -4456,7 +4456,7 @@ Partial Class frmMainForm
         Me.radGMD_5.Name = "radGMD_5"
         Me.radGMD_5.Size = New System.Drawing.Size(120, 17)
         Me.radGMD_5.TabIndex = 3
-        Me.radGMD_5.Text = "GMD 5"
+        Me.radGMD_5.Text = "5"
         Me.radGMD_5.UseVisualStyleBackColor = True
         '
         'radGMD_25
@@ -4465,7 +4465,7 @@ Partial Class frmMainForm
         Me.radGMD_25.Name = "radGMD_25"
         Me.radGMD_25.Size = New System.Drawing.Size(120, 17)
         Me.radGMD_25.TabIndex = 5
-        Me.radGMD_25.Text = "GMD 25"
+        Me.radGMD_25.Text = "25"
         Me.radGMD_25.UseVisualStyleBackColor = True
         '
         'radGMD_10
@@ -4474,7 +4474,7 @@ Partial Class frmMainForm
         Me.radGMD_10.Name = "radGMD_10"
         Me.radGMD_10.Size = New System.Drawing.Size(120, 17)
         Me.radGMD_10.TabIndex = 4
-        Me.radGMD_10.Text = "GMD 10"
+        Me.radGMD_10.Text = "10"
         Me.radGMD_10.UseVisualStyleBackColor = True
         '
         'lblTaskMonitor
@@ -5342,7 +5342,7 @@ Partial Class frmMainForm
         Me.lblOptDisViolMi.Name = "lblOptDisViolMi"
         Me.lblOptDisViolMi.Size = New System.Drawing.Size(100, 15)
         Me.lblOptDisViolMi.TabIndex = 39
-        Me.lblOptDisViolMi.Text = "Opt Dis Viol Mi"
+        Me.lblOptDisViolMi.Text = "0"
         Me.lblOptDisViolMi.AutoSize = False
         '
         'lblOptDisViolNo
@@ -5351,7 +5351,7 @@ Partial Class frmMainForm
         Me.lblOptDisViolNo.Name = "lblOptDisViolNo"
         Me.lblOptDisViolNo.Size = New System.Drawing.Size(100, 15)
         Me.lblOptDisViolNo.TabIndex = 40
-        Me.lblOptDisViolNo.Text = "Opt Dis Viol No"
+        Me.lblOptDisViolNo.Text = "0"
         Me.lblOptDisViolNo.AutoSize = False
         '
         'lblSimDisViolMi
@@ -5360,7 +5360,7 @@ Partial Class frmMainForm
         Me.lblSimDisViolMi.Name = "lblSimDisViolMi"
         Me.lblSimDisViolMi.Size = New System.Drawing.Size(100, 15)
         Me.lblSimDisViolMi.TabIndex = 41
-        Me.lblSimDisViolMi.Text = "Sim Dis Viol Mi"
+        Me.lblSimDisViolMi.Text = "0"
         Me.lblSimDisViolMi.AutoSize = False
         '
         'lblSimDisViolNo
@@ -5369,7 +5369,7 @@ Partial Class frmMainForm
         Me.lblSimDisViolNo.Name = "lblSimDisViolNo"
         Me.lblSimDisViolNo.Size = New System.Drawing.Size(100, 15)
         Me.lblSimDisViolNo.TabIndex = 42
-        Me.lblSimDisViolNo.Text = "Sim Dis Viol No"
+        Me.lblSimDisViolNo.Text = "0"
         Me.lblSimDisViolNo.AutoSize = False
         '
         'lblOptDCs
@@ -5378,7 +5378,7 @@ Partial Class frmMainForm
         Me.lblOptDCs.Name = "lblOptDCs"
         Me.lblOptDCs.Size = New System.Drawing.Size(100, 15)
         Me.lblOptDCs.TabIndex = 5
-        Me.lblOptDCs.Text = "Opt DCs"
+        Me.lblOptDCs.Text = "0"
         Me.lblOptDCs.AutoSize = False
         '
         'Panel17
@@ -5776,7 +5776,7 @@ Partial Class frmMainForm
         Me.lblSimSvc2.Name = "lblSimSvc2"
         Me.lblSimSvc2.Size = New System.Drawing.Size(100, 15)
         Me.lblSimSvc2.TabIndex = 45
-        Me.lblSimSvc2.Text = "Sim Svc2"
+        Me.lblSimSvc2.Text = "0"
         Me.lblSimSvc2.AutoSize = False
         '
         'lblSimSvc3
@@ -5785,7 +5785,7 @@ Partial Class frmMainForm
         Me.lblSimSvc3.Name = "lblSimSvc3"
         Me.lblSimSvc3.Size = New System.Drawing.Size(100, 15)
         Me.lblSimSvc3.TabIndex = 46
-        Me.lblSimSvc3.Text = "Sim Svc3"
+        Me.lblSimSvc3.Text = "0"
         Me.lblSimSvc3.AutoSize = False
         '
         'lblSimSvc1
@@ -5794,7 +5794,7 @@ Partial Class frmMainForm
         Me.lblSimSvc1.Name = "lblSimSvc1"
         Me.lblSimSvc1.Size = New System.Drawing.Size(100, 15)
         Me.lblSimSvc1.TabIndex = 44
-        Me.lblSimSvc1.Text = "Sim Svc1"
+        Me.lblSimSvc1.Text = "0"
         Me.lblSimSvc1.AutoSize = False
         '
         'lblOptSvc3
@@ -5803,7 +5803,7 @@ Partial Class frmMainForm
         Me.lblOptSvc3.Name = "lblOptSvc3"
         Me.lblOptSvc3.Size = New System.Drawing.Size(100, 15)
         Me.lblOptSvc3.TabIndex = 50
-        Me.lblOptSvc3.Text = "Opt Svc3"
+        Me.lblOptSvc3.Text = "0"
         Me.lblOptSvc3.AutoSize = False
         '
         'lblOptSvc2
@@ -5812,7 +5812,7 @@ Partial Class frmMainForm
         Me.lblOptSvc2.Name = "lblOptSvc2"
         Me.lblOptSvc2.Size = New System.Drawing.Size(100, 15)
         Me.lblOptSvc2.TabIndex = 49
-        Me.lblOptSvc2.Text = "Opt Svc2"
+        Me.lblOptSvc2.Text = "0"
         Me.lblOptSvc2.AutoSize = False
         '
         'lblSimSvc0
@@ -5821,7 +5821,7 @@ Partial Class frmMainForm
         Me.lblSimSvc0.Name = "lblSimSvc0"
         Me.lblSimSvc0.Size = New System.Drawing.Size(100, 15)
         Me.lblSimSvc0.TabIndex = 43
-        Me.lblSimSvc0.Text = "Sim Svc0"
+        Me.lblSimSvc0.Text = "0"
         Me.lblSimSvc0.AutoSize = False
         '
         'lblOptSvc1
@@ -5830,7 +5830,7 @@ Partial Class frmMainForm
         Me.lblOptSvc1.Name = "lblOptSvc1"
         Me.lblOptSvc1.Size = New System.Drawing.Size(100, 15)
         Me.lblOptSvc1.TabIndex = 48
-        Me.lblOptSvc1.Text = "Opt Svc1"
+        Me.lblOptSvc1.Text = "0"
         Me.lblOptSvc1.AutoSize = False
         '
         'lblOptSvc0
@@ -5839,7 +5839,7 @@ Partial Class frmMainForm
         Me.lblOptSvc0.Name = "lblOptSvc0"
         Me.lblOptSvc0.Size = New System.Drawing.Size(100, 15)
         Me.lblOptSvc0.TabIndex = 47
-        Me.lblOptSvc0.Text = "Opt Svc0"
+        Me.lblOptSvc0.Text = "0"
         Me.lblOptSvc0.AutoSize = False
         '
         'radCount
@@ -6927,7 +6927,7 @@ Partial Class frmMainForm
         Me.lblOptResults.Name = "lblOptResults"
         Me.lblOptResults.Size = New System.Drawing.Size(100, 15)
         Me.lblOptResults.TabIndex = 0
-        Me.lblOptResults.Text = "Opt Results"
+        Me.lblOptResults.Text = ""
         Me.lblOptResults.AutoSize = False
         '
         'lblSimResults
@@ -6936,7 +6936,7 @@ Partial Class frmMainForm
         Me.lblSimResults.Name = "lblSimResults"
         Me.lblSimResults.Size = New System.Drawing.Size(100, 15)
         Me.lblSimResults.TabIndex = 1
-        Me.lblSimResults.Text = "Sim Results"
+        Me.lblSimResults.Text = ""
         Me.lblSimResults.AutoSize = False
         '
         'lblModelresultsOptServiceLevel
@@ -6945,7 +6945,7 @@ Partial Class frmMainForm
         Me.lblModelresultsOptServiceLevel.Name = "lblModelresultsOptServiceLevel"
         Me.lblModelresultsOptServiceLevel.Size = New System.Drawing.Size(100, 15)
         Me.lblModelresultsOptServiceLevel.TabIndex = 53
-        Me.lblModelresultsOptServiceLevel.Text = "Modelresults Opt Service Level"
+        Me.lblModelresultsOptServiceLevel.Text = "   -"
         Me.lblModelresultsOptServiceLevel.AutoSize = False
         '
         'lblModelResultsSimServiceLevel
@@ -6954,7 +6954,7 @@ Partial Class frmMainForm
         Me.lblModelResultsSimServiceLevel.Name = "lblModelResultsSimServiceLevel"
         Me.lblModelResultsSimServiceLevel.Size = New System.Drawing.Size(100, 15)
         Me.lblModelResultsSimServiceLevel.TabIndex = 54
-        Me.lblModelResultsSimServiceLevel.Text = "Model Results Sim Service Level"
+        Me.lblModelResultsSimServiceLevel.Text = "   -"
         Me.lblModelResultsSimServiceLevel.AutoSize = False
         '
         'btnSourcingOptimization
@@ -7030,7 +7030,7 @@ Partial Class frmMainForm
         Me.lblTurns1.Name = "lblTurns1"
         Me.lblTurns1.Size = New System.Drawing.Size(100, 15)
         Me.lblTurns1.TabIndex = 0
-        Me.lblTurns1.Text = "Turns1"
+        Me.lblTurns1.Text = "1"
         Me.lblTurns1.AutoSize = False
         '
         'SelectDCsCustomersInTheCurrentSolutionToolStripMenuItem
@@ -8873,7 +8873,7 @@ Partial Class frmMainForm
         Me.lblRadiusofService.Name = "lblRadiusofService"
         Me.lblRadiusofService.Size = New System.Drawing.Size(62, 15)
         Me.lblRadiusofService.TabIndex = 4
-        Me.lblRadiusofService.Text = "Radiusof Service"
+        Me.lblRadiusofService.Text = "0"
         Me.lblRadiusofService.AutoSize = False
         Me.lblRadiusofService.Visible = False
         '
@@ -8883,7 +8883,7 @@ Partial Class frmMainForm
         Me.lblNumberofSites.Name = "lblNumberofSites"
         Me.lblNumberofSites.Size = New System.Drawing.Size(62, 15)
         Me.lblNumberofSites.TabIndex = 1
-        Me.lblNumberofSites.Text = "Numberof Sites"
+        Me.lblNumberofSites.Text = ""
         Me.lblNumberofSites.AutoSize = False
         Me.lblNumberofSites.Visible = False
         '
@@ -8985,7 +8985,7 @@ Partial Class frmMainForm
         Me.lblServiceLevelPercentage.Name = "lblServiceLevelPercentage"
         Me.lblServiceLevelPercentage.Size = New System.Drawing.Size(62, 15)
         Me.lblServiceLevelPercentage.TabIndex = 7
-        Me.lblServiceLevelPercentage.Text = "Service Level Percentage"
+        Me.lblServiceLevelPercentage.Text = "0"
         Me.lblServiceLevelPercentage.AutoSize = False
         Me.lblServiceLevelPercentage.Visible = False
         '
