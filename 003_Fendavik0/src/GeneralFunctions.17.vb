@@ -95,12 +95,13 @@ Partial Module GeneralFunctions
 
     ''' <summary>
     ''' Writes a report file in the working folder through the what-if panel's report writer,
-    ''' for frmMainForm and SiteList, which call Reports as their own.
+    ''' for frmMainForm and SiteList, which call Reports as their own. The one writer is kept: under
+    ''' Mono, disposing a panel's web browser leaves the program's other browsers failing on the next
+    ''' message box.
     ''' </summary>
     Friend Sub Reports(ByVal ReportFile As String, ByVal ReportText As String)
-        Using writer As New WhatifAnalysis
-            writer.Reports(ReportFile, ReportText)
-        End Using
+        Static writer As New WhatifAnalysis
+        writer.Reports(ReportFile, ReportText)
     End Sub
 
 End Module

@@ -8884,7 +8884,7 @@ Partial Class frmMainForm
         Me.lblNumberofSites.Name = "lblNumberofSites"
         Me.lblNumberofSites.Size = New System.Drawing.Size(62, 15)
         Me.lblNumberofSites.TabIndex = 1
-        Me.lblNumberofSites.Text = ""
+        Me.lblNumberofSites.Text = "0"
         Me.lblNumberofSites.AutoSize = False
         Me.lblNumberofSites.Visible = False
         '
