@@ -15,6 +15,7 @@ Public Class AnalyticsTests
     Private oldDir As String
     Private userID As Integer
     Private messages As New List(Of String)
+    Private answering As Timer
 
     <SetUp>
     Public Sub SetUp()
@@ -36,6 +37,7 @@ Public Class AnalyticsTests
 
     <TearDown>
     Public Sub TearDown()
+        answering.Dispose()
         ' A fresh main window for the next test: setting the default instance to Nothing disposes it.
         Dim forms As Object = FormsProperty.GetValue(Nothing)
         forms.GetType().GetProperty("frmMainForm").SetValue(forms, Nothing)
@@ -217,8 +219,8 @@ Public Class AnalyticsTests
 
     ' Every message box is answered with its default button; its texts are kept.
     Private Sub RecordMessageBoxes()
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
+        answering = New Timer With {.Interval = 100}
+        AddHandler answering.Tick, Sub()
                                For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
                                    If Not f.GetType().FullName.Contains("MessageBox") Then Continue For
                                    For Each fi As FieldInfo In f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
@@ -227,7 +229,7 @@ Public Class AnalyticsTests
                                    f.DialogResult = DialogResult.OK
                                Next
                            End Sub
-        t.Start()
+        answering.Start()
     End Sub
 
 End Class
