@@ -407,7 +407,6 @@ Partial Public Class SiteList
             TotalMetricperDC(i) = cost + DCFixedCost(dc, CDec(TotalQuantityperDC(i)))
         Next
         For k As Integer = 1 To 5
-            CurrentTotalQuantityAtoE(0) += CurrentTotalQuantityAtoE(k)
             CurrentTotalTransCost(0) += CurrentTotalTransCost(k)
         Next
 
