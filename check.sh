@@ -9,6 +9,9 @@ for p in $projects; do
 done
 runner=$(ls ~/.nuget/packages/nunit.consolerunner/*/tools/nunit3-console.exe | tail -n 1)
 status=0
+# Mono's file dialog falls back to the Desktop folder when its last folder (a removed test folder) is gone,
+# and stops on a message box when that folder is missing too.
+mkdir -p "$HOME/Desktop"
 for p in $projects; do
   n=$(basename "$p")
   xvfb-run -a mono "$runner" "$p/bin/Release/net48/$n.dll" --noresult --noheader || status=1

@@ -1435,7 +1435,7 @@ Partial Class SiteList
         Me.grpMonitor.Controls.Add(Me.AnalyticsScreen)
         Me.grpMonitor.Controls.Add(Me.Panel10)
         Me.grpMonitor.Controls.Add(Me.Panel9)
-        Me.grpMonitor.Location = New System.Drawing.Point(910, 419)
+        Me.grpMonitor.Location = New System.Drawing.Point(295, 0)
         Me.grpMonitor.Name = "grpMonitor"
         Me.grpMonitor.Size = New System.Drawing.Size(606, 1473)
         Me.grpMonitor.TabIndex = 12
