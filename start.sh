@@ -61,6 +61,10 @@ case "$name" in
       n=${f##*/}
       for t in "$n" "Install FolderData/$n" "Install FolderData\\$n"; do ln -sfn "$f" "$t"; done
     done
+    # Map seeds: the map job writes c:/LSTemp/MapFile.html and MapPoint.txt only when its seed is in
+    # "C:/Program Files (x86)/Logix9.0/Data/". Reports open in "Notepad.exe" (the stand-in, on PATH).
+    mkdir -p "$wif/Data" bin; for n in MapFile.html MapPoint.txt; do ln -sfn "$root/$src/Data/$n" "$wif/Data/$n"; done
+    ln -sfn "$root/stubs/Notepad/Notepad.exe" bin/Notepad.exe; export PATH="$work/bin:$PATH"
     ;;
 esac
 if [ -n "${DISPLAY:-}" ]; then exec mono "$exe"; else exec xvfb-run -a mono "$exe"; fi

@@ -93,14 +93,18 @@ Partial Module GeneralFunctions
         Next
     End Sub
 
+    ' The what-if panel that writes the reports, made on first use and kept: disposing it would
+    ' dispose its WebBrowser, which under Mono leaves the window's other browsers without an
+    ' engine, so that the next message box throws.
+    Private reportWriter As WhatifAnalysis
+
     ''' <summary>
     ''' Writes a report file in the working folder through the what-if panel's report writer,
     ''' for frmMainForm and SiteList, which call Reports as their own.
     ''' </summary>
     Friend Sub Reports(ByVal ReportFile As String, ByVal ReportText As String)
-        Using writer As New WhatifAnalysis
-            writer.Reports(ReportFile, ReportText)
-        End Using
+        If reportWriter Is Nothing Then reportWriter = New WhatifAnalysis
+        reportWriter.Reports(ReportFile, ReportText)
     End Sub
 
 End Module

@@ -90,12 +90,16 @@ Partial Public Class SiteList
         whsVar = 0
         For k As Integer = 1 To 5
             If c.Quantity(k) > 0 Then
-                trans += OutboundTransCost(k, CStr(c.Quantity(k)), "0", mDefaultShipUnit(k), CDec(dist), CStr(mOutTransRate(k)), CStr(mTransFixedRate(k)),
-                                           c.Category, 0, 0, 0, 0, 0, CStr(mDefaultMinCost(k)))
+                trans += ProductTransCost(k, c, dist)
                 whsVar += CDbl(c.Quantity(k) * mworld_Leaders(k))
             End If
         Next
         Return trans + whsVar
+    End Function
+
+    Private Function ProductTransCost(ByVal k As Integer, ByVal c As NetworkSite, ByVal dist As Single) As Double
+        Return OutboundTransCost(k, CStr(c.Quantity(k)), "0", mDefaultShipUnit(k), CDec(dist), CStr(mOutTransRate(k)), CStr(mTransFixedRate(k)),
+                                 c.Category, 0, 0, 0, 0, 0, CStr(mDefaultMinCost(k)))
     End Function
 
     ''' <summary>
@@ -290,6 +294,58 @@ Partial Public Class SiteList
     End Sub
 
     ''' <summary>
+    ''' Hands the solution shown to the per-row arrays that the map page, the site selections and
+    ''' GenerateReport read by table row (from 1): sNewSiteName0 names each open DC on its own row,
+    ''' sNewSiteName1..5 the DC serving each product on a customer's row (a demand site opened as a
+    ''' DC by greenfield is named "City State Zip #row", as the map names it), and swhsCost1..5 and
+    ''' sTransCost1..5 that product's warehouse and transport cost.
+    ''' </summary>
+    Private Sub SolutionArrays(ByVal r As NetworkResult)
+        Dim names As String()() = {sNewSiteName0, sNewSiteName1, sNewSiteName2, sNewSiteName3, sNewSiteName4, sNewSiteName5}
+        Dim whs As Double()() = {Nothing, swhsCost1, swhsCost2, swhsCost3, swhsCost4, swhsCost5}
+        Dim trans As Double()() = {Nothing, sTransCost1, sTransCost2, sTransCost3, sTransCost4, sTransCost5}
+        For i As Integer = 1 To mNetCustomers(0).Row.Table.Rows.Count
+            For k As Integer = 0 To 5
+                names(k)(i) = ""
+                If k > 0 Then whs(k)(i) = 0 : trans(k)(i) = 0
+            Next
+        Next
+        For Each d As Integer In r.Open
+            names(0)(RowNo(mNetCandidates(d))) = FacilityName(mNetCandidates(d))
+        Next
+        For c As Integer = 0 To mNetCustomers.Count - 1
+            Dim cu As NetworkSite = mNetCustomers(c), dcName As String = FacilityName(mNetCandidates(r.ServedBy(c)))
+            For k As Integer = 1 To 5
+                If cu.Quantity(k) <= 0 Then Continue For
+                names(k)(RowNo(cu)) = dcName
+                whs(k)(RowNo(cu)) = CDbl(cu.Quantity(k) * mworld_Leaders(k))
+                trans(k)(RowNo(cu)) = ProductTransCost(k, cu, r.Dist(c))
+            Next
+        Next
+    End Sub
+
+    Private Shared Function RowNo(ByVal s As NetworkSite) As Integer
+        Return s.Row.Table.Rows.IndexOf(s.Row) + 1
+    End Function
+
+    Private Shared Function FacilityName(ByVal dc As NetworkSite) As String
+        If dc.Category >= 32 Then Return dc.Row.City.Trim & " " & dc.Row.State.Trim & " " & dc.Row.ZipCode & " #" & RowNo(dc)
+        Return dc.Row.SiteName.Trim
+    End Function
+
+    ''' <summary>
+    ''' One line of the design report: name, region, distance, demand, then fixed, warehouse variable
+    ''' and transport cost and their sum (fixed is blank on customer lines).
+    ''' </summary>
+    Private Shared Function ReportLine(ByVal name As String, ByVal region As String, ByVal dist As String, ByVal demand As Decimal,
+                                       ByVal fixedCost As Decimal?, ByVal whsVar As Decimal, ByVal trans As Decimal) As String
+        Dim f As String = "#,##0.00"
+        Return name.PadRight(34) & " " & region.PadRight(10) & dist.PadLeft(10) & demand.ToString("#,##0").PadLeft(10) &
+               If(fixedCost.HasValue, fixedCost.Value.ToString(f), "").PadLeft(14) & whsVar.ToString(f).PadLeft(14) & trans.ToString(f).PadLeft(14) &
+               (fixedCost.GetValueOrDefault + whsVar + trans).ToString(f).PadLeft(14) & vbCrLf
+    End Function
+
+    ''' <summary>
     ''' Lists the last run: each open DC with its customers, distance, demand and costs, then the
     ''' total line; and writes the cost parts into the Opt or Sim labels of the analytics screen.
     ''' </summary>
@@ -300,6 +356,8 @@ Partial Public Class SiteList
                            "Fixed".PadLeft(13) & "Whs Var".PadLeft(13) & "Transport".PadLeft(13) & "Total".PadLeft(13)
         txtDisplaySolution = ""
         Dim totalDemand As Decimal = 0
+        ' The design report adds up the costs as printed, in cents: customers to their DC, DCs to the total.
+        Dim sumFixed As Decimal = 0, sumWhs As Decimal = 0, sumTrans As Decimal = 0
         For Each d As Integer In r.Open
             Dim dc As NetworkSite = mNetCandidates(d)
             Dim demand As Decimal = 0, trans As Double = 0, whsVar As Double = 0
@@ -315,7 +373,7 @@ Partial Public Class SiteList
             Dim fixedCost As Double = DCFixedCost(dc, demand)
             DisplaySolution(True, "", dc.Row.SiteName, RegionOf(dc), dc.Category, dc.Row.ID, "", CStr(demand), CStr(Math.Round(fixedCost)),
                             CStr(Math.Round(whsVar)), CStr(Math.Round(trans)), CStr(Math.Round(fixedCost + whsVar + trans)), "")
-            txtDisplaySolution &= dc.Row.SiteName.Trim & vbCrLf
+            Dim lines As String = "", dcWhs As Decimal = 0, dcTrans As Decimal = 0
             For c As Integer = 0 To mNetCustomers.Count - 1
                 If r.ServedBy(c) <> d Then Continue For
                 Dim cu As NetworkSite = mNetCustomers(c)
@@ -325,9 +383,20 @@ Partial Public Class SiteList
                 Next
                 DisplaySolution(False, "   ", cu.Row.SiteName, RegionOf(cu), cu.Category, cu.Row.ID, CStr(Math.Round(r.Dist(c))), CStr(q), "",
                                 CStr(Math.Round(r.WhsVar(c))), CStr(Math.Round(r.Trans(c))), CStr(Math.Round(r.Trans(c) + r.WhsVar(c))), "")
-                txtDisplaySolution &= "   " & cu.Row.SiteName.Trim & "  " & Math.Round(r.Dist(c)).ToString & " " & dotMiKm & vbCrLf
+                Dim cuWhs As Decimal = Math.Round(CDec(r.WhsVar(c)), 2), cuTrans As Decimal = Math.Round(CDec(r.Trans(c)), 2)
+                dcWhs += cuWhs : dcTrans += cuTrans
+                lines &= ReportLine("   " & cu.Row.SiteName.Trim, RegionOf(cu), Math.Round(r.Dist(c)).ToString & " " & dotMiKm, q, Nothing, cuWhs, cuTrans)
             Next
+            Dim dcFixed As Decimal = Math.Round(CDec(fixedCost), 2)
+            txtDisplaySolution &= ReportLine(dc.Row.SiteName.Trim, RegionOf(dc), "", demand, dcFixed, dcWhs, dcTrans) & lines
+            sumFixed += dcFixed : sumWhs += dcWhs : sumTrans += dcTrans
         Next
+        txtDisplaySolution = "   Logix - Supply Chain Modeling and Optimization" & vbCrLf & "   Network Design: " & If(SimOrOpt = "Opt", "Optimization", "Simulation") & vbCrLf & vbCrLf &
+            "Site Name".PadRight(35) & "Region".PadRight(10) & "Distance".PadLeft(10) & "Demand".PadLeft(10) & "Fixed$".PadLeft(14) & "Whs Var$".PadLeft(14) &
+            "Trans$".PadLeft(14) & "Total$".PadLeft(14) & vbCrLf & txtDisplaySolution & vbCrLf &
+            ReportLine("- Total -  " & r.Open.Count & " DCs, " & mNetCustomers.Count & " customers", "", "", totalDemand, sumFixed, sumWhs, sumTrans)
+        Reports(If(SimOrOpt = "Opt", "LS_OptDesign.txt", "LS_SimDesign.txt"), txtDisplaySolution)
+        SolutionArrays(r)
         DisplaySummary("- Total -  " & r.Open.Count & " DCs, " & mNetCustomers.Count & " customers", "", CStr(totalDemand), CStr(Math.Round(r.WhsFixed)),
                        CStr(Math.Round(r.WhsVarCost)), CStr(Math.Round(r.TransCost)), CStr(Math.Round(r.Total)))
         Dim f As String = "###,###,###,##0"

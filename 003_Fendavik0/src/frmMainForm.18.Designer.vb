@@ -8002,6 +8002,7 @@ Partial Class frmMainForm
         Me.radBoundedAreaNone.Location = New System.Drawing.Point(4, 4)
         Me.radBoundedAreaNone.Name = "radBoundedAreaNone"
         Me.radBoundedAreaNone.Size = New System.Drawing.Size(120, 17)
+        Me.radBoundedAreaNone.Checked = True
         Me.radBoundedAreaNone.TabIndex = 0
         Me.radBoundedAreaNone.Text = "Bounded Area None"
         Me.radBoundedAreaNone.UseVisualStyleBackColor = True

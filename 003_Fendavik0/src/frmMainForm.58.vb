@@ -93,6 +93,8 @@ Partial Public Class frmMainForm
         Dim strLatest As String = ""
         If Directory.Exists(LSFileFolder) Then
             For Each strFile As String In Directory.GetFiles(LSFileFolder, "LS_*.txt")
+                ' The model parameters (ModelParameters "Save") share the LS_ prefix but are no report.
+                If Path.GetFileName(strFile) = "LS_ModelParameters.txt" Then Continue For
                 If strLatest = "" OrElse File.GetLastWriteTime(strFile) > File.GetLastWriteTime(strLatest) Then strLatest = strFile
             Next
         End If
@@ -463,14 +465,12 @@ Partial Public Class frmMainForm
 
     ''' <summary>
     ''' The optimization summary opens the report file the optimization detail item picks (routes
-    ''' or network design); the simulation reports are the summary and detail reports of the
-    ''' current (simulated) solution, written by GenerateReport. The clicked item stays checked.
+    ''' or network design); the simulation items open the design report of the last simulation
+    ''' (LS_SimDesign.txt, written by SiteList's simulation). The clicked item stays checked.
     ''' </summary>
     Private Sub SummaryOrSimulationReport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptimizationSummaryToolStripMenuItem.Click, SimulationSummaryToolStripMenuItem.Click, SimulationDetailToolStripMenuItem.Click
-        If sender Is SimulationSummaryToolStripMenuItem Then
-            DataSummaryToolStripMenuItem_Click(sender, e)
-        ElseIf sender Is SimulationDetailToolStripMenuItem Then
-            DataDetailToolStripMenuItem_Click(sender, e)
+        If sender Is SimulationSummaryToolStripMenuItem Or sender Is SimulationDetailToolStripMenuItem Then
+            SummaryReports("LS_SimDesign.txt")
         Else
             OptimizationDetailToolStripMenuItem_Click(sender, e)
         End If

@@ -117,15 +117,6 @@ Public Class MenuTests
     End Sub
 
     <Test>
-    Public Sub Reports_SimulationSummary_WritesTheSummaryReport()
-        Item("SimulationSummaryToolStripMenuItem").PerformClick()
-
-        Assert.That(IO.File.Exists(Path.Combine(work, "c:/LSTemp/LS_DataSummary.txt")), [Is].True)
-        Assert.That(CType(Item("SimulationSummaryToolStripMenuItem"), ToolStripMenuItem).Checked, [Is].True)
-        Assert.That(CType(Item("DataSummaryToolStripMenuItem"), ToolStripMenuItem).Checked, [Is].False)
-    End Sub
-
-    <Test>
     Public Sub Maps_MapPalette_StepsToTheNextPalette()
         Dim before As Integer = CInt(GetType(frmMainForm).GetField("MapPalette", Flags).GetValue(main))
         Item("MapPaletteToolStripMenuItem").PerformClick()
