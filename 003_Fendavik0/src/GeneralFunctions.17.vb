@@ -93,18 +93,15 @@ Partial Module GeneralFunctions
         Next
     End Sub
 
-    ' The what-if panel that writes the reports, made on first use and kept: disposing it would
-    ' dispose its WebBrowser, which under Mono leaves the window's other browsers without an
-    ' engine, so that the next message box throws.
-    Private reportWriter As WhatifAnalysis
-
     ''' <summary>
     ''' Writes a report file in the working folder through the what-if panel's report writer,
-    ''' for frmMainForm and SiteList, which call Reports as their own.
+    ''' for frmMainForm and SiteList, which call Reports as their own. The one writer is kept: under
+    ''' Mono, disposing a panel's web browser leaves the program's other browsers failing on the next
+    ''' message box.
     ''' </summary>
     Friend Sub Reports(ByVal ReportFile As String, ByVal ReportText As String)
-        If reportWriter Is Nothing Then reportWriter = New WhatifAnalysis
-        reportWriter.Reports(ReportFile, ReportText)
+        Static writer As New WhatifAnalysis
+        writer.Reports(ReportFile, ReportText)
     End Sub
 
 End Module
