@@ -71,6 +71,10 @@ case "$name" in
     for d in "$lit" 'c:/Program Files/Logix9.0'; do
       install -m 755 "$tm/TaskMonitor.exe" "$d/Task Monitor.exe"; ln -sfn "$tm/Charting.Stub.dll" "$d/Charting.Stub.dll"
     done
+    # Map seeds: the map job writes c:/LSTemp/MapFile.html and MapPoint.txt only when its seed is in
+    # "C:/Program Files (x86)/Logix9.0/Data/". Reports open in "Notepad.exe" (the stand-in, on PATH).
+    mkdir -p "$wif/Data" bin; for n in MapFile.html MapPoint.txt; do ln -sfn "$root/$src/Data/$n" "$wif/Data/$n"; done
+    ln -sfn "$root/stubs/Notepad/Notepad.exe" bin/Notepad.exe; export PATH="$work/bin:$PATH"
     ;;
 esac
 if [ -n "${DISPLAY:-}" ]; then exec mono "$exe"; else exec xvfb-run -a mono "$exe"; fi
