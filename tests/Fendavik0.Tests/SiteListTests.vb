@@ -18,7 +18,8 @@ Public Class SiteListTests
         userRow = Nothing
         oldDir = Environment.CurrentDirectory
         work = Path.Combine(Path.GetTempPath(), "fdk-sitelist-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(work)
+        ' The program's work folder, where a run writes its design report.
+        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
         Environment.CurrentDirectory = work
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
     End Sub
