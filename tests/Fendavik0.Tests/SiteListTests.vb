@@ -12,6 +12,7 @@ Public Class SiteListTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public
     Private work As String
     Private oldDir As String
+    Private answerer As Timer
 
     <SetUp>
     Public Sub SetUp()
@@ -26,6 +27,7 @@ Public Class SiteListTests
 
     <TearDown>
     Public Sub TearDown()
+        If answerer IsNot Nothing Then answerer.Dispose()
         Environment.CurrentDirectory = oldDir
         Try
             Directory.Delete(work, True)
@@ -186,15 +188,15 @@ Public Class SiteListTests
         Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), T)
     End Function
 
-    ' A message box the run may show is answered with its default button.
-    Private Shared Sub CloseMessageBoxes()
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
+    ' A message box the run may show is answered with its default button, until the test ends.
+    Private Sub CloseMessageBoxes()
+        answerer = New Timer With {.Interval = 200}
+        AddHandler answerer.Tick, Sub()
                                For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
                                    If f.GetType().FullName.Contains("MessageBox") Then f.DialogResult = DialogResult.OK
                                Next
                            End Sub
-        t.Start()
+        answerer.Start()
     End Sub
 
     Private Shared Function Ctl(target As SiteList, name As String) As Control
