@@ -722,10 +722,7 @@ Partial Public Class frmMainForm
     Private Sub SampleDataImport(ByVal strItem As String)
         Dim strList As String = strItem & ".xml"
         If strItem = "US Top 60 DCs" Then strList = "US_Top 60 Distribution Facilities_DC Format_v8.0.xml"
-        Dim strFile As String = ""
-        For Each strFolder As String In New String() {FilePath_32bit & FilePathFolder & "Data\", FilePath_64bit & FilePathFolder & "Data\", FilePath & FilePathFolder & "Data\", strInstallFolder & "Data/"}
-            If strFile = "" AndAlso My.Computer.FileSystem.FileExists(strFolder & strList) Then strFile = strFolder & strList
-        Next
+        Dim strFile As String = DataFile(strList)
         If strFile = "" Then
             tsCurrentSolutionText("Msg", Space(50) & "Msg:  Sample data " & strList & " not found.")
         ElseIf strItem.EndsWith("Rates") Then
