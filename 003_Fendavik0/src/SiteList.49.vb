@@ -511,8 +511,7 @@ Partial Public Class SiteList
                     TotalDistanceperDC(i) += q * CDec(r.Dist(c))
                     If mSrvRadius <= 0 Or r.Dist(c) <= mSrvRadius Then TotalSvcperDC(i) += CDbl(q)
                     CurrentTotalQuantityAtoE(k) += CDbl(q)
-                    CurrentTotalTransCost(k) += CDec(OutboundTransCost(k, CStr(q), "0", mDefaultShipUnit(k), CDec(r.Dist(c)), CStr(mOutTransRate(k)),
-                                                                        CStr(mTransFixedRate(k)), cu.Category, 0, 0, 0, 0, 0, CStr(mDefaultMinCost(k))))
+                    CurrentTotalTransCost(k) += CDec(ProductTransCost(k, cu, r.Dist(c)))
                     co2 += CDbl(q) / If(mDefaultShipUnit(k) > 0, CDbl(mDefaultShipUnit(k)), 1) * r.Dist(c) * RoadCO2PerMile
                     band(ServiceBand(r.Dist(c), speed)) += q
                     demandAll += q
