@@ -95,9 +95,7 @@ Partial Module GeneralFunctions
 
     ''' <summary>
     ''' Writes a report file in the working folder through the what-if panel's report writer,
-    ''' for frmMainForm and SiteList, which call Reports as their own. The one writer is kept: under
-    ''' Mono, disposing a panel's web browser leaves the program's other browsers failing on the next
-    ''' message box.
+    ''' for frmMainForm and SiteList, which call Reports as their own. The one writer is kept.
     ''' </summary>
     Friend Sub Reports(ByVal ReportFile As String, ByVal ReportText As String)
         Static writer As New WhatifAnalysis

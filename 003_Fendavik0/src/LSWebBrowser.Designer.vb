@@ -6,6 +6,8 @@ Partial Class LSWebBrowser
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
+            ' Under Mono, disposing a WebBrowser stops the engine of the window's other browsers; this one is taken out and left undisposed.
+            If disposing AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then MyWebBrowser.Parent = Nothing : GC.SuppressFinalize(MyWebBrowser)
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If

@@ -70,6 +70,8 @@ Partial Public Class WhatifAnalysis
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         ' The base Dispose still runs if disposing the components throws.
         Try
+            ' Under Mono, disposing a WebBrowser stops the engine of the window's other browsers; this one is taken out and left undisposed.
+            If disposing AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then WBGeocoding.Parent = Nothing : GC.SuppressFinalize(WBGeocoding)
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
