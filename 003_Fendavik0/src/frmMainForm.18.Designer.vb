@@ -1462,6 +1462,7 @@ Partial Class frmMainForm
         '
         'grpSolution
         '
+        Me.grpSolution.Controls.Add(Me.lbxProjects)
         Me.grpSolution.Controls.Add(Me.radDemoProjects)
         Me.grpSolution.Controls.Add(Me.radService)
         Me.grpSolution.Controls.Add(Me.radNetworkOptimization)
@@ -1470,7 +1471,6 @@ Partial Class frmMainForm
         Me.grpSolution.Controls.Add(Me.radFleetDeploy)
         Me.grpSolution.Controls.Add(Me.RadRouteOpt)
         Me.grpSolution.Controls.Add(Me.radSCModeler)
-        Me.grpSolution.Controls.Add(Me.lbxProjects)
         Me.grpSolution.Controls.Add(Me.pbxProjects)
         Me.grpSolution.Location = New System.Drawing.Point(2, 97)
         Me.grpSolution.Name = "grpSolution"
@@ -1871,9 +1871,9 @@ Partial Class frmMainForm
         '
         'lbxProjects
         '
-        Me.lbxProjects.Location = New System.Drawing.Point(8, 186)
+        Me.lbxProjects.Location = New System.Drawing.Point(8, 18)
         Me.lbxProjects.Name = "lbxProjects"
-        Me.lbxProjects.Size = New System.Drawing.Size(116, 95)
+        Me.lbxProjects.Size = New System.Drawing.Size(116, 220)
         Me.lbxProjects.TabIndex = 8
         Me.lbxProjects.FormattingEnabled = True
         '
@@ -9053,7 +9053,7 @@ Partial Class frmMainForm
         '
         'btnNextDemo
         '
-        Me.btnNextDemo.Location = New System.Drawing.Point(85, 956)
+        Me.btnNextDemo.Location = New System.Drawing.Point(139, 500)
         Me.btnNextDemo.Name = "btnNextDemo"
         Me.btnNextDemo.Size = New System.Drawing.Size(75, 23)
         Me.btnNextDemo.TabIndex = 40
@@ -9062,7 +9062,7 @@ Partial Class frmMainForm
         '
         'btnPrevDemo
         '
-        Me.btnPrevDemo.Location = New System.Drawing.Point(4, 956)
+        Me.btnPrevDemo.Location = New System.Drawing.Point(58, 500)
         Me.btnPrevDemo.Name = "btnPrevDemo"
         Me.btnPrevDemo.Size = New System.Drawing.Size(75, 23)
         Me.btnPrevDemo.TabIndex = 39

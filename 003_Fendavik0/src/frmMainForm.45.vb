@@ -499,6 +499,7 @@ nextsite:
             CurrentDemoProject = "Demo.per"
         End If
         Call ProjectImport(CurrentDemoProject, mCurrentUserID)
+        pnlModeler.Visible = True
 
     End Sub
     Private Sub radDesignCenter_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radDesignCenter_0.Click
