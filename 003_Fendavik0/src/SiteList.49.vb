@@ -154,7 +154,8 @@ Partial Public Class SiteList
 
     ''' <summary>
     ''' Counts what the chosen network breaks: customers farther from their DC than the service
-    ''' radius (intViolations(1), read by the service-level search) and DCs whose throughput of a
+    ''' radius (intViolations(1), read by the service-level search against the customer count in
+    ''' dblCustomers(1, 0)) and DCs whose throughput of a
     ''' product passes their capacity, the product's quantity at the DC (intViolations(0) and
     ''' capacityViolation). Returns the highest capacity use in percent.
     ''' </summary>
@@ -162,6 +163,7 @@ Partial Public Class SiteList
         Dim maxUse As Double = 0
         intViolations(0) = 0
         intViolations(1) = 0
+        dblCustomers(1, 0) = mNetCustomers.Count
         For c As Integer = 0 To mNetCustomers.Count - 1
             If mSrvRadius > 0 And r.Dist(c) > mSrvRadius Then intViolations(1) += 1
         Next

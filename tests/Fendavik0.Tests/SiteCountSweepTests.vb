@@ -37,13 +37,7 @@ Public Class SiteCountSweepTests
     Public Sub BlankNumberOfSites_SvcInfoOnly_EndsOnTheCheapestCount()
         ' Two customers beside Dallas and two beside Chicago; Atlanta is far from all of them, so
         ' two DCs cost less than one and a third adds nothing.
-        Dim user As Integer = StoreUser()
-        StoreSite(user, "Dallas DC", 32.78, -96.8, 16, "1000")
-        StoreSite(user, "Chicago DC", 41.88, -87.63, 16, "1000")
-        StoreSite(user, "Atlanta DC", 33.75, -84.39, 16, "1000")
-        StoreSite(user, "Plano", 33.02, -96.7, 32, "100")
-        StoreSite(user, "Irving", 32.81, -96.95, 32, "100")
-        StoreSite(user, "Evanston", 42.05, -87.69, 32, "100")
+        Dim user As Integer = StoreSites()
         StoreSite(user, "Oak Park", 41.89, -87.78, 32, "100")
 
         Dim main As New frmMainForm
@@ -70,6 +64,41 @@ Public Class SiteCountSweepTests
             main.Dispose()
         End Try
     End Sub
+
+    <Test>
+    Public Sub BlankNumberOfSites_StrictLimits_TakesTheFirstCountMeetingTheServiceTarget()
+        ' One DC serves Plano and Irving within 100 miles but not Evanston: 2 of 3 customers,
+        ' 67 %, meets a target of 60, so Strict Limits takes one DC.
+        StoreSites()
+        Dim main As New frmMainForm
+        Try
+            main.Show()
+            Application.DoEvents()
+            MainCtl(Of TextBox)(main, "txtSrvRadius").Text = "100"
+            MainCtl(Of TextBox)(main, "txtTargetSvcLvl").Text = "60"
+            MainCtl(Of TextBox)(main, "txtNumberSites").Text = ""
+            AnswerYes()
+            MainCtl(Of ToolStripButton)(main, "tsbDistributionOptimization").PerformClick()
+            Application.DoEvents()
+
+            Dim list As SiteList = MainCtl(Of SiteList)(main, "objSiteList")
+            Assert.That(Ctl(list, "txtTotals").Text, Does.StartWith("- Total -  1 DC"))
+            Assert.That(CType(Ctl(list, "lstSites"), ListBox).SelectedItems.Cast(Of Sites).Single().SiteName, [Is].EqualTo("Dallas DC"))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function StoreSites() As Integer
+        Dim user As Integer = StoreUser()
+        StoreSite(user, "Dallas DC", 32.78, -96.8, 16, "1000")
+        StoreSite(user, "Chicago DC", 41.88, -87.63, 16, "1000")
+        StoreSite(user, "Atlanta DC", 33.75, -84.39, 16, "1000")
+        StoreSite(user, "Plano", 33.02, -96.7, 32, "100")
+        StoreSite(user, "Irving", 32.81, -96.95, 32, "100")
+        StoreSite(user, "Evanston", 42.05, -87.69, 32, "100")
+        Return user
+    End Function
 
     Private Shared Function StoreUser() As Integer
         Dim users As New Database1DataSet.LSUserDataTable
