@@ -53,7 +53,7 @@ case "$name" in
         [ -e "$f" ] || ln -s "$img/blank.png" "$f"
       done
     done < "$img/names.txt"
-    # Data files (ZipLoc5/ZipLoc3 postal codes, top-60 facility lists, Sample Data lists, demo
+    # Data files (ZipLoc5/ZipLoc3 and the regional geocode files, top-60 facility lists, Sample Data lists, demo
     # projects .per with their users .pou). With no login the install
     # folder is "Install Folder": the code tests "Install FolderData\<file>" and reads
     # "Install FolderData/<file>"; other paths read the bare name in the working folder.
@@ -74,6 +74,11 @@ case "$name" in
     # Map seeds: the map job writes c:/LSTemp/MapFile.html and MapPoint.txt only when its seed is in
     # "C:/Program Files (x86)/Logix9.0/Data/". Reports open in "Notepad.exe" (the stand-in, on PATH).
     mkdir -p "$wif/Data" bin; for n in MapFile.html MapPoint.txt; do ln -sfn "$root/$src/Data/$n" "$wif/Data/$n"; done
+    # The What-if map clicks test "<x86 root>/Data\<file>" for ZipLoc5.xml (US) and EUROPE_Geocodes.xml;
+    # ReadXml then opens that name with "\" for "/", a literal file name in this folder.
+    for n in ZipLoc5.xml EUROPE_Geocodes.xml; do
+      for t in "$wif/Data\\$n" "c:\\Program Files (x86)\\Logix9.0\\Data\\$n"; do ln -sfn "$root/$src/Data/$n" "$t"; done
+    done
     ln -sfn "$root/stubs/Notepad/Notepad.exe" bin/Notepad.exe; export PATH="$work/bin:$PATH"
     ;;
 esac

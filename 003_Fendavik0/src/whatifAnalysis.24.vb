@@ -127,7 +127,7 @@ Partial Public Class WhatifAnalysis
     End Sub
 
 
-    Private Sub Locate_DC_Enter_GroupBox4(sender As Object, e As EventArgs)
+    Private Sub Locate_DC_Enter_GroupBox4(sender As Object, e As EventArgs) Handles GroupBox4.MouseClick
         ' Determine the distance from the site to all the DCs and
         ' recommends the nearest DC data.
         '
