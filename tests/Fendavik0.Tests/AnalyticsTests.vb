@@ -9,43 +9,23 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 ''' </summary>
 <TestFixture>
 Public Class AnalyticsTests
+    Inherits TestSupport
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public
-    Private work As String
-    Private oldDir As String
     Private userID As Integer
     Private messages As New List(Of String)
-    Private answering As Timer
 
     <SetUp>
     Public Sub SetUp()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-analytics-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
-        Environment.CurrentDirectory = work
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
         messages.Clear()
         RecordMessageBoxes()
-        Dim users As New Database1DataSet.LSUserDataTable
-        Dim user As Database1DataSet.LSUserRow = users.NewLSUserRow()
-        user.Name = "tester" : user.Password = "secret" : user.DisplayName = "tester"
-        user.DateCreated = Today : user.DateLastLogin = Today : user.FailedLoginAttempts = 0
-        users.AddLSUserRow(user)
-        Call New LSUserTableAdapter().Update(users)
-        userID = user.ID
+        userID = StoreUser("tester", "secret", Today)
     End Sub
 
     <TearDown>
     Public Sub TearDown()
-        answering.Dispose()
         ' A fresh main window for the next test: setting the default instance to Nothing disposes it.
         Dim forms As Object = FormsProperty.GetValue(Nothing)
         forms.GetType().GetProperty("frmMainForm").SetValue(forms, Nothing)
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
     End Sub
 
     <Test>
@@ -141,10 +121,10 @@ Public Class AnalyticsTests
     ' Runs Distribution Optimization for two DCs and opens the dashboard from the Reports menu.
     Private Shared Function RunAndOpenDashboard(ByVal main As frmMainForm) As SiteList
         Ctl(Of TextBox)(main, "txtNumberSites").Text = "2"
-        CType(GetType(frmMainForm).GetProperty("tsbDistributionOptimization", Flags).GetValue(main), ToolStripItem).PerformClick()
+        Ctl(Of ToolStripItem)(main, "tsbDistributionOptimization").PerformClick()
         Application.DoEvents()
-        Dim list As SiteList = CType(GetType(frmMainForm).GetProperty("objSiteList", Flags).GetValue(main), SiteList)
-        CType(GetType(frmMainForm).GetProperty("AnalyticsDashboardToolStripMenuItem1", Flags).GetValue(main), ToolStripItem).PerformClick()
+        Dim list As SiteList = Ctl(Of SiteList)(main, "objSiteList")
+        Ctl(Of ToolStripItem)(main, "AnalyticsDashboardToolStripMenuItem1").PerformClick()
         Application.DoEvents()
         Assert.That(Ctl(Of Button)(list, "btnAnalysis").Text, [Is].EqualTo("Close"))
         Return list
@@ -159,7 +139,7 @@ Public Class AnalyticsTests
         list.OutTransRate(1) = 0.5D
         list.Unit1Label = "Quantity"
         list.Unit2Label = "Size"
-        GetType(SiteList).GetField("DisplayOn", Flags).SetValue(list, True)
+        SetField(list, "DisplayOn", True)
         Invoke(list, "OptimumSolution")
         Return list
     End Function
@@ -172,30 +152,18 @@ Public Class AnalyticsTests
 
     Private Shared ReadOnly Property FormsProperty As PropertyInfo
         Get
-            Return GetType(SiteList).Assembly.GetType("Fendavik._0.My.MyProject").GetProperty("Forms", Flags)
+            Return GetType(SiteList).Assembly.GetType("Fendavik._0.My.MyProject").GetProperty("Forms", Flags Or BindingFlags.Static)
         End Get
     End Property
 
     Private Function StoreSite(ByVal name As String, ByVal lat As Double, ByVal lng As Double, ByVal category As Integer, ByVal quantity As String) As Integer
         Dim sites As New Database1DataSet.SiteLocationDataTable
-        Dim row As Database1DataSet.SiteLocationRow = sites.NewSiteLocationRow()
-        row.LSUserID = userID
-        row.LSZipLocID = 0
-        row.SiteName = name
-        row.City = name
-        row.State = ""
-        row.ZipCode = "0"
-        row._Region = ""
-        row.Latitude = lat.ToString(Globalization.CultureInfo.InvariantCulture)
-        row.Longitude = lng.ToString(Globalization.CultureInfo.InvariantCulture)
-        row.SiteCategories = category
+        Dim row As Database1DataSet.SiteLocationRow = SiteRow(sites, userID, name, lat, lng, category, quantity, "")
         ' As the program stores a site: "0" in the product columns it leaves empty.
         For k As Integer = 1 To 5
             row("Quantity" & k) = If(k = 1, quantity, "0")
             row("Prdt" & k) = "0"
         Next
-        row.NewSiteName = ""
-        sites.AddSiteLocationRow(row)
         Call New SiteLocationTableAdapter().Update(sites)
         Return row.ID
     End Function
@@ -205,31 +173,18 @@ Public Class AnalyticsTests
         Return c.Series(0).Points(index).YValues(0)
     End Function
 
-    Private Shared Function Ctl(Of T)(ByVal target As Object, ByVal name As String) As T
-        Return CType(target.GetType().GetProperty(name, Flags).GetValue(target), T)
-    End Function
-
-    Private Shared Sub Invoke(ByVal target As SiteList, ByVal name As String)
-        GetType(SiteList).GetMethod(name, Flags).Invoke(target, Nothing)
-    End Sub
-
     Private Shared Sub Handler(ByVal target As SiteList, ByVal name As String)
         GetType(SiteList).GetMethod(name, Flags).Invoke(target, {target, EventArgs.Empty})
     End Sub
 
     ' Every message box is answered with its default button; its texts are kept.
     Private Sub RecordMessageBoxes()
-        answering = New Timer With {.Interval = 100}
-        AddHandler answering.Tick, Sub()
-                               For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
-                                   If Not f.GetType().FullName.Contains("MessageBox") Then Continue For
-                                   For Each fi As FieldInfo In f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
-                                       If fi.FieldType Is GetType(String) Then messages.Add(CStr(fi.GetValue(f)))
-                                   Next
-                                   f.DialogResult = DialogResult.OK
-                               Next
-                           End Sub
-        answering.Start()
+        AnswerForms(AddressOf IsMessageBox, Sub(f)
+                                                For Each fi As FieldInfo In f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
+                                                    If fi.FieldType Is GetType(String) Then messages.Add(CStr(fi.GetValue(f)))
+                                                Next
+                                                f.DialogResult = DialogResult.OK
+                                            End Sub)
     End Sub
 
 End Class

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Fendavik._0
 Imports Fendavik._0.Database1DataSetTableAdapters
 
@@ -8,27 +7,10 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 ''' </summary>
 <TestFixture>
 Public Class DataLayerTests
+    Inherits TestSupport
 
-    Private work As String
-    Private oldDir As String
-
-    <SetUp>
-    Public Sub SetUp()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-data-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(work)
-        Environment.CurrentDirectory = work
-        ' The SQLite database Database1.db is made (with its tables) in |DataDirectory|.
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
-    End Sub
-
-    <TearDown>
-    Public Sub TearDown()
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
+    Public Sub New()
+        MyBase.New(withLSTemp:=False)
     End Sub
 
     <Test>
@@ -92,7 +74,7 @@ Public Class DataLayerTests
 
         ' Opening replaces the stored sites (no merge) with those of the file.
         Dim args() As Object = {0, Path.Combine(work, "Test.per"), "tester", "", "", 0, False, False, ""}
-        Assert.That(CallModuleArgs("ImportLSData", args), [Is].EqualTo(7))
+        Assert.That(CallModule("ImportLSData", args), [Is].EqualTo(7))
         Assert.That(args(3), [Is].EqualTo("secret"))
         ' The geocode database travels in the user's DateCreated stamp.
         Assert.That(args(8), [Is].EqualTo("USA ZipCodes Database"))
@@ -108,7 +90,7 @@ Public Class DataLayerTests
 
     ' ImportLSData as the Open button calls it: its result becomes the user ID unless -1 or 9999.
     Private Function Open(project As String) As Object
-        Return CallModuleArgs("ImportLSData", {0, Path.Combine(work, project), "User Name", "   ", "   ", 0, False, False, ""})
+        Return CallModule("ImportLSData", New Object() {0, Path.Combine(work, project), "User Name", "   ", "   ", 0, False, False, ""})
     End Function
 
     Private Shared Sub AddSite(sites As Database1DataSet.SiteLocationDataTable, userID As Integer,
@@ -123,15 +105,5 @@ Public Class DataLayerTests
         row.SiteCategories = 16
         sites.AddSiteLocationRow(row)
     End Sub
-
-    Private Shared Function CallModule(name As String, ParamArray args() As Object) As Object
-        Return CallModuleArgs(name, args)
-    End Function
-
-    ' GeneralFunctions is a Friend module; its functions are reached by reflection.
-    Private Shared Function CallModuleArgs(name As String, args() As Object) As Object
-        Dim m As Type = GetType(frmMainForm).Assembly.GetType("Fendavik._0.GeneralFunctions")
-        Return m.GetMethod(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(Nothing, args)
-    End Function
 
 End Class

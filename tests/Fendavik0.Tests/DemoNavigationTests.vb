@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Fendavik._0
 Imports Fendavik._0.Database1DataSetTableAdapters
 
@@ -8,42 +7,17 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 ''' </summary>
 <TestFixture>
 Public Class DemoNavigationTests
-
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-    Private work As String
-    Private oldDir As String
-    Private main As frmMainForm
+    Inherits TestSupport
 
     <SetUp>
     Public Sub SetUp()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-demonav-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
-        Directory.CreateDirectory(Path.Combine(work, "Install FolderData"))
-        Dim data As String = Path.Combine(TestContext.CurrentContext.TestDirectory, "../../../../../003_Fendavik0/src/Data")
-        For Each name As String In {"How to Add DCs.per", "How to Add DCs.pou", "How to Add Suppliers.per", "How to Add Suppliers.pou"}
-            File.Copy(Path.Combine(data, name), Path.Combine(work, "Install FolderData", name))
-        Next
-        Environment.CurrentDirectory = work
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
-        main = New frmMainForm
-        main.Show()
-        Application.DoEvents()
-    End Sub
-
-    <TearDown>
-    Public Sub TearDown()
-        If main IsNot Nothing Then main.Dispose()
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
+        CopyShippedData("Install FolderData", "How to Add DCs.per", "How to Add DCs.pou", "How to Add Suppliers.per", "How to Add Suppliers.pou")
+        ShowMain()
     End Sub
 
     <Test>
     Public Sub NextDemoTwice_LoadsTheNextTwoDemosWithThePanelStillOpen()
-        CType(GetType(frmMainForm).GetProperty("TSBCrossDock", Flags).GetValue(main), ToolStripItem).PerformClick()
+        Item("TSBCrossDock").PerformClick()
         Dim panel As Panel = Ctl(Of Panel)("pnlModeler")
         Dim nextDemo As Button = Ctl(Of Button)("btnNextDemo")
         Assert.That(panel.ClientRectangle.Contains(nextDemo.Bounds), [Is].True)
@@ -61,10 +35,6 @@ Public Class DemoNavigationTests
         Dim sites As New Database1DataSet.SiteLocationDataTable
         Call New SiteLocationTableAdapter().Fill(sites)
         Return sites.Select(Function(r) r.SiteName.Trim).ToList()
-    End Function
-
-    Private Function Ctl(Of T)(ByVal name As String) As T
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), T)
     End Function
 
 End Class

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Fendavik._0
 Imports Fendavik._0.Database1DataSetTableAdapters
 
@@ -8,39 +7,12 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 ''' </summary>
 <TestFixture>
 Public Class DemoProjectsTests
-
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-    Private work As String
-    Private oldDir As String
-    Private main As frmMainForm
-    Private answerer As Timer
+    Inherits TestSupport
 
     <SetUp>
     Public Sub SetUp()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-demos-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
-        Directory.CreateDirectory(Path.Combine(work, "Install FolderData"))
-        Dim data As String = Path.Combine(TestContext.CurrentContext.TestDirectory, "../../../../../003_Fendavik0/src/Data")
-        For Each name As String In {"Demo.per", "Demo.pou", "US Top DCs.xml"}
-            File.Copy(Path.Combine(data, name), Path.Combine(work, "Install FolderData", name))
-        Next
-        Environment.CurrentDirectory = work
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
-        main = New frmMainForm
-        main.Show()
-        Application.DoEvents()
-    End Sub
-
-    <TearDown>
-    Public Sub TearDown()
-        If answerer IsNot Nothing Then answerer.Dispose()
-        If main IsNot Nothing Then main.Dispose()
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
+        CopyShippedData("Install FolderData", "Demo.per", "Demo.pou", "US Top DCs.xml")
+        ShowMain()
     End Sub
 
     <Test>
@@ -60,7 +32,7 @@ Public Class DemoProjectsTests
 
         ' A network run on it picks three DCs.
         Ctl(Of TextBox)("txtNumberSites").Text = "3"
-        CloseMessageBoxes()
+        AnswerMessageBoxes(DialogResult.OK, 200)
         Item("tsbDistributionOptimization").PerformClick()
         Application.DoEvents()
         Assert.That(Ctl(Of SiteList)("objSiteList").SolutionValue, [Is].GreaterThan(0.0).And.LessThan(10000000000009.0))
@@ -89,25 +61,6 @@ Public Class DemoProjectsTests
         Assert.That({reno.Latitude, reno.Longitude, reno.Quantity1}, [Is].EqualTo({"39.5296", "-119.8138", "6000"}))
         Dim siteList As SiteList = Ctl(Of SiteList)("objSiteList")
         Assert.That(CType(GetType(SiteList).GetProperty("lstSites", Flags).GetValue(siteList), ListBox).Items.Count, [Is].EqualTo(8))
-    End Sub
-
-    Private Function Item(ByVal name As String) As ToolStripItem
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), ToolStripItem)
-    End Function
-
-    Private Function Ctl(Of T)(ByVal name As String) As T
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), T)
-    End Function
-
-    ' A message box the run may show is answered with its default button, until the test ends.
-    Private Sub CloseMessageBoxes()
-        answerer = New Timer With {.Interval = 200}
-        AddHandler answerer.Tick, Sub()
-                                      For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
-                                          If f.GetType().FullName.Contains("MessageBox") Then f.DialogResult = DialogResult.OK
-                                      Next
-                                  End Sub
-        answerer.Start()
     End Sub
 
 End Class

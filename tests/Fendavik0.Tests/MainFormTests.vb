@@ -8,35 +8,11 @@ Imports Fendavik._0
 ''' </summary>
 <TestFixture>
 Public Class MainFormTests
-
-    Private work As String
-    Private oldDir As String
-    Private main As frmMainForm
-
-    <SetUp>
-    Public Sub SetUp()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-mainform-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
-        Environment.CurrentDirectory = work
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
-    End Sub
-
-    <TearDown>
-    Public Sub TearDown()
-        If main IsNot Nothing Then main.Dispose()
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
-    End Sub
+    Inherits TestSupport
 
     <Test>
     Public Sub Start_MenuAndToolStripHoldEveryItemTheFormUses()
-        main = New frmMainForm
-        main.Show()
-        Application.DoEvents()
+        ShowMain()
 
         Dim reachable As New HashSet(Of ToolStripItem)
         Dim walk As Action(Of ToolStripItemCollection) = Nothing
@@ -80,15 +56,12 @@ Public Class MainFormTests
         row.Latitude = "32.78" : row.Longitude = "-96.80" : row.SiteCategories = 16 : row.Quantity1 = "100"
         dt.AddSiteLocationRow(row)
         sites.Update(dt)
-        main = New frmMainForm
-        main.Show()
-        Application.DoEvents()
-        Dim f As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-        Dim pnlMain As Panel = CType(GetType(frmMainForm).GetProperty("pnlMain", f).GetValue(main), Panel)
+        ShowMain()
+        Dim pnlMain As Panel = CType(GetType(frmMainForm).GetProperty("pnlMain", Flags).GetValue(main), Panel)
 
-        GetType(frmMainForm).GetMethod("ToolStripButtonShow_Click", f).Invoke(main, New Object() {Nothing, EventArgs.Empty})
+        GetType(frmMainForm).GetMethod("ToolStripButtonShow_Click", Flags).Invoke(main, New Object() {Nothing, EventArgs.Empty})
         AssertUncovered(pnlMain, pnlMain.Controls.OfType(Of SiteList)().Single())
-        GetType(frmMainForm).GetMethod("WhatIfAnalysisToolStripMenuItem_Click", f).Invoke(main, New Object() {Nothing, EventArgs.Empty})
+        GetType(frmMainForm).GetMethod("WhatIfAnalysisToolStripMenuItem_Click", Flags).Invoke(main, New Object() {Nothing, EventArgs.Empty})
         AssertUncovered(pnlMain, pnlMain.Controls.OfType(Of WhatifAnalysis)().Single())
     End Sub
 

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Fendavik._0
 Imports Fendavik._0.Database1DataSetTableAdapters
 
@@ -8,35 +7,12 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 ''' </summary>
 <TestFixture>
 Public Class MenuTests
-
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-    Private work As String
-    Private oldDir As String
-    Private main As frmMainForm
+    Inherits TestSupport
 
     <SetUp>
     Public Sub SetUp()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-menus-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
-        Environment.CurrentDirectory = work
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
-        StoreProject()
-        main = New frmMainForm
-        main.Show()
-        Application.DoEvents()
-    End Sub
-
-    <TearDown>
-    Public Sub TearDown()
-        SetModuleField("mZipLoc5", False)
-        SetModuleField("mZipLocDB", "ZipLoc5.xml")
-        If main IsNot Nothing Then main.Dispose()
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
+        StoreProject(16, 32)
+        ShowMain()
     End Sub
 
     <Test>
@@ -106,7 +82,7 @@ Public Class MenuTests
         ' The geocoder works on the site list shown on the main panel.
         Item("TSBShow").PerformClick()
 
-        AnswerMessageBox("Geocoding", DialogResult.OK)
+        AnswerForms(Function(f) f.Text.StartsWith("Geocoding"), Sub(f) f.DialogResult = DialogResult.OK, once:=True)
         Item("TSBGeocode").PerformClick()
 
         Dim sites As New Database1DataSet.SiteLocationDataTable
@@ -145,80 +121,11 @@ Public Class MenuTests
         Assert.That(Ctl(Of Control)("pnlLogixDesign").Visible, [Is].True)
     End Sub
 
-    ' A user, a DC and a customer with demand, as a saved project holds them.
-    Private Shared Sub StoreProject()
-        Dim users As New Database1DataSet.LSUserDataTable
-        Dim user As Database1DataSet.LSUserRow = users.NewLSUserRow()
-        user.Name = "tester" : user.Password = "secret" : user.DisplayName = "tester"
-        user.DateCreated = Today : user.DateLastLogin = Today.AddDays(-1) : user.FailedLoginAttempts = 0
-        users.AddLSUserRow(user)
-        Dim taUsers As New LSUserTableAdapter : taUsers.Update(users)
-
-        Dim sites As New Database1DataSet.SiteLocationDataTable
-        For Each s In {New With {.Name = "Chicago DC", .City = "Chicago", .State = "IL", .Zip = "60601", .Cat = 16},
-                       New With {.Name = "Dayton Customer", .City = "Dayton", .State = "OH", .Zip = "45402", .Cat = 32}}
-            Dim row As Database1DataSet.SiteLocationRow = sites.NewSiteLocationRow()
-            ' Imported data holds "0" in every unused field.
-            For Each c As System.Data.DataColumn In sites.Columns
-                If c.DataType Is GetType(String) Then row(c) = "0"
-            Next
-            row.LSUserID = user.ID : row.LSZipLocID = 0
-            row.SiteName = s.Name : row.City = s.City : row.State = s.State : row.ZipCode = s.Zip
-            row.SiteCategories = s.Cat : row.Quantity1 = "100" : row.Country = "USA"
-            sites.AddSiteLocationRow(row)
-        Next
-        Dim taSites As New SiteLocationTableAdapter : taSites.Update(sites)
-    End Sub
-
-    ' The postal-code file of a geocode database (the install folder is empty here, so the code's
-    ' "Data\<file>" is a plain file name in the working folder).
-    Private Sub WriteZips(ByVal name As String, ByVal lat As String, ByVal lng As String)
-        Dim zips As New GarlaNex_Excel_Data_CustomersDataSet.Sheet1DataTable
-        Dim r As System.Data.DataRow = zips.NewRow()
-        For Each c As System.Data.DataColumn In zips.Columns
-            If c.DataType Is GetType(String) Then r(c) = ""
-        Next
-        r("SiteName") = "Dayton" : r("City") = "Dayton" : r("State") = "OH" : r("ZipCode") = "45402"
-        r("A") = lat : r("B") = "USA" : r("C") = lng : r("D") = "US"
-        zips.Rows.Add(r)
-        ' File.Exists takes the name literally, while ReadXml reads it as a URL ("\" = "/").
-        zips.WriteXml(Path.Combine(work, name))
-        Directory.CreateDirectory(Path.Combine(work, "Data"))
-        zips.WriteXml(Path.Combine(work, name.Replace("\", "/")))
-    End Sub
-
     ' Looks a postal code up as geocoding does; returns the latitude found.
     Private Shared Function Match(ByVal zip As String) As String
         Dim args() As Object = {"", zip, "Dayton", "OH", "", "USA", "", "", -1, False}
         GetType(Sites).Assembly.GetType("Fendavik._0.SiteLocations").GetMethod("SiteLocationMatch").Invoke(Nothing, args)
         Return CStr(args(6))
     End Function
-
-    Private Function Item(ByVal name As String) As ToolStripItem
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), ToolStripItem)
-    End Function
-
-    Private Function Ctl(Of T As Control)(ByVal name As String) As T
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), T)
-    End Function
-
-    Private Shared Sub SetModuleField(ByVal name As String, ByVal value As Object)
-        GetType(Sites).Assembly.GetType("Fendavik._0.GeneralFunctions").GetField(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).SetValue(Nothing, value)
-    End Sub
-
-    ' Answers the next message box whose caption starts so, from a timer running inside its modal loop.
-    Private Shared Sub AnswerMessageBox(ByVal caption As String, ByVal answer As DialogResult)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
-                                   If f.Text.StartsWith(caption) Then
-                                       t.Stop()
-                                       f.DialogResult = answer
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
 
 End Class

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Fendavik._0
 Imports Fendavik._0.Database1DataSetTableAdapters
 
@@ -8,35 +7,7 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 ''' </summary>
 <TestFixture>
 Public Class RatesDistanceTests
-
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-    Private work As String
-    Private oldDir As String
-    Private main As frmMainForm
-    Private answerTimer As Timer
-
-    <SetUp>
-    Public Sub SetUp()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-rates-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
-        Environment.CurrentDirectory = work
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
-    End Sub
-
-    <TearDown>
-    Public Sub TearDown()
-        If answerTimer IsNot Nothing Then answerTimer.Dispose()
-        Dim m As Type = GetType(Sites).Assembly.GetType("Fendavik._0.GeneralFunctions")
-        m.GetField("mZipLoc5").SetValue(Nothing, False)
-        m.GetField("mZipLocDB").SetValue(Nothing, "ZipLoc5.xml")
-        If main IsNot Nothing Then main.Dispose()
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
-    End Sub
+    Inherits TestSupport
 
     <Test>
     Public Sub Rates_ImportSheet_StoresTheRowsAndTheTableReadsBack()
@@ -117,7 +88,7 @@ Public Class RatesDistanceTests
         For i As Integer = 0 To lst.Items.Count - 1
             lst.SetSelected(i, True)
         Next
-        GetType(Control).GetMethod("OnClick", Flags).Invoke(lst, New Object() {EventArgs.Empty})
+        Click(lst)
 
         Answer(DialogResult.Yes)
         Item("DistanceFromToToolStripMenuItem").PerformClick()
@@ -130,51 +101,9 @@ Public Class RatesDistanceTests
 
     ' A user, a DC and a customer with demand, as a saved project holds them; then the main window.
     Private Sub Start(ByVal dcCategory As Integer, ByVal customerCategory As Integer)
-        Dim users As New Database1DataSet.LSUserDataTable
-        Dim user As Database1DataSet.LSUserRow = users.NewLSUserRow()
-        user.Name = "tester" : user.Password = "secret" : user.DisplayName = "tester"
-        user.DateCreated = Today : user.DateLastLogin = Today.AddDays(-1) : user.FailedLoginAttempts = 0
-        users.AddLSUserRow(user)
-        Dim taUsers As New LSUserTableAdapter : taUsers.Update(users)
-
-        Dim sites As New Database1DataSet.SiteLocationDataTable
-        For Each s In {New With {.Name = "Chicago DC", .City = "Chicago", .State = "IL", .Zip = "60601", .Cat = dcCategory},
-                       New With {.Name = "Dayton Customer", .City = "Dayton", .State = "OH", .Zip = "45402", .Cat = customerCategory}}
-            Dim row As Database1DataSet.SiteLocationRow = sites.NewSiteLocationRow()
-            For Each c As System.Data.DataColumn In sites.Columns
-                If c.DataType Is GetType(String) Then row(c) = "0"
-            Next
-            row.LSUserID = user.ID : row.LSZipLocID = 0
-            row.SiteName = s.Name : row.City = s.City : row.State = s.State : row.ZipCode = s.Zip
-            row.SiteCategories = s.Cat : row.Quantity1 = "100" : row.Country = "USA"
-            sites.AddSiteLocationRow(row)
-        Next
-        Dim taSites As New SiteLocationTableAdapter : taSites.Update(sites)
-        main = New frmMainForm
-        main.Show()
-        Application.DoEvents()
+        StoreProject(dcCategory, customerCategory)
+        ShowMain()
     End Sub
-
-    ' A postal-code file holding Dayton 45402 (a bare name: the install folder is empty here).
-    Private Sub WriteZips(ByVal name As String, ByVal lat As String, ByVal lng As String)
-        Dim zips As New GarlaNex_Excel_Data_CustomersDataSet.Sheet1DataTable
-        Dim r As System.Data.DataRow = zips.NewRow()
-        For Each c As System.Data.DataColumn In zips.Columns
-            If c.DataType Is GetType(String) Then r(c) = ""
-        Next
-        r("SiteName") = "Dayton" : r("City") = "Dayton" : r("State") = "OH" : r("ZipCode") = "45402"
-        r("A") = lat : r("B") = "USA" : r("C") = lng : r("D") = "US"
-        zips.Rows.Add(r)
-        zips.WriteXml(Path.Combine(work, name))
-    End Sub
-
-    Private Function Item(ByVal name As String) As ToolStripItem
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), ToolStripItem)
-    End Function
-
-    Private Function Ctl(Of T As Control)(ByVal name As String) As T
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), T)
-    End Function
 
     Private Sub Answer(Optional ByVal file As String = "")
         Answer(DialogResult.OK, file)
@@ -183,21 +112,11 @@ Public Class RatesDistanceTests
     ' From a timer running inside the modal loops: message boxes get this answer, and a file
     ' dialog gets the file typed into its name box and Open pressed (Mono's FileDialog parts).
     Private Sub Answer(ByVal reply As DialogResult, Optional ByVal file As String = "")
-        answerTimer = New Timer With {.Interval = 100}
-        AddHandler answerTimer.Tick,
-            Sub()
-                For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
-                    If Not f.Visible Then Continue For
-                    If f.GetType().FullName.Contains("MessageBox") Then f.DialogResult = reply
-                    Dim owner As FieldInfo = f.GetType().GetField("owner", Flags)
-                    Dim dialog As FileDialog = If(owner Is Nothing, Nothing, TryCast(owner.GetValue(f), FileDialog))
-                    If dialog IsNot Nothing Then
-                        CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dialog), ComboBox).Text = file
-                        CType(GetType(FileDialog).GetField("openSaveButton", Flags).GetValue(dialog), Button).PerformClick()
-                    End If
-                Next
-            End Sub
-        answerTimer.Start()
+        AnswerForms(Function(f) f.Visible, Sub(f)
+                                               If IsMessageBox(f) Then f.DialogResult = reply
+                                               Dim dialog As FileDialog = FileDialogOf(f)
+                                               If dialog IsNot Nothing Then OpenFile(dialog, file)
+                                           End Sub)
     End Sub
 
 End Class

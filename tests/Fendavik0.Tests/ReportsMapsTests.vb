@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Fendavik._0
 Imports Fendavik._0.Database1DataSetTableAdapters
 
@@ -8,43 +7,14 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 ''' </summary>
 <TestFixture>
 Public Class ReportsMapsTests
-
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-    Private work As String
-    Private oldDir As String
-    Private main As frmMainForm
-    Private boxCloser As Timer
+    Inherits TestSupport
 
     <SetUp>
     Public Sub SetUp()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-reports-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
-        Environment.CurrentDirectory = work
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
-        StoreNetwork()
-        main = New frmMainForm
-        main.Show()
-        Application.DoEvents()
+        StoreSites()
+        ShowMain()
         ' Any box or dialog the jobs open is closed, so none waits for a user.
-        boxCloser = New Timer With {.Interval = 200}
-        AddHandler boxCloser.Tick, Sub()
-                                       For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
-                                           If f IsNot main AndAlso f.Modal Then f.DialogResult = DialogResult.Cancel
-                                       Next
-                                   End Sub
-        boxCloser.Start()
-    End Sub
-
-    <TearDown>
-    Public Sub TearDown()
-        boxCloser.Dispose()
-        main.Dispose()
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
+        AnswerForms(Function(f) f IsNot main AndAlso f.Modal, Sub(f) f.DialogResult = DialogResult.Cancel, interval:=200)
     End Sub
 
     <Test>
@@ -131,37 +101,17 @@ Public Class ReportsMapsTests
 
     ' Dallas and Chicago are the selected DCs (17) that a simulation serves from; Atlanta is far
     ' from every customer. A DC takes part with a capacity (its quantity).
-    Private Shared Sub StoreNetwork()
-        Dim users As New Database1DataSet.LSUserDataTable
-        Dim user As Database1DataSet.LSUserRow = users.NewLSUserRow()
-        user.Name = "tester" : user.Password = "secret" : user.DisplayName = "tester"
-        user.DateCreated = Today : user.DateLastLogin = Today.AddDays(-1) : user.FailedLoginAttempts = 0
-        users.AddLSUserRow(user)
-        Dim taUsers As New LSUserTableAdapter : taUsers.Update(users)
-
+    Private Shared Sub StoreSites()
+        Dim user As Integer = StoreUser("tester", "secret", Today.AddDays(-1))
         Dim sites As New Database1DataSet.SiteLocationDataTable
-        For Each s In {New With {.Name = "Dallas DC", .Lat = "32.78", .Lng = "-96.8", .Cat = 17, .Q = "1000"}, New With {.Name = "Chicago DC", .Lat = "41.88", .Lng = "-87.63", .Cat = 17, .Q = "1000"},
-                       New With {.Name = "Atlanta DC", .Lat = "33.75", .Lng = "-84.39", .Cat = 16, .Q = "1000"}, New With {.Name = "Plano", .Lat = "33.02", .Lng = "-96.7", .Cat = 32, .Q = "100"},
-                       New With {.Name = "Irving", .Lat = "32.81", .Lng = "-96.95", .Cat = 32, .Q = "100"}, New With {.Name = "Evanston", .Lat = "42.05", .Lng = "-87.69", .Cat = 32, .Q = "100"},
-                       New With {.Name = "Oak Park", .Lat = "41.89", .Lng = "-87.78", .Cat = 32, .Q = "100"}}
-            Dim row As Database1DataSet.SiteLocationRow = sites.NewSiteLocationRow()
-            For Each c As System.Data.DataColumn In sites.Columns
-                If c.DataType Is GetType(String) Then row(c) = "0"
-            Next
-            row.LSUserID = user.ID : row.LSZipLocID = 0 : row._Region = "" : row.NewSiteName = ""
-            row.SiteName = s.Name : row.City = s.Name : row.State = "TX" : row.Latitude = s.Lat : row.Longitude = s.Lng
-            row.SiteCategories = s.Cat : row.Quantity1 = s.Q
-            sites.AddSiteLocationRow(row)
-        Next
-        Dim taSites As New SiteLocationTableAdapter : taSites.Update(sites)
+        SiteRow(sites, user, "Dallas DC", 32.78, -96.8, 17, "1000", "TX", True)
+        SiteRow(sites, user, "Chicago DC", 41.88, -87.63, 17, "1000", "TX", True)
+        SiteRow(sites, user, "Atlanta DC", 33.75, -84.39, 16, "1000", "TX", True)
+        SiteRow(sites, user, "Plano", 33.02, -96.7, 32, "100", "TX", True)
+        SiteRow(sites, user, "Irving", 32.81, -96.95, 32, "100", "TX", True)
+        SiteRow(sites, user, "Evanston", 42.05, -87.69, 32, "100", "TX", True)
+        SiteRow(sites, user, "Oak Park", 41.89, -87.78, 32, "100", "TX", True)
+        Call New SiteLocationTableAdapter().Update(sites)
     End Sub
-
-    Private Function Item(ByVal name As String) As ToolStripItem
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), ToolStripItem)
-    End Function
-
-    Private Function Ctl(Of T As Control)(ByVal name As String) As T
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), T)
-    End Function
 
 End Class

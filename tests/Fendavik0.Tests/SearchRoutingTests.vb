@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Fendavik._0
 Imports Fendavik._0.Database1DataSetTableAdapters
 
@@ -8,33 +7,13 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 ''' </summary>
 <TestFixture>
 Public Class SearchRoutingTests
+    Inherits TestSupport
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-    Private work As String
-    Private oldDir As String
-    Private main As frmMainForm
     Private boxes As New List(Of String)
-    Private answering As Timer
 
     <SetUp>
     Public Sub SetUp()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-searchroute-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
-        Environment.CurrentDirectory = work
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
         boxes.Clear()
-    End Sub
-
-    <TearDown>
-    Public Sub TearDown()
-        If answering IsNot Nothing Then answering.Dispose()
-        If main IsNot Nothing Then main.Dispose()
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
     End Sub
 
     <Test>
@@ -50,8 +29,7 @@ Public Class SearchRoutingTests
         ' The package check reads what Load derives from the Transportation Optimization item.
         main = New frmMainForm
         Item("Logix_ExtendedToolStripMenuItem").Enabled = True
-        main.Show()
-        Application.DoEvents()
+        ShowMain()
         Ctl(Of TextBox)("txtNumberSites").Text = "1"
         ' Out of Route Mileage (Tools/Parameters/Transportation Optimization): up to 50% deadhead.
         Ctl(Of TextBox)("txtOutofRouteMileage").Text = "50"
@@ -85,10 +63,10 @@ Public Class SearchRoutingTests
         Dim lst As ListBox = SiteListBox()
         lst.ClearSelected()
         lst.SetSelected(lst.Items.Cast(Of Sites).ToList.FindIndex(Function(s) s.ID = firstID), True)
-        GetType(Control).GetMethod("OnClick", Flags).Invoke(lst, {EventArgs.Empty})
+        Click(lst)
         Dim list As SiteList = CType(GetType(frmMainForm).GetProperty("objSiteList", Flags).GetValue(main), SiteList)
         ' Remove sits on the Routes tab of the site edit panel: its Click is raised as a click would.
-        GetType(Control).GetMethod("OnClick", Flags).Invoke(GetType(SiteList).GetProperty("btnDeleteStopfromRoute", Flags).GetValue(list), {EventArgs.Empty})
+        Click(Ctl(Of Control)(list, "btnDeleteStopfromRoute"))
         sites.Clear() : ta.Fill(sites)
         Assert.That(sites.First(Function(x) x.ID = firstID).SiteName1, [Is].EqualTo("0"))
         Assert.That(sites.Where(Function(x) x.SiteName1 = route1 & "-1").Count, [Is].EqualTo(1))
@@ -97,7 +75,7 @@ Public Class SearchRoutingTests
     <Test>
     Public Sub Routing_WithoutThePackage_IsRefused()
         StoreSites({Site("Atlanta DC", "Atlanta", 33.749, -84.388, 17, "1000")})
-        StartMain()
+        ShowMain()
         AnswerBoxes()
         Item("TSBRouting").PerformClick()
 
@@ -110,7 +88,7 @@ Public Class SearchRoutingTests
         StoreSites({Site("Atlanta DC", "Atlanta", 33.749, -84.388, 16, "1000"),
                     Site("Dallas DC", "Dallas", 32.78, -96.8, 16, "1000", "TX"),
                     Site("Marietta", "Marietta", 33.9526, -84.5499, 32, "40")})
-        StartMain()
+        ShowMain()
 
         Ctl(Of TextBox)("SearchBox").Text = "atlanta"
         Item("tsbSearch").PerformClick()
@@ -136,7 +114,7 @@ Public Class SearchRoutingTests
                     Site("Irving", "Irving", 32.814, -96.9489, 32, "100", "TX"),
                     Site("Sugar Land", "Sugar Land", 29.6197, -95.6349, 32, "100", "TX"),
                     Site("Marietta", "Marietta", 33.9526, -84.5499, 32, "5")})
-        StartMain()
+        ShowMain()
         Ctl(Of TextBox)("txtNumberSites").Text = "2"
         AnswerBoxes()
         Item("tsbDistributionOptimization").PerformClick()
@@ -164,12 +142,6 @@ Public Class SearchRoutingTests
         Return SiteListBox().Items.Cast(Of Sites).Select(Function(s) s.SiteName.Trim).ToArray
     End Function
 
-    Private Sub StartMain()
-        main = New frmMainForm
-        main.Show()
-        Application.DoEvents()
-    End Sub
-
     Private Function Site(name As String, city As String, lat As Double, lng As Double, category As Integer, quantity As String,
                           Optional state As String = "GA") As Object()
         Return {name, city, lat, lng, category, quantity, state}
@@ -177,50 +149,22 @@ Public Class SearchRoutingTests
 
     ' A user and the sites, with "0" in every unused text field as imported data holds them.
     Private Sub StoreSites(list As Object()())
-        Dim users As New Database1DataSet.LSUserDataTable
-        Dim user As Database1DataSet.LSUserRow = users.NewLSUserRow()
-        user.Name = "tester" : user.Password = "secret" : user.DisplayName = "tester"
-        user.DateCreated = Today : user.DateLastLogin = Today.AddDays(-1) : user.FailedLoginAttempts = 0
-        users.AddLSUserRow(user)
-        Dim taUsers As New LSUserTableAdapter : taUsers.Update(users)
-
+        Dim user As Integer = StoreUser("tester", "secret", Today.AddDays(-1))
         Dim sites As New Database1DataSet.SiteLocationDataTable
         For Each s As Object() In list
-            Dim row As Database1DataSet.SiteLocationRow = sites.NewSiteLocationRow()
-            For Each c As System.Data.DataColumn In sites.Columns
-                If c.DataType Is GetType(String) Then row(c) = "0"
-            Next
-            row.LSUserID = user.ID : row.LSZipLocID = 0 : row._Region = "" : row.NewSiteName = ""
-            row.SiteName = CStr(s(0)) : row.City = CStr(s(1)) : row.State = CStr(s(6)) : row.ZipCode = "30303" : row.Country = "USA"
-            row.Latitude = CDbl(s(2)).ToString(Globalization.CultureInfo.InvariantCulture)
-            row.Longitude = CDbl(s(3)).ToString(Globalization.CultureInfo.InvariantCulture)
-            row.SiteCategories = CInt(s(4)) : row.Quantity1 = CStr(s(5))
-            sites.AddSiteLocationRow(row)
+            Dim row As Database1DataSet.SiteLocationRow = SiteRow(sites, user, CStr(s(0)), CDbl(s(2)), CDbl(s(3)), CInt(s(4)), CStr(s(5)), CStr(s(6)), True)
+            row.City = CStr(s(1)) : row.ZipCode = "30303" : row.Country = "USA"
         Next
-        Dim taSites As New SiteLocationTableAdapter : taSites.Update(sites)
+        Call New SiteLocationTableAdapter().Update(sites)
     End Sub
-
-    Private Function Item(ByVal name As String) As ToolStripItem
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), ToolStripItem)
-    End Function
-
-    Private Function Ctl(Of T As Control)(ByVal name As String) As T
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), T)
-    End Function
 
     ' Every message box is answered with its default button; its text is kept in boxes.
     Private Sub AnswerBoxes()
-        answering = New Timer With {.Interval = 100}
-        AddHandler answering.Tick, Sub()
-                               For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
-                                   If f.GetType().FullName.Contains("MessageBox") Then
-                                       Dim fi = f.GetType().GetField("msgbox_text", Flags)
-                                       boxes.Add(f.Text & ": " & If(fi Is Nothing, "", CStr(fi.GetValue(f))))
-                                       f.DialogResult = DialogResult.OK
-                                   End If
-                               Next
-                           End Sub
-        answering.Start()
+        AnswerForms(AddressOf IsMessageBox, Sub(f)
+                                                Dim fi = f.GetType().GetField("msgbox_text", Flags)
+                                                boxes.Add(f.Text & ": " & If(fi Is Nothing, "", CStr(fi.GetValue(f))))
+                                                f.DialogResult = DialogResult.OK
+                                            End Sub)
     End Sub
 
 End Class

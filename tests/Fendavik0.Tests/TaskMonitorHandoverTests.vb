@@ -1,6 +1,4 @@
-Imports System.Reflection
 Imports Fendavik._0
-Imports Fendavik._0.Database1DataSetTableAdapters
 
 ''' <summary>
 ''' The hand-over to the Task Monitor (001_TaskMonitor): a network run started from the main window
@@ -8,28 +6,7 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 ''' </summary>
 <TestFixture>
 Public Class TaskMonitorHandoverTests
-
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-    Private work As String
-    Private oldDir As String
-
-    <SetUp>
-    Public Sub SetUp()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-monitor-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
-        Environment.CurrentDirectory = work
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
-    End Sub
-
-    <TearDown>
-    Public Sub TearDown()
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
-    End Sub
+    Inherits TestSupport
 
     <Test>
     Public Sub Optimize_WithTheMonitorOn_ReportsEachTaskAndStopsAtTheEndSignal()
@@ -41,13 +18,13 @@ Public Class TaskMonitorHandoverTests
         Try
             main.Show()
             Application.DoEvents()
-            MainCtl(Of Button)(main, "btnTaskMonitor").PerformClick()
-            MainCtl(Of TextBox)(main, "txtNumberSites").Text = "2"
-            MainCtl(Of ToolStripButton)(main, "tsbDistributionOptimization").PerformClick()
+            Ctl(Of Button)(main, "btnTaskMonitor").PerformClick()
+            Ctl(Of TextBox)(main, "txtNumberSites").Text = "2"
+            Ctl(Of ToolStripButton)(main, "tsbDistributionOptimization").PerformClick()
             Application.DoEvents()
 
             ' The run stopped after its first task, the first DC, and shows that solution.
-            Dim list As SiteList = MainCtl(Of SiteList)(main, "objSiteList")
+            Dim list As SiteList = Ctl(Of SiteList)(main, "objSiteList")
             Assert.That(File.Exists(Path.Combine(work, "c:\LSTemp\taskmonitorend.txt")), [Is].False)
             Dim totals As Control = CType(GetType(SiteList).GetProperty("txtTotals", Flags).GetValue(list), Control)
             Assert.That(totals.Text, Does.StartWith("- Total -  1 DCs"))
@@ -65,42 +42,5 @@ Public Class TaskMonitorHandoverTests
             main.Dispose()
         End Try
     End Sub
-
-    ' Two customers beside Dallas and two beside Chicago, and three candidate DCs.
-    Private Shared Sub StoreNetwork()
-        Dim users As New Database1DataSet.LSUserDataTable
-        Dim user As Database1DataSet.LSUserRow = users.NewLSUserRow()
-        user.Name = "tester"
-        user.Password = "secret"
-        user.DisplayName = "tester"
-        user.DateCreated = Today
-        user.DateLastLogin = Today
-        user.FailedLoginAttempts = 0
-        users.AddLSUserRow(user)
-        Call New LSUserTableAdapter().Update(users)
-        Dim sites As New Database1DataSet.SiteLocationDataTable
-        For Each s In {("Dallas DC", 32.78, -96.8, 16), ("Chicago DC", 41.88, -87.63, 16), ("Atlanta DC", 33.75, -84.39, 16),
-                       ("Plano", 33.02, -96.7, 32), ("Irving", 32.81, -96.95, 32), ("Evanston", 42.05, -87.69, 32), ("Oak Park", 41.89, -87.78, 32)}
-            Dim row As Database1DataSet.SiteLocationRow = sites.NewSiteLocationRow()
-            row.LSUserID = user.ID
-            row.LSZipLocID = 0
-            row.SiteName = s.Item1
-            row.City = s.Item1
-            row.State = "TX"
-            row.ZipCode = "0"
-            row._Region = ""
-            row.Latitude = s.Item2.ToString(Globalization.CultureInfo.InvariantCulture)
-            row.Longitude = s.Item3.ToString(Globalization.CultureInfo.InvariantCulture)
-            row.SiteCategories = s.Item4
-            row.Quantity1 = If(s.Item4 = 16, "1000", "100")
-            row.NewSiteName = ""
-            sites.AddSiteLocationRow(row)
-        Next
-        Call New SiteLocationTableAdapter().Update(sites)
-    End Sub
-
-    Private Shared Function MainCtl(Of T)(main As frmMainForm, name As String) As T
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), T)
-    End Function
 
 End Class

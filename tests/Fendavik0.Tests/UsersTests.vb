@@ -8,11 +8,8 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 ''' </summary>
 <TestFixture>
 Public Class UsersTests
+    Inherits TestSupport
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-    Private work As String
-    Private oldDir As String
-    Private main As frmMainForm
     ' Paths for the next file dialogs, and the texts of the message boxes shown.
     Private ReadOnly files As New Queue(Of String)
     Private ReadOnly messages As New List(Of String)
@@ -22,30 +19,18 @@ Public Class UsersTests
     <SetUp>
     Public Sub SetUp()
         files.Clear() : messages.Clear()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-users-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
-        Environment.CurrentDirectory = work
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
         main = New frmMainForm
         ' Mono's file dialogs start in the folder used last, which may be gone; here they start in work.
         For Each p As PropertyInfo In GetType(frmMainForm).GetProperties(Flags).Where(Function(x) GetType(FileDialog).IsAssignableFrom(x.PropertyType))
             CType(p.GetValue(main), FileDialog).InitialDirectory = work
         Next
-        main.Show()
-        Application.DoEvents()
+        ShowMain()
         answerer.Start()
     End Sub
 
     <TearDown>
     Public Sub TearDown()
         answerer.Stop()
-        main.Dispose()
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
     End Sub
 
     <Test>
@@ -55,8 +40,8 @@ Public Class UsersTests
                        New With {.Name = "Chicago DC", .City = "Chicago", .State = "IL", .Lat = "41.8781", .Lng = "-87.6298"}}
             Item("TSBAdd").PerformClick()
             Dim panel As SiteDetails = CType(GetType(frmMainForm).GetProperty("objSiteDetails", Flags).GetValue(main), SiteDetails)
-            Box(panel, "txtSiteName").Text = s.Name : Box(panel, "txtCity").Text = s.City
-            Box(panel, "txtState").Text = s.State : Box(panel, "txtLatitude").Text = s.Lat : Box(panel, "txtLongitude").Text = s.Lng
+            Find(Of TextBox)(panel, "txtSiteName").Text = s.Name : Find(Of TextBox)(panel, "txtCity").Text = s.City
+            Find(Of TextBox)(panel, "txtState").Text = s.State : Find(Of TextBox)(panel, "txtLatitude").Text = s.Lat : Find(Of TextBox)(panel, "txtLongitude").Text = s.Lng
             CType(panel.Controls.Find("btnSave", True)(0), Button).PerformClick()
         Next
 
@@ -134,14 +119,6 @@ Public Class UsersTests
         Return sites
     End Function
 
-    Private Function Item(ByVal name As String) As ToolStripItem
-        Return CType(GetType(frmMainForm).GetProperty(name, Flags).GetValue(main), ToolStripItem)
-    End Function
-
-    Private Shared Function Box(ByVal panel As Control, ByVal name As String) As TextBox
-        Return CType(panel.Controls.Find(name, True)(0), TextBox)
-    End Function
-
     ' Runs inside the modal loop of each dialog, newest first, once it has been open a tick: a file
     ' dialog (Mono's DialogForm, whose owner is the FileDialog) gets the next queued path or is
     ' cancelled; a message box is answered with its first button (Yes or OK) and its texts are kept.
@@ -149,17 +126,13 @@ Public Class UsersTests
         Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x IsNot main)
         If f Is Nothing OrElse f IsNot seen Then seen = f : Return
         seen = Nothing
-        Dim owner As FieldInfo = f.GetType().GetField("owner", Flags)
-        Dim dialog As FileDialog = If(owner Is Nothing, Nothing, TryCast(owner.GetValue(f), FileDialog))
+        Dim dialog As FileDialog = FileDialogOf(f)
         If dialog IsNot Nothing AndAlso files.Count = 0 Then
             f.DialogResult = DialogResult.Cancel
         ElseIf dialog IsNot Nothing Then
             Dim path As String = files.Dequeue()
-            f.BeginInvoke(New Action(Sub()
-                                         GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dialog).Text = path
-                                         CType(GetType(FileDialog).GetField("openSaveButton", Flags).GetValue(dialog), Button).PerformClick()
-                                     End Sub))
-        ElseIf f.GetType().Name.Contains("MessageBox") Then
+            f.BeginInvoke(New Action(Sub() OpenFile(dialog, path)))
+        ElseIf IsMessageBox(f) Then
             messages.Add(f.Text & ": " & String.Join(" ", f.GetType().GetFields(Flags).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))))
             f.BeginInvoke(New Action(AddressOf f.Controls.OfType(Of Button)().First(Function(b) b.Visible).PerformClick))
         End If

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Fendavik._0
 Imports Fendavik._0.Database1DataSetTableAdapters
 
@@ -9,31 +8,15 @@ Imports Fendavik._0.Database1DataSetTableAdapters
 ''' </summary>
 <TestFixture>
 Public Class WhatifTests
+    Inherits TestSupport
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-    Private work As String
-    Private oldDir As String
-    Private main As frmMainForm
+    Public Sub New()
+        MyBase.New(withLSTemp:=False)
+    End Sub
 
     <SetUp>
     Public Sub SetUp()
-        oldDir = Environment.CurrentDirectory
-        work = Path.Combine(Path.GetTempPath(), "fdk-whatif-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(work)
-        Environment.CurrentDirectory = work
-        ' The SQLite database Database1.db is made in |DataDirectory|.
-        AppDomain.CurrentDomain.SetData("DataDirectory", work)
         main = New frmMainForm
-    End Sub
-
-    <TearDown>
-    Public Sub TearDown()
-        main.Dispose()
-        Environment.CurrentDirectory = oldDir
-        Try
-            Directory.Delete(work, True)
-        Catch
-        End Try
     End Sub
 
     <Test>
@@ -42,17 +25,17 @@ Public Class WhatifTests
         Dim customer2 As Integer = StoreSite("Cust 2", 33, "50", "")
         Dim dc As Integer = StoreSite("Dallas DC", 16, "200", "")
         Dim panel As WhatifAnalysis = OpenPanel()
-        Ctl(Of TextBox)(panel, "txtAdjustA").Text = "10"
+        Find(Of TextBox)(panel, "txtAdjustA").Text = "10"
 
         AnswerMessageBox("", DialogResult.OK)
-        Click(Ctl(Of Button)(panel, "btnUpdateDemand"))
+        Click(Find(Of Button)(panel, "btnUpdateDemand"))
 
         Assert.That(ReadSite(customer1)("Quantity1").ToString.Trim, [Is].EqualTo("220"))
         Assert.That(ReadSite(customer1)("Prdt1").ToString.Trim, [Is].EqualTo("22"))
         Assert.That(ReadSite(customer2)("Quantity1").ToString.Trim, [Is].EqualTo("55"))
         ' Demand of a DC is not demand: it stays as it was.
         Assert.That(ReadSite(dc)("Quantity1").ToString.Trim, [Is].EqualTo("200"))
-        Assert.That(Ctl(Of Label)(panel, "lblWhatifAnalysis").Text, Does.StartWith("Adjusted 2 records"))
+        Assert.That(Find(Of Label)(panel, "lblWhatifAnalysis").Text, Does.StartWith("Adjusted 2 records"))
     End Sub
 
     <Test>
@@ -63,11 +46,11 @@ Public Class WhatifTests
         ' The main form hands over the highlighted range of the site list.
         panel.SelectedItems_Start = moved
         panel.SelectedItems_Finish = moved
-        Ctl(Of CheckBox)(panel, "cbxMoveA").Checked = True
-        Ctl(Of CheckBox)(panel, "cbxMovetoB").Checked = True
+        Find(Of CheckBox)(panel, "cbxMoveA").Checked = True
+        Find(Of CheckBox)(panel, "cbxMovetoB").Checked = True
 
         AnswerMessageBox("", DialogResult.OK)
-        Click(Ctl(Of Button)(panel, "btnMoveXtoY"))
+        Click(Find(Of Button)(panel, "btnMoveXtoY"))
 
         Assert.That(ReadSite(moved)("Quantity2").ToString.Trim, [Is].EqualTo("120"))
         Assert.That(ReadSite(moved)("Quantity1").ToString.Trim, [Is].EqualTo("0"))
@@ -81,15 +64,15 @@ Public Class WhatifTests
         Dim panel As WhatifAnalysis = OpenPanel()
         panel.SelectedItems_Start = site
         panel.SelectedItems_Finish = site
-        Ctl(Of CheckBox)(panel, "cbxMoveA").Checked = True
-        Ctl(Of CheckBox)(panel, "cbxMovetoB").Checked = True
+        Find(Of CheckBox)(panel, "cbxMoveA").Checked = True
+        Find(Of CheckBox)(panel, "cbxMovetoB").Checked = True
 
         AnswerMessageBox("", DialogResult.OK)
-        Click(Ctl(Of Button)(panel, "btnEraseDemand"))
+        Click(Find(Of Button)(panel, "btnEraseDemand"))
 
         Assert.That(ReadSite(site)("Quantity1").ToString.Trim, [Is].EqualTo("0"))
         Assert.That(ReadSite(site)("Quantity2").ToString.Trim, [Is].EqualTo("30"))
-        Assert.That(Ctl(Of CheckBox)(panel, "cbxMovetoB").Checked, [Is].False)
+        Assert.That(Find(Of CheckBox)(panel, "cbxMovetoB").Checked, [Is].False)
     End Sub
 
     <Test>
@@ -98,7 +81,7 @@ Public Class WhatifTests
         Dim pnlMain As Panel = CType(GetType(frmMainForm).GetProperty("pnlMain", Flags).GetValue(main), Panel)
         Assert.That(pnlMain.Controls.Contains(panel), [Is].True)
 
-        Click(Ctl(Of Button)(panel, "btnCloseWhatifAnalysis"))
+        Click(Find(Of Button)(panel, "btnCloseWhatifAnalysis"))
 
         Assert.That(pnlMain.Controls.Contains(panel), [Is].False)
         Assert.That(GetType(frmMainForm).GetProperty("objWhatifAnalysis", Flags).GetValue(main), [Is].Null)
@@ -108,17 +91,17 @@ Public Class WhatifTests
     Public Sub Undo_RestoresTheDemandBeforeTheUpdate()
         Dim site As Integer = StoreSite("Cust 1", 33, "200", "")
         Dim panel As WhatifAnalysis = OpenPanel()
-        Ctl(Of TextBox)(panel, "txtAdjustA").Text = "10"
+        Find(Of TextBox)(panel, "txtAdjustA").Text = "10"
         AnswerMessageBox("", DialogResult.OK)
-        Click(Ctl(Of Button)(panel, "btnUpdateDemand"))
+        Click(Find(Of Button)(panel, "btnUpdateDemand"))
         Assert.That(ReadSite(site)("Quantity1").ToString.Trim, [Is].EqualTo("220"))
 
         AnswerMessageBox("", DialogResult.OK)
-        Click(Ctl(Of Button)(panel, "btnUndo"))
+        Click(Find(Of Button)(panel, "btnUndo"))
 
         Assert.That(ReadSite(site)("Quantity1").ToString.Trim, [Is].EqualTo("200"))
         Assert.That(ReadSite(site)("Prdt1").ToString.Trim, [Is].EqualTo("20"))
-        Assert.That(Ctl(Of Button)(panel, "btnUndo").Enabled, [Is].False)
+        Assert.That(Find(Of Button)(panel, "btnUndo").Enabled, [Is].False)
     End Sub
 
     ' Lat/long, dates, times and stop type go to the highlighted stop only; a stop that already
@@ -130,20 +113,20 @@ Public Class WhatifTests
         Dim panel As WhatifAnalysis = OpenPanel()
         panel.SelectedItems_Start = stop1
         panel.SelectedItems_Finish = stop1
-        Ctl(Of TextBox)(panel, "txtCopyLat").Text = "40.7128"
-        Ctl(Of TextBox)(panel, "txtCopyLong").Text = "-74.0060"
-        Ctl(Of TextBox)(panel, "tbxEarlyDate").Text = "01/15/2024"
-        Ctl(Of TextBox)(panel, "tbxLateDate").Text = "01/20/2024"
-        Ctl(Of TextBox)(panel, "tbxEarlyTime").Text = "08:00"
-        Ctl(Of TextBox)(panel, "tbxLateTime").Text = "5:30 pm"
-        Ctl(Of RadioButton)(panel, "radPickUp").Checked = True
+        Find(Of TextBox)(panel, "txtCopyLat").Text = "40.7128"
+        Find(Of TextBox)(panel, "txtCopyLong").Text = "-74.0060"
+        Find(Of TextBox)(panel, "tbxEarlyDate").Text = "01/15/2024"
+        Find(Of TextBox)(panel, "tbxLateDate").Text = "01/20/2024"
+        Find(Of TextBox)(panel, "tbxEarlyTime").Text = "08:00"
+        Find(Of TextBox)(panel, "tbxLateTime").Text = "5:30 pm"
+        Find(Of RadioButton)(panel, "radPickUp").Checked = True
 
         AnswerMessageBox("Lat/Long Notification", DialogResult.Yes)
         AnswerMessageBox("", DialogResult.OK)
-        Click(Ctl(Of Button)(panel, "btnCopyLatLong"))
+        Click(Find(Of Button)(panel, "btnCopyLatLong"))
         For Each tool As String In {"btnCopyDates", "btnCopyTimes", "btnCopyStopType"}
             AnswerMessageBox("", DialogResult.OK)
-            Click(Ctl(Of Button)(panel, tool))
+            Click(Find(Of Button)(panel, tool))
         Next
 
         Dim copied As System.Data.DataRow = ReadSite(stop1)
@@ -164,17 +147,17 @@ Public Class WhatifTests
         Dim panel As WhatifAnalysis = OpenPanel()
         panel.SelectedItems_Start = rate
         panel.SelectedItems_Finish = rate
-        Dim code As TextBox = Ctl(Of TextBox)(panel, "tbxLTL_TL_NMFC_Code")
+        Dim code As TextBox = Find(Of TextBox)(panel, "tbxLTL_TL_NMFC_Code")
 
         code.Text = " "
         AnswerMessageBox("", DialogResult.OK)
         AnswerMessageBox("", DialogResult.OK)
-        Click(Ctl(Of Button)(panel, "btnCopyNMFCCode"))
+        Click(Find(Of Button)(panel, "btnCopyNMFCCode"))
         Assert.That(ReadSite(rate)("Address").ToString, [Is].EqualTo(""))
 
         code.Text = "100"
         AnswerMessageBox("", DialogResult.OK)
-        Click(Ctl(Of Button)(panel, "btnCopyNMFCCode"))
+        Click(Find(Of Button)(panel, "btnCopyNMFCCode"))
         Assert.That(ReadSite(rate)("Address").ToString, [Is].EqualTo("100"))
         Assert.That(ReadSite(other)("Address").ToString, [Is].EqualTo(""))
     End Sub
@@ -190,23 +173,20 @@ Public Class WhatifTests
                 b.Save(Path.Combine(markers, "Data\Markers\" & png), Drawing.Imaging.ImageFormat.Png)
             End Using
         Next
-        Dim data As String = Path.Combine(TestContext.CurrentContext.TestDirectory, "..", "..", "..", "..", "..", "003_Fendavik0", "src", "Data")
-        For Each list As String In {"US_Top 60 Distribution Facilities_DC Format_v8.0.xml", "EUROPE Top 60 DCs.xml"}
-            File.Copy(Path.Combine(data, list), Path.Combine(work, list))
-        Next
+        CopyShippedData("", "US_Top 60 Distribution Facilities_DC Format_v8.0.xml", "EUROPE Top 60 DCs.xml")
         Dim panel As WhatifAnalysis = OpenPanel()
 
-        Click(Ctl(Of Button)(panel, "btnShowAllDCs"))
-        Hover(Ctl(Of PictureBox)(panel, "PictureBox5"))
-        Assert.That(Ctl(Of TextBox)(panel, "tbxFacilityName").Text, [Is].EqualTo("Dallas DC"))
-        Assert.That(Ctl(Of TextBox)(panel, "tbxLatitude").Text, [Is].EqualTo("32.7767"))
-        Click(Ctl(Of PictureBox)(panel, "PictureBox5"))
+        Click(Find(Of Button)(panel, "btnShowAllDCs"))
+        Hover(Find(Of PictureBox)(panel, "PictureBox5"))
+        Assert.That(Find(Of TextBox)(panel, "tbxFacilityName").Text, [Is].EqualTo("Dallas DC"))
+        Assert.That(Find(Of TextBox)(panel, "tbxLatitude").Text, [Is].EqualTo("32.7767"))
+        Click(Find(Of PictureBox)(panel, "PictureBox5"))
 
-        Click(Ctl(Of Button)(panel, "LoadEuropeanDCs"))
-        Hover(Ctl(Of PictureBox)(panel, "PictureBox238"))
-        Assert.That(Ctl(Of TextBox)(panel, "tbxCity_EU").Text, [Is].EqualTo("Madrid"))
-        Assert.That(Ctl(Of TextBox)(panel, "tbxLongitude_EU").Text, [Is].EqualTo("-3.7038"))
-        Click(Ctl(Of PictureBox)(panel, "PictureBox238"))
+        Click(Find(Of Button)(panel, "LoadEuropeanDCs"))
+        Hover(Find(Of PictureBox)(panel, "PictureBox238"))
+        Assert.That(Find(Of TextBox)(panel, "tbxCity_EU").Text, [Is].EqualTo("Madrid"))
+        Assert.That(Find(Of TextBox)(panel, "tbxLongitude_EU").Text, [Is].EqualTo("-3.7038"))
+        Click(Find(Of PictureBox)(panel, "PictureBox238"))
 
         Dim dt As New Database1DataSet.SiteLocationDataTable
         Call New SiteLocationTableAdapter().Fill(dt)
@@ -238,10 +218,10 @@ Public Class WhatifTests
         For Each item As String In {"ToolStripButtonShow_Click", "DisplayParametersToolStripMenuItem_Click"}
             GetType(frmMainForm).GetMethod(item, Flags).Invoke(main, New Object() {Nothing, EventArgs.Empty})
         Next
-        Ctl(Of TabControl)(main, "DisplayParameters").SelectTab("Geocoding")
+        Find(Of TabControl)(main, "DisplayParameters").SelectTab("Geocoding")
         Application.DoEvents()
-        Dim pnl As Panel = Ctl(Of Panel)(main, "pnlDisplayParameters")
-        Dim activate As Button = Ctl(Of Button)(main, "btnActivate5DigitDataBase")
+        Dim pnl As Panel = Find(Of Panel)(main, "pnlDisplayParameters")
+        Dim activate As Button = Find(Of Button)(main, "btnActivate5DigitDataBase")
         Assert.That(pnl.RectangleToScreen(pnl.ClientRectangle).Contains(activate.RectangleToScreen(activate.ClientRectangle)), [Is].True)
         Assert.That(GetType(frmMainForm).GetField("intFreqPerWeek", Flags).GetValue(main), [Is].EqualTo(5))
     End Sub
@@ -250,7 +230,7 @@ Public Class WhatifTests
     Private Function OpenPanel() As WhatifAnalysis
         GetType(frmMainForm).GetMethod("WhatIfAnalysisToolStripMenuItem_Click", Flags).Invoke(main, New Object() {Nothing, EventArgs.Empty})
         Dim panel As WhatifAnalysis = CType(GetType(frmMainForm).GetProperty("objWhatifAnalysis", Flags).GetValue(main), WhatifAnalysis)
-        Assert.That(Ctl(Of TabControl)(panel, "MiscellaneousAnalyses").SelectedIndex, [Is].EqualTo(3))
+        Assert.That(Find(Of TabControl)(panel, "MiscellaneousAnalyses").SelectedIndex, [Is].EqualTo(3))
         Return panel
     End Function
 
@@ -281,40 +261,8 @@ Public Class WhatifTests
         Return stored.Select(Function(r) r).Last(Function(r) r.SiteName = name).ID
     End Function
 
-    Private Shared Function ReadSite(ByVal id As Integer) As System.Data.DataRow
-        Dim dt As New Database1DataSet.SiteLocationDataTable
-        Call New SiteLocationTableAdapter().Fill(dt)
-        Dim rows() As System.Data.DataRow = dt.Select("ID = " & id.ToString)
-        Assert.That(rows.Length, [Is].EqualTo(1), "site " & id.ToString & " in SiteLocation")
-        Return rows(0)
-    End Function
-
-    Private Shared Function Ctl(Of T As Control)(ByVal panel As Control, ByVal name As String) As T
-        Return CType(panel.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Shared Sub Hover(ByVal c As Control)
         GetType(Control).GetMethod("OnMouseHover", Flags).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
-    ' Raises Click as a user click does; the form is not shown, so PerformClick would not.
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", Flags).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
-    ' Answers the next message box with this caption ("Updated n records." has none) from a
-    ' timer running inside its modal loop.
-    Private Shared Sub AnswerMessageBox(ByVal caption As String, ByVal answer As DialogResult)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In New System.Collections.ArrayList(Application.OpenForms)
-                                   If f.Text = caption AndAlso f.GetType().FullName.Contains("MessageBox") Then
-                                       t.Stop()
-                                       f.DialogResult = answer
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
     End Sub
 
 End Class
