@@ -28,10 +28,7 @@ Public Class SiteCountSweepTests
             Application.DoEvents()
 
             Dim list As SiteList = Ctl(Of SiteList)(main, "objSiteList")
-            Dim chosen As New List(Of String)
-            For Each s As Sites In Ctl(Of ListBox)(list, "lstSites").SelectedItems
-                chosen.Add(s.SiteName)
-            Next
+            Dim chosen = Ctl(Of ListBox)(list, "lstSites").SelectedItems.Cast(Of Sites).Select(Function(s) s.SiteName)
             Assert.That(chosen, [Is].EquivalentTo({"Dallas DC", "Chicago DC"}))
             Assert.That(Ctl(Of Control)(list, "txtTotals").Text, Does.StartWith("- Total -  2 DCs, 4 customers"))
             Assert.That(Ctl(Of Control)(list, "lblOptSolutionCost").Text, [Is].EqualTo(list.SolutionValue.ToString("###,###,###,##0")))

@@ -28,10 +28,7 @@ Public Class SiteListTests
             Application.DoEvents()
 
             Dim list As SiteList = Ctl(Of SiteList)(main, "objSiteList")
-            Dim chosen As New List(Of String)
-            For Each s As Sites In Ctl(Of ListBox)(list, "lstSites").SelectedItems
-                chosen.Add(s.SiteName)
-            Next
+            Dim chosen = Ctl(Of ListBox)(list, "lstSites").SelectedItems.Cast(Of Sites).Select(Function(s) s.SiteName)
             Assert.That(chosen, [Is].EquivalentTo({"Dallas DC", "Chicago DC"}))
             Assert.That(list.SolutionValue, [Is].GreaterThan(0.0).And.LessThan(10000000000009.0))
             Assert.That(Ctl(Of Control)(list, "lblOptSolutionCost").Text, [Is].EqualTo(list.SolutionValue.ToString("###,###,###,##0")))
