@@ -81,8 +81,11 @@ Partial Public Class frmMainForm
         End If
         LSPrintDoc.DocumentName = Path.GetFileName(strReport)
         If sender Is PrintPreviewToolStripMenuItem Then
+            ' Mono's preview leaves its own controller on the document: Print gets the one it had back.
+            Dim objController As PrintController = LSPrintDoc.PrintController
             prnprvDialog.Document = LSPrintDoc
             prnprvDialog.ShowDialog()
+            LSPrintDoc.PrintController = objController
         Else
             prnDialog.Document = LSPrintDoc
             If prnDialog.ShowDialog() = DialogResult.OK Then LSPrintDoc.Print()

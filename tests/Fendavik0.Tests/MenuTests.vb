@@ -25,6 +25,25 @@ Public Class MenuTests
     End Sub
 
     <Test>
+    Public Sub PrintPreview_Closed_LeavesTheDocumentItsOwnPrintController()
+        ' Print after a preview prints through the document's own controller, not the one the preview puts on it.
+        Item("DataSummaryToolStripMenuItem").PerformClick()
+        Dim document As Drawing.Printing.PrintDocument = Ctl(Of Drawing.Printing.PrintDocument)("LSPrintDoc")
+        Dim controller As Drawing.Printing.PrintController = document.PrintController
+        ' Once the preview has drawn, it is hidden and closed. With no printer, Mono's box saying so
+        ' is closed too; the preview is hidden first, or it draws again and the box comes back.
+        Dim preview As Form = Ctl(Of Form)("prnprvDialog")
+        AnswerForms(Function(f) f.Modal AndAlso document.PrintController IsNot controller,
+                    Sub(f)
+                        preview.Hide()
+                        f.DialogResult = DialogResult.Cancel
+                    End Sub)
+        Item("PrintPreviewToolStripMenuItem").PerformClick()
+
+        Assert.That(document.PrintController, [Is].SameAs(controller))
+    End Sub
+
+    <Test>
     Public Sub Data_ExportCustomers_WritesTheCustomerFile()
         Item("tsmCustomersDataFile").PerformClick()
 
