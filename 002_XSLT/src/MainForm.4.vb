@@ -40,8 +40,8 @@ Partial Public Class MainForm
             lblProcessing.Text = "Processing ..."
             strInput = tempOutput
             ' ProgressBar.Value must lie between Minimum and Maximum. An input length outside that
-            ' range makes this assignment throw; an empty input gives -1.
-            ProgressBar1.Value = itemp2 - 1
+            ' range makes this assignment throw; an empty input is held at Minimum.
+            ProgressBar1.Value = Math.Max(ProgressBar1.Minimum, itemp2 - 1)
         Else
             lblProcessing.Text = "Auto Correct ..."
             For itemp1 = 0 To itemp2 - 1
@@ -111,9 +111,8 @@ Partial Public Class MainForm
         mstrInputCSVFile = dlg.FileName
         txtInputCSVFile.Text = mstrInputCSVFile
 
-        ' EndsWith here is case-sensitive. A name like DATA.CSV passes the dialog filter but gets
-        ' no derived output name.
-        If mstrInputCSVFile.EndsWith(".csv") Or mstrInputCSVFile.EndsWith(".txt") Then
+        ' EndsWith here ignores case, so a name like DATA.CSV also gets a derived output name.
+        If mstrInputCSVFile.EndsWith(".csv", StringComparison.OrdinalIgnoreCase) Or mstrInputCSVFile.EndsWith(".txt", StringComparison.OrdinalIgnoreCase) Then
             txtOutputXMLFile.Text = mstrInputCSVFile
             ' Drops the 4-character extension, so C:\data\sites.csv becomes C:\data\sites.xml.
             txtOutputXMLFile.Text = txtOutputXMLFile.Text.Remove(txtOutputXMLFile.Text.Length - 4, 4)
@@ -583,10 +582,13 @@ Partial Public Class MainForm
         ElseIf Not System.IO.File.Exists(mstrInputXSLTFile) Then
             ' When the template is not on disk, any text on the clipboard is taken as an install
             ' root. For example, "D:\Apps\Tool" gives "D:\Apps\Tool\Data\Upload\Rates.xslt".
-            ' Unrelated clipboard text therefore replaces the c:\LSTemp\ fallback.
+            ' When no template is found there, the c:\LSTemp\ fallback is tried instead.
             If Not My.Computer.Clipboard.GetText() = "" Then
                 tempFile = My.Computer.Clipboard.GetText() + "\Data\Upload\" + mstrInputXSLTFile
             Else
+                tempFile = "c:\LSTemp\" + mstrInputXSLTFile
+            End If
+            If Not System.IO.File.Exists(tempFile) Then
                 tempFile = "c:\LSTemp\" + mstrInputXSLTFile
             End If
 
