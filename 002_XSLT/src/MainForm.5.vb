@@ -413,7 +413,7 @@ Partial Public Class MainForm
             maxCommaCount = 43
             maxCounter = maxCommaCount
             SiteCategory = "v70s24"
-            hdrRefLLVehicles = "Veh Type, Splits, Early Rtn, Late Rtn, Cost/Hr, Speed, Freq/Wk, CapWt A, CapSize A, FxStop A, VrStop A, Max Work Hr, CapWt B, CapSize B, FxStop B, VrStop B, Max Drv Hr, CapWt C, CapSize C, FxStop C, VrStop C, Sngl/Team, CapWt D, CapSize D, FxStop D, VrStop D, MaxStops, CapWt E, CapSize E, FxStop E, VrStop E, Prdt Grp, CapCount A, CapCount B, CapCount C, CapCount D, CapCount E, blank, blank, blank, blank, blank, EOL"
+            hdrRefLLVehicles = "Veh Type, Splits, Early Rtn, Late Rtn, Cost/Hr, Speed, Freq/Wk, CapWt A, CapSize A, FxStop A, VrStop A, Max Work Hr, CapWt B, CapSize B, FxStop B, VrStop B, Max Drv Hr, CapWt C, CapSize C, FxStop C, VrStop C, Sngl/Team, CapWt D, CapSize D, FxStop D, VrStop D, MaxStops, CapWt E, CapSize E, FxStop E, VrStop E, Prdt Grp, CapCount A, CapCount B, CapCount C, CapCount D, CapCount E, blank, blank, blank, blank, blank, blank, EOL"
             hdrRef = hdrRefLLVehicles
 
         Else
@@ -473,10 +473,12 @@ Partial Public Class MainForm
                 Dim counter As Integer
 
                 objInputCSVFile = New StreamReader(mstrInputCSVFile)
-                ' The first line is taken as the column header. Everything after it is read
-                ' separately.
-                strInputFields = objInputCSVFile.ReadLine 'Read the first line from the CSV file
-                strInputCSValues = objInputCSVFile.ReadToEnd 'Read the rest of the data lines from the CSV file
+                Using objInputCSVFile
+                    ' The first line is taken as the column header. Everything after it is read
+                    ' separately.
+                    strInputFields = objInputCSVFile.ReadLine 'Read the first line from the CSV file
+                    strInputCSValues = objInputCSVFile.ReadToEnd 'Read the rest of the data lines from the CSV file
+                End Using
                 ' Keep the CSV's own header here before initCounters runs, because initCounters
                 ' takes strInputFields ByRef and may overwrite it with the reference header. The
                 ' comparison pass below must read the file's real columns.
@@ -583,9 +585,10 @@ Partial Public Class MainForm
                 End If
 
             Catch ex As Exception
-                ' Any failure inside the Try ends here with a bare message, and the list boxes may
-                ' be left partly filled.
-                MessageBox.Show("Error")
+                ' Any failure inside the Try ends here; its cause is shown and the data list is
+                ' cleared.
+                lbData.Items.Clear()
+                MessageBox.Show("Error: " & ex.Message)
             End Try
 
         Else
