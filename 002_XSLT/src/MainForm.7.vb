@@ -54,6 +54,7 @@ Partial Public Class MainForm
         If Not Me.objLSWebBrowser Is Nothing Then
 
             pnlData.Controls.Remove(Me.objLSWebBrowser)
+            Me.objLSWebBrowser.Dispose()
             Me.objLSWebBrowser = Nothing
 
         End If
