@@ -426,9 +426,9 @@ Partial Module GeneralFunctions
 
                         ' Pass one prices from the site itself, with offsets 0 and 0. The cost
                         ' comes back in CurrentCost, which is read on the next line. recno is the
-                        ' site's row here, not the customer's. CInt(tTrans) needs a numeric Trans
-                        ' field.
-                        GetCost(UserID, n, recno, sRndTrip, SvcCode, tTransClass, NewSiteAllSvcCode, NewSiteCity, NewSiteState, NewSiteRegion, NewSiteZip, Latitude1, Longitude1, CstSiteRow.SiteName, CstSiteRow.City, CstSiteRow.State, CstSiteRow._Region, CstSiteRow.ZipCode, CstSiteRow.Latitude, CstSiteRow.Longitude, sStopType(0), sallNewSiteName(0), sallSvcCode(0), tnotes, index1, 0, CInt(tTrans), tqty, tProduct, gdemandCycle, stdNotes, stdZipCodeLoc, stdZipCodeLoc, 0, 0)
+                        ' site's row here, not the customer's. The transport argument is 0, as in
+                        ' the other passes.
+                        GetCost(UserID, n, recno, sRndTrip, SvcCode, tTransClass, NewSiteAllSvcCode, NewSiteCity, NewSiteState, NewSiteRegion, NewSiteZip, Latitude1, Longitude1, CstSiteRow.SiteName, CstSiteRow.City, CstSiteRow.State, CstSiteRow._Region, CstSiteRow.ZipCode, CstSiteRow.Latitude, CstSiteRow.Longitude, sStopType(0), sallNewSiteName(0), sallSvcCode(0), tnotes, index1, 0, 0, tqty, tProduct, gdemandCycle, stdNotes, stdZipCodeLoc, stdZipCodeLoc, 0, 0)
 
                         ' CLng rounds the running total to a whole number after each addition,
                         ' halves to even, so small costs can vanish: adding 0.4 to 10 leaves 10.
