@@ -200,41 +200,41 @@ Partial Module GeneralFunctions
                         ' Geocode names must match exactly, including case. Any unlisted name
                         ' falls through to the final stamp.
                         If DB_Geocode = "ZipLoc5.xml" Then
-                            userrow.DateCreated = "8/19/2014 6:36pm"
+                            userrow.DateCreated = #8/19/2014 6:36:00 PM#
                         ElseIf DB_Geocode = "ASIA_Geocodes.xml" Then
-                            userrow.DateCreated = "9/25/2014 7:06pm"
+                            userrow.DateCreated = #9/25/2014 7:06:00 PM#
                         ElseIf DB_Geocode = "Canada Geocode Database.xml" Then
-                            userrow.DateCreated = "7/27/2021 1:10pm"
+                            userrow.DateCreated = #7/27/2021 1:10:00 PM#
                         ElseIf (DB_Geocode = "AUS_Postal Code_Geocodes.xml") Then
-                            userrow.DateCreated = "12/15/2014 7:05am"
+                            userrow.DateCreated = #12/15/2014 7:05:00 AM#
                         ElseIf DB_Geocode = "CHINA Major Cities Geocodes.xml" Then
-                            userrow.DateCreated = "2/9/2014 5:08pm"
+                            userrow.DateCreated = #2/9/2014 5:08:00 PM#
                         ElseIf (DB_Geocode = "EUROPE_Geocodes.xml") Then
-                            userrow.DateCreated = "9/25/2014 4:00pm"
+                            userrow.DateCreated = #9/25/2014 4:00:00 PM#
                         ElseIf DB_Geocode = "NORTH AMERICA_Geocodes.xml" Then
-                            userrow.DateCreated = "7/27/2021 3:28pm"
+                            userrow.DateCreated = #7/27/2021 3:28:00 PM#
                         ElseIf DB_Geocode = "OCEANIA_Geocodes.xml" Then
-                            userrow.DateCreated = "2/15/2014 5:27pm"
+                            userrow.DateCreated = #2/15/2014 5:27:00 PM#
                         ElseIf (DB_Geocode = "SOUTH AMERICA_Geocodes.xml") Then
-                            userrow.DateCreated = "9/25/2014 7:32pm"
+                            userrow.DateCreated = #9/25/2014 7:32:00 PM#
                         ElseIf DB_Geocode = "SydneyAUS_Geocodes.xml" Then
-                            userrow.DateCreated = "1/14/2013 1:46pm"
+                            userrow.DateCreated = #1/14/2013 1:46:00 PM#
                         ElseIf (DB_Geocode = "Mexico Geocode Database plus Major Cities.xml") Then
-                            userrow.DateCreated = "11/13/2015 4:07pm"
+                            userrow.DateCreated = #11/13/2015 4:07:00 PM#
                         ElseIf (DB_Geocode = "France Geocode Database.xml") Then
-                            userrow.DateCreated = "11/24/2015 8:33pm"
+                            userrow.DateCreated = #11/24/2015 8:33:00 PM#
                         ElseIf (DB_Geocode = "Germany Geocode Database.xml") Then
-                            userrow.DateCreated = "11/29/2015 11:58am"
+                            userrow.DateCreated = #11/29/2015 11:58:00 AM#
                         ElseIf (DB_Geocode = "Italy Geocode Database.xml") Then
-                            userrow.DateCreated = "11/30/2015 10:21am"
+                            userrow.DateCreated = #11/30/2015 10:21:00 AM#
                         ElseIf (DB_Geocode = "Spain Geocode Database.xml") Then
-                            userrow.DateCreated = "11/30/2015 2:18pm"
+                            userrow.DateCreated = #11/30/2015 2:18:00 PM#
                         ElseIf (DB_Geocode = "Romania Geocode Database.xml") Then
-                            userrow.DateCreated = "10/1/2018 12:13pm"
+                            userrow.DateCreated = #10/1/2018 12:13:00 PM#
                         ElseIf (DB_Geocode = "Japan Geocode Database.xml") Then
-                            userrow.DateCreated = "9/3/2021 11:18am"
+                            userrow.DateCreated = #9/3/2021 11:18:00 AM#
                         Else
-                            userrow.DateCreated = "7/28/2021 12:59pm"
+                            userrow.DateCreated = #7/28/2021 12:59:00 PM#
                         End If
 
                     Else

@@ -95,41 +95,40 @@ Partial Module GeneralFunctions
                                 dtmDateCreated = lsUserRow.DateCreated
                                 ' DateCreated must equal one of these timestamps exactly to pick a
                                 ' map database. Any other value falls through to the 3-digit
-                                ' default. The string literals are converted to Date using the
-                                ' current culture.
-                                If dtmDateCreated = "8/19/2014 6:36pm" Then
+                                ' default.
+                                If dtmDateCreated = #8/19/2014 6:36:00 PM# Then
                                     DB_Database = "USA ZipCodes Database"
-                                ElseIf dtmDateCreated = "9/25/2014 7:06pm" Then
+                                ElseIf dtmDateCreated = #9/25/2014 7:06:00 PM# Then
                                     DB_Database = "ASIA Geocode Database"
-                                ElseIf dtmDateCreated = "12/17/2013 8:29pm" Then
+                                ElseIf dtmDateCreated = #12/17/2013 8:29:00 PM# Then
                                     DB_Database = "AUS Major Cities Geocode Database"
-                                ElseIf dtmDateCreated = "12/15/2014 7:05am" Then
+                                ElseIf dtmDateCreated = #12/15/2014 7:05:00 AM# Then
                                     DB_Database = "AUS Postal Codes Geocode Database"
-                                ElseIf dtmDateCreated = "2/9/2014 5:08pm" Then
+                                ElseIf dtmDateCreated = #2/9/2014 5:08:00 PM# Then
                                     DB_Database = "CHINA Major Cities Geocode Database"
-                                ElseIf dtmDateCreated = "9/25/2014 4:00pm" Then
+                                ElseIf dtmDateCreated = #9/25/2014 4:00:00 PM# Then
                                     DB_Database = "EUROPE Geocode Database"
-                                ElseIf dtmDateCreated = "11/19/2015 8:36am" Then
+                                ElseIf dtmDateCreated = #11/19/2015 8:36:00 AM# Then
                                     DB_Database = "NORTH AMERICA Geocode Database"
-                                ElseIf dtmDateCreated = "2/15/2014 5:27pm" Then
+                                ElseIf dtmDateCreated = #2/15/2014 5:27:00 PM# Then
                                     DB_Database = "OCEANIA AUS Geocode Database"
-                                ElseIf dtmDateCreated = "9/25/2014 7:32pm" Then
+                                ElseIf dtmDateCreated = #9/25/2014 7:32:00 PM# Then
                                     DB_Database = "SOUTH AMERICA Geocode Database"
-                                ElseIf dtmDateCreated = "1/14/2013 1:46pm" Then
+                                ElseIf dtmDateCreated = #1/14/2013 1:46:00 PM# Then
                                     DB_Database = "SYDNEY AUS Geocode Database"
-                                ElseIf dtmDateCreated = "11/13/2015 4:07pm" Then
+                                ElseIf dtmDateCreated = #11/13/2015 4:07:00 PM# Then
                                     DB_Database = "MEXICO Geocode Database"
-                                ElseIf dtmDateCreated = "11/24/2015 8:33pm" Then
+                                ElseIf dtmDateCreated = #11/24/2015 8:33:00 PM# Then
                                     DB_Database = "FRANCE Geocode Database"
-                                ElseIf dtmDateCreated = "11/29/2015 11:58am" Then
+                                ElseIf dtmDateCreated = #11/29/2015 11:58:00 AM# Then
                                     DB_Database = "GERMANY Geocode Database"
-                                ElseIf dtmDateCreated = "11/30/2015 10:21am" Then
+                                ElseIf dtmDateCreated = #11/30/2015 10:21:00 AM# Then
                                     DB_Database = "ITALY Geocode Database"
-                                ElseIf dtmDateCreated = "11/30/2015 2:18pm" Then
+                                ElseIf dtmDateCreated = #11/30/2015 2:18:00 PM# Then
                                     DB_Database = "SPAIN Geocode Database"
-                                ElseIf dtmDateCreated = "10/1/2018 12:13pm" Then
+                                ElseIf dtmDateCreated = #10/1/2018 12:13:00 PM# Then
                                     DB_Database = "ROMANIA Geocode Database"
-                                ElseIf dtmDateCreated = "9/3/2021 11:18am" Then
+                                ElseIf dtmDateCreated = #9/3/2021 11:18:00 AM# Then
                                     DB_Database = "JAPAN Geocode Database"
                                 Else
                                     DB_Database = "USA 3-Digit Geocode Database"
