@@ -59,8 +59,6 @@ Partial Module GeneralFunctions
                 SiteLocationRow.Delete()
             Next
 
-            SiteLocationTA.Update(SiteLocationDT)
-
             SiteLocationDT.BeginLoadData()
 
         End If
@@ -179,6 +177,7 @@ Partial Module GeneralFunctions
         For Each SiteLocationRow As Database1DataSet.SiteLocationRow In SiteLocationRead
             intImportRecord = intImportRecord + 1
             intScreenRecords = intScreenRecords + 1
+            ID = 0
             With SiteLocationRow
 
                 For Each ui As ImportDataUserInfo In UserInfo
@@ -186,7 +185,7 @@ Partial Module GeneralFunctions
                     ui.Name = ui.Name.Trim
                     ' And binds tighter than Or, so a user matches on (own ID with mDemo 0) or
                     ' (row owner 9 with mDemo 1). A user named "jsample" matches every row. If
-                    ' nothing matches, ID keeps the value from the previous row, starting at 0.
+                    ' nothing matches, ID stays 0 for this row.
                     If .LSUserID = ui.OriginalID And mDemo = 0 Or .LSUserID = 9 And mDemo = 1 Or ui.Name.Trim = "jsample" Then
                         ui.NewID = ui.OriginalID
                         ID = ui.NewID
@@ -222,7 +221,7 @@ Partial Module GeneralFunctions
                 intCategoryID = ReadSiteCategory(.SiteCategories, "SiteCategories")
                 ' For categories 26 and 27 in a "sysl.der" import, the install folder is taken
                 ' from NewSiteName only while it is still empty, so the first such row wins.
-                If intCategoryID = 26 Or intCategoryID = 27 Then
+                If (intCategoryID = 26 Or intCategoryID = 27) AndAlso Not .IsNewSiteNameNull Then
                     strdummy = .NewSiteName
                     If ImportDataLocation.Contains("sysl.der") = True And .NewSiteName <> "" And Login.txtInstallFolder.Text = "" Then
                         Login.txtInstallFolder.Text = .NewSiteName
@@ -555,10 +554,9 @@ Partial Module GeneralFunctions
         End If
         Try
 
-            ' This commits only the added rows, because replace-mode deletions were saved earlier.
+            ' This commits the added rows and, in replace mode, the deletions made earlier.
             SiteLocationTA.Update(SiteLocationDT)
         Catch
-            SiteLocationTA.Update(SiteLocationDT)
             ErrorChecking = True
             intNewUserID = 9999
             Return intNewUserID
