@@ -6,7 +6,7 @@ Partial Module GeneralFunctions
     ''' Reads the sheet at ImportDataLocation into the typed Sheet1 table, cleans each row according
     ''' to intType and appends rows to SiteLocation for UserID. Types 96, 84, 82, 72, 48, 80 and 88
     ''' form one family, 64 and 65 another, and 99 and 1 a third. Returns -1 when the file is
-    ''' missing, the layout is rejected or an exception escapes, and 1 otherwise.
+    ''' missing, the layout is rejected, an exception escapes or the save fails, and 1 otherwise.
     ''' </summary>
     Public Function ImportExcelData(ByVal UserID As Integer, ByVal ImportDataLocation As String,
         ByVal intType As Integer, ByVal ErrorChecking As Boolean) As Integer
@@ -58,6 +58,7 @@ Partial Module GeneralFunctions
         ' turns into -1 with nothing saved.
         Dim SelectLSUserARow() As Database1DataSet.LSUserRow = _
           LSUserDataTable.Select("ID = " & UserID.ToString)
+        Dim intSaveResult As Integer = 1
 
         Try
 
@@ -80,6 +81,7 @@ Partial Module GeneralFunctions
                     intdummy = MyDataTable.Count
 
                     Dim totcntr As Integer = 0
+                    Dim intFileType As Integer = intType
                     CurrentSitePosition = 0
                     For Each DataRow As Database1DataSet1.Sheet1Row In MyDataTable
 
@@ -566,13 +568,12 @@ Partial Module GeneralFunctions
 
                                     ' And binds tighter than Or, so a D5 containing "whse" takes
                                     ' the warehouse layout whether the file is type 72 or 80.
-                                    ' Category 70 or 80 selects it only while intType is still 80.
-                                    If strD5.ToLower.Contains("whse") Or (strType = "70" Or strType = "80") And intType = 80 Then
+                                    ' Category 70 or 80 selects it only when the file was read as type 80.
+                                    If strD5.ToLower.Contains("whse") Or (strType = "70" Or strType = "80") And intFileType = 80 Then
 
-                                        ' intType is overwritten for the rest of the file. Once a
-                                        ' row falls to the 72 layout, later category 70 or 80 rows
-                                        ' need "whse" in D5 to get the warehouse layout. The
-                                        ' ImportFlag chosen at the top of the loop also follows
+                                        ' intType is overwritten for the rest of the file, but the
+                                        ' layout test above uses the type the file was read as.
+                                        ' The ImportFlag chosen at the top of the loop follows
                                         ' the new type.
                                         intType = 80 : ImportFlag = 14
                                         ' A5 must be a whole number here and becomes the type
@@ -589,7 +590,7 @@ Partial Module GeneralFunctions
                                                                                  strD1, strD2, strD3, strE1, strE2, strE3, strA4, strB4, strC4, strD4, strE4,
                                                                                  strF1, strF2, strF3, strF4, strF5, strG1, strG2, strG3, strG4, strG5, strCountry)
                                     Else
-                                        intType = 72 : ImportFlag = 4
+                                        intType = 72 : ImportFlag = 4 : DAIntType = 0
                                         ' This uses the same last-match-wins mapping as type 96,
                                         ' read from C5. The exact LTL and FTL tests are
                                         ' case-sensitive here.
@@ -1300,9 +1301,10 @@ Partial Module GeneralFunctions
                                     ' transfer 4, dispatch 5, no route 9 and customer pickup 0.
                                     ' Text matching none keeps "0". The tests run in order on
                                     ' lowercased text, so a value matching several is coded by the
-                                    ' first. Short forms such as "pk", "del", "dis" and "cp" match
-                                    ' any text containing them.
-                                    If strD2.ToLower.Contains("pickup") Or strD2.ToLower.Contains("pkup") Or strD2.ToLower.Contains("pk") Then
+                                    ' first, except that customer pickup skips the pickup test.
+                                    ' Short forms such as "pk", "del", "dis" and "cp" match any
+                                    ' text containing them.
+                                    If (strD2.ToLower.Contains("pickup") Or strD2.ToLower.Contains("pkup") Or strD2.ToLower.Contains("pk")) And Not strD2.ToLower.Contains("customer pickup") Then
                                         dummy = "2" & strE3.Trim.PadLeft(5) & strE4.Trim.PadLeft(5) & strE5.Trim.PadLeft(9)
                                         ' A non-blank, non-zero G2 makes the mode Transit.
                                         ' Otherwise the original D2 text becomes the mode before
@@ -1329,7 +1331,7 @@ Partial Module GeneralFunctions
                                         dummy = "9" & strE3.Trim.PadLeft(5) & strE4.Trim.PadLeft(5) & strE5.Trim.PadLeft(9)
                                         If Not strG2 = "" And Not strG2 = "0" Then mode = "Transit" Else mode = strD2
                                         strD2 = "No Routes"
-                                    ElseIf strD2.ToLower.Contains("cpu") Or strD2.ToLower.Contains("Customer Pickup") Or strD2.ToLower.Contains("cp") Then
+                                    ElseIf strD2.ToLower.Contains("cpu") Or strD2.ToLower.Contains("customer pickup") Or strD2.ToLower.Contains("cp") Then
                                         dummy = "0" & strE3.Trim.PadLeft(5) & strE4.Trim.PadLeft(5) & strE5.Trim.PadLeft(9)
                                         If Not strG2 = "" And Not strG2 = "0" Then mode = "Transit" Else mode = strD2
                                         strD2 = "CPU"
@@ -1483,7 +1485,7 @@ Partial Module GeneralFunctions
                             strType = dummy
                             If strType = "70" Or strType = "80" Then
                                 Try
-                                    If DataRow.Is_RegionNull Then .Country = " "
+                                    If String.IsNullOrEmpty(.Country) Then .Country = " "
                                     dummy = .Country
                                     If String.IsNullOrWhiteSpace(dummy) Then .Country = " "
                                     If .Country = "0" Then .Country = " "
@@ -1884,10 +1886,11 @@ Partial Module GeneralFunctions
             If mDemo = 0 Or mDemo = 2 Or mDemo = 3 Or mDemo = 1 And strTable.Contains("v3") Then
                 Try
                     ' Update inserts every added row in one call. If it fails, the message is
-                    ' shown and the function still returns 1.
+                    ' shown and the function returns -1.
                     SiteLocationAdapter.Update(SiteLocationDataTable)
                 Catch ex As Exception
                     MessageBox.Show("Validate your data including maximum and illegal characters. Try again.", "Data Processing Error")
+                    intSaveResult = -1
                 End Try
 
             Else
@@ -1918,7 +1921,7 @@ Partial Module GeneralFunctions
 
             Return -1
         End Try
-        Return 1
+        Return intSaveResult
 
     End Function
 
