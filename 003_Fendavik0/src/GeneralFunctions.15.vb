@@ -86,9 +86,12 @@ Partial Module GeneralFunctions
                 End If
                 ' Once a heading row whose Mode column reads Time is seen, this flag stays set for
                 ' every later row.
-                If blnFoundHeadingRow = True And .Mode.Trim = "Time" Then
-                    blnFoundHeaderRow = True
-                End If
+                Try
+                    If blnFoundHeadingRow = True And .Mode.Trim = "Time" Then
+                        blnFoundHeaderRow = True
+                    End If
+                Catch ex As Exception
+                End Try
 
                 ' A row whose site name trims to empty ends the whole import, not just that row.
                 ' Later rows are never read, but rows added before it are still saved.
