@@ -35,11 +35,11 @@ Partial Module GeneralFunctions
                 txtLongitude = "0000000"
                 If String.IsNullOrWhiteSpace(.ZipCode) Then .ZipCode = "00000"
 
-                If .Country = "" Or .Country = "0" Or (.Address = "" Or .Address = "0") Then
+                If .Country = "" Or .Country = "0" Or (UpdatedSite.Cost = "" Or UpdatedSite.Cost = "0") Then
                 Else
 
-                    If Not String.IsNullOrWhiteSpace(.Address) Then  'if it's intended to hold a cost value code we need to add port of entry latitudes and longitudes here
-                        If CInt(ReadSiteCategory(.SiteCategories, "SiteCategories")) = 2 Or CInt(ReadSiteCategory(.SiteCategories, "SiteCategories")) = 3 Then
+                    If Not String.IsNullOrWhiteSpace(UpdatedSite.Cost) Then  'if it's intended to hold a cost value code we need to add port of entry latitudes and longitudes here
+                        If CInt(ReadSiteCategory(UpdatedSite.SiteCategories, "SiteCategories")) = 2 Or CInt(ReadSiteCategory(UpdatedSite.SiteCategories, "SiteCategories")) = 3 Then
                             .Address = UpdatedSite.Cost
                             Dim CheckLatLong As Boolean = (IsNumeric(.Address) Or (.Address).Contains(":"))
                             If CheckLatLong = False Then
@@ -327,9 +327,9 @@ Partial Module GeneralFunctions
         strPOE(15, 0) = "Hanshin" : strPOE(15, 1) = "34.7316" : strPOE(15, 2) = "135.156" 'Hanshin,34.7316,135.156
         strPOE(16, 0) = "Ho Chi Minh" : strPOE(16, 1) = "10.8205" : strPOE(16, 2) = "106.6608" 'Ho Chi Minh,10.8205,106.6608
         strPOE(17, 0) = "Hong Kong" : strPOE(17, 1) = "22.3436" : strPOE(17, 2) = "114.2829" 'Hong Kong,22.3436,114.2829
-        strPOE(18, 0) = "Jawaharlal Nehru" : strPOE(18, 1) = "13.0759" : strPOE(18, 2) = "80.1992" 'Jawaharlal Nehru,13.0759,80.1992
+        strPOE(18, 0) = "Jawaharlal Nehru" : strPOE(18, 1) = "18.95" : strPOE(18, 2) = "72.94" 'Jawaharlal Nehru,18.95,72.94
         strPOE(19, 0) = "Jebel Ali" : strPOE(19, 1) = "25.0112" : strPOE(19, 2) = "55.0612" 'Jebel Ali,25.0112,55.0612
-        strPOE(20, 0) = "Jeddah" : strPOE(20, 1) = "30.0766" : strPOE(20, 2) = "31.2055" 'Jeddah,30.0766,31.2055
+        strPOE(20, 0) = "Jeddah" : strPOE(20, 1) = "21.4667" : strPOE(20, 2) = "39.1667" 'Jeddah,21.4667,39.1667
         strPOE(21, 0) = "Kaohsiung" : strPOE(21, 1) = "22.6133" : strPOE(21, 2) = "120.2761" 'Kaohsiung,22.6133,120.2761
         strPOE(22, 0) = "Keihin" : strPOE(22, 1) = "35.5698" : strPOE(22, 2) = "139.7674" 'Keihin,35.5698,139.7674
         strPOE(23, 0) = "Laem Chabang" : strPOE(23, 1) = "13.0708" : strPOE(23, 2) = "100.9111" 'Laem Chabang,13.0708,100.9111
