@@ -119,17 +119,16 @@ Partial Module GeneralFunctions
         Next
 
         Dim NumTotalApplySites As Integer
-        ' Counts non-customer sites, meaning categories 2 to 31 except the 24 to 27 group. The
-        ' count sizes arrFacility below.
+        ' Counts non-customer sites, meaning categories 2 to 31 except the 24 to 27 group.
         For Each row As Database1DataSet.SiteLocationRow In SiteLocationDataTable.Rows
             If ReadSiteCategory(row.SiteCategories, "SiteCategories") > 1 And ReadSiteCategory(row.SiteCategories, "SiteCategories") <> 24 And ReadSiteCategory(row.SiteCategories, "SiteCategories") <> 25 _
             And ReadSiteCategory(row.SiteCategories, "SiteCategories") <> 26 And ReadSiteCategory(row.SiteCategories, "SiteCategories") <> 27 _
             AndAlso ReadSiteCategory(row.SiteCategories, "SiteCategories") < 32 Then NumTotalApplySites = NumTotalApplySites + 1
         Next
-        ' Preserve resizes arrFacility from its gnumbersites declaration to this count. The
+        ' Preserve resizes arrFacility to the larger of gnumbersites and the loaded row count. The
         ' slot-marking loop and the first-pass name search below index it from 1 to gnumbersites,
-        ' so those indexes exist only while this count is at least gnumbersites.
-        ReDim Preserve arrFacility(NumTotalApplySites)
+        ' and the second pass may fill one slot per loaded row.
+        ReDim Preserve arrFacility(Max(NumTotalSites, gnumbersites))
         ' Solution 3 is reported as solution 2 with optDistance set, so the parameters section
         ' later prints both the Supply Chain Network line and the Service Optimization line.
         ' optDistance is module-level and is set back to False on every other call.
