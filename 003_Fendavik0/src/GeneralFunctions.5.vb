@@ -94,7 +94,7 @@ Partial Module GeneralFunctions
                     ' CurrentDistance.
                     GetCost(UserID, testPrdts, toLoopCounter, sRndTrip, "Nothing", "Nothing", row1.SiteName, row1.City, _
                                 row1.State, row1._Region, row1.ZipCode, row1.Latitude, row1.Longitude, OptSiteName, OptCity, _
-                                OptState, OptRegion, OptZip, OptLatitude, OptLongitude, OptTransVar, OptTransFixed, "0", OptTransFactor, _
+                                OptState, OptRegion, OptZip, OptLatitude, OptLongitude, (OptTransVar), (OptTransFixed), "0", OptTransFactor, _
                                 ReadSiteCategory(row1.SiteCategories, "SiteCategories"), 0, RowQuantityperStop, RowQuantity, RowPrdt, 1, "0", _
                                 sLSZipLocID(OptPosition), sLSZipLocID(OptPosition), 0, 0)
 
@@ -123,10 +123,9 @@ Partial Module GeneralFunctions
                             OptCost = 999999999999.0
                         End If
                     End If
-                    ' And binds tighter than Or, so a lower cost always replaces the current best.
-                    ' A shorter distance replaces it only when mCurrentSolutionID is 3, and the
-                    ' cost is then taken along with it.
-                    If (mCurrentSolutionID = 3 And OptDistance < mDistance Or OptCost < mCost) Then
+                    ' When mCurrentSolutionID is 3, a shorter distance replaces the current best,
+                    ' and the cost is then taken along with it. Otherwise a lower cost replaces it.
+                    If (mCurrentSolutionID = 3 And OptDistance < mDistance) Or (mCurrentSolutionID <> 3 And OptCost < mCost) Then
                         mDistance = OptDistance
                         mCost = OptCost
                         mOptSiteName = row1.SiteName
@@ -210,7 +209,7 @@ Partial Module GeneralFunctions
             If index = -1 Then
                 strCheck = strCheck.Trim
             Else
-                strCheck = strCheck.Substring(index + 2).Trim
+                strCheck = strCheck.Substring(Math.Min(index + 2, strCheck.Length)).Trim
             End If
             checkSitename = strCheck
         Else

@@ -24,7 +24,7 @@ Partial Public Class SiteList
             If x = -1 Then
                 strCheck = strCheck.Trim()
             Else
-                strCheck = strCheck.Substring(x + 2).Trim()
+                strCheck = strCheck.Substring(Math.Min(x + 2, strCheck.Length)).Trim()
             End If
         End If
         Return strCheck
