@@ -287,7 +287,7 @@ Partial Module GeneralFunctions
                                 ' is about to take. Example: startRateArray = 3 and intCount = 0
                                 ' give link 4, which is the slot written once intCount is
                                 ' incremented below.
-                                If zipMatch >= 1 And sLSZipLocID(intSiteName) = 0 Then sLSZipLocID(intSiteName) = startRateArray + intCount + 1
+                                If zipMatch >= 1 And intCtrMatched >= 1 And sLSZipLocID(intSiteName) = 0 Then sLSZipLocID(intSiteName) = startRateArray + intCount + 1
                                 If zipMatch = 1 Or (zipMatch >= 1 And intCtrMatched = 2) Then xCity = currentSiteName
                             Next
                             ' The rate is stored only when something matched and a slot below
@@ -710,7 +710,7 @@ Partial Module GeneralFunctions
             ReDim Preserve DistanceArray(4, intExistingDistance)
             ReDim Preserve DistanceRates(2, intExistingDistance)
             Dim RatesDefaultCount As Integer = 0
-            If startRateArray < intmaxrates Then
+            If startRateArray < intmaxrates Or intExistingDistance > startDistanceArray Then
                 xRow = 0
                 Dim intCtrMatched As Integer = 0
                 intCount = 0
@@ -719,7 +719,7 @@ Partial Module GeneralFunctions
                 ' have Notes become distance rows.
                 For Each row As Database1DataSet.RatesRow In dtTableRates.Rows
                     intXRowLoc = intXRowLoc + 1
-                    If row.SiteCategories = 1 And Not row.NewSiteName.Contains("DEFAULTS") And row.NewSiteName.ToLower.Contains("ltl") Then
+                    If row.SiteCategories = 1 And Not row.NewSiteName.Contains("DEFAULTS") And row.NewSiteName.ToLower.Contains("ltl") AndAlso (startRateArray + intCount) < intmaxrates Then
                         If (Not String.IsNullOrWhiteSpace(row._Region) And row._Region.Trim <> "0") _
                         Or (row.City.Trim.Length > 1 And row.City.Trim <> "0") _
                         Or (row.State.Trim.Length > 1 And row.State.Trim <> "0") _
@@ -727,14 +727,14 @@ Partial Module GeneralFunctions
                         Or (row.Classification.Trim.Length > 1) Then
                             xRow = xRow + 1
                             Dim zipMatch As Integer = 0
-                            Dim currentSiteName As String
+                            Dim currentSiteName As String = ""
                             Dim strZipStartHS As String = ""
                             Dim strZipEndHS As String = ""
                             Dim strFromZipChar As String = ""
                             Dim strToZipChar As String = ""
 
-                            If (row.SiteName.Trim.Contains("-") And (row.SiteName.Substring(0)(0) >= "0" And row.SiteName.Substring(0)(0) <= "9")) _
-                            Or (row.ZipCode.Trim.Contains("-") And (row.ZipCode.Substring(0)(0) >= "0" And row.ZipCode.Substring(0)(0) <= "9")) _
+                            If (row.SiteName.Trim.Contains("-") AndAlso (row.SiteName.Substring(0)(0) >= "0" And row.SiteName.Substring(0)(0) <= "9")) _
+                            Or (row.ZipCode.Trim.Contains("-") AndAlso (row.ZipCode.Substring(0)(0) >= "0" And row.ZipCode.Substring(0)(0) <= "9")) _
                             Or (row.ZipCode.Trim.Length >= 10) Then
                                 strGet = ZoneRates(row.SiteName, row.ZipCode, strZipStartHS, strZipEndHS, strFromZipChar, strToZipChar)
                                 strZipStartHS = strGet(1)
@@ -746,6 +746,7 @@ Partial Module GeneralFunctions
                             intSiteName = 0
                             For Each row1 As Database1DataSet.SiteLocationRow In dtTableSiteLocation.Rows
                                 intSiteName = intSiteName + 1
+                                zipMatch = 0
                                 If intSiteName > RowNumDefault Then Exit For
                                 If ReadSiteCategory(row1.SiteCategories, "SiteCategories") > 1 And
                                 (ReadSiteCategory(row1.SiteCategories, "SiteCategories") <> 24 And
@@ -848,6 +849,7 @@ Partial Module GeneralFunctions
                                 If (zipMatch = 1 Or (zipMatch >= 1 And intCtrMatched = 2)) AndAlso (zipMatch <> 0 And (startRateArray + intCount) < intmaxrates) Then
                                     intCount = intCount + 1
                                     If zipMatch = 2 Then intCtrMatched = 2
+                                    xCity = currentSiteName
                                     GetSiteLocationIndex = 0
                                     For Each row2 As Database1DataSet.SiteLocationRow In dtTableSiteLocation.Rows
                                         GetSiteLocationIndex = GetSiteLocationIndex + 1
@@ -1167,13 +1169,13 @@ Partial Module GeneralFunctions
                             End If
                         End If
                     End If
-                    ' The capacity check counts rate slots only, so once they are full, the
-                    ' remaining distance rows are not read either.
-                    If (startRateArray + intCount) >= intmaxrates Then Exit For
+                    ' Once the rate slots are full, the loop stops early only when no distance
+                    ' rows were counted.
+                    If (startRateArray + intCount) >= intmaxrates AndAlso intExistingDistance = startDistanceArray Then Exit For
                 Next
 
-                ' These sizes are set only when there was room for new rates. Otherwise both keep
-                ' the 0 set on entry.
+                ' These sizes are set only when there was room for new rates or distance rows were
+                ' counted. Otherwise both keep the 0 set on entry.
                 GetRateArraySize = startRateArray + intCount
                 GetDistanceArraySize = startDistanceArray + RatesDefaultCount
 
