@@ -82,7 +82,7 @@ Partial Module GeneralFunctions
                     ' An origin or destination that starts with a digit and contains "-" is a zip
                     ' range. ZoneRates splits it: StartZone and EndZone hold the origin range,
                     ' StartZip and EndZip the destination range.
-                    If (RateArray(0, i).Trim.Contains("-") And ((RateArray(0, i).Substring(0)(0) >= "0" And RateArray(0, i).Substring(0)(0) <= "9")) Or (RateArray(1, i).Trim.Contains("-") And ((RateArray(1, i).Substring(0)(0) >= "0" And RateArray(1, i).Substring(0)(0) <= "9")))) Then
+                    If (RateArray(0, i).Trim.Contains("-") AndAlso ((RateArray(0, i).Substring(0)(0) >= "0" And RateArray(0, i).Substring(0)(0) <= "9")) Or (RateArray(1, i).Trim.Contains("-") AndAlso ((RateArray(1, i).Substring(0)(0) >= "0" And RateArray(1, i).Substring(0)(0) <= "9")))) Then
                         strGet = ZoneRates(RateArray(0, i), RateArray(1, i), StartZone, EndZone, StartZip, EndZip)
                         StartZone = strGet(1)
                         EndZone = strGet(2)
@@ -322,9 +322,9 @@ Partial Module GeneralFunctions
 
 
                                 '-----------------04/07/2020-----------------------------------------------
-                                If (mQuantity <= Rates(m + 6, i) Or (mQuantity > Rates(m + 6, i) And j = 10) Or (mQuantity > Rates(m + 6, i) And Rates(m + 6 + 1, i) = 0 And Not j = 10)) Then
+                                If (mQuantity <= Rates(m + 6, i) Or (mQuantity > Rates(m + 6, i) And j = 10) Or (mQuantity > Rates(m + 6, i) And Rates(If(j = 5, 2, m + 6 + 1), i) = 0 And Not j = 10)) Then
                                     ' A break is reached when it is the first one at or above the
-                                    ' quantity, when it is the tenth, or when the column after it
+                                    ' quantity, when it is the tenth, or when the next break
                                     ' holds zero. Breaks are upper limits: with breaks 500, 1000
                                     ' and 5000, a quantity of 750 takes the 1000 tier.
                                     If (j >= 6 And Rates(j + 17, i) = 1) Then
@@ -368,7 +368,7 @@ Partial Module GeneralFunctions
                                         ElseIf ModeType = "LTL/LD" Then
                                             '-------------------added the condition to avoid division by zero (Feb11)---------------
                                             RatebyLane = "0"
-                                            If CDec(mTransWt_Unit) > 0 Then
+                                            If CDec(mTransWt_Unit) > 0 AndAlso mQuantity > 0 Then
                                                 ' LTL/LD spreads the tier value over the quantity
                                                 ' instead: 500 for 25 units gives 20.
                                                 FixedbyLane = CDec(Rates(j + 11, i)) / mQuantity
@@ -403,7 +403,7 @@ Partial Module GeneralFunctions
                     EndZone = ""
                     StartZip = ""
                     EndZip = ""
-                    If (RateArray(0, i).Trim.Contains("-") And ((RateArray(0, i).Substring(0)(0) >= "0" And RateArray(0, i).Substring(0)(0) <= "9")) Or (RateArray(1, i).Trim.Contains("-") And ((RateArray(1, i).Substring(0)(0) >= "0" And RateArray(1, i).Substring(0)(0) <= "9")))) Then
+                    If (RateArray(0, i).Trim.Contains("-") AndAlso ((RateArray(0, i).Substring(0)(0) >= "0" And RateArray(0, i).Substring(0)(0) <= "9")) Or (RateArray(1, i).Trim.Contains("-") AndAlso ((RateArray(1, i).Substring(0)(0) >= "0" And RateArray(1, i).Substring(0)(0) <= "9")))) Then
                         strGet = ZoneRates(RateArray(0, i), RateArray(1, i), StartZone, EndZone, StartZip, EndZip)
                         StartZone = strGet(1)
                         EndZone = strGet(2)
@@ -441,7 +441,7 @@ Partial Module GeneralFunctions
                                 n = 5
                                 k = 1
                             End If
-                            If n < 4 And RateArray(1, i).Trim = ToRegion.Trim Or ToRegion.Trim.StartsWith(RateArray(1, i).Trim.TrimEnd("*")) And RateArray(1, i).Contains("*") Then
+                            If n < 4 And (RateArray(1, i).Trim = ToRegion.Trim Or (ToRegion.Trim.StartsWith(RateArray(1, i).Trim.TrimEnd("*")) And RateArray(1, i).Contains("*"))) Then
                                 ' In non-LTL rows column 2 is an upper mileage limit and column 22
                                 ' the lower one. A blank or non-positive limit gives a plain
                                 ' region match at rank 4. A positive limit scores 5 only when
@@ -501,7 +501,7 @@ Partial Module GeneralFunctions
                                 n = 5
                                 k = 1
                             End If
-                            If n < 4 And RateArray(1, i).ToLower.Trim = ToRegion.ToLower.Trim Or ToRegion.Trim.StartsWith(RateArray(1, i).ToLower.Trim.TrimEnd("*")) And RateArray(1, i).Contains("*") Then
+                            If n < 4 And (RateArray(1, i).ToLower.Trim = ToRegion.ToLower.Trim Or (ToRegion.ToLower.Trim.StartsWith(RateArray(1, i).ToLower.Trim.TrimEnd("*")) And RateArray(1, i).Contains("*"))) Then
                                 If String.IsNullOrEmpty(RateArray(2, i)) Or String.IsNullOrWhiteSpace(RateArray(2, i)) Then
                                     n = 4
                                     k = 1
