@@ -1836,7 +1836,7 @@ Partial Module GeneralFunctions
                                 ' still longer than ten, only the first five characters are kept.
                                 If .ZipCode.Trim.Length > 10 And .ZipCode.Trim.Contains("-") Then
                                     intZipPos = .ZipCode.Substring(0).LastIndexOfAny("-")
-                                    strZip = .ZipCode.Substring(0).Remove(intZipPos, .ZipCode.Substring(0).Trim.Length - intZipPos).Trim
+                                    strZip = .ZipCode.Substring(0).Remove(intZipPos, .ZipCode.Substring(0).Length - intZipPos).Trim
                                     strZipX = .ZipCode.Substring(intZipPos + 1).Trim
                                     .ZipCode = strZip + strZipX
                                     If .ZipCode.Trim.Length > 10 Then .ZipCode = .ZipCode.Substring(0).Chars(0) & .ZipCode.Substring(0).Chars(1) & _

@@ -767,7 +767,7 @@ exitincase:
                     ' characters, only its first five are kept.
                     If .ZipCode.Trim.Length > 10 And .ZipCode.Trim.Contains("-") Then
                         pos1 = .ZipCode.Substring(0).LastIndexOfAny("-")
-                        zip1 = .ZipCode.Substring(0).Remove(pos1, .ZipCode.Substring(0).Trim.Length - pos1).Trim
+                        zip1 = .ZipCode.Substring(0).Remove(pos1, .ZipCode.Substring(0).Length - pos1).Trim
                         zip2 = .ZipCode.Substring(pos1 + 1).Trim
                         .ZipCode = zip1 & zip2
                         If .ZipCode.Trim.Length > 10 Then

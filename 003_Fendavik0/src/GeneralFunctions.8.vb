@@ -32,7 +32,7 @@ Partial Module GeneralFunctions
 
                 lngth = FromZipCode.Substring(0).LastIndexOfAny("-")
 
-                BeginFromZipCode = FromZipCode.Substring(0).Remove(lngth, FromZipCode.Substring(0).Trim.Length - lngth).Trim
+                BeginFromZipCode = FromZipCode.Substring(0).Remove(lngth, FromZipCode.Substring(0).Length - lngth).Trim
 
                 If BeginFromZipCode.Length = 1 Then
                     BeginFromZipCode = "00" & BeginFromZipCode
@@ -86,7 +86,7 @@ Partial Module GeneralFunctions
 
                 lngth = ToZipCode.Substring(0).LastIndexOfAny("-")
 
-                BeginToZipCode = ToZipCode.Substring(0).Remove(lngth, ToZipCode.Substring(0).Trim.Length - lngth).Trim
+                BeginToZipCode = ToZipCode.Substring(0).Remove(lngth, ToZipCode.Substring(0).Length - lngth).Trim
 
                 If BeginToZipCode.Length = 1 Then
                     BeginToZipCode = "00" & BeginToZipCode
