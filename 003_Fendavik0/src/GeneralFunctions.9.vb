@@ -119,7 +119,7 @@ Partial Module GeneralFunctions
                 'MileageFactor is Stored in the state Field
                 txCosts(0) = dRow.State.Trim
                 'Mileage factor
-                If txCosts(0).Length >= 18 Then
+                If txCosts(0).Length >= 20 Then
                     If IsNumeric(dRow.State(18)) And IsNumeric(dRow.State(19)) Then
                         ' MileageFactor is built as text from State characters 18 and 19, e.g. "2"
                         ' and "5" give "1.25". The rest of State is trimmed and its first
@@ -237,7 +237,7 @@ Partial Module GeneralFunctions
                 If String.IsNullOrEmpty(dRow.ZipCode) Then
                     dRow.ZipCode = "3222"
                 Else
-                    If dRow.ZipCode.Trim.Length < 3 Then dRow.ZipCode = "3222"
+                    If dRow.ZipCode.Trim.Length < 4 Then dRow.ZipCode = "3222"
                 End If
 
                 gInvRate = dRow.ZipCode.Trim()
@@ -495,7 +495,7 @@ Partial Module GeneralFunctions
             .SetValue("w", 49)
             .SetValue("x", 50)
             .SetValue("y", 51)
-            .SetValue("Z", 52)
+            .SetValue("z", 52)
             .SetValue("1", 53)
             .SetValue("2", 54)
             .SetValue("3", 55)

@@ -196,23 +196,22 @@ Partial Public Class WhatifAnalysis
                         ' Character 3 picks one rate for all five periods: 1 gives 0.2, 3 gives
                         ' 0.25, 2 gives 0.3, and anything else keeps the current rates. A 3 in
                         ' character 0 is tested afterwards and wins, zeroing all five. A code
-                        ' shorter than four characters makes Chars(3) throw, which ends the run in
-                        ' the Catch.
-                        If row.ZipCode.Trim.Substring(0).Chars(3) = "1" Then
+                        ' shorter than four characters keeps the current rates.
+                        If row.ZipCode.Trim.Length > 3 AndAlso row.ZipCode.Trim.Substring(0).Chars(3) = "1" Then
                             dblDefaultAdjustment(1) = 0.2
                             dblDefaultAdjustment(2) = 0.2
                             dblDefaultAdjustment(3) = 0.2
                             dblDefaultAdjustment(4) = 0.2
                             dblDefaultAdjustment(5) = 0.2
                         End If
-                        If row.ZipCode.Trim.Substring(0).Chars(3) = "3" Then
+                        If row.ZipCode.Trim.Length > 3 AndAlso row.ZipCode.Trim.Substring(0).Chars(3) = "3" Then
                             dblDefaultAdjustment(1) = 0.25
                             dblDefaultAdjustment(2) = 0.25
                             dblDefaultAdjustment(3) = 0.25
                             dblDefaultAdjustment(4) = 0.25
                             dblDefaultAdjustment(5) = 0.25
                         End If
-                        If row.ZipCode.Trim.Substring(0).Chars(3) = "2" Then
+                        If row.ZipCode.Trim.Length > 3 AndAlso row.ZipCode.Trim.Substring(0).Chars(3) = "2" Then
                             dblDefaultAdjustment(1) = 0.3
                             dblDefaultAdjustment(2) = 0.3
                             dblDefaultAdjustment(3) = 0.3

@@ -125,7 +125,7 @@ Partial Public Class frmMainForm
                 ' The DEFAULTS row has category 1, so it never passes the site test above and only
                 ' supplies settings here.
                 If ReadSiteCategory(Row.SiteCategories, "SiteCategories") = 1 And Row.NewSiteName.Contains("DEFAULTS") Then
-                    If Row.State.Trim.Length >= 18 Then
+                    If Row.State.Trim.Length >= 20 Then
                         ' A State value starting with 3 or 4 turns on the banded factor in
                         ' GreatCircleDistance. Because varDistance is a form field, the setting
                         ' outlives this call.
