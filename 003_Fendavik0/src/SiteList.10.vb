@@ -1317,6 +1317,22 @@ PassThru:
 
                                         mCurrentSolutionID = 3
                                         mConfidenceLevel = SvcLvL
+                                        ' At the last count, the recorded count is displayed.
+                                        If zz = m Then
+                                            DisplayOn = True
+                                            intViolations(0) = 0
+                                            intViolations(1) = 0
+                                            intViolations(2) = 0
+                                            intViolations(3) = 0
+                                            intViolations(4) = 0
+                                            intViolations(5) = 0
+                                            frmMainForm.lblOptDCViolation.Text = "0"
+                                            frmMainForm.lblOptSrcViolation.Text = "0"
+                                            capacityViolation = False
+                                            sourceViolation = False
+                                            OptIterations = OptIterations_Calculation("Auto", intmOptIterations, intNumberDCs, customerCount, intNumberUserSelectedSites, mCurrentNumberSites, maxSrvCstPerMiMiUsed)
+                                            OptimumSolution()
+                                        End If
                                     ElseIf mCurrentSolutionCost >= mincost And mincost <> 9999999999999 Then
 
                                         ' Once a qualifying cost exists and this count is no
@@ -1481,8 +1497,8 @@ PassThru:
                                         Exit For
                                     End If
 
-                                    If mCurrentSolutionCost >= 9999999999999 And mincost = 9999999999999 Then
-                                    ElseIf mCurrentSolutionCost = 10000000000000 And zz = m Then
+                                    If mCurrentSolutionCost >= 9999999999999 And mincost = 9999999999999 And zz <> m Then
+                                    ElseIf mCurrentSolutionCost >= 9999999999999 And zz = m Then
 
                                         If errorcode <> -1 Then
                                             errorcode = 1
@@ -2017,8 +2033,8 @@ PassThru:
                 lstSites.Items.Clear()
                 intOptSites = 0
 
-                ' ID 0 turns analysis off for the rest of this load, so the category restore after
-                ' the Select does not run.
+                ' ID 0 turns analysis off for the rest of this load; the category restore after
+                ' the Select still runs when categories were raised.
                 mCurrentSolutionID = 0
                 LoadListbox("", 0)
 
@@ -2346,9 +2362,9 @@ PassThru:
                                         Exit For
                                     End If
 
-                                    If mCurrentSolutionCost >= 9999999999999 And mincost = 9999999999999 Then
+                                    If mCurrentSolutionCost >= 9999999999999 And mincost = 9999999999999 And zz <> m Then
 
-                                    ElseIf mCurrentSolutionCost = 10000000000000 And zz = m Then
+                                    ElseIf mCurrentSolutionCost >= 9999999999999 And zz = m Then
 
                                         If errorcode <> -1 Then
                                             errorcode = 1
@@ -2436,10 +2452,10 @@ PassThru:
 
 
         ' This undoes the raise made before counting. Rows read as 18 or 19 go down by 2 and are
-        ' saved. The restore runs only while the ID is still nonzero, so branches that set it to 0
-        ' do not reach it. X1 stays 0 in this loop, so whether the rows are saved depends on
-        ' Identifier alone.
-        If mCurrentSolutionID <> 0 Then
+        ' saved. The restore runs while the ID is still nonzero, or when rows were raised before
+        ' counting, even if a branch set the ID to 0. X1 stays 0 in this loop, so whether the rows
+        ' are saved depends on Identifier alone.
+        If mCurrentSolutionID <> 0 Or Identifier = 3 Then
 
 
             X1 = 0
