@@ -31,7 +31,7 @@ Partial Public Class SiteList
         If tempNumberSites = 1 Then
             ' A single site gets a fixed 99 instead of the formula below.
             minGreenfieldDistance = 99
-        Else
+        ElseIf tempNumberSites <> 0 Then
 
             ' Spreads the seed distance over the site count twice and divides by pi twice. For
             ' example, seeddist 10000 with 4 sites gives 10000 / 4 / pi / 4 = 198.9, whose
