@@ -200,7 +200,7 @@ Partial Public Class SiteList
                                         If sState = SiteLocationDetailRow.SiteName.Trim.ToLower And (sCityState = "" Or sCityState = "0") Then intFound = 1 : intRatesMatch = 1 : strMatch = sState
                                         If sState = SiteLocationDetailRow.SiteName.Trim.ToLower And (sCityState <> "" And sCityState <> "0") Then intFound = 1 : intRatesMatch = 1 : strMatch = sState
                                         If sZipCode = SiteLocationDetailRow.SiteName.Trim.ToLower Then intFound = 1 : intRatesMatch = 1 : strMatch = sZipCode
-                                        If SiteLocationDetailRow.SiteName(0) = "*" And SiteLocationDetailRow.SiteName <> "*" Then If sZipCode.Contains(SiteLocationDetailRow.SiteName.Substring(1)) Then intFound = 1 : intRatesMatch = 1 : strMatch = sZipCode
+                                        If SiteLocationDetailRow.SiteName(0) = "*" And SiteLocationDetailRow.SiteName <> "*" Then If sZipCode.Contains(SiteLocationDetailRow.SiteName.Substring(1).ToLower) Then intFound = 1 : intRatesMatch = 1 : strMatch = sZipCode
                                         If SiteLocationDetailRow.SiteName.ToLower.Contains("*") And SiteLocationDetailRow.SiteName.Trim <> "*" Then If sZipCode.StartsWith(SiteLocationDetailRow.SiteName.Trim.ToLower.TrimEnd("*"c)) Then intFound = 1 : intRatesMatch = 1 : strMatch = sZipCode
                                         If SiteLocationDetailRow.SiteName.Trim.ToLower = "all" Or SiteLocationDetailRow.SiteName.Trim = "*" Then intFound = 2 : intRatesMatch = 1 : strMatch = "ALL"
                                     End If
@@ -219,7 +219,7 @@ Partial Public Class SiteList
                                         If SiteLocationDetailRow.SiteName.Contains("*") Then If iSiteLocationDetailRow._Region.StartsWith(SiteLocationDetailRow.SiteName.Trim.TrimEnd("*"c)) And SiteLocationDetailRow.SiteName.Trim <> "*" Then intFound = 1 : intRatesMatch = 1 : strMatch = iSiteLocationDetailRow._Region
                                     Else
                                         If iSiteLocationDetailRow._Region.Trim.ToLower = SiteLocationDetailRow.SiteName.Trim.ToLower Then intFound = 1 : intRatesMatch = 1 : strMatch = iSiteLocationDetailRow._Region.Trim
-                                        If SiteLocationDetailRow.SiteName.Contains("*") Then If sRegion.StartsWith(SiteLocationDetailRow.SiteName.Trim.ToLower.TrimEnd("*"c)) And SiteLocationDetailRow.SiteName.Trim <> "*" Then intFound = 1 : intRatesMatch = 1 : strMatch = iSiteLocationDetailRow._Region
+                                        If SiteLocationDetailRow.SiteName.Contains("*") Then If iSiteLocationDetailRow._Region.Trim.ToLower.StartsWith(SiteLocationDetailRow.SiteName.Trim.ToLower.TrimEnd("*"c)) And SiteLocationDetailRow.SiteName.Trim <> "*" Then intFound = 1 : intRatesMatch = 1 : strMatch = iSiteLocationDetailRow._Region
                                     End If
 
                                     ' A site match only counts in this pass if the rate row's
@@ -745,12 +745,12 @@ Partial Public Class SiteList
             'now determine largest array
             SaveSiteLocationRowDefaultCount = 0
             ' Counts category-1 rows without "DEFAULTS". Rows naming "ltl" in any case are LTL
-            ' rates and size the rate table; the rest size the distance table.
+            ' rates and, with SKU rows, size the rate table; the rest size the distance table.
             For Each RatesDetailRow As Database1DataSet.RatesRow In objRatesDataTable.Rows
                 SaveSiteLocationRowDefaultCount = SaveSiteLocationRowDefaultCount + 1
                 intAdr = ReadSiteCategory(RatesDetailRow.SiteCategories, "SiteCategories")
                 If ReadSiteCategory(RatesDetailRow.SiteCategories, "SiteCategories") = 1 Then
-                    If RatesDetailRow.NewSiteName.Contains("DEFAULTS") = False And RatesDetailRow.NewSiteName.ToLower.Contains("ltl") Then intZipCnt = intZipCnt + 1
+                    If RatesDetailRow.NewSiteName.Contains("DEFAULTS") = False And (RatesDetailRow.NewSiteName.ToLower.Contains("ltl") Or RatesDetailRow.NewSiteName.Trim = "SKU") Then intZipCnt = intZipCnt + 1
                     If RatesDetailRow.NewSiteName.Trim.Contains("DEFAULTS") = False And RatesDetailRow.NewSiteName.ToLower.Contains("ltl") = False Then intNonLtlZips = intNonLtlZips + 1
                 End If
             Next
@@ -778,7 +778,7 @@ Partial Public Class SiteList
                         ' matched to sites here. The level tests below look for upper-case
                         ' "LTL" only, so a mode name such as "Ltl" is treated as non-LTL by
                         ' them.
-                        If ReadSiteCategory(RatesDetailRow.SiteCategories, "SiteCategories") = 1 And RatesDetailRow.NewSiteName.Contains("DEFAULTS") = False And RatesDetailRow.NewSiteName.ToLower.Contains("ltl") Then
+                        If ReadSiteCategory(RatesDetailRow.SiteCategories, "SiteCategories") = 1 And RatesDetailRow.NewSiteName.Contains("DEFAULTS") = False And (RatesDetailRow.NewSiteName.ToLower.Contains("ltl") Or RatesDetailRow.NewSiteName.Trim = "SKU") Then
                             If RatesDetailRow.NewSiteName.Trim <> "SKU" Then
 
                                 ' A rate row needs a region, or a city, state, zip or
@@ -791,12 +791,10 @@ Partial Public Class SiteList
                                     strZipEnd = ""
                                     strLastName = ""
                                     strLastClass = ""
-                                    ' SiteName and ZipCode are both read at their first
-                                    ' character whether or not they contain '-', because And
-                                    ' evaluates every operand. Rates rows reaching here
-                                    ' therefore need both to be non-empty. When the test
-                                    ' fails, the zip range and the name/class pair stay empty.
-                                    If RatesDetailRow.SiteName.Trim.Contains("-") And (RatesDetailRow.SiteName.Substring(0)(0) >= "0" And RatesDetailRow.SiteName.Substring(0)(0) <= "9") Or RatesDetailRow.ZipCode.Trim.Contains("-") And (RatesDetailRow.ZipCode.Substring(0)(0) >= "0" And RatesDetailRow.ZipCode.Substring(0)(0) <= "9") Or RatesDetailRow.ZipCode.Trim.Length >= 10 Then
+                                    ' SiteName and ZipCode are read at their first character
+                                    ' only when they contain '-'. When the test fails, the
+                                    ' zip range and the name/class pair stay empty.
+                                    If RatesDetailRow.SiteName.Trim.Contains("-") AndAlso (RatesDetailRow.SiteName.Substring(0)(0) >= "0" And RatesDetailRow.SiteName.Substring(0)(0) <= "9") Or RatesDetailRow.ZipCode.Trim.Contains("-") AndAlso (RatesDetailRow.ZipCode.Substring(0)(0) >= "0" And RatesDetailRow.ZipCode.Substring(0)(0) <= "9") Or RatesDetailRow.ZipCode.Trim.Length >= 10 Then
                                         strGet = ZoneRates(RatesDetailRow.SiteName, RatesDetailRow.ZipCode, strZipStart, strZipEnd, strLastName, strLastClass)
                                         strZipStart = strGet(1)
                                         strZipEnd = strGet(2)
@@ -848,7 +846,7 @@ Partial Public Class SiteList
                                                     If RatesDetailRow.SiteName.Contains("*") Then If SiteLocationDetailRow._Region.StartsWith(RatesDetailRow.SiteName.Trim.TrimEnd("*"c)) And RatesDetailRow.SiteName.Trim <> "*" Then intFound = 1 : intRatesMatch = 1 : strMatch = SiteLocationDetailRow._Region
                                                 Else
                                                     If SiteLocationDetailRow._Region.Trim.ToLower = RatesDetailRow.SiteName.Trim.ToLower Then intFound = 1 : intRatesMatch = 1 : strMatch = SiteLocationDetailRow._Region.Trim
-                                                    If RatesDetailRow.SiteName.Contains("*") Then If sRegion.StartsWith(RatesDetailRow.SiteName.Trim.ToLower.TrimEnd("*"c)) And RatesDetailRow.SiteName.Trim <> "*" Then intFound = 1 : intRatesMatch = 1 : strMatch = SiteLocationDetailRow._Region
+                                                    If RatesDetailRow.SiteName.Contains("*") Then If SiteLocationDetailRow._Region.Trim.ToLower.StartsWith(RatesDetailRow.SiteName.Trim.ToLower.TrimEnd("*"c)) And RatesDetailRow.SiteName.Trim <> "*" Then intFound = 1 : intRatesMatch = 1 : strMatch = SiteLocationDetailRow._Region
                                                 End If
                                             End If
 
@@ -891,7 +889,7 @@ Partial Public Class SiteList
                                                     End If
                                                 End If
                                                 If intProdCat = 4 Then
-                                                    If (String.IsNullOrWhiteSpace(RatesDetailRow._Region) = False Or RatesDetailRow._Region.Trim <> "0") And RatesDetailRow.NewSiteName.Trim().Contains("LTL") = False And (String.IsNullOrWhiteSpace(RatesDetailRow.ZipCode) Or RatesDetailRow.ZipCode.Trim = "00000" Or RatesDetailRow.ZipCode.Trim = "000") And (RatesDetailRow._Region.Trim.ToLower <> "all" And RatesDetailRow._Region.Trim <> "*") And (String.IsNullOrWhiteSpace(RatesDetailRow.City) Or RatesDetailRow.City.Trim = "0") And (String.IsNullOrWhiteSpace(RatesDetailRow.State) Or RatesDetailRow.State.Trim = "0") And intProdCat = 4 Then
+                                                    If (String.IsNullOrWhiteSpace(RatesDetailRow._Region) = False And RatesDetailRow._Region.Trim <> "0") And RatesDetailRow.NewSiteName.Trim().Contains("LTL") = False And (String.IsNullOrWhiteSpace(RatesDetailRow.ZipCode) Or RatesDetailRow.ZipCode.Trim = "00000" Or RatesDetailRow.ZipCode.Trim = "000") And (RatesDetailRow._Region.Trim.ToLower <> "all" And RatesDetailRow._Region.Trim <> "*") And (String.IsNullOrWhiteSpace(RatesDetailRow.City) Or RatesDetailRow.City.Trim = "0") And (String.IsNullOrWhiteSpace(RatesDetailRow.State) Or RatesDetailRow.State.Trim = "0") And intProdCat = 4 Then
                                                         If sLSRateLevel(SaveSiteLocationRowMaxCount) < 4 Then sLSRateLevel(SaveSiteLocationRowMaxCount) = 4
                                                         intRatesMatch = intProdCat
                                                     End If
@@ -930,12 +928,11 @@ Partial Public Class SiteList
                                         End If
                                         ' intFound 2 stays set for the rest of this rate row's
                                         ' sites, and this check sits outside the category
-                                        ' filter. So once a rate row has matched as "all",
-                                        ' every later site position up to intNLtlIndex adds an
-                                        ' entry, in every pass.
+                                        ' filter. A new entry is added only when the level
+                                        ' matched at this site.
                                         If intRatesMatch = intProdCat Or intFound = 2 Then
                                             strWork = strMatch
-                                            If intFound <> 0 And StartRateArray + intSetLength < intmaxStops Then
+                                            If intFound <> 0 And StartRateArray + intSetLength < intmaxStops And intRatesMatch = intProdCat Then
                                                 ' Unlike the SiteLocation rates, every matching site
                                                 ' takes its own new slot here; there is no
                                                 ' per-rate-row reuse.
@@ -1249,8 +1246,7 @@ Partial Public Class SiteList
 
                     Next RatesDetailRow
                 End If
-                ' Passes 3 and 2 have no level tests, so only rate rows with intFound 2 add
-                ' entries in them.
+                ' Passes 3 and 2 have no level tests, so they add no entries.
                 intProdCat = intProdCat - 1
             Loop While intProdCat >= 1
             ' Both sizes are saved so that the next call appends after them.
