@@ -87,15 +87,15 @@ Partial Public Class SiteList
         ' rows 3 to 250. Any other value is the first row alone, and the scan then runs to
         ' GetRateArraySize.
         If (intIndicator > 99999) And (intIndicator < 2000000) Then
-            intStartIndex = intIndicator - CInt(intIndicator / 100000) * 100000
+            intStartIndex = intIndicator - (intIndicator \ 100000) * 100000
             ' The packed end row is capped at GetRateArraySize, the same end used when no end
             ' is packed.
             If intStartIndex > GetRateArraySize Then
                 intStartIndex = GetRateArraySize
             End If
-            ' Assigning the quotient back to an Integer rounds it, so 300250 / 100000 = 3.0025
-            ' leaves 3 as the first row.
-            intIndicator = intIndicator / 100000
+            ' Integer division discards the remainder, so 300250 \ 100000 leaves 3 as the first
+            ' row.
+            intIndicator = intIndicator \ 100000
         Else
             intStartIndex = GetRateArraySize
         End If
@@ -1370,12 +1370,12 @@ Partial Public Class SiteList
                                 End If
 
                                 ' The charge is rate x distance x quantity, plus fixed x
-                                ' quantity, plus the dato cost. It uses the caller's Quantity
-                                ' text, not the demand-cycle quantity. Example: rate 1.65,
-                                ' distance 400, Quantity "3", fixed 20, dato 0 gives 1980 + 60
+                                ' quantity, plus the dato cost. It uses the processed quantity,
+                                ' after the demand-cycle split and the cap. Example: rate 1.65,
+                                ' distance 400, quantity 3, fixed 20, dato 0 gives 1980 + 60
                                 ' = 2040, which is then raised to the minimum if below it. An
-                                ' empty Quantity makes CDec throw here.
-                                decPerUnit = ((CDec(strRatebyLane) * TrueDistance * CDec(Quantity)) + (CDec(strFixedbyLane) * CDec(Quantity)) + CDec(strDatoCost))
+                                ' empty Quantity counts as 1 here.
+                                decPerUnit = ((CDec(strRatebyLane) * TrueDistance * decProcessQuantity) + (CDec(strFixedbyLane) * decProcessQuantity) + CDec(strDatoCost))
 
                                 If decPerUnit < CDec(strMinimumCharge) Then
                                     decPerUnit = CDec(strMinimumCharge)
@@ -1599,12 +1599,12 @@ Partial Public Class SiteList
                                       And RateArray(0, intRateIndex).Contains("*") = True And RateArray(0, intRateIndex).Trim <> "*") Or _
                                         (FromRegion.Trim.StartsWith(RateArray(0, intRateIndex).Trim.TrimEnd("*")) _
                                       And RateArray(0, intRateIndex).Contains("*") = True And RateArray(0, intRateIndex).Trim <> "*")) _
-                                Or (RateArray(0, intRateIndex).Chars(0) = "*" And RateArray(0, intRateIndex) <> "*" _
-                                    And FromSiteName.Trim.Contains(RateArray(0, intRateIndex).Substring(1)))) Then
+                                Or (RateArray(0, intRateIndex).Length > 0 AndAlso (RateArray(0, intRateIndex).Chars(0) = "*" And RateArray(0, intRateIndex) <> "*" _
+                                    And FromSiteName.Trim.Contains(RateArray(0, intRateIndex).Substring(1))))) Then
                             ' The origin test above adds FromState and a "*abc" contains
                             ' pattern: "*East" matches any site name containing "East". Every
-                            ' operand of that Or chain is evaluated, so Chars(0) needs a
-                            ' non-empty column 0. In this section each level needs MatchCount
+                            ' operand of that Or chain is evaluated, so the pattern test checks
+                            ' for a non-empty column 0 first. In this section each level needs MatchCount
                             ' strictly below it, so a later row cannot tie a score already
                             ' reached. With maxMatch off, level N is tried only when N is at
                             ' most sRatesMatch.
@@ -1775,8 +1775,8 @@ Partial Public Class SiteList
                                       And RateArray(0, intRateIndex).Contains("*") = True And RateArray(0, intRateIndex).Trim <> "*") Or _
                                     (FromRegion.ToLower.Trim.StartsWith(RateArray(0, intRateIndex).ToLower.Trim.TrimEnd("*")) _
                                       And RateArray(0, intRateIndex).Contains("*") = True And RateArray(0, intRateIndex).Trim <> "*")) _
-                                Or (RateArray(0, intRateIndex).Chars(0) = "*" And RateArray(0, intRateIndex) <> "*" _
-                                    And FromSiteName.Trim.ToLower.Contains(RateArray(0, intRateIndex).Substring(1).ToLower))) Then
+                                Or (RateArray(0, intRateIndex).Length > 0 AndAlso (RateArray(0, intRateIndex).Chars(0) = "*" And RateArray(0, intRateIndex) <> "*" _
+                                    And FromSiteName.Trim.ToLower.Contains(RateArray(0, intRateIndex).Substring(1).ToLower)))) Then
                             ' This is the case-insensitive copy of the tests above. In its
                             ' level 4 the numeric mileage check comes before the "*abc" suffix
                             ' check, and a destination of "Mileage" is treated like a blank
