@@ -14,7 +14,7 @@ Partial Public Class SiteList
             If FromZipCode.Trim.Contains("-") = True Then
                 DashPositionBegin = FromZipCode.Substring(0).LastIndexOfAny(CType("-", Char()))
                 ' Keeps the text before the last dash, so "123-456" gives "123".
-                BeginFromZipCode = FromZipCode.Substring(0).Remove(DashPositionBegin, (FromZipCode.Substring(0).Trim.Length - DashPositionBegin)).Trim
+                BeginFromZipCode = FromZipCode.Substring(0).Remove(DashPositionBegin, (FromZipCode.Substring(0).Length - DashPositionBegin)).Trim
                 If BeginFromZipCode.Length = 1 Then BeginFromZipCode = "00" & BeginFromZipCode
                 EndFromZipCode = FromZipCode.Substring(DashPositionBegin + 1).Trim
                 ' Widens the end of the range, e.g. "5" becomes "00599" and "456" becomes "45699".
@@ -37,7 +37,7 @@ Partial Public Class SiteList
             Dim DashPosition As Integer = 0
             If ToZipCode.Trim.Contains("-") = True Then
                 DashPosition = ToZipCode.Substring(0).LastIndexOfAny(CType("-", Char()))
-                BeginToZipCode = ToZipCode.Substring(0).Remove(DashPosition, (ToZipCode.Substring(0).Trim.Length - DashPosition)).Trim
+                BeginToZipCode = ToZipCode.Substring(0).Remove(DashPosition, (ToZipCode.Substring(0).Length - DashPosition)).Trim
 
                 If BeginToZipCode.Length = 1 Then BeginToZipCode = "00" & BeginToZipCode
                 EndToZipCode = ToZipCode.Substring(DashPosition + 1).Trim
