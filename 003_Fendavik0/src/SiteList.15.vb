@@ -178,7 +178,7 @@ Partial Public Class SiteList
                 ' the decimals of a "1.xx" distance factor. Example: "15" in miles gives 1.15. In
                 ' km it gives CInt(1.15 * 8 / 5 * 100) / 100 = 1.84.
                 sTrans(0) = mainRow.State.Trim
-                If sTrans(0).Length >= (18) Then
+                If sTrans(0).Length >= (20) Then
                     MileageFactor = "1." & mainRow.State.Chars(18) & mainRow.State.Chars(19)
                     If mainRow.State.Chars(0) = "1" Then 'Miles
                         dotMiKm = "mi."
@@ -283,7 +283,7 @@ Partial Public Class SiteList
                 ' both characters are digits. Codes 1 and 3 mean miles, any other code means km,
                 ' and codes 3 and 4 set varDistance to True.
                 sTrans(0) = mainRow.State.Trim
-                If sTrans(0).Length >= (18) Then
+                If sTrans(0).Length >= (20) Then
 
                     If IsNumeric(mainRow.State.Chars(18)) And IsNumeric(mainRow.State.Chars(19)) Then
                         MileageFactor = "1." & mainRow.State.Chars(18) & mainRow.State.Chars(19)
@@ -313,7 +313,7 @@ Partial Public Class SiteList
 
                 TransFactor(0) = 0
                 For indx = 1 To 5
-                    If IsNumeric(sTrans(0)) Then
+                    If IsNumeric(sTrans(indx)) Then
                         Try
                             If CDec(sTrans(indx).Trim) <> CDec(0) Then TransFactor(indx) = sTrans(indx).Trim
                         Catch ex As Exception
@@ -541,8 +541,8 @@ Partial Public Class SiteList
                 ' replace after the loop.
                 If mainRow.SiteName <> "" And mainRow.SiteName <> "0" Then strCompanyName = mainRow.SiteName Else strCompanyName = "Company Name"
 
-            ElseIf ReadSiteCategory(mainRow.SiteCategories, "SiteCategories") = 32 _
-            Or ReadSiteCategory(mainRow.SiteCategories, "SiteCategories") >= 33 AndAlso sUnit3Label.ToLower = "calculate" Or sUnit3Label.ToLower = "estimate" Then
+            ElseIf (ReadSiteCategory(mainRow.SiteCategories, "SiteCategories") = 32 _
+            Or ReadSiteCategory(mainRow.SiteCategories, "SiteCategories") >= 33) AndAlso (sUnit3Label.ToLower = "calculate" Or sUnit3Label.ToLower = "estimate") Then
 
                 ' A row is skipped for a product when either Trans or Quantity is blank. A
                 ' non-numeric value here is not caught inside this method.
