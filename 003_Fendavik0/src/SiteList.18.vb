@@ -13,6 +13,7 @@ Partial Public Class SiteList
     Private Sub btnMoveStopAfter_Click(sender As Object, e As EventArgs) Handles btnMoveStopAfter.Click
 
 
+        If lstSites.SelectedItems.Count = 0 Then Exit Sub
         Dim selectedsite1 As Sites = CType(lstSites.SelectedItems.Item(0), Sites)
 
         ' A fresh adapter and table load the whole SiteLocation table, so stops on every route can

@@ -15,7 +15,8 @@ Partial Public Class SiteList
         'The site to the left will then move over to the right one position in the stop number. 
 
         Dim objSelected As Sites
-        ' An item must be selected; Item(0) on an empty selection throws.
+        ' With no site selected there is nothing to move.
+        If lstSites.SelectedItems.Count = 0 Then Exit Sub
         objSelected = lstSites.SelectedItems.Item(0)
 
         ' A fresh adapter reloads the whole SiteLocation table, so the renumbering works on stored

@@ -12,6 +12,7 @@ Partial Public Class SiteList
     Private Sub DeleteStopfromRoute(ByVal intvalue As Integer)
 
         Dim varSites As Sites
+        If lstSites.SelectedItems.Count = 0 Then Exit Sub
         varSites = lstSites.SelectedItems(0)
 
         Dim SiteAdapter As New Database1DataSetTableAdapters.SiteLocationTableAdapter

@@ -270,8 +270,8 @@ Partial Public Class SiteList
     Private Sub lblpnlEditDemandMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblpnlEditDemandMode.Click
 
         Dim SiteLoc As Sites
-        ' At least one site must be selected, or SelectedItems(0) throws. Only the first selected
-        ' site is used.
+        ' With no site selected there is nothing to show. Only the first selected site is used.
+        If lstSites.SelectedItems.Count = 0 Then Exit Sub
         SiteLoc = lstSites.SelectedItems(0)
         Dim ShowDetails_Result As Boolean = False
         Dim Adapter As New Database1DataSetTableAdapters.SiteLocationTableAdapter
