@@ -55,6 +55,7 @@ Partial Public Class SiteList
         Dim varTruck As Integer = 0
         Dim strTruckstartDC As String = ""
         Dim strFirmstartDC As String = ""
+        Dim blnSlot1, blnSlot2, blnSlot3, blnSlot4, blnSlot5 As Boolean
 
 
         ' selectedSeq must hold an integer string whenever selectedRoute is set, because every
@@ -113,6 +114,11 @@ Partial Public Class SiteList
                     Exit For
                 End If
             Next
+            blnSlot1 = Seq1Route <> "" And strSeq1 <> ""
+            blnSlot2 = Seq2Route <> "" And strSeq2 <> ""
+            blnSlot3 = Seq3Route <> "" And strSeq3 <> ""
+            blnSlot4 = Seq4Route <> "" And strSeq4 <> ""
+            blnSlot5 = Seq5Route <> "" And strSeq5 <> ""
 
             For introutecnt = 1 To intmaxRoutes
                 ' Rows 1 and 2 of CWRoutes hold row positions, which are compared here with the
@@ -256,8 +262,8 @@ Partial Public Class SiteList
 
                         End If
 
-                        If Seq1Route = selectedRoute And strTruckstartDC <> "" Then CWSavings(varstops1, 0) = CInt(strTruckstartDC)
-                        If Seq1Route = selectedRoute And strFirmstartDC <> "" Then CWSavings(0, varstops1) = CInt(strFirmstartDC)
+                        If Seq2Route = selectedRoute And strTruckstartDC <> "" Then CWSavings(varstops1, 0) = CInt(strTruckstartDC)
+                        If Seq2Route = selectedRoute And strFirmstartDC <> "" Then CWSavings(0, varstops1) = CInt(strFirmstartDC)
                     End If
 
                     If IsNumeric(strSeq3) Then
@@ -275,8 +281,8 @@ Partial Public Class SiteList
 
                         End If
 
-                        If Seq1Route = selectedRoute And strTruckstartDC <> "" Then CWSavings(varstops1, 0) = CInt(strTruckstartDC)
-                        If Seq1Route = selectedRoute And strFirmstartDC <> "" Then CWSavings(0, varstops1) = CInt(strFirmstartDC)
+                        If Seq3Route = selectedRoute And strTruckstartDC <> "" Then CWSavings(varstops1, 0) = CInt(strTruckstartDC)
+                        If Seq3Route = selectedRoute And strFirmstartDC <> "" Then CWSavings(0, varstops1) = CInt(strFirmstartDC)
                     End If
 
                     If IsNumeric(strSeq4) Then
@@ -293,8 +299,8 @@ Partial Public Class SiteList
                             CWDepot(0, varstops1) = CWDepot(0, varSeq)
                         End If
 
-                        If Seq1Route = selectedRoute And strTruckstartDC <> "" Then CWSavings(varstops1, 0) = CInt(strTruckstartDC)
-                        If Seq1Route = selectedRoute And strFirmstartDC <> "" Then CWSavings(0, varstops1) = CInt(strFirmstartDC)
+                        If Seq4Route = selectedRoute And strTruckstartDC <> "" Then CWSavings(varstops1, 0) = CInt(strTruckstartDC)
+                        If Seq4Route = selectedRoute And strFirmstartDC <> "" Then CWSavings(0, varstops1) = CInt(strFirmstartDC)
                     End If
 
                     If IsNumeric(strSeq5) Then
@@ -310,25 +316,25 @@ Partial Public Class SiteList
                             strSeq10 = sRouteSeq5(varstops1)
                             CWDepot(0, varstops1) = CWDepot(0, varSeq)
                         End If
-                        If Seq1Route = selectedRoute And strTruckstartDC <> "" Then CWSavings(varstops1, 0) = CInt(strTruckstartDC)
-                        If Seq1Route = selectedRoute And strFirmstartDC <> "" Then CWSavings(0, varstops1) = CInt(strFirmstartDC)
+                        If Seq5Route = selectedRoute And strTruckstartDC <> "" Then CWSavings(varstops1, 0) = CInt(strTruckstartDC)
+                        If Seq5Route = selectedRoute And strFirmstartDC <> "" Then CWSavings(0, varstops1) = CInt(strFirmstartDC)
                     End If
                 End If
             Next
 
-            If Seq1Route <> "" And strSeq1 <> "" Then
+            If blnSlot1 Then
                 sRouteSeq1(varSeq) = 9999999
             End If
-            If Seq2Route <> "" And strSeq2 <> "" Then
+            If blnSlot2 Then
                 sRouteSeq2(varSeq) = 9999999
             End If
-            If Seq3Route <> "" And strSeq3 <> "" Then
+            If blnSlot3 Then
                 sRouteSeq3(varSeq) = 9999999
             End If
-            If Seq4Route <> "" And strSeq4 <> "" Then
+            If blnSlot4 Then
                 sRouteSeq4(varSeq) = 9999999
             End If
-            If Seq5Route <> "" And strSeq5 <> "" Then
+            If blnSlot5 Then
                 sRouteSeq5(varSeq) = 9999999
             End If
 
@@ -356,6 +362,7 @@ Partial Public Class SiteList
                     Exit For
                 End If
             Next
+            SiteAdapter.Update(SiteTable)
         End If
 
 
