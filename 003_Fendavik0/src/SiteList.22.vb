@@ -20,6 +20,7 @@ Partial Public Class SiteList
     ''' </summary>
     Private Sub btnPin_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPin.Click
         Dim PathPin As String
+        Dim OldImage As Image = btnPin.BackgroundImage
         If sPin Then
             sPin = False
             PathPin = "unPin.png"
@@ -49,6 +50,9 @@ Partial Public Class SiteList
             PanelY = txtTotals.Location.Y - 225
             Dim NewLocation As Point = New Point(PanelX, PanelY)
             pnlEditDemand.Location = NewLocation
+        End If
+        If OldImage IsNot Nothing AndAlso btnPin.BackgroundImage IsNot OldImage Then
+            OldImage.Dispose()
         End If
     End Sub
 
@@ -635,16 +639,24 @@ Partial Public Class SiteList
 
     ''' <summary>
     ''' Toggles the total. An empty or "0" box is filled with the largest of the five quantities,
-    ''' and any other value is reset to "0". For example, quantities 3, 0, 12, 5 and 7 give 12. All
-    ''' five quantity boxes must hold text CLng can convert. An empty box makes CLng throw.
+    ''' and any other value is reset to "0". For example, quantities 3, 0, 12, 5 and 7 give 12. A
+    ''' quantity box whose text CLng cannot convert, such as an empty box, counts as 0.
     ''' </summary>
     Private Sub Button15_Click_1(ByVal sender As Object, ByVal e As EventArgs) Handles Button15.Click
         If txtEditTotal.Text = "" Or txtEditTotal.Text = "0" Then
-            txtEditTotal.Text = Max(Max(Max(Max(CLng(txtEditQuantity1.Text), CLng(txtEditQuantity2.Text)), CLng(txtEditQuantity3.Text)), CLng(txtEditQuantity4.Text)), CLng(txtEditQuantity5.Text))
+            txtEditTotal.Text = Max(Max(Max(Max(QuantityValue(txtEditQuantity1.Text), QuantityValue(txtEditQuantity2.Text)), QuantityValue(txtEditQuantity3.Text)), QuantityValue(txtEditQuantity4.Text)), QuantityValue(txtEditQuantity5.Text))
         Else
             txtEditTotal.Text = "0"
         End If
     End Sub
+
+    Private Function QuantityValue(ByVal text As String) As Long
+        Try
+            Return CLng(text)
+        Catch ex As InvalidCastException
+            Return 0
+        End Try
+    End Function
 
 
     Private Sub RefreshEdits_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshEdits.Click
