@@ -436,6 +436,7 @@ Partial Public Class SiteList
         Dim strFileNameOriginal As String = strFileName
 
         strFileName = "Selected_Site2.png"
+        Dim oldImage As Image = PBxSites.Image
         ' Each marker path is tried in turn: the 32-bit path first, then the 64-bit path, then
         ' FilePath. When none of them exists, the current image is kept.
         If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\Markers\" & strFileName) Then
@@ -445,6 +446,7 @@ Partial Public Class SiteList
         ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\Markers\" & strFileName) Then
             PBxSites.Image = Image.FromFile(FilePath & FilePathFolder & "Data\Markers\" & strFileName)
         End If
+        If oldImage IsNot Nothing AndAlso oldImage IsNot PBxSites.Image Then oldImage.Dispose()
         strFileName = strFileNameOriginal
         ' Item 6 of the display options turns on the hover sound.
         If frmMainForm.cbxDisplayOptions.GetSelected(6) Then My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Exclamation)
@@ -476,6 +478,7 @@ Partial Public Class SiteList
     End Sub
     Private Sub btnSaveSelected_UnHover(sender As Object, e As EventArgs) Handles btnSelect.MouseLeave, PBxSites.MouseLeave
         Label171.Visible = False
+        Dim oldImage As Image = PBxSites.Image
 
         If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\Markers\" & strFileName) Then
             PBxSites.Image = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\Markers\" & strFileName)
@@ -484,6 +487,7 @@ Partial Public Class SiteList
         ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\Markers\" & strFileName) Then
             PBxSites.Image = Image.FromFile(FilePath & FilePathFolder & "Data\Markers\" & strFileName)
         End If
+        If oldImage IsNot Nothing AndAlso oldImage IsNot PBxSites.Image Then oldImage.Dispose()
     End Sub
 
     Private Sub btnLockSelected_Hover(sender As Object, e As EventArgs) Handles btnLockSelected.MouseHover
