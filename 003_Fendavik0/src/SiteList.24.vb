@@ -5,6 +5,7 @@ Partial Public Class SiteList
     Private Sub moveEditDemand_hover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles moveEditDemand.MouseHover
         Dim sPath_Up As String = "move--up_318-822.jpg"
         Dim sPath_Down As String = "move--down_318-822.jpg"
+        Dim oldImage As System.Drawing.Image = moveEditDemand.BackgroundImage
         ' The sign flips on every hover, so the up and down images alternate. It starts at zero,
         ' and zero times -1 stays zero, so no image changes on hover until a click has set it to
         ' 1.
@@ -29,6 +30,7 @@ Partial Public Class SiteList
                 moveEditDemand.BackgroundImage = System.Drawing.Image.FromFile(FilePath & FilePathFolder & "Data\Markers\" & sPath_Up)
             End If
         End If
+        If oldImage IsNot Nothing AndAlso moveEditDemand.BackgroundImage IsNot oldImage Then oldImage.Dispose()
     End Sub
 
     Private Sub moveEditDemand_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles moveEditDemand.Click
