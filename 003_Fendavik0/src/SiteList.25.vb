@@ -125,7 +125,7 @@ Partial Public Class SiteList
             ' Reset for each row so a match never carries over to the next one.
             j2 = 0
             If RateArray(3, iCount).Trim.Contains("SKU") Then
-                If (RateArray(2, iCount).Trim = ItemID.Trim) And (RateArray(1, iCount).Trim = SupplierName.Trim Or (SupplierRegion.Trim.StartsWith(RateArray(2, iCount).Trim.TrimEnd("*")) Or SupplierName.Trim.StartsWith(RateArray(2, iCount).Trim.TrimEnd("*")) And RateArray(2, iCount).Contains("*") And RateArray(2, iCount) <> "*")) Then j2 = 1
+                If (RateArray(2, iCount).Trim = ItemID.Trim) And (RateArray(1, iCount).Trim = SupplierName.Trim Or ((SupplierRegion.Trim.StartsWith(RateArray(1, iCount).Trim.TrimEnd("*")) Or SupplierName.Trim.StartsWith(RateArray(1, iCount).Trim.TrimEnd("*"))) And RateArray(1, iCount).Contains("*") And RateArray(1, iCount) <> "*")) Then j2 = 1
                 If j2 Then
                     ' Rates holds five-wide blocks: price at GetIndex+1, capacity +6, percentage
                     ' +11, fees +16. With GetIndex = 2 these are columns 3, 8, 13 and 18.
@@ -161,7 +161,7 @@ Partial Public Class SiteList
                 If SiteName.Trim = InvRow.SiteName.Trim Or InvRow.SiteName = "ALL" Or InvRow.SiteName = "All" Or SiteNameStartsBoolean Then
                     ' City holds the item ID for the chosen column, or "*" for any item. A limit
                     ' of "0" excludes the row.
-                    If InvRow.City = "*" Or (GetIndex = 1 And ItemID_A.Trim = InvRow.City.Trim And InvRow.A <> "0") Or (GetIndex = 2 And ItemID_B.Trim = InvRow.City.Trim And InvRow.B <> "0") Or (GetIndex = 3 And ItemID_C.Trim = InvRow.City.Trim And InvRow.C <> "0") Or (GetIndex = 4 And ItemID_D.Trim = InvRow.City.Trim And InvRow.D <> "0") Or (GetIndex = 5 And ItemID_E.Trim = InvRow.City.Trim And InvRow.E <> "0") Then
+                    If (InvRow.City = "*" And Not ((GetIndex = 1 And InvRow.A = "0") Or (GetIndex = 2 And InvRow.B = "0") Or (GetIndex = 3 And InvRow.C = "0") Or (GetIndex = 4 And InvRow.D = "0") Or (GetIndex = 5 And InvRow.E = "0"))) Or (GetIndex = 1 And ItemID_A.Trim = InvRow.City.Trim And InvRow.A <> "0") Or (GetIndex = 2 And ItemID_B.Trim = InvRow.City.Trim And InvRow.B <> "0") Or (GetIndex = 3 And ItemID_C.Trim = InvRow.City.Trim And InvRow.C <> "0") Or (GetIndex = 4 And ItemID_D.Trim = InvRow.City.Trim And InvRow.D <> "0") Or (GetIndex = 5 And ItemID_E.Trim = InvRow.City.Trim And InvRow.E <> "0") Then
                         ItemDescription = InvRow.State
                         ' The first qualifying row decides the result. A non-numeric limit counts
                         ' as 1.
