@@ -94,7 +94,7 @@ Partial Public Class SiteList
                 optSplitMin = SplitMin
                 optInt = CInt(SplitMin / CDbl(optQuantity) * optLimitq)
                 optSplitLimit = SplitLimit
-                optInt = CInt(SplitLimit / CDbl(optQuantity) * optLimitq)
+                optTSplitLimit = CInt(SplitLimit / CDbl(optQuantity) * optLimitq)
             Else
                 ' optInt and optTSplitLimit keep SplitMin and SplitLimit in capacity units.
                 optInt = SplitMin
@@ -491,7 +491,7 @@ Partial Public Class SiteList
                                                 CWSavings(j, i) = -2000000 + CWSavings(j, i)
                                             End If
                                         Else
-                                            CWSavings(i, j) = -2000000 + CWSavings(j, i)
+                                            CWSavings(i, j) = -2000000 + CWSavings(i, j)
                                         End If
 
                                         If mDiagnostics = True AndAlso (dSiteName = "" Or dSiteName = "Enter Site Name" Or dSiteName <> "Pass" Or dSiteName = "Fail") Then
@@ -722,6 +722,8 @@ Partial Public Class SiteList
                     CWRoutes(2, c1) = 0
                     CWQuantity(3, c1) = 0
                     CWQuantity(4, c1) = 0
+                    CWQuantity(5, c1) = 0
+                    CWQuantity(1, c1) = 0
                     CWRoutes(6, c1) = 0
                     CWQuantity(6, c1) = 0
                     CWRoutes(7, c1) = 0
@@ -1047,7 +1049,7 @@ Partial Public Class SiteList
 
                     ' When order i qualifies, i is the one split and j rides whole; otherwise j is
                     ' split and i rides whole.
-                    If CInt(RowQuantityi) >= SplitMin And CInt(RowQuantityi) < CDbl(optQuantity) And CDbl(optQuantity) - CDbl(RowQuantityi) > optSplitLimit And CDbl(RowQuantityi) + CDbl(RowQuantityj) - CDbl(optQuantity) > optSplitLimit Then
+                    If CInt(RowQuantityi) >= optSplitMin And CInt(RowQuantityi) < CDbl(optQuantity) And CDbl(optQuantity) - CDbl(RowQuantityi) > optSplitLimit And CDbl(RowQuantityi) + CDbl(RowQuantityj) - CDbl(optQuantity) > optSplitLimit Then
                         ' The part of i that fills the vehicle next to all of j. Example: 8000 -
                         ' 4500 = 3500 goes on the route and 5000 - 3500 = 1500 stays behind. With
                         ' RowPrdti 1000, prdt2 = 3500 * 1000 / 5000 = 700. Assigning a Decimal to
