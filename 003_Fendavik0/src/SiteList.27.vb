@@ -262,7 +262,7 @@ Partial Public Class SiteList
                         pNewStop = -1
                         If mDiagnostics = True Then
                             If dSiteName = "" Or dSiteName = "Enter Site Name" Or dSiteName <> "Pass" Or dSiteName = "Fail" Then
-                                lbxDiagnostics.Items.Add("Fail ...     Fr " & maxCW3i.ToString.PadLeft(2) & " To " & maxCW3j.ToString.PadLeft(2) & "  Out of Route Mileage Violation  " & ((CWSavings(maxCW3i, maxCW3j) + decOutOfRouteDistJ - decOutOfRouteDistI) / decOutOfRouteDistI).ToString & " > " & (decOutOfRouteMiles / 100).ToString)
+                                lbxDiagnostics.Items.Add("Fail ...     Fr " & maxCW3i.ToString.PadLeft(2) & " To " & maxCW3j.ToString.PadLeft(2) & "  Out of Route Mileage Violation  " & ((CWSavings(maxCW3j, maxCW3i) + decOutOfRouteDistJ - decOutOfRouteDistI) / decOutOfRouteDistI).ToString & " > " & (decOutOfRouteMiles / 100).ToString)
                             End If
                         End If
                         If mCurrentSolutionID = 8 And mRouting = True Then '9.9
@@ -512,13 +512,13 @@ Partial Public Class SiteList
             End If
         End If
 
-        ' With mixing on, a stop j coded 1 is refused next to a stop i coded 10, 2 or 3 unless
-        ' sRndTrip is set.
+        ' With mixing on, a stop coded 1 is refused next to a stop coded 10, 2 or 3, in either
+        ' order, unless sRndTrip is set.
         If MixPickupsandDeliveriesOn Then
             'When Pickups and delivery is not on AND stops are 
             '(1 Pickup with 1 Delivery) or (1 Pickup with a Min/Max Pickup) or (1 Pickup with a Min/Max Delivery) or (all Pickup with no Min/Max Delivery or Pickup) in a Truck Load
             'then Don't assign both types of stops to a Truck Load, since they will have to be closed together
-            If CWTime(0, maxCW3j) = 1 And (CWTime(0, maxCW3j) = 10 Or CWTime(0, maxCW3j) = 2 Or CWTime(0, maxCW3j) = 3) And sRndTrip = False Then
+            If CWTime(0, maxCW3i) = 1 And (CWTime(0, maxCW3j) = 10 Or CWTime(0, maxCW3j) = 2 Or CWTime(0, maxCW3j) = 3) And sRndTrip = False Then
                 pNewStop = -1
                 If mCurrentSolutionID = 8 And mRouting = True Then '9.9
                     RoutingStep3Test = -1
@@ -533,11 +533,10 @@ Partial Public Class SiteList
             End If
         Else
             ' With mixing off and neither stop coded 5 to 9, the pair is refused for code 1 with
-            ' 2, code 2 or 10 with 1, and code 1 with 4 in either order. And binds tighter than
-            ' Or, so a stop j coded 10 satisfies the inner group on its own.
+            ' 2 or 10, code 2 or 10 with 1, and code 1 with 4 in either order.
             If CWTime(0, maxCW3i) <> 5 And CWTime(0, maxCW3j) <> 5 And (CWTime(0, maxCW3i) <> 6 And CWTime(0, maxCW3j) <> 6) _
                     And (CWTime(0, maxCW3i) <> 7 And CWTime(0, maxCW3j) <> 7) And (CWTime(0, maxCW3i) <> 8 And CWTime(0, maxCW3j) <> 8) And (CWTime(0, maxCW3i) <> 9 And CWTime(0, maxCW3j) <> 9) _
-                    AndAlso (CWTime(0, maxCW3i) = 1 And CWTime(0, maxCW3j) = 2 Or CWTime(0, maxCW3j) = 10 Or (CWTime(0, maxCW3i) = 2 Or CWTime(0, maxCW3i) = 10) And CWTime(0, maxCW3j) = 1 Or (CWTime(0, maxCW3i) = 1 And CWTime(0, maxCW3j) = 4 Or CWTime(0, maxCW3i) = 4 And CWTime(0, maxCW3j) = 1)) Then
+                    AndAlso (CWTime(0, maxCW3i) = 1 And (CWTime(0, maxCW3j) = 2 Or CWTime(0, maxCW3j) = 10) Or (CWTime(0, maxCW3i) = 2 Or CWTime(0, maxCW3i) = 10) And CWTime(0, maxCW3j) = 1 Or (CWTime(0, maxCW3i) = 1 And CWTime(0, maxCW3j) = 4 Or CWTime(0, maxCW3i) = 4 And CWTime(0, maxCW3j) = 1)) Then
                 pNewStop = -1
                 If mCurrentSolutionID = 8 And mRouting = True Then '9.9
                     RoutingStep3Test = -1
@@ -1356,7 +1355,7 @@ Partial Public Class SiteList
                                 Exit Function
                             End If
                         End If
-                        If CWTime(0, maxCW3i) > 1 And Not CWTime(0, maxCW3i) = 5 And Not CWTime(0, maxCW3i) = 6 And Not CWTime(0, maxCW3i) = 7 And Not CWTime(0, maxCW3i) = 8 And Not CWTime(0, maxCW3i) = 9 And CWQuantity(6, w) + Math.Max(0, CWQuantity(1, w)) + Row3Quantityic > dblcw3TotalMaxCube Then
+                        If CWTime(0, maxCW3i) > 1 And Not CWTime(0, maxCW3i) = 5 And Not CWTime(0, maxCW3i) = 6 And Not CWTime(0, maxCW3i) = 7 And Not CWTime(0, maxCW3i) = 8 And Not CWTime(0, maxCW3i) = 9 And CWQuantity(6, w) + Math.Max(0, CWQuantity(1, w)) + Row3Prdtic > dblcw3TotalMaxCube Then
                             If mCurrentSolutionID = 8 And mRouting = True Then '9.9
                                 RoutingStep3Test = -1
                                 Exit Function
@@ -1452,7 +1451,7 @@ Partial Public Class SiteList
                     If CWTime(0, maxCW3i) > 1 And Not CWTime(0, maxCW3i) = 10 And Not CWTime(0, maxCW3i) = 5 And Not CWTime(0, maxCW3i) = 6 And Not CWTime(0, maxCW3i) = 7 And Not CWTime(0, maxCW3i) = 8 And Not CWTime(0, maxCW3i) = 9 And CWQuantity(3, w) + Row3Quantityic > opt3Quantity Then
                         pNewStop = -1
                     End If
-                    If CWTime(0, maxCW3i) > 1 And Not CWTime(0, maxCW3i) = 10 And Not CWTime(0, maxCW3i) = 5 And Not CWTime(0, maxCW3i) = 6 And Not CWTime(0, maxCW3i) = 7 And Not CWTime(0, maxCW3i) = 8 And Not CWTime(0, maxCW3i) = 9 And CWQuantity(6, w) + Row3Quantityic > opt3Quantity Then
+                    If CWTime(0, maxCW3i) > 1 And Not CWTime(0, maxCW3i) = 10 And Not CWTime(0, maxCW3i) = 5 And Not CWTime(0, maxCW3i) = 6 And Not CWTime(0, maxCW3i) = 7 And Not CWTime(0, maxCW3i) = 8 And Not CWTime(0, maxCW3i) = 9 And CWQuantity(6, w) + Row3Prdtic > dblcw3TotalMaxCube Then
                         pNewStop = -1
                     End If
                 End If
