@@ -309,6 +309,7 @@ Partial Public Class SiteList
 
 
         'Set connection
+        If lstSites.SelectedItems.Count = 0 Then Exit Sub
         Dim Mysite1 As Sites = lstSites.SelectedItems(0)
         Dim sda As New Database1DataSetTableAdapters.SiteLocationTableAdapter
         Dim dtb As New Database1DataSet.SiteLocationDataTable
