@@ -276,7 +276,7 @@ Partial Public Class SiteList
                     ' paired, so unselected rows are never merged into or zeroed.
                     If ((intSiteCategory >= 32 And ModelOnlySelectedSitesOn = False) Or _
                         (intSiteCategory >= 33 And ModelOnlySelectedSitesOn = True)) And _
-                        (mRegionID.Trim = "" Or mRegionID.Trim = "*" Or (mRegionID.Contains("*") = True And DirectCast(row2, Database1DataSet.SiteLocationRow)._Region.Trim() = mRegionID.Trim _
+                        (mRegionID.Trim = "" Or mRegionID.Trim = "*" Or (DirectCast(row2, Database1DataSet.SiteLocationRow)._Region.Trim() = mRegionID.Trim _
                             Or DirectCast(row2, Database1DataSet.SiteLocationRow)._Region.Trim().StartsWith(mRegionID.Trim().TrimEnd("*"c)) And mRegionID.Contains("*") = True And mRegionID.Trim() <> "*") _
                             And (mRegionID.Trim() <> "" And mRegionID.Trim() <> "0")) Then
 
@@ -595,7 +595,7 @@ Partial Public Class SiteList
                                                 If strTemp1 = "xxx" Then
                                                     If (DirectCast(row, Database1DataSet.SiteLocationRow).Address + vbCr + strTemp2).Length < 256 Then DirectCast(row, Database1DataSet.SiteLocationRow).Address = DirectCast(row, Database1DataSet.SiteLocationRow).Address + vbCr + strTemp2
                                                 Else
-                                                    If (DirectCast(row, Database1DataSet.SiteLocationRow).Address + vbCr + strTemp1 + strTemp2).Length < 256 Then DirectCast(row, Database1DataSet.SiteLocationRow).Address = DirectCast(row, Database1DataSet.SiteLocationRow).Address + vbCr + strTemp1 + vbCr + strTemp2
+                                                    If (DirectCast(row, Database1DataSet.SiteLocationRow).Address + vbCr + strTemp1 + vbCr + strTemp2).Length < 256 Then DirectCast(row, Database1DataSet.SiteLocationRow).Address = DirectCast(row, Database1DataSet.SiteLocationRow).Address + vbCr + strTemp1 + vbCr + strTemp2
                                                 End If
                                                 DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1 = "xxx//" + TempName
                                                 strTemp1 = "xxx"
