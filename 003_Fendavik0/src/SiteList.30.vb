@@ -96,11 +96,11 @@ Partial Public Class SiteList
         ' Only solution 8, or solution 7 with routing, consolidates. Every other case takes the
         ' lower branch, which copies one product's raw values.
         If mCurrentSolutionID = 8 Or (mCurrentSolutionID = 7 And mRouting) Then
-            ' And does not short-circuit, so CDec(CurrentRowQuantity1) runs for every product. It
-            ' throws on an empty or non-numeric value, and it runs before the blank default
-            ' further down. The flag string has one slot per product: A at index 0, then E, D, C
+            ' CDec(CurrentRowQuantity1) runs only for product 1 and only when the value is not
+            ' blank; a blank value counts as zero here, as with the blank default further down.
+            ' The flag string has one slot per product: A at index 0, then E, D, C
             ' and B at 1 to 4. Index 5 is set here and again on each merge into A.
-            If CWPrdts = 1 And CDec(CurrentRowQuantity1) > 0 Then
+            If CWPrdts = 1 AndAlso CurrentRowQuantity1 <> "" AndAlso CDec(CurrentRowQuantity1) > 0 Then
                 CWstrcheck = "100001"
             End If
             If CWPrdts = 1 Then
@@ -508,9 +508,9 @@ Partial Public Class SiteList
             End If
             If CWTarget.Trim = "" Then CWTarget = tdestination
         Else
-            ' As in the consolidating branch, And evaluates CDec(CurrentRowQuantity1) for every
-            ' product, so it must be numeric.
-            If CWPrdts = 1 And CDec(CurrentRowQuantity1) > 0 Then
+            ' As in the consolidating branch, CDec(CurrentRowQuantity1) runs only for product 1
+            ' and only when the value is not blank.
+            If CWPrdts = 1 AndAlso CurrentRowQuantity1 <> "" AndAlso CDec(CurrentRowQuantity1) > 0 Then
                 CWstrcheck = "100001"
             End If
             ' This branch never merges and never divides by the demand cycle. It leaves CWRowCount
