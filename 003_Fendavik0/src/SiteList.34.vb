@@ -58,11 +58,11 @@ Partial Public Class SiteList
                 ctr0i = "document.png"
                 'Application Folder on Drive C or D of User, Current User or All Users depending on where it is installed
                 If My.Computer.FileSystem.FileExists(FilePath_32bit + FilePathFolder + "Data\" + ctr0i) Then
-                    Me.pbRefresh.Image = Image.FromFile(FilePath_32bit + FilePathFolder + "Data\" + ctr0i)
+                    SetRefreshImage(FilePath_32bit + FilePathFolder + "Data\" + ctr0i)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit + FilePathFolder + "Data\" + ctr0i) Then
-                    Me.pbRefresh.Image = Image.FromFile(FilePath_64bit + FilePathFolder + "Data\" + ctr0i)
+                    SetRefreshImage(FilePath_64bit + FilePathFolder + "Data\" + ctr0i)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath + FilePathFolder + "Data\" + ctr0i) Then
-                    Me.pbRefresh.Image = Image.FromFile(FilePath + FilePathFolder + "Data\" + ctr0i)
+                    SetRefreshImage(FilePath + FilePathFolder + "Data\" + ctr0i)
                 End If
 
             Else
@@ -248,11 +248,11 @@ Partial Public Class SiteList
                 ' search order as closing.
                 ctr0i = "analytics.png"
                 If My.Computer.FileSystem.FileExists(FilePath_32bit + FilePathFolder + "Data\" + ctr0i) Then
-                    Me.pbRefresh.Image = Image.FromFile(FilePath_32bit + FilePathFolder + "Data\" + ctr0i)
+                    SetRefreshImage(FilePath_32bit + FilePathFolder + "Data\" + ctr0i)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit + FilePathFolder + "Data\" + ctr0i) Then
-                    Me.pbRefresh.Image = Image.FromFile(FilePath_64bit + FilePathFolder + "Data\" + ctr0i)
+                    SetRefreshImage(FilePath_64bit + FilePathFolder + "Data\" + ctr0i)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath + FilePathFolder + "Data\" + ctr0i) Then
-                    Me.pbRefresh.Image = Image.FromFile(FilePath + FilePathFolder + "Data\" + ctr0i)
+                    SetRefreshImage(FilePath + FilePathFolder + "Data\" + ctr0i)
                 End If
 
                 Dim j As Integer
@@ -402,35 +402,35 @@ Partial Public Class SiteList
                                     End If
 
                                     'SIZE FACTOR
-                                    If drv.Prdt1.Trim > 0 Then
+                                    If NumOrZero(drv.Prdt1) > 0 Then
                                         ' For the size total per product, a positive PrdtN is
                                         ' taken as the size itself; otherwise the size is quantity
                                         ' times mDefaultSizeFactor. Example: Prdt1 "0", Quantity1
                                         ' "200" and factor 1.5 add 300 to oSum(1).
                                         oSum(1) = oSum(1) + drv.Prdt1
                                     Else
-                                        oSum(1) = oSum(1) + CType(drv.Quantity1, Decimal) * mDefaultSizeFactor(1)
+                                        oSum(1) = oSum(1) + NumOrZero(drv.Quantity1) * mDefaultSizeFactor(1)
                                     End If
-                                    If drv.Prdt2.Trim > 0 Then
+                                    If NumOrZero(drv.Prdt2) > 0 Then
                                         oSum(2) = oSum(2) + drv.Prdt2
                                     Else
-                                        oSum(2) = oSum(2) + CType(drv.Quantity2, Decimal) * mDefaultSizeFactor(2)
+                                        oSum(2) = oSum(2) + NumOrZero(drv.Quantity2) * mDefaultSizeFactor(2)
 
                                     End If
-                                    If drv.Prdt3.Trim > 0 Then
+                                    If NumOrZero(drv.Prdt3) > 0 Then
                                         oSum(3) = oSum(3) + drv.Prdt3
                                     Else
-                                        oSum(3) = oSum(3) + CType(drv.Quantity3, Decimal) * mDefaultSizeFactor(3)
+                                        oSum(3) = oSum(3) + NumOrZero(drv.Quantity3) * mDefaultSizeFactor(3)
                                     End If
-                                    If drv.Prdt4.Trim > 0 Then
+                                    If NumOrZero(drv.Prdt4) > 0 Then
                                         oSum(4) = oSum(4) + drv.Prdt4
                                     Else
-                                        oSum(4) = oSum(4) + CType(drv.Quantity4, Decimal) * mDefaultSizeFactor(4)
+                                        oSum(4) = oSum(4) + NumOrZero(drv.Quantity4) * mDefaultSizeFactor(4)
                                     End If
-                                    If drv.Prdt5.Trim > 0 Then
+                                    If NumOrZero(drv.Prdt5) > 0 Then
                                         oSum(5) = oSum(5) + drv.Prdt5
                                     Else
-                                        oSum(5) = oSum(5) + CType(drv.Quantity5, Decimal) * mDefaultSizeFactor(5)
+                                        oSum(5) = oSum(5) + NumOrZero(drv.Quantity5) * mDefaultSizeFactor(5)
                                     End If
 
 
@@ -1652,21 +1652,21 @@ Partial Public Class SiteList
                 ' labels switch to thousands and tonsCO2 becomes 2,000,000. tonsCO2 must stay
                 ' exactly 2000, 2,000,000 or 2,000,000,000, because the CO2 column header is
                 ' chosen by exact match and every stage figure is divided by it.
-                If OptCO2 / 2000 > 1000000 Or SimCO2 / 2000 > 1000000 Then
+                If OptCO2 / 2000 > 1000000000 Or SimCO2 / 2000 > 1000000000 Then
                     lblOptCO2.Text = CType(OptCO2 / 2000, Long)
-                    lblOptCO2.Text = formatValue(CType(CType(OptCO2 / 1000, Long), String), 9)
-                    Label141.Text = "Tons000"
-                    lblSimCO2.Text = CType(SimCO2 / 2000, Long)
-                    lblSimCO2.Text = formatValue(CType(CType(SimCO2 / 1000, Long), String), 9)
-                    tonsCO2 = 1000000 * 2
-
-                ElseIf OptCO2 / 2000 > 1000000000 Or SimCO2 / 2000 > 1000000000 Then
-                    lblOptCO2.Text = CType(OptCO2 / 2000, Long)
-                    lblOptCO2.Text = formatValue(CType(CType(OptCO2 / 1000000, Long), String), 9)
+                    lblOptCO2.Text = formatValue(CType(CType(OptCO2 / 2000000000, Long), String), 9)
                     Label141.Text = "Tons(mm)"
                     lblSimCO2.Text = CType(SimCO2 / 2000, Long)
-                    lblSimCO2.Text = formatValue(CType(CType(SimCO2 / 1000000, Long), String), 9)
+                    lblSimCO2.Text = formatValue(CType(CType(SimCO2 / 2000000000, Long), String), 9)
                     tonsCO2 = 1000000000 * 2
+
+                ElseIf OptCO2 / 2000 > 1000000 Or SimCO2 / 2000 > 1000000 Then
+                    lblOptCO2.Text = CType(OptCO2 / 2000, Long)
+                    lblOptCO2.Text = formatValue(CType(CType(OptCO2 / 2000000, Long), String), 9)
+                    Label141.Text = "Tons000"
+                    lblSimCO2.Text = CType(SimCO2 / 2000, Long)
+                    lblSimCO2.Text = formatValue(CType(CType(SimCO2 / 2000000, Long), String), 9)
+                    tonsCO2 = 1000000 * 2
                 Else
                     lblOptCO2.Text = formatValue(CType(OptCO2 / 2000, Long).ToString(), 9)
                     Label141.Text = " Tons"
@@ -2472,7 +2472,7 @@ Partial Public Class SiteList
                                         lblSimRtsA.Text = (CType(lblSimCostperMileA.Text, Decimal) / CType(lblSimRtsA.Text, Decimal)).ToString("##.####")
                                     End If
                                 Else
-                                    lblOptRtsA.Text = "0"
+                                    lblSimRtsA.Text = "0"
                                 End If
                                 lblSimRtsB.Text = SimAWD(2)
                                 If IsNumeric(lblSimRtsB.Text) And IsNumeric(lblSimCostperMileB.Text) Then
@@ -2480,7 +2480,7 @@ Partial Public Class SiteList
                                         lblSimRtsB.Text = (CType(lblSimCostperMileB.Text, Decimal) / CType(lblSimRtsB.Text, Decimal)).ToString("##.####")
                                     End If
                                 Else
-                                    lblOptRtsB.Text = "0"
+                                    lblSimRtsB.Text = "0"
                                 End If
                                 lblSimRtsC.Text = SimAWD(3)
                                 If IsNumeric(lblSimRtsC.Text) And IsNumeric(lblSimCostperMileC.Text) Then
@@ -2488,7 +2488,7 @@ Partial Public Class SiteList
                                         lblSimRtsC.Text = (CType(lblSimCostperMileC.Text, Decimal) / CType(lblSimRtsC.Text, Decimal)).ToString("##.####")
                                     End If
                                 Else
-                                    lblOptRtsC.Text = "0"
+                                    lblSimRtsC.Text = "0"
                                 End If
                                 lblSimRtsD.Text = SimAWD(4)
                                 If IsNumeric(lblSimRtsD.Text) And IsNumeric(lblSimCostperMileD.Text) Then
@@ -2496,7 +2496,7 @@ Partial Public Class SiteList
                                         lblSimRtsD.Text = (CType(lblSimCostperMileD.Text, Decimal) / CType(lblSimRtsD.Text, Decimal)).ToString("##.####")
                                     End If
                                 Else
-                                    lblOptRtsD.Text = "0"
+                                    lblSimRtsD.Text = "0"
                                 End If
                                 lblSimRtsE.Text = SimAWD(5)
                                 If IsNumeric(lblSimRtsE.Text) And IsNumeric(lblSimCostperMileE.Text) Then
@@ -2504,7 +2504,7 @@ Partial Public Class SiteList
                                         lblSimRtsE.Text = (CType(lblSimCostperMileE.Text, Decimal) / CType(lblSimRtsE.Text, Decimal)).ToString("##.####")
                                     End If
                                 Else
-                                    lblOptRtsE.Text = "0"
+                                    lblSimRtsE.Text = "0"
                                 End If
 
 
@@ -2930,6 +2930,17 @@ Partial Public Class SiteList
         End Try
 
     End Sub
+
+    Private Sub SetRefreshImage(ByVal imagePath As String)
+        Dim oldImage As Image = Me.pbRefresh.Image
+        Me.pbRefresh.Image = Image.FromFile(imagePath)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
+    End Sub
+
+    Private Function NumOrZero(ByVal s As String) As Decimal
+        If IsNumeric(s) Then Return CType(s, Decimal)
+        Return 0
+    End Function
 
 
 #End Region
