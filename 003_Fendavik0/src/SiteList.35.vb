@@ -605,6 +605,8 @@ Partial Public Class SiteList
         lblChartMetrics.Text = lblChart3.Text
         blnFacilityFound = False
         maxrows = 0
+        ' Only metric 0 labels the points, with the row's text; every other drawing clears them.
+        For Each pt In Me.ChartMetrics.Series(0).Points : pt.Label = "" : Next
         ' Only the first row whose category is 26 fills the detail chart. The loop stops there.
         For Each Site As Database1DataSet.SiteLocationRow In SiteDatatable.Rows
             maxrows += 1
@@ -615,10 +617,10 @@ Partial Public Class SiteList
                     ' state and region, and metrics 1 to 5 show the fields with the matching
                     ' suffix. The fifth point always carries the total or average from the
                     ' analysis.
-                    Me.ChartMetrics.Series(0).Points(0).SetValueXY(1, Site.SiteName)
-                    Me.ChartMetrics.Series(0).Points(1).SetValueXY(2, Site.City)
-                    Me.ChartMetrics.Series(0).Points(2).SetValueXY(3, Site.State)
-                    Me.ChartMetrics.Series(0).Points(3).SetValueXY(4, Site._Region)
+                    Me.ChartMetrics.Series(0).Points(0).SetValueXY(1, 0) : Me.ChartMetrics.Series(0).Points(0).Label = Site.SiteName
+                    Me.ChartMetrics.Series(0).Points(1).SetValueXY(2, 0) : Me.ChartMetrics.Series(0).Points(1).Label = Site.City
+                    Me.ChartMetrics.Series(0).Points(2).SetValueXY(3, 0) : Me.ChartMetrics.Series(0).Points(2).Label = Site.State
+                    Me.ChartMetrics.Series(0).Points(3).SetValueXY(4, 0) : Me.ChartMetrics.Series(0).Points(3).Label = Site._Region
                     Me.ChartMetrics.Series(0).Points(4).SetValueXY(5, decTotalPrdtSold_Cost)
                 ElseIf CInt(TotalSitename(0)) = 1 Then
                     Me.ChartMetrics.Series(0).Points(0).SetValueXY(1, Site.Quantity1)

@@ -1,6 +1,7 @@
 ' Stands in for System.Windows.Forms.DataVisualization.Charting.Chart (Microsoft Chart Controls), whose
 ' Mono copy throws NotImplementedException. It keeps the designer's chart areas, legends and series and
-' draws each series plainly: a line or columns, scaled to the values, with no labels or grid.
+' draws each series plainly: a line or columns, scaled to the values, with no axis labels or grid; a
+' point's own label is written above it.
 Namespace System.Windows.Forms.DataVisualization.Charting
 
     Partial Public Class Chart
@@ -73,6 +74,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                         Next
                     End Using
                 End If
+                ' A point's own label is written above it, centred on it.
+                Using b As New SolidBrush(ForeColor), f As New StringFormat With {.Alignment = StringAlignment.Center}
+                    For i = 0 To s.Points.Count - 1
+                        If s.Points(i).Label = "" Then Continue For
+                        g.DrawString(s.Points(i).Label, Font, b, ys(i).X, Math.Max(0, Math.Min(ys(i).Y, zero) - Font.Height), f)
+                    Next
+                End Using
             Next
             If BorderlineDashStyle <> ChartDashStyle.NotSet Then
                 Using p As New Pen(BorderlineColor)

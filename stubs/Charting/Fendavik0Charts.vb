@@ -115,6 +115,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property BackSecondaryColor As Color = Color.Empty
         Public Property Font As Font
         Public Property LegendText As String = ""
+        Public Property Label As String = ""
 
         ' The designer writes the Y values as one comma-separated string ("0,0").
         Public Sub New(xValue As Double, yValues As String)
