@@ -49,9 +49,9 @@ Partial Public Class SiteList
                     ' numeric, the label is left without the sign.
                     Label132.Text = Label132.Text.Remove(Label132.Text.Length - 1)
                     If IsNumeric(Label132.Text) Then
-                        ' For example, 95% becomes "5%" and 87.5% becomes "12.5%". 100% gives just
-                        ' "%", because "###.#" prints nothing for zero.
-                        Label132.Text = (100 - CDbl(Label132.Text)).ToString("###.#") & "%"
+                        ' For example, 95% becomes "5%" and 87.5% becomes "12.5%". 100% gives
+                        ' "0%", because "##0.#" keeps the zero digit.
+                        Label132.Text = (100 - CDbl(Label132.Text)).ToString("##0.#") & "%"
                     End If
                 End If
             End If

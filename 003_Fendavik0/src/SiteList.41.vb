@@ -100,7 +100,7 @@ Partial Public Class SiteList
                     If IsNumeric(Label132.Text) Then
                         ' The same 100 - x step runs in both branches, so toggling Cost to Savings
                         ' and back restores the original figure.
-                        Label132.Text = (100 - CDbl(Label132.Text)).ToString("###.#") & "%"
+                        Label132.Text = (100 - CDbl(Label132.Text)).ToString("##0.#") & "%"
                     End If
                 End If
             End If
@@ -115,7 +115,7 @@ Partial Public Class SiteList
                 If Label132.Text.Contains("%") Then
                     Label132.Text = Label132.Text.Remove(Label132.Text.Length - 1)
                     If IsNumeric(Label132.Text) Then
-                        Label132.Text = (100 - CDbl(Label132.Text)).ToString("###.#") & "%"
+                        Label132.Text = (100 - CDbl(Label132.Text)).ToString("##0.#") & "%"
                     End If
                 End If
             End If
@@ -151,9 +151,9 @@ Partial Public Class SiteList
                 If Label132.Text.Contains("%") Then
                     Label132.Text = Label132.Text.Remove(Label132.Text.Length - 1)
                     If IsNumeric(Label132.Text) Then
-                        ' Turns a cost share into a savings share, e.g. "30%" becomes "70%".
-                        ' Format "###.#" prints 0 as empty, so "100%" becomes just "%".
-                        Label132.Text = (100 - CDbl(Label132.Text)).ToString("###.#") & "%"
+                        ' Turns a cost share into a savings share, e.g. "30%" becomes "70%",
+                        ' and "100%" becomes "0%".
+                        Label132.Text = (100 - CDbl(Label132.Text)).ToString("##0.#") & "%"
                     End If
                 End If
 
