@@ -608,7 +608,7 @@ Partial Public Class SiteList
                     lblSimTransDaysE.Text = "0"
                 End If
             End If
-            If mCurrentSolutionID = 8 And mRouting And routeCount = 0 Then
+            If mCurrentSolutionID = 8 And Not mRouting And routeCount = 0 Then
                 ' Column1 of Dataview for Cross Dock solution is stops, hence a route equals a stop. 
                 If Not lblOptCostperMileA.Text = "0" And Not lblOptCostperMileA.Text = " 0" And mLoadFactor > 0 Then
                     lblOptRtsA.Text = (CurrentTotalQuantityAtoE(1) / (mDefaultShipUnit(1) * mLoadFactor / 100)).ToString("#,###.0")
