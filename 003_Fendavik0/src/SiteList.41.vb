@@ -264,7 +264,7 @@ Partial Public Class SiteList
 
         If SplitName.Length > 3 Then
             ' A name already ending in Chr(154) & "/" is returned unchanged.
-            If SplitName.Trim.Substring(SplitName.Length - 2) <> Chr(154) & "/" Then
+            If Not SplitName.Trim.EndsWith(Chr(154) & "/", StringComparison.Ordinal) Then
                 If SplitName.Trim.Length < 32 Then
                     SplitName = SplitName.Trim & " " & Chr(154) & "/"
                 Else
