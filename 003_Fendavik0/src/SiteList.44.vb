@@ -1960,12 +1960,12 @@ Partial Public Class SiteList
 
                             Else
 
-                                If CWPathway(dThroughDist, dclosureDist) >= 0 Then
+                                If CWPathway(dclosureDist, dThroughDist) >= 0 Then
 
-                                    cwspeed = VariableSpeed(CWPathway(dThroughDist, dclosureDist), iPrdts)
-                                    dStopTime = CWPathway(dThroughDist, dclosureDist) / cwspeed
+                                    cwspeed = VariableSpeed(CWPathway(dclosureDist, dThroughDist), iPrdts)
+                                    dStopTime = CWPathway(dclosureDist, dThroughDist) / cwspeed
 
-                                    If CInt(dStopTime * 60) = 0 And CWPathway(dThroughDist, dclosureDist) > 0 And minTimebtwnStops <> "" Then
+                                    If CInt(dStopTime * 60) = 0 And CWPathway(dclosureDist, dThroughDist) > 0 And minTimebtwnStops <> "" Then
                                         dStopTime = CType(minTimebtwnStops, Decimal) / 60
                                     End If
 
