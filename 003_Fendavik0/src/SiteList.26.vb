@@ -1299,7 +1299,7 @@ Partial Public Class SiteList
                             ElseIf CWSavings(0, sj1) = sj1 Then
                                 CWQuantity(5, a) = CWQuantity(5, a) - CDbl(RowQuantityj) + CDbl(RowQuantityi)
                                 CWQuantity(1, a) = CWQuantity(1, a) - CDbl(RowPrdtj) + CDbl(RowPrdti)
-                            ElseIf CWSavings(si1, 0) = 0 And CWSavings(sj1, 0) = 0 And CWSavings(0, si1) = 0 And CWSavings(0, si1) = 0 Then
+                            ElseIf CWSavings(si1, 0) = 0 And CWSavings(sj1, 0) = 0 And CWSavings(0, si1) = 0 And CWSavings(0, sj1) = 0 Then
                                 CWQuantity(5, a) = CWQuantity(5, a) + CDbl(RowQuantityj) + CDbl(RowQuantityi)
                                 CWQuantity(1, a) = CWQuantity(1, a) + CDbl(RowPrdtj) + CDbl(RowPrdti)
                             End If
@@ -1310,7 +1310,7 @@ Partial Public Class SiteList
                             ElseIf CWSavings(0, sj1) = sj1 Then
                                 CWQuantity(5, a) = CWQuantity(5, a) + CDbl(RowQuantityi) - CDbl(RowQuantityj)
                                 CWQuantity(1, a) = CWQuantity(1, a) + CDbl(RowPrdti) - CDbl(RowPrdtj)
-                            ElseIf CWSavings(si1, 0) = 0 And CWSavings(sj1, 0) = 0 And CWSavings(0, si1) = 0 And CWSavings(0, si1) = 0 Then
+                            ElseIf CWSavings(si1, 0) = 0 And CWSavings(sj1, 0) = 0 And CWSavings(0, si1) = 0 And CWSavings(0, sj1) = 0 Then
                                 CWQuantity(5, a) = CWQuantity(5, a) + CDbl(RowQuantityi) + CDbl(RowQuantityj)
                                 CWQuantity(1, a) = CWQuantity(1, a) + CDbl(RowPrdti) + CDbl(RowPrdtj)
                             End If
@@ -1323,7 +1323,7 @@ Partial Public Class SiteList
                             ElseIf CWSavings(0, sj1) = sj1 Then
                                 CWQuantity(5, a) = CWQuantity(5, a) + CDbl(RowQuantityi) - CDbl(RowQuantityj)
                                 CWQuantity(1, a) = CWQuantity(1, a) + CDbl(RowPrdti) - CDbl(RowPrdtj)
-                            ElseIf CWSavings(si1, 0) = 0 And CWSavings(sj1, 0) = 0 And CWSavings(0, si1) = 0 And CWSavings(0, si1) = 0 Then
+                            ElseIf CWSavings(si1, 0) = 0 And CWSavings(sj1, 0) = 0 And CWSavings(0, si1) = 0 And CWSavings(0, sj1) = 0 Then
                                 CWQuantity(5, a) = CWQuantity(5, a) + CDbl(RowQuantityi) + CDbl(RowQuantityj)
                                 CWQuantity(1, a) = CWQuantity(1, a) + CDbl(RowPrdti) + CDbl(RowPrdtj)
                             End If
@@ -1334,7 +1334,7 @@ Partial Public Class SiteList
                             ElseIf CWSavings(si1, 0) = si1 Then
                                 CWQuantity(5, a) = CWQuantity(5, a) - CDbl(RowQuantityi) + CDbl(RowQuantityj)
                                 CWQuantity(1, a) = CWQuantity(1, a) - CDbl(RowPrdti) + CDbl(RowPrdtj)
-                            ElseIf CWSavings(si1, 0) = 0 And CWSavings(sj1, 0) = 0 And CWSavings(0, si1) = 0 And CWSavings(0, si1) = 0 Then
+                            ElseIf CWSavings(si1, 0) = 0 And CWSavings(sj1, 0) = 0 And CWSavings(0, si1) = 0 And CWSavings(0, sj1) = 0 Then
                                 CWQuantity(5, a) = CWQuantity(5, a) + CDbl(RowQuantityi) + CDbl(RowQuantityj)
                                 CWQuantity(1, a) = CWQuantity(1, a) + CDbl(RowPrdti) + CDbl(RowPrdtj)
                             End If

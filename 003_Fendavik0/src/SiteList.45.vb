@@ -31,7 +31,7 @@ Partial Public Class SiteList
                     'Remove maxCWj Del Prdt from CWQuantity(2, CWOpenRoute) open route
                     CWQuantity(2, CWOpenRoute) = CWQuantity(2, CWOpenRoute) - RowPrdtj
                 ElseIf CWSavings(maxCWi, 0) = 0 And CWSavings(maxCWj, 0) = 0 _
-                            And CWSavings(0, maxCWi) = 0 And CWSavings(0, maxCWi) = 0 Then
+                            And CWSavings(0, maxCWi) = 0 And CWSavings(0, maxCWj) = 0 Then
                     'Move maxCWj to essential circuit
                     'Move open route maxCWj open route depot -> maxCWj Pick Up
                     CWQuantity(4, CWOpenRoute) = CWQuantity(4, CWOpenRoute) + RowQuantityj
@@ -52,7 +52,7 @@ Partial Public Class SiteList
                     'Add maxCWi PU Prdt to maxCWj Pick Up
                     CWQuantity(2, CWOpenRoute) = CWQuantity(2, CWOpenRoute) + RowPrdti - RowPrdtj
                 ElseIf CWSavings(maxCWi, 0) = 0 And CWSavings(maxCWj, 0) = 0 _
-                            And CWSavings(0, maxCWi) = 0 And CWSavings(0, maxCWi) = 0 Then
+                            And CWSavings(0, maxCWi) = 0 And CWSavings(0, maxCWj) = 0 Then
                     'Move maxCWi and maxCWj to essential circuit
                     'Move open route maxCWi open route depot -> maxCWi Pick Up
                     CWQuantity(4, CWOpenRoute) = CWQuantity(4, CWOpenRoute) + RowQuantityi + RowQuantityj
@@ -73,7 +73,7 @@ Partial Public Class SiteList
                     CWQuantity(4, CWOpenRoute) = CWQuantity(4, CWOpenRoute) + RowQuantityi - RowQuantityj
                     'Add maxCWi Pick Up Prdt to maxCWj Del Prdt
                     CWQuantity(2, CWOpenRoute) = CWQuantity(2, CWOpenRoute) + RowPrdti - RowPrdtj
-                ElseIf CWSavings(maxCWi, 0) = 0 And CWSavings(maxCWj, 0) = 0 And CWSavings(0, maxCWi) = 0 And CWSavings(0, maxCWi) = 0 Then
+                ElseIf CWSavings(maxCWi, 0) = 0 And CWSavings(maxCWj, 0) = 0 And CWSavings(0, maxCWi) = 0 And CWSavings(0, maxCWj) = 0 Then
                     'Move open route maxCWi open route depot -> maxCWi pick up
                     CWQuantity(4, CWOpenRoute) = CWQuantity(4, CWOpenRoute) + RowQuantityi + RowQuantityj
                     'Move open route maxCWi open route depot -> maxCWi PU Prdt
@@ -94,7 +94,7 @@ Partial Public Class SiteList
                     'Remove maxCW(maxCWi, 0) PU Prt From CWQuan(2, CWOpen Route)
                     CWQuantity(2, CWOpenRoute) = CWQuantity(2, CWOpenRoute) - RowPrdti + RowPrdtj
                 ElseIf CWSavings(maxCWi, 0) = 0 And CWSavings(maxCWj, 0) = 0 _
-                        And CWSavings(0, maxCWi) = 0 And CWSavings(0, maxCWi) = 0 Then
+                        And CWSavings(0, maxCWi) = 0 And CWSavings(0, maxCWj) = 0 Then
                     ' Neither stop sits on a route end yet, so both amounts are added in full.
                     CWQuantity(4, CWOpenRoute) = CWQuantity(4, CWOpenRoute) + RowQuantityi + RowQuantityj
                     CWQuantity(2, CWOpenRoute) = CWQuantity(2, CWOpenRoute) + RowPrdti + RowPrdtj
