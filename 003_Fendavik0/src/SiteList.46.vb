@@ -1428,6 +1428,7 @@ compare_site1:
                                                 ' v_new.
                                                 For v_new = 1 To maxQuantity
                                                     tempint6 = 0
+                                                    tempint7 = 0
                                                     strLatitude = StrOptMarker
                                                     strLongitude = StrOptLngMarker
                                                     If v_new = 1 Then
@@ -1465,15 +1466,14 @@ compare_site1:
                                                             If tempstring2.Length > intdummy Then tempstring2 = tempstring2.Remove(intdummy)
                                                         End If
                                                         tempstring2 = LorRPad & " " & tempstring2
-                                                    ElseIf intSeq <> 0 Then
+                                                    Else
                                                         ' Int drops the fraction after the division. intSeq
                                                         ' 1000760003 gives 10007.6, Int gives 10007, and
                                                         ' minus 10000 leaves 7. With tempstring8 "Bo",
                                                         ' counter7 3 and LorRPad "Rte" the label is "Rte
                                                         ' Bo3-7". It must equal tempstring7 or targetRoute
                                                         ' for this slot to count as the chosen route. When
-                                                        ' intSeq is 0, tempstring2 keeps the text it already
-                                                        ' had.
+                                                        ' intSeq is 0, the suffix is -10000.
                                                         tempstring2 = LorRPad & " " & tempstring8 & counter7.ToString & "-" & (Int(Math.Abs(intSeq) / 100000) - 10000).ToString
                                                     End If
                                                     'This code surrounds the option for being in reverse routing sequence
@@ -1593,10 +1593,10 @@ compare_site1:
                                                                 If Not tbxTargetStop.Text = "" Then row2.NewSiteName3 = tbxTargetStop.Text
                                                             End If
 
-                                                            ' This test reads NewSiteName2 after any dispatch
-                                                            ' change above. Backhaul stops use a marker index 36
+                                                            ' This test reads the stop type as it was before any
+                                                            ' dispatch change above. Backhaul stops use a marker index 36
                                                             ' higher than other stops with the same sequence.
-                                                            If row2.NewSiteName2.ToLower = "backhaul" Or row2.NewSiteName2.ToLower = "bh" Then
+                                                            If strStopType = "backhaul" Or strStopType = "bh" Then
                                                                 MapStringStart = MapStringStart & WebRowImageInsert(row2.Latitude, row2.Longitude, 0, tempint6 + 1 + 36)
                                                             Else
                                                                 MapStringStart = MapStringStart & WebRowImageInsert(row2.Latitude, row2.Longitude, 0, tempint6 + 1)
@@ -1622,7 +1622,7 @@ compare_site1:
                                                                     ssrs_output(24) = row.City & ", " & row.State
                                                                 End If
                                                             End If
-                                                            MapStringCustList = MapStringCustList & row2.SiteName.Trim & mapSeparator & row2.City.Trim & mapSeparator & row2.State.Trim & mapSeparator & row2.ZipCode.Trim & mapSeparator & strRegion.Trim & mapSeparator & "customer" & mapSeparator & "yellow" & mapSeparator & row2.Latitude.Trim & mapSeparator & row2.Longitude.Trim & mapSeparator & "32" & mapSeparator & row2.Quantity1.Trim() & mapSeparator & row2.Quantity2.Trim() & mapSeparator & row2.Quantity3.Trim() & mapSeparator & row2.Quantity4.Trim() & mapSeparator & row2.Quantity5.Trim() & mapSeparator & vbNewLine
+                                                            MapStringCustList = MapStringCustList & row2.SiteName.Trim & mapSeparator & row2.City.Trim & mapSeparator & row2.State.Trim & mapSeparator & row2.ZipCode.Trim & mapSeparator & strRegion.Trim & mapSeparator & "customer" & mapSeparator & "yellow" & mapSeparator & row2.Latitude.Trim & mapSeparator & row2.Longitude.Trim & mapSeparator & "32" & mapSeparator & row2.Quantity1.Trim() & mapSeparator & row2.Quantity2.Trim() & mapSeparator & row2.Quantity3.Trim() & mapSeparator & row2.Quantity4.Trim() & mapSeparator & row2.Quantity5.Trim() & vbNewLine
                                                         End If
                                                         ' Only an intSeq above 1000000000 carries a
                                                         ' previous-stop position, so smaller values start no
@@ -1690,7 +1690,7 @@ compare_site1:
                                                                 ' start. For a reversed sequence at a depot with
                                                                 ' LSZipLocID 11 or 111, it only gets a marker and is
                                                                 ' used for the return legs below. On the depot-start
-                                                                ' path tempint7 still holds its earlier value.
+                                                                ' path tempint7 is 0.
                                                                 If sRouteSeq6(tempint7) <> 0 And tempint5 = sRouteSeq6(tempint7) Then
                                                                     If row2.AddSiteName1 = row3.SiteName Or row2.AddSiteName2 = row3.SiteName Or row2.AddSiteName3 = row3.SiteName Or row2.AddSiteName4 = row3.SiteName Or row2.AddSiteName5 = row3.SiteName Then
                                                                         tempstring13 = row3.Latitude
@@ -1805,7 +1805,7 @@ compare_site1:
                                             Or text_output And (tempstring7 = "" And targetRoute = "" Or Not String.IsNullOrWhiteSpace(targetRoute) And frmMainForm.cbxAllSites_Routing.Checked) _
                                             Or Not text_output Then
                                             MapStringStart = MapStringStart & WebRowImageInsert(row2.Latitude, row2.Longitude, 0, 0)
-                                            MapStringCustList = MapStringCustList & row2.SiteName.Trim & mapSeparator & row2.City.Trim & mapSeparator & row2.State.Trim & mapSeparator & row2.ZipCode.Trim & mapSeparator & strRegion.Trim & mapSeparator & "customer" & mapSeparator & "yellow" & mapSeparator & row2.Latitude.Trim & mapSeparator & row2.Longitude.Trim & mapSeparator & "32" & mapSeparator & row2.Quantity1.Trim() & mapSeparator & row2.Quantity2.Trim() & mapSeparator & row2.Quantity3.Trim() & mapSeparator & row2.Quantity4.Trim() & mapSeparator & row2.Quantity5.Trim() & mapSeparator & vbNewLine
+                                            MapStringCustList = MapStringCustList & row2.SiteName.Trim & mapSeparator & row2.City.Trim & mapSeparator & row2.State.Trim & mapSeparator & row2.ZipCode.Trim & mapSeparator & strRegion.Trim & mapSeparator & "customer" & mapSeparator & "yellow" & mapSeparator & row2.Latitude.Trim & mapSeparator & row2.Longitude.Trim & mapSeparator & "32" & mapSeparator & row2.Quantity1.Trim() & mapSeparator & row2.Quantity2.Trim() & mapSeparator & row2.Quantity3.Trim() & mapSeparator & row2.Quantity4.Trim() & mapSeparator & row2.Quantity5.Trim() & vbNewLine
                                         End If
                                         strRouteColor = "006400"
                                         If counter5 = 9 Then
@@ -1887,11 +1887,11 @@ compare_site1:
                                                         End If
                                                         tempstring2 = LorRPad & " " & tempstring2
                                                     Else
-                                                        ' CInt rounds here: 1000760003 / 100000 = 10007.6
-                                                        ' becomes 10008, so the suffix is -8. This label is
+                                                        ' Int drops the fraction here: 1000760003 / 100000 = 10007.6
+                                                        ' becomes 10007, so the suffix is -7. This label is
                                                         ' built for every intSeq, including 0, which gives
-                                                        ' CInt(0) - 10000 = -10000.
-                                                        tempstring2 = LorRPad & " " & tempstring8 & counter7.ToString & "-" & (CInt(intSeq / 100000) - 10000).ToString
+                                                        ' Int(0) - 10000 = -10000.
+                                                        tempstring2 = LorRPad & " " & tempstring8 & counter7.ToString & "-" & (Int(intSeq / 100000) - 10000).ToString
                                                     End If
                                                     If tempstring7 = "" And targetRoute = "" Or Not String.IsNullOrWhiteSpace(tempstring7) And tempstring7 = tempstring2 Or (tempstring7 = "" And targetRoute = "" Or Not String.IsNullOrWhiteSpace(targetRoute) And targetRoute = tempstring2) Then
                                                         If Not String.IsNullOrWhiteSpace(tempstring7) And tempstring7 = tempstring2 And Not frmMainForm.cbxAllSites_Routing.Checked Or Not String.IsNullOrWhiteSpace(targetRoute) And targetRoute = tempstring2 And Not frmMainForm.cbxAllSites_Routing.Checked Then
@@ -1994,7 +1994,7 @@ compare_site1:
                                                                     ssrs_output(24) = row.City & ", " & row.State
                                                                 End If
                                                             End If
-                                                            MapStringCustList = MapStringCustList & row2.SiteName.Trim & mapSeparator & row2.City.Trim & mapSeparator & row2.State.Trim & mapSeparator & row2.ZipCode.Trim & mapSeparator & strRegion.Trim & mapSeparator & "customer" & mapSeparator & "yellow" & mapSeparator & row2.Latitude.Trim & mapSeparator & row2.Longitude.Trim & mapSeparator & "32" & mapSeparator & row2.Quantity1.Trim() & mapSeparator & row2.Quantity2.Trim() & mapSeparator & row2.Quantity3.Trim() & mapSeparator & row2.Quantity4.Trim() & mapSeparator & row2.Quantity5.Trim() & mapSeparator & vbNewLine
+                                                            MapStringCustList = MapStringCustList & row2.SiteName.Trim & mapSeparator & row2.City.Trim & mapSeparator & row2.State.Trim & mapSeparator & row2.ZipCode.Trim & mapSeparator & strRegion.Trim & mapSeparator & "customer" & mapSeparator & "yellow" & mapSeparator & row2.Latitude.Trim & mapSeparator & row2.Longitude.Trim & mapSeparator & "32" & mapSeparator & row2.Quantity1.Trim() & mapSeparator & row2.Quantity2.Trim() & mapSeparator & row2.Quantity3.Trim() & mapSeparator & row2.Quantity4.Trim() & mapSeparator & row2.Quantity5.Trim() & vbNewLine
                                                         End If
                                                         ' Same position decoding and the same 5000 limit as
                                                         ' for the first customer.
@@ -2005,8 +2005,7 @@ compare_site1:
                                                                     strLatitude = StrOptMarker
                                                                     strLongitude = StrOptLngMarker
                                                                     ' With jcounter set, the leg at the end of the slot
-                                                                    ' is also drawn, from the same depot point.
-                                                                    MapStringTargetedStop = MapStringTargetedStop & WebPolyLineInsert(strLatitude, strLongitude, row2.Latitude, row2.Longitude, "990000")
+                                                                    ' is drawn from this depot point.
                                                                 End If
                                                             Else
                                                                 tempint7 = 0
@@ -2203,19 +2202,19 @@ compare_site1:
                     ' The separator is skipped only for slot 1, so a list whose first filled slot
                     ' is 2 begins with ", ".
                     If i = 1 Then
-                        tempstring2 = tempstring2 & "{location: '" & ssrs_output(i) & "'}"
+                        tempstring2 = tempstring2 & "{location: '" & ssrs_output(i).Replace("'", "\'") & "'}"
                     Else
-                        tempstring2 = tempstring2 & ", {location: '" & ssrs_output(i) & "'}"
+                        tempstring2 = tempstring2 & ", {location: '" & ssrs_output(i).Replace("'", "\'") & "'}"
                     End If
                 End If
             Next
             If RndTrip Then
-                mapping = WebHeaderInsert1("'" & ssrs_output(0) & "'", " '" & ssrs_output(24) & "'", tempstring2)
+                mapping = WebHeaderInsert1("'" & ssrs_output(0).Replace("'", "\'") & "'", " '" & ssrs_output(24).Replace("'", "\'") & "'", tempstring2)
             Else
                 ' A one-way route with no end set ends at the last waypoint. With no waypoints
                 ' intdummy is 0, and the end equals the start.
                 If ssrs_output(24) = "" Then ssrs_output(24) = ssrs_output(intdummy)
-                mapping = WebHeaderInsert1("'" & ssrs_output(0) & "'", " '" & ssrs_output(24) & "'", tempstring2)
+                mapping = WebHeaderInsert1("'" & ssrs_output(0).Replace("'", "\'") & "'", " '" & ssrs_output(24).Replace("'", "\'") & "'", tempstring2)
             End If
         Else
             If boolShapesON Then
