@@ -81,7 +81,7 @@ Partial Public Class SiteList
         ' no corner fell back to a default. Where it goes depends on which side of the
         ' proximityLat0(0)/proximityLong0(0) centre it lies. When either coordinate is equal, it
         ' is not added at all.
-        If usedefaults = False And proximityLat(0) < proximityLat0(0) And proximityLong(0) > proximityLong0(0) Then
+        If usedefaults = False And proximityLat(0) > proximityLat0(0) And proximityLong(0) > proximityLong0(0) Then
             WebDrawTriangle = WebDrawTriangle & "{lat: " & tempProx0Lat(5) & ", lng: " & tempProx0Long(5) & "}," & vbNewLine
         End If
 
