@@ -638,12 +638,14 @@ Partial Public Class SiteList
                 End If
             Next i
 
-            ' An iPos of 0 means the scan found no further match, so the running sum is returned.
-            ' A bracket at index 0 could only follow an empty key.
+            ' An iPos of 0 means the scan found no further match, so the running sum is returned,
+            ' or -1 when it is negative. A bracket at index 0 could only follow an empty key.
             If iPos = 0 And dblSum = 0 Then
                 Return 0
             ElseIf iPos = 0 And dblSum >= 0 Then
                 Return dblSum
+            ElseIf iPos = 0 Then
+                Exit While
             End If
 
             strItem = ""
