@@ -95,15 +95,15 @@ Partial Public Class SiteList
                              (mRegionID.Trim = "*") Or (mRegionID.Trim = "") Or (site._Region.Trim = "") Or (site._Region.Trim = "*") Or (site._Region.Trim.ToLower = "all")) _
                              And (radBoundedAreaNone Or (Not radBoundedAreaNone And Not radBoundedAreaOn) Or (radBoundedAreaOn And BoundAreaValue = 1)) Then
 
-                        ' VB Or does not short-circuit, so all five CDec conversions run even when
-                        ' mProductID is blank. Every Quantity field of a site reaching here must
-                        ' hold a numeric string, or CDec throws.
-                        If mProductID.Trim = "" Or _
-                                  (CDec(site.Quantity1.Trim) > 0 And prod1Filter) Or _
-                                  (CDec(site.Quantity2.Trim) > 0 And prod2Filter) Or _
-                                  (CDec(site.Quantity3.Trim) > 0 And prod3Filter) Or _
-                                  (CDec(site.Quantity4.Trim) > 0 And prod4Filter) Or _
-                                  (CDec(site.Quantity5.Trim) > 0 And prod5Filter) Then
+                        ' OrElse and AndAlso short-circuit, so a Quantity field is converted only
+                        ' when mProductID is not blank and its product filter is on. Such a field
+                        ' must hold a numeric string, or CDec throws.
+                        If mProductID.Trim = "" OrElse _
+                                  (prod1Filter AndAlso CDec(site.Quantity1.Trim) > 0) OrElse _
+                                  (prod2Filter AndAlso CDec(site.Quantity2.Trim) > 0) OrElse _
+                                  (prod3Filter AndAlso CDec(site.Quantity3.Trim) > 0) OrElse _
+                                  (prod4Filter AndAlso CDec(site.Quantity4.Trim) > 0) OrElse _
+                                  (prod5Filter AndAlso CDec(site.Quantity5.Trim) > 0) Then
 
                             'Determine the number of sites that are selected/On to produce at least one of the product groups
                             intNumberUserSelectedSites = intNumberUserSelectedSites + 1
@@ -118,12 +118,12 @@ Partial Public Class SiteList
                         If (SiteCategories = 17 Or (SiteCategories = 3 And ShipDirect = True) Or _
                             ((SiteCategories = 4 And XDocksSelected = False) Or SiteCategories = 5) And mHubandSpokeClicked = True) Then
 
-                            If mProductID.Trim = "" Or _
-                                   (CDec(site.Quantity1.Trim) > 0 And prod1Filter) Or _
-                                   (CDec(site.Quantity2.Trim) > 0 And prod2Filter) Or _
-                                   (CDec(site.Quantity3.Trim) > 0 And prod3Filter) Or _
-                                   (CDec(site.Quantity4.Trim) > 0 And prod4Filter) Or _
-                                   (CDec(site.Quantity5.Trim) > 0 And prod5Filter) Then
+                            If mProductID.Trim = "" OrElse _
+                                   (prod1Filter AndAlso CDec(site.Quantity1.Trim) > 0) OrElse _
+                                   (prod2Filter AndAlso CDec(site.Quantity2.Trim) > 0) OrElse _
+                                   (prod3Filter AndAlso CDec(site.Quantity3.Trim) > 0) OrElse _
+                                   (prod4Filter AndAlso CDec(site.Quantity4.Trim) > 0) OrElse _
+                                   (prod5Filter AndAlso CDec(site.Quantity5.Trim) > 0) Then
 
                                 intNumberUserSelectedDCs = intNumberUserSelectedDCs + 1
 
@@ -284,10 +284,14 @@ Partial Public Class SiteList
 
         Try
             ' Reading the top item throws when TopIndex has no item. The fallback then takes the
-            ' item at index 1.
+            ' item at index 1, or the only item, or no name when the list is empty.
             SiteDisplayname = CType(lstSites.Items(lstSites.TopIndex), Sites).DisplayName
         Catch x As Exception
-            SiteDisplayname = CType(lstSites.Items(1), Sites).DisplayName
+            If lstSites.Items.Count > 0 Then
+                SiteDisplayname = CType(lstSites.Items(Math.Min(1, lstSites.Items.Count - 1)), Sites).DisplayName
+            Else
+                SiteDisplayname = ""
+            End If
         End Try
 
         AnalyticsType = 3
