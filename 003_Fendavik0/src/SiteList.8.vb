@@ -249,7 +249,11 @@ Partial Public Class SiteList
                 If ActualDistance > 0 Then
                     cSourceDistance = ActualDistance
                 Else
-                    cSourceDistance = CDec(Distance(0, 0, SourceLatitude, SourceLongitude, LinkLatitude, LinkLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, OptCity, OptState, OptZipCode, OptSiteName, SourcePosition, OptPosition))
+                    If SourcingOption.Contains("Direct") Then
+                        cSourceDistance = CDec(Distance(0, 0, OptLatitude, OptLongitude, SourceLatitude, SourceLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, OptCity, OptState, OptZipCode, OptSiteName, SourcePosition, OptPosition))
+                    Else
+                        cSourceDistance = CDec(Distance(0, 0, LinkLatitude, LinkLongitude, SourceLatitude, SourceLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, LinkCity, LinkState, LinkZipCode, LinkSiteName, SourcePosition, cSCLinkPosition))
+                    End If
                 End If
                 cSourceCost = InboundTransCost(Prdts, cSourceQuantity, cSourcePrdt, dSourceTransFactor, cSourceDistance, cSourceTransRate, cSourceTransFixed, OptNewSiteName, SimOrOpt, LSTransMode1)
             ElseIf Tfixed.Trim = "Flat" Or Tfixed.Trim = "TL" Or Tfixed = "LTL/LD" Then
@@ -258,7 +262,11 @@ Partial Public Class SiteList
                 If ActualDistance > 0 Then
                     cSourceDistance = ActualDistance
                 Else
-                    cSourceDistance = CDec(Distance(0, 0, SourceLatitude, SourceLongitude, LinkLatitude, LinkLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, OptCity, OptState, OptZipCode, OptSiteName, SourcePosition, OptPosition))
+                    If SourcingOption.Contains("Direct") Then
+                        cSourceDistance = CDec(Distance(0, 0, OptLatitude, OptLongitude, SourceLatitude, SourceLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, OptCity, OptState, OptZipCode, OptSiteName, SourcePosition, OptPosition))
+                    Else
+                        cSourceDistance = CDec(Distance(0, 0, LinkLatitude, LinkLongitude, SourceLatitude, SourceLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, LinkCity, LinkState, LinkZipCode, LinkSiteName, SourcePosition, cSCLinkPosition))
+                    End If
                 End If
                 ' Quantity is rounded up to a whole multiple of the factor. With quantity 250 and
                 ' factor 100, 2.5 + 0.49999 rounds to 3, giving 300. Quantity 200 stays 200
@@ -268,14 +276,22 @@ Partial Public Class SiteList
                 If ActualDistance > 0 Then
                     cSourceDistance = ActualDistance
                 Else
-                    cSourceDistance = CDec(Distance(0, 0, SourceLatitude, SourceLongitude, LinkLatitude, LinkLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, OptCity, OptState, OptZipCode, OptSiteName, SourcePosition, OptPosition))
+                    If SourcingOption.Contains("Direct") Then
+                        cSourceDistance = CDec(Distance(0, 0, OptLatitude, OptLongitude, SourceLatitude, SourceLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, OptCity, OptState, OptZipCode, OptSiteName, SourcePosition, OptPosition))
+                    Else
+                        cSourceDistance = CDec(Distance(0, 0, LinkLatitude, LinkLongitude, SourceLatitude, SourceLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, LinkCity, LinkState, LinkZipCode, LinkSiteName, SourcePosition, cSCLinkPosition))
+                    End If
                 End If
                 cSourceCost = LTLCost(Prdts, SourcePosition, cSourceQuantity, cSourcePrdt, CInt(cSourceDistance), cSourceTransRate, cSourceTransFixed, LSTransMode1, dSourceTransFactor, Tfixed)
             ElseIf (Tfixed.Trim = "Matched" Or Not Tfixed.Trim = "Nothing") And Not Tfixed.Trim = "Distance" Then
                 If ActualDistance > 0 Then
                     cSourceDistance = ActualDistance
                 Else
-                    cSourceDistance = CDec(Distance(0, 0, SourceLatitude, SourceLongitude, LinkLatitude, LinkLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, OptCity, OptState, OptZipCode, OptSiteName, SourcePosition, OptPosition))
+                    If SourcingOption.Contains("Direct") Then
+                        cSourceDistance = CDec(Distance(0, 0, OptLatitude, OptLongitude, SourceLatitude, SourceLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, OptCity, OptState, OptZipCode, OptSiteName, SourcePosition, OptPosition))
+                    Else
+                        cSourceDistance = CDec(Distance(0, 0, LinkLatitude, LinkLongitude, SourceLatitude, SourceLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, LinkCity, LinkState, LinkZipCode, LinkSiteName, SourcePosition, cSCLinkPosition))
+                    End If
                 End If
                 If Tfixed.Trim.Contains("Rnd Trip") Then
                     ' A "Rnd Trip" rate type doubles the whole-number distance.
@@ -289,7 +305,11 @@ Partial Public Class SiteList
                 If ActualDistance > 0 Then
                     cSourceDistance = ActualDistance
                 Else
-                    cSourceDistance = CDec(Distance(0, 0, SourceLatitude, SourceLongitude, LinkLatitude, LinkLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, OptCity, OptState, OptZipCode, OptSiteName, SourcePosition, OptPosition))
+                    If SourcingOption.Contains("Direct") Then
+                        cSourceDistance = CDec(Distance(0, 0, OptLatitude, OptLongitude, SourceLatitude, SourceLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, OptCity, OptState, OptZipCode, OptSiteName, SourcePosition, OptPosition))
+                    Else
+                        cSourceDistance = CDec(Distance(0, 0, LinkLatitude, LinkLongitude, SourceLatitude, SourceLongitude, SourceSiteName, SourceCity, SourceState, SourceZipCode, LinkCity, LinkState, LinkZipCode, LinkSiteName, SourcePosition, cSCLinkPosition))
+                    End If
                 End If
                 ' And binds tighter than Or. Round trip applies when the source name has "Rnd
                 ' Trip", or when the destination name has it and SourceSiteCategories is 16 or
@@ -385,7 +405,7 @@ Partial Public Class SiteList
                 ' For solution IDs 7 and 8, the source factor is forced to at least 1. Because it
                 ' is ByRef, the caller sees the change.
                 If mCurrentSolutionID = 7 Or mCurrentSolutionID = 8 Then
-                    If CDec(cSourceTransFactor.Trim) <= 0 Then cSourceTransFactor = "1"
+                    If Not IsNumeric(cSourceTransFactor) OrElse CDec(cSourceTransFactor.Trim) <= 0 Then cSourceTransFactor = "1"
                 End If
 
                 ' Non-numeric link rates become "0" so the CDec calls in the lookup test do not
@@ -571,8 +591,8 @@ Partial Public Class SiteList
 
                 ' Link product cost is charged per factor unit with no tariff. For example,
                 ' quantity 1000 with factor 50 prices 20 units.
-                If cLinkTransFactor > 0 Then
-                    cLinkPrdtCost = PrdtCost(cSourceQuantity / cLinkTransFactor, cLinkPrdtRate, LinkSiteCategories, "0")
+                If IsNumeric(cLinkTransFactor) AndAlso CDec(cLinkTransFactor) > 0 Then
+                    cLinkPrdtCost = PrdtCost(cSourceQuantity / CDbl(cLinkTransFactor), cLinkPrdtRate, LinkSiteCategories, "0")
                 Else
                     cLinkPrdtCost = PrdtCost(cSourceQuantity, cLinkPrdtRate, LinkSiteCategories, "0")
                 End If
