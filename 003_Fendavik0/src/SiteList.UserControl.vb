@@ -71,15 +71,15 @@ Partial Public Class SiteList
                     ' The cache bounds are updated for every row whose origin key matches, even
                     ' when no destination matches, so the next call for this origin starts at the
                     ' first such row.
-                    If xvar < CWPathway(intFrPosition, 0) Or CWPathway(intFrPosition, 0) = 0 Then CWPathway(intFrPosition, 0) = xvar
-                    If xvar > CWPathway(0, intFrPosition) Or CWPathway(0, intFrPosition) = 0 Then dblMaxArrayLevel = xvar
+                    If intFrPosition <= intmaxArraySize AndAlso (xvar < CWPathway(intFrPosition, 0) Or CWPathway(intFrPosition, 0) = 0) Then CWPathway(intFrPosition, 0) = xvar
+                    If intFrPosition <= intmaxArraySize AndAlso (xvar > CWPathway(0, intFrPosition) Or CWPathway(0, intFrPosition) = 0) Then dblMaxArrayLevel = xvar
                     ' Empty, "0" and "00000" destination ZIPs never match, so blank table cells
                     ' cannot pair with blank input.
                     If DistanceArray(3, xvar).Trim.ToLower = strToZipCode And strToZipCode <> "" And strToZipCode <> "0" And strToZipCode <> "00000" Then                 '2 := Destination ZIP Code match
                         SvcStd = DistanceRates(1, xvar)
                         intPosition = xvar
                         Exit For
-                    ElseIf DistanceArray(1, xvar).Trim.ToLower & " " & DistanceArray(2, xvar).Trim.ToLower = strCityStatex And strCityStatex <> "" And strCityStatex <> "0" Then    '3 := Destination City, State match
+                    ElseIf DistanceArray(1, xvar).Trim.ToLower & " " & DistanceArray(2, xvar).Trim.ToLower = strCityStatex And strCityStatex.Trim <> "" And strCityStatex <> "0" Then    '3 := Destination City, State match
                         SvcStd = DistanceRates(1, xvar)
                         intPosition = xvar
                         Exit For
@@ -89,14 +89,14 @@ Partial Public Class SiteList
                         Exit For
                     End If
                 ElseIf strBigArray = strFrSiteName Then
-                    If xvar < CWPathway(intFrPosition, 0) Or CWPathway(intFrPosition, 0) = 0 Then CWPathway(intFrPosition, 0) = xvar
-                    If xvar > CWPathway(0, intFrPosition) Or CWPathway(0, intFrPosition) = 0 Then dblMaxArrayLevel = xvar
+                    If intFrPosition <= intmaxArraySize AndAlso (xvar < CWPathway(intFrPosition, 0) Or CWPathway(intFrPosition, 0) = 0) Then CWPathway(intFrPosition, 0) = xvar
+                    If intFrPosition <= intmaxArraySize AndAlso (xvar > CWPathway(0, intFrPosition) Or CWPathway(0, intFrPosition) = 0) Then dblMaxArrayLevel = xvar
 
                     If DistanceArray(3, xvar).Trim.ToLower = strToZipCode And strToZipCode <> "" And strToZipCode <> "0" And strToZipCode <> "00000" Then                                                      '2 := Destination ZIP Code match
                         SvcStd = DistanceRates(1, xvar)
                         intPosition = xvar
                         Exit For
-                    ElseIf DistanceArray(1, xvar).Trim.ToLower & " " & DistanceArray(2, xvar).Trim.ToLower = strCityStatex And strCityStatex <> "" And strCityStatex <> "0" Then       '3 := Destination City, State match
+                    ElseIf DistanceArray(1, xvar).Trim.ToLower & " " & DistanceArray(2, xvar).Trim.ToLower = strCityStatex And strCityStatex.Trim <> "" And strCityStatex <> "0" Then       '3 := Destination City, State match
                         SvcStd = DistanceRates(1, xvar)
                         intPosition = xvar
                         Exit For
@@ -105,7 +105,7 @@ Partial Public Class SiteList
                         intPosition = xvar
                         Exit For
                     ElseIf DistanceArray(4, xvar).Contains("*") Then                                                                                                                               '4 := Destination Site Description * match
-                        If strToSiteName.StartsWith(DistanceArray(4, xvar).Remove(DistanceArray(4, xvar).IndexOf("*"))) And strToSiteName <> "" And strToSiteName <> "0" Then
+                        If strToSiteName.StartsWith(DistanceArray(4, xvar).Remove(DistanceArray(4, xvar).IndexOf("*")).ToLower) And strToSiteName <> "" And strToSiteName <> "0" Then
                             SvcStd = DistanceRates(1, xvar)
                             intPosition = xvar
                             Exit For
@@ -113,8 +113,8 @@ Partial Public Class SiteList
                     End If
                 ElseIf DistanceArray(0, xvar).Contains("*") Then
 
-                    If xvar < CWPathway(intFrPosition, 0) Or CWPathway(intFrPosition, 0) = 0 Then CWPathway(intFrPosition, 0) = xvar
-                    If xvar > CWPathway(0, intFrPosition) Or CWPathway(0, intFrPosition) = 0 Then dblMaxArrayLevel = xvar
+                    If intFrPosition <= intmaxArraySize AndAlso (xvar < CWPathway(intFrPosition, 0) Or CWPathway(intFrPosition, 0) = 0) Then CWPathway(intFrPosition, 0) = xvar
+                    If intFrPosition <= intmaxArraySize AndAlso (xvar > CWPathway(0, intFrPosition) Or CWPathway(0, intFrPosition) = 0) Then dblMaxArrayLevel = xvar
 
                     ' A "*" in the origin key is a prefix wildcard. The text before the first "*"
                     ' must start the origin ZIP, or else the origin site name. For example, "482*"
@@ -125,7 +125,7 @@ Partial Public Class SiteList
                             intPosition = xvar
                             Exit For
                         ElseIf DistanceArray(3, xvar).Contains("*") Then                                                                             '2 := Destination ZIP Code * match
-                            If strToZipCode.StartsWith(DistanceArray(3, xvar).Trim.Remove(DistanceArray(3, xvar).IndexOf("*")).ToLower) And strToZipCode <> "" And strToZipCode <> "0" And strToZipCode <> "00000" Then
+                            If strToZipCode.StartsWith(DistanceArray(3, xvar).Trim.Remove(DistanceArray(3, xvar).Trim.IndexOf("*")).ToLower) And strToZipCode <> "" And strToZipCode <> "0" And strToZipCode <> "00000" Then
                                 SvcStd = DistanceRates(1, xvar)
                                 intPosition = xvar
                                 Exit For
@@ -140,7 +140,7 @@ Partial Public Class SiteList
                             SvcStd = DistanceRates(1, xvar)
                             intPosition = xvar
                             Exit For
-                        ElseIf DistanceArray(1, xvar).Trim.ToLower & " " & DistanceArray(2, xvar).Trim.ToLower = strCityStatex And strCityStatex <> "" And strCityStatex <> "0" Then       '3 := Destination City, State match
+                        ElseIf DistanceArray(1, xvar).Trim.ToLower & " " & DistanceArray(2, xvar).Trim.ToLower = strCityStatex And strCityStatex.Trim <> "" And strCityStatex <> "0" Then       '3 := Destination City, State match
                             SvcStd = DistanceRates(1, xvar)
                             intPosition = xvar
                             Exit For
@@ -152,14 +152,14 @@ Partial Public Class SiteList
                     End If
                 ElseIf strBigArray = strCityStateFr Or strBigArray = strCityStateFrComma Then
 
-                    If xvar < CWPathway(intFrPosition, 0) Or CWPathway(intFrPosition, 0) = 0 Then CWPathway(intFrPosition, 0) = xvar
-                    If xvar > CWPathway(0, intFrPosition) Or CWPathway(0, intFrPosition) = 0 Then dblMaxArrayLevel = xvar
+                    If intFrPosition <= intmaxArraySize AndAlso (xvar < CWPathway(intFrPosition, 0) Or CWPathway(intFrPosition, 0) = 0) Then CWPathway(intFrPosition, 0) = xvar
+                    If intFrPosition <= intmaxArraySize AndAlso (xvar > CWPathway(0, intFrPosition) Or CWPathway(0, intFrPosition) = 0) Then dblMaxArrayLevel = xvar
 
                     If DistanceArray(3, xvar).Trim.ToLower = strToZipCode And strToZipCode <> "" And strToZipCode <> "0" And strToZipCode <> "00000" Then                                                  '2 := Destination ZIP Code match
                         SvcStd = DistanceRates(1, xvar)
                         intPosition = xvar
                         Exit For
-                    ElseIf DistanceArray(1, xvar).Trim.ToLower & " " & DistanceArray(2, xvar).Trim.ToLower = strCityStatex And strCityStatex <> "" And strCityStatex <> "0" Then       '3 := Destination City, State match
+                    ElseIf DistanceArray(1, xvar).Trim.ToLower & " " & DistanceArray(2, xvar).Trim.ToLower = strCityStatex And strCityStatex.Trim <> "" And strCityStatex <> "0" Then       '3 := Destination City, State match
                         SvcStd = DistanceRates(1, xvar)
                         intPosition = xvar
                         Exit For
@@ -175,8 +175,8 @@ Partial Public Class SiteList
                         End If
                     End If
                 ElseIf (mCurrentSolutionID = 7 Or mCurrentSolutionID = 8) And mRouting Then
-                    If xvar < CWPathway(intFrPosition, 0) Or CWPathway(intFrPosition, 0) = 0 Then CWPathway(intFrPosition, 0) = xvar
-                    If xvar > CWPathway(0, intFrPosition) Or CWPathway(0, intFrPosition) = 0 Then dblMaxArrayLevel = xvar
+                    If intFrPosition <= intmaxArraySize AndAlso (xvar < CWPathway(intFrPosition, 0) Or CWPathway(intFrPosition, 0) = 0) Then CWPathway(intFrPosition, 0) = xvar
+                    If intFrPosition <= intmaxArraySize AndAlso (xvar > CWPathway(0, intFrPosition) Or CWPathway(0, intFrPosition) = 0) Then dblMaxArrayLevel = xvar
 
                     If strBigArray = strCityStatex Or strBigArray = strCityStateToComma Then
                         If DistanceArray(3, xvar).Trim.ToLower = strFrZipCode And strFrZipCode <> "" And strFrZipCode <> "0" And strFrZipCode <> "00000" Then                                                  '5 := Originating Zip Code match 
