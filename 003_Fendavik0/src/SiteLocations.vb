@@ -138,6 +138,9 @@ Module SiteLocations
             If My.Computer.FileSystem.FileExists(ZipLoc) = False Then
                 MessageBox.Show("5-Digit Zip Database not found. Switching to 3-Digit Zip Database.")
                 mZipLoc5 = False
+                If ZipLoc.Contains("ZipLoc5.xml") Then
+                    ZipLoc = strInstallPath & "Data\ZipLoc3.xml"
+                End If
             End If
         End If
 
@@ -238,7 +241,7 @@ Module SiteLocations
                     sTempCity = sTempCity & City(iSpaceCounter)
                 Next
                 sTempCity = sTempCity.ToLower
-                sTempName = "saint"
+                sTempName = "saint "
                 For iSpaceCounter = 4 To City.Trim.Length - 1
                     sTempName = sTempName & City(iSpaceCounter)
                 Next
@@ -297,11 +300,13 @@ Module SiteLocations
                     z8 = "000"
                 End If
 
-                ' On every row ZipCode is cut to its first three characters, or set to "000" when
-                ' shorter, so from here on it is a prefix and not the entered code. Example:
+                ' On every row before a match is committed, ZipCode is cut to its first three
+                ' characters, or set to "000" when shorter, so from here on it is a prefix and not
+                ' the entered code. Example:
                 ' "02134" becomes "021". ZipCode is ByRef, so the caller sees the cut value unless
                 ' a later step writes it again.
-                If ZipCode.ToString.Trim.Length >= 3 Then
+                If zComulative1 = 1 Then
+                ElseIf ZipCode.ToString.Trim.Length >= 3 Then
                     zz1 = ZipCode.ToString.Trim.Substring(0)(0)
                     zz2 = ZipCode.ToString.Trim.Substring(0)(1)
                     zz3 = ZipCode.ToString.Trim.Substring(0)(2)
@@ -754,6 +759,9 @@ Module SiteLocations
                             SiteLocationMatch = True
                             Exit Function
                         End If
+                        zTempZip1 = ZipCode
+                        zTempCity1 = City
+                        zTempState1 = State
                         intPosition = 1
                     Else
                         intPosition = 5

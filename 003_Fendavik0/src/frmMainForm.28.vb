@@ -139,12 +139,14 @@ Partial Public Class frmMainForm
             strFileName = strInstallFolder1 + "Data\" + strFileName
         End If
 
-        ' Only the flag is cleared; strFileName is left as resolved above. With the flag off,
-        ' the ZipLoc table scan runs unless the table is empty or a regional file was chosen.
+        ' The flag is cleared, and a missing ZipLoc5.xml gives way to the install folder's
+        ' ZipLoc3.xml. With the flag off, the ZipLoc table scan runs unless the table is empty
+        ' or a regional file was chosen.
         If GeneralFunctions.mZipLoc5 = True Then
             If Not (My.Computer.FileSystem.FileExists(strFileName)) Then
                 MessageBox.Show("5-Digit Zip Database not found. Switching to 3-Digit Zip Database.")
                 GeneralFunctions.mZipLoc5 = False
+                If strFileName.Contains("ZipLoc5.xml") Then strFileName = strInstallFolder1 + "Data\ZipLoc3.xml"
             End If
 
         End If
@@ -484,7 +486,7 @@ Partial Public Class frmMainForm
                                     strCity = strCity + drSiteTemp.City(i)
                                 Next
                                 strCity = strCity.ToLower()
-                                strSaintSecondVariable = "saint"
+                                strSaintSecondVariable = "saint "
                                 For i As Integer = 4 To drSiteTemp.City.Trim.Length - 1
                                     strSaintSecondVariable = strSaintSecondVariable + drSiteTemp.City(i)
                                 Next
