@@ -574,8 +574,8 @@ Public Class Sites
             ElseIf mDisplayD.Contains("[") = True Then
                 DisplayString = DisplayString & mDisplayD.Trim.Trim.PadLeft(13) & mSpace
             ElseIf mDisplayD.Contains("<") = True Then
-                mDisplayD = mDisplayD.Trim.Substring(1).PadLeft(13) & mSpace
-                DisplayString = DisplayString & mDisplayD
+                mDisplayD = mDisplayD.Trim.Substring(1).PadLeft(13)
+                DisplayString = DisplayString & mDisplayD & mSpace
             Else
                 DisplayString = DisplayString & formatValue(mDisplayD, 12) & mSpace
             End If
@@ -590,7 +590,7 @@ Public Class Sites
                 DisplayString = DisplayString & mDisplayE.Trim.Trim.PadLeft(14) & mSpace
             Else
                 If mDisplayE.Contains(Chr(171)) = True Then
-                    DisplayString = DisplayString & mDisplayMsg.PadLeft(13) & mSpace
+                    DisplayString = DisplayString & mDisplayE.PadLeft(13) & mSpace
                 ElseIf mDisplayE.Contains("<") = True Then
                     ' A "<" at the start or the end is removed, one elsewhere is kept. Either way
                     ' the text is right-aligned to 13.
@@ -718,7 +718,7 @@ Public Class Sites
                     ' A comma follows the character at position i when the number of digits after
                     ' it is a positive multiple of 3, e.g. "1234567" gets commas after i = 0 and i
                     ' = 3, giving "1,234,567".
-                    If Int((sVar.Trim.Length - 1 - i) / 3) * 3 = (sVar.Trim.Length - 1 - i) / 3 * 3 And sVar.Trim.Length - 1 - i > 0 Then
+                    If Int((sVar.Trim.Length - 1 - i) / 3) * 3 = (sVar.Trim.Length - 1 - i) / 3 * 3 And sVar.Trim.Length - 1 - i > 0 And sVar.Trim().Chars(i) <> "-"c Then
                         sTempVar1 = sTempVar1 & sVar.Trim().Chars(i)
                         sTempVar1 = sTempVar1 & ","
                     Else
