@@ -341,10 +341,9 @@ Partial Public Class WhatifAnalysis
                                 SiteRow.Longitude = txtCopyLong.Text
                                 CountUpdates += 1
                             ElseIf Flag = 0 Then
-                                ' This reuses SiteYesNo, so the answer here also changes which
-                                ' categories the filter above admits for the remaining rows.
-                                SiteYesNo = MessageBox.Show("Yes - Copy Lat/Long for ALL Sites." & vbNewLine & "No - Copy Lat/Long only for Sites with NO Lat/Long.", "Lat/Long Notification", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
-                                If SiteYesNo = 7 Then
+                                ' The answer here is not stored in SiteYesNo, so the filter above
+                                ' keeps the categories chosen at the first prompt.
+                                If MessageBox.Show("Yes - Copy Lat/Long for ALL Sites." & vbNewLine & "No - Copy Lat/Long only for Sites with NO Lat/Long.", "Lat/Long Notification", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                                     Flag = 2
                                 Else
                                     SiteRow.Latitude = txtCopyLat.Text
@@ -433,8 +432,8 @@ Partial Public Class WhatifAnalysis
                     If tbxEarlyDate.Text.Length >= 8 Then
                         ' Both characters must differ from "2" and "0" before "20" is inserted.
                         ' Example: "MM/DD/YY" becomes "MM/DD/20YY", while a year starting with "2"
-                        ' or with "0" in its second place is left alone.
-                        If tbxEarlyDate.Text(6) <> "2" And tbxEarlyDate.Text(7) <> "0" Then
+                        ' or with "0" in its second place is left alone, and so is a four-digit year.
+                        If tbxEarlyDate.Text(6) <> "2" And tbxEarlyDate.Text(7) <> "0" AndAlso (tbxEarlyDate.Text.Length = 8 OrElse Not Char.IsDigit(tbxEarlyDate.Text(8))) Then
                             tbxEarlyDate.Text = tbxEarlyDate.Text(0) & tbxEarlyDate.Text(1) & tbxEarlyDate.Text(2) & tbxEarlyDate.Text(3) & tbxEarlyDate.Text(4) & tbxEarlyDate.Text(5) & "20" & tbxEarlyDate.Text.Substring(6)
                         End If
                     End If
@@ -470,7 +469,7 @@ Partial Public Class WhatifAnalysis
                         End If
                     End If
                     If tbxLateDate.Text.Length >= 8 Then
-                        If tbxLateDate.Text(6) <> "2" And tbxLateDate.Text(7) <> "0" Then
+                        If tbxLateDate.Text(6) <> "2" And tbxLateDate.Text(7) <> "0" AndAlso (tbxLateDate.Text.Length = 8 OrElse Not Char.IsDigit(tbxLateDate.Text(8))) Then
                             tbxLateDate.Text = tbxLateDate.Text(0) & tbxLateDate.Text(1) & tbxLateDate.Text(2) & tbxLateDate.Text(3) & tbxLateDate.Text(4) & tbxLateDate.Text(5) & "20" & tbxLateDate.Text.Substring(6)
                         End If
                     End If
