@@ -119,7 +119,7 @@ Partial Public Class WhatifAnalysis
 
                                 ' The early date goes to Notes, not into NewSiteName5. Text that
                                 ' IsDate rejects is skipped without a message.
-                                If tbxEarlyDate.Text <> "MM/DD/YYYY" And tbxEarlyDate.Text <> "" Then If IsDate(tbxEarlyDate.Text) Then si_Row.Notes = tbxEarlyDate.Text
+                                If tbxEarlyDate.Text <> "MM/DD/YYYY" And tbxEarlyDate.Text <> "" Then If IsDate(tbxEarlyDate.Text) Then si_Row.Notes = tbxEarlyDate.Text : TF = 1
 
                                 If tbxLateDate.Text <> "MM/DD/YYYY" And tbxLateDate.Text <> "" Then
                                     If IsDate(tbxLateDate.Text) Then
@@ -297,12 +297,13 @@ Partial Public Class WhatifAnalysis
             If tbxEarlyTime.Text.ToLower.Contains("am") Then
                 tbxEarlyTime.Text = tbxEarlyTime.Text.Remove(tbxEarlyTime.Text.ToLower.IndexOf("a"))
                 tbxEarlyTime.Text = tbxEarlyTime.Text.Trim
+                If tbxEarlyTime.Text.StartsWith("12:") Then tbxEarlyTime.Text = "00" & tbxEarlyTime.Text.Substring(2)
             End If
             If tbxEarlyTime.Text.ToLower.Contains("pm") Then
                 tbxEarlyTime.Text = tbxEarlyTime.Text.Remove(tbxEarlyTime.Text.ToLower.IndexOf("p"))
                 tbxEarlyTime.Text = tbxEarlyTime.Text.Trim
                 ' A PM hour becomes hour Mod 12 + 12, e.g. "01:15 PM" gives "13:15" and "12:30 PM"
-                ' gives "12:30". AM text only loses its suffix, so "12:30 AM" stays "12:30".
+                ' gives "12:30". AM text loses its suffix and hour 12 becomes 00, so "12:30 AM" gives "00:30".
                 tbxEarlyTime.Text = (CInt(tbxEarlyTime.Text(0) & tbxEarlyTime.Text(1)) Mod 12) + 12 & ":" & tbxEarlyTime.Text(3) & tbxEarlyTime.Text(4)
             End If
         Catch ex As Exception
@@ -327,6 +328,7 @@ Partial Public Class WhatifAnalysis
                 If tbxLateTime.Text.ToLower.Contains("am") Then
                     tbxLateTime.Text = tbxLateTime.Text.Remove(tbxLateTime.Text.ToLower.IndexOf("a"))
                     tbxLateTime.Text = tbxLateTime.Text.Trim
+                    If tbxLateTime.Text.StartsWith("12:") Then tbxLateTime.Text = "00" & tbxLateTime.Text.Substring(2)
                 End If
                 If tbxLateTime.Text.ToLower.Contains("pm") Then
                     tbxLateTime.Text = tbxLateTime.Text.Remove(tbxLateTime.Text.ToLower.IndexOf("p"))
@@ -477,7 +479,7 @@ Partial Public Class WhatifAnalysis
                     End If
 
 
-                    If iSiteID < intFinish Then
+                    If iSiteID > intStart Then
                         Exit For
                     End If
 
