@@ -475,9 +475,9 @@ Partial Public Class WhatifAnalysis
                         If Not String.IsNullOrEmpty(tbxRate5.Text) And Not tbxRate5.Text = "" Then
                             row.SiteName5 = tbxRate5.Text
                         End If
-                        ' Each eligible row is counted once, even when all five boxes were blank
-                        ' and no column changed.
-                        intCounter += 1
+                        ' Each eligible row is counted once, and only when at least one column
+                        ' was set.
+                        If row.RowState = System.Data.DataRowState.Modified Then intCounter += 1
                     End If
                     'Modify all records, beginning at intStart, ending at intFinish
                 Else
@@ -501,7 +501,7 @@ Partial Public Class WhatifAnalysis
                         If Not String.IsNullOrEmpty(tbxRate5.Text) And Not tbxRate5.Text = "" Then
                             row.SiteName5 = tbxRate5.Text
                         End If
-                        intCounter += 1
+                        If row.RowState = System.Data.DataRowState.Modified Then intCounter += 1
                     End If
                 End If
             Next row
@@ -519,7 +519,7 @@ Partial Public Class WhatifAnalysis
                                MessageBoxIcon.Exclamation, _
                                MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                 ' There is no input check in this loop, so confirming Yes with all five boxes
-                ' blank still counts every eligible row while changing none.
+                ' blank changes no row and counts none.
                 For Each row As Database1DataSet.SiteLocationRow In SiteLocationDT.Rows
                     Dim intRow As Int32 = CType(row.ID, Int32)
                     'Read the sites' non-default category
@@ -543,15 +543,14 @@ Partial Public Class WhatifAnalysis
                         If Not String.IsNullOrEmpty(tbxRate5.Text) And Not tbxRate5.Text = "" Then
                             row.SiteName5 = tbxRate5.Text
                         End If
-                        intCounter += 1
+                        If row.RowState = System.Data.DataRowState.Modified Then intCounter += 1
                     End If
                 Next row
                 ' This Update runs only after the user confirms the all-records prompt.
                 SiteLocationTA.Update(SiteLocationDT)
             End If
         End If
-        ' When every box is blank, this count equals the number of eligible rows, not the number
-        ' of columns changed.
+        ' When every box is blank, no row is changed and this count is 0.
         MessageBox.Show("Updated " & intCounter.ToString & " records.")
 
         'Dispose the local version of SiteCountry
