@@ -38,7 +38,7 @@ Partial Public Class WhatifAnalysis
                                 ' The box text does not change during the loop. The first eligible
                                 ' row therefore hits this check before any rate is changed, so the
                                 ' later Update has nothing to write and the count shows 0.
-                                If tbxChangeLTLRates.Text.Contains("%") Then
+                                If tbxChangeLTLRates.Text.Contains("%") Or Not IsNumeric(tbxChangeLTLRates.Text) Then
                                     MessageBox.Show("Enter Percentage.  DO NOT Enter a Percent Sign.")
                                     Exit For
                                 End If
@@ -48,9 +48,8 @@ Partial Public Class WhatifAnalysis
                                     ' The new rate is the old rate times the entered percentage
                                     ' over 100, which sets the rate rather than adding to it. For
                                     ' example, 250 with 80 gives 200, and 100 leaves the rate
-                                    ' unchanged. The stored text and the box text must both
-                                    ' convert to Decimal, or the conversion throws before any
-                                    ' save.
+                                    ' unchanged. The stored text must convert to Decimal, or the
+                                    ' conversion throws before any save.
                                     Dim strLTLRate1 As String = CType((CType(siteloc.NewSiteName1, Decimal) * CType(tbxChangeLTLRates.Text, Decimal) / 100), String)
                                     ' Rates are stored as text of at most 10 characters. Longer
                                     ' results are cut, not rounded, so "3.14159265358" is stored
@@ -125,7 +124,7 @@ Partial Public Class WhatifAnalysis
                     If (siteloc.ID <= intStart And siteloc.ID >= intFinish) Then
                         If (intSiteCategory = 1 Or intSiteCategory = 0) And Not siteloc.NewSiteName.Contains("DEFAULTS") Then
                             If Not String.IsNullOrEmpty(tbxChangeLTLRates.Text) And Not String.IsNullOrWhiteSpace(tbxChangeLTLRates.Text) Then
-                                If tbxChangeLTLRates.Text.Contains("%") Then
+                                If tbxChangeLTLRates.Text.Contains("%") Or Not IsNumeric(tbxChangeLTLRates.Text) Then
                                     MessageBox.Show("Enter Percentage.  DO NOT Enter a Percent Sign.")
                                     Exit For
                                 End If
@@ -211,7 +210,7 @@ Partial Public Class WhatifAnalysis
                     ' The same eligibility rules apply here as for a range, but with no ID bounds.
                     If (intSiteCategory = 1 Or intSiteCategory = 0) And Not siteloc.NewSiteName.Contains("DEFAULTS") Then
                         If Not String.IsNullOrEmpty(tbxChangeLTLRates.Text) And Not String.IsNullOrWhiteSpace(tbxChangeLTLRates.Text) Then
-                            If tbxChangeLTLRates.Text.Contains("%") Then
+                            If tbxChangeLTLRates.Text.Contains("%") Or Not IsNumeric(tbxChangeLTLRates.Text) Then
                                 MessageBox.Show("Enter Percentage.  DO NOT Enter a Percent Sign.")
                                 Exit For
                             End If
@@ -326,12 +325,12 @@ Partial Public Class WhatifAnalysis
                                 MessageBox.Show("Enter Percentage (e.g., 25).  DO NOT Enter a Percent Sign.")
                                 Exit For
                             End If
-                            ' In the ascending branch, an LTL row ends the whole loop. Rows
-                            ' changed before it stay changed and are still saved by the Update
-                            ' below.
+                            ' In the ascending branch, an LTL row shows a warning and is skipped,
+                            ' and the loop goes on to the next row, as in the reversed-range
+                            ' branch.
                             If siteloc.NewSiteName.Contains("LTL") Then
                                 MessageBox.Show("This is an LTL/TL Rate.  DO NOT use Non-LTL rate changer for LTL/TL Rates.")
-                                Exit For
+                                Continue For
                             End If
                             ' Each box is applied on its own. A blank or non-numeric box leaves
                             ' its field unchanged while the other fields still change.

@@ -281,7 +281,7 @@ Partial Public Class WhatifAnalysis
                             Else
                                 If dataRow.NewSiteName.Contains("LTL") Then
                                     MessageBox.Show("This is an LTL/TL Rate.  DO NOT use Non-LTL rate changer for LTL/TL Rates.")
-                                    Exit For
+                                    Continue For
                                 End If
                                 ' An empty or non-numeric box leaves that rate column unchanged. A
                                 ' row is counted even when every box is empty.
