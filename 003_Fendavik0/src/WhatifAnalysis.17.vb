@@ -110,7 +110,7 @@ Partial Public Class WhatifAnalysis
                             ' strings. Image.FromFile throws when the file is missing or is not a
                             ' readable image. That leaves the method before the count, the flag
                             ' reset and the save.
-                            PictureBox0.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox0, FilePath & GreenColor)
                         Else
                             ' An unticked match always stores 816, replacing whatever value the
                             ' row was read with, including 17 rows.
@@ -118,7 +118,7 @@ Partial Public Class WhatifAnalysis
                             ' Blue marks a site that is shown but not ticked. BlueColor is also
                             ' the value passed to FilePath_Definition at the top, so both depend
                             ' on it.
-                            PictureBox0.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox0, FilePath & BlueColor)
                         End If
                     End If
                     ' Each block is a separate If, not ElseIf, so a row keeps being tested against
@@ -131,10 +131,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox1.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox1.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox1, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox1.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox1, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox2.Text Or UpdateRow.City = CheckBox2.Text Then
@@ -144,10 +144,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox2.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox2.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox2, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox2.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox2, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox3.Text Or UpdateRow.City = CheckBox3.Text Then
@@ -157,10 +157,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox3.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox3.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox3, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox3.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox3, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox4.Text Or UpdateRow.City = CheckBox4.Text Then
@@ -170,10 +170,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox4.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox4.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox4, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox4.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox4, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox5.Text Or UpdateRow.City = CheckBox5.Text Then
@@ -183,10 +183,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox5.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox5.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox5, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox5.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox5, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox6.Text Or UpdateRow.City = CheckBox6.Text Then
@@ -196,10 +196,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox6.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox6.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox6, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox6.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox6, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox7.Text Or UpdateRow.City = CheckBox7.Text Then
@@ -209,10 +209,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox7.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox7.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox7, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox7.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox7, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox8.Text Or UpdateRow.City = CheckBox8.Text Then
@@ -222,10 +222,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox8.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox8.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox8, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox8.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox8, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox9.Text Or UpdateRow.City = CheckBox9.Text Then
@@ -235,10 +235,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox9.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox9.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox9, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox9.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox9, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox10.Text Or UpdateRow.City = CheckBox10.Text Then
@@ -248,10 +248,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox10.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox10.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox10, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox10.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox10, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox11.Text Or UpdateRow.City = CheckBox11.Text Then
@@ -261,10 +261,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox11.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox11.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox11, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox11.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox11, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox12.Text Or UpdateRow.City = CheckBox12.Text Then
@@ -274,10 +274,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox12.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox12.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox12, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox12.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox12, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox13.Text Or UpdateRow.City = CheckBox13.Text Then
@@ -287,10 +287,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox13.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox13.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox13, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox13.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox13, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox14.Text Or UpdateRow.City = CheckBox14.Text Then
@@ -300,10 +300,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox14.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox14.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox14, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox14.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox14, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox15.Text Or UpdateRow.City = CheckBox15.Text Then
@@ -313,10 +313,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox15.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox15.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox15, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox15.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox15, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox16.Text Or UpdateRow.City = CheckBox16.Text Then
@@ -326,10 +326,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox16.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox16.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox16, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox16.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox16, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox17.Text Or UpdateRow.City = CheckBox17.Text Then
@@ -339,10 +339,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox17.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox17.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox17, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox17.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox17, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox18.Text Or UpdateRow.City = CheckBox18.Text Then
@@ -352,10 +352,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox18.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox18.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox18, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox18.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox18, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox19.Text Or UpdateRow.City = CheckBox19.Text Then
@@ -365,10 +365,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox19.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox19.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox19, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox19.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox19, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox20.Text Or UpdateRow.City = CheckBox20.Text Then
@@ -378,10 +378,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox20.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox20.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox20, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox20.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox20, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox21.Text Or UpdateRow.City = CheckBox21.Text Then
@@ -391,10 +391,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox21.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox21.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox21, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox21.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox21, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox22.Text Or UpdateRow.City = CheckBox22.Text Then
@@ -404,10 +404,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox22.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox22.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox22, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox22.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox22, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox23.Text Or UpdateRow.City = CheckBox23.Text Then
@@ -417,10 +417,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox23.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox23.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox23, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox23.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox23, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox24.Text Or UpdateRow.City = CheckBox24.Text Then
@@ -430,10 +430,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox24.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox24.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox24, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox24.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox24, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox25.Text Or UpdateRow.City = CheckBox25.Text Then
@@ -443,10 +443,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox25.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox25.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox25, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox25.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox25, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox26.Text Or UpdateRow.City = CheckBox26.Text Then
@@ -456,10 +456,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox26.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox26.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox26, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox26.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox26, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox27.Text Or UpdateRow.City = CheckBox27.Text Then
@@ -469,10 +469,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox27.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox27.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox27, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox27.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox27, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox28.Text Or UpdateRow.City = CheckBox28.Text Then
@@ -482,10 +482,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox28.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox28.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox28, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox28.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox28, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox29.Text Or UpdateRow.City = CheckBox29.Text Then
@@ -495,10 +495,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox29.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox29.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox29, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox29.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox29, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox30.Text Or UpdateRow.City = CheckBox30.Text Then
@@ -508,10 +508,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox30.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox30.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox30, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox30.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox30, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox31.Text Or UpdateRow.City = CheckBox31.Text Then
@@ -521,10 +521,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox31.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox31.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox31, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox31.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox31, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox32.Text Or UpdateRow.City = CheckBox32.Text Then
@@ -534,10 +534,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox32.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox32.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox32, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox32.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox32, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox33.Text Or UpdateRow.City = CheckBox33.Text Then
@@ -547,10 +547,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox33.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox33.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox33, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox33.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox33, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox34.Text Or UpdateRow.City = CheckBox34.Text Then
@@ -560,10 +560,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox34.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox34.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox34, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox34.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox34, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox35.Text Or UpdateRow.City = CheckBox35.Text Then
@@ -573,10 +573,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox35.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox35.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox35, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox35.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox35, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox36.Text Or UpdateRow.City = CheckBox36.Text Then
@@ -586,10 +586,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox36.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox36.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox36, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox36.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox36, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox37.Text Or UpdateRow.City = CheckBox37.Text Then
@@ -599,10 +599,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox37.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox37.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox37, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox37.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox37, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox38.Text Or UpdateRow.City = CheckBox38.Text Then
@@ -612,10 +612,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox38.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox38.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox38, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox38.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox38, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox39.Text Or UpdateRow.City = CheckBox39.Text Then
@@ -625,10 +625,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox39.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox39.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox39, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox39.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox39, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox40.Text Or UpdateRow.City = CheckBox40.Text Then
@@ -638,10 +638,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox40.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox40.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox40, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox40.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox40, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox41.Text Or UpdateRow.City = CheckBox41.Text Then
@@ -651,10 +651,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox41.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox41.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox41, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox41.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox41, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox42.Text Or UpdateRow.City = CheckBox42.Text Then
@@ -664,10 +664,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox42.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox42.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox42, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox42.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox42, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox43.Text Or UpdateRow.City = CheckBox43.Text Then
@@ -677,10 +677,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox43.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox43.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox43, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox43.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox43, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox44.Text Or UpdateRow.City = CheckBox44.Text Then
@@ -690,10 +690,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox44.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox44.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox44, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox44.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox44, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox45.Text Or UpdateRow.City = CheckBox45.Text Then
@@ -703,10 +703,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox45.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox45.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox45, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox45.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox45, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox46.Text Or UpdateRow.City = CheckBox46.Text Then
@@ -716,10 +716,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox46.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox46.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox46, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox46.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox46, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox47.Text Or UpdateRow.City = CheckBox47.Text Then
@@ -729,10 +729,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox47.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox47.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox47, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox47.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox47, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox48.Text Or UpdateRow.City = CheckBox48.Text Then
@@ -742,10 +742,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox48.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox48.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox48, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox48.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox48, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox49.Text Or UpdateRow.City = CheckBox49.Text Then
@@ -755,10 +755,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox49.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox49.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox49, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox49.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox49, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox50.Text Or UpdateRow.City = CheckBox50.Text Then
@@ -768,10 +768,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox50.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox50.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox50, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox50.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox50, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox51.Text Or UpdateRow.City = CheckBox51.Text Then
@@ -781,10 +781,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox51.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox51.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox51, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox51.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox51, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox52.Text Or UpdateRow.City = CheckBox52.Text Then
@@ -794,10 +794,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox52.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox52.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox52, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox52.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox52, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox53.Text Or UpdateRow.City = CheckBox53.Text Then
@@ -807,10 +807,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox53.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox53.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox53, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox53.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox53, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox54.Text Or UpdateRow.City = CheckBox54.Text Then
@@ -820,10 +820,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox54.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox54.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox54, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox54.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox54, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox55.Text Or UpdateRow.City = CheckBox55.Text Then
@@ -833,10 +833,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox55.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox55.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox55, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox55.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox55, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox56.Text Or UpdateRow.City = CheckBox56.Text Then
@@ -846,10 +846,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox56.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox56.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox56, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox56.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox56, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox57.Text Or UpdateRow.City = CheckBox57.Text Then
@@ -859,10 +859,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox57.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox57.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox57, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox57.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox57, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox58.Text Or UpdateRow.City = CheckBox58.Text Then
@@ -872,10 +872,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox58.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox58.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox58, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox58.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox58, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox59.Text Or UpdateRow.City = CheckBox59.Text Then
@@ -885,10 +885,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox59.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox59.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox59, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox59.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox59, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox60.Text Or UpdateRow.City = CheckBox60.Text Then
@@ -898,10 +898,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox60.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox60.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox60, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox60.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox60, FilePath & BlueColor)
                         End If
                     End If
                     ' Numbering continues at 200 after 60. Box, marker and flag still share one
@@ -915,10 +915,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox200.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox200.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox200, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox200.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox200, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox201.Text Or UpdateRow.City = CheckBox201.Text Then
@@ -928,10 +928,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox201.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox201.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox201, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox201.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox201, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox202.Text Or UpdateRow.City = CheckBox202.Text Then
@@ -941,10 +941,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox202.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox202.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox202, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox202.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox202, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox203.Text Or UpdateRow.City = CheckBox203.Text Then
@@ -954,10 +954,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox203.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox203.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox203, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox203.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox203, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox204.Text Or UpdateRow.City = CheckBox204.Text Then
@@ -967,10 +967,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox204.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox204.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox204, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox204.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox204, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox205.Text Or UpdateRow.City = CheckBox205.Text Then
@@ -980,10 +980,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox205.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox205.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox205, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox205.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox205, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox206.Text Or UpdateRow.City = CheckBox206.Text Then
@@ -993,10 +993,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox206.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox206.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox206, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox206.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox206, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox207.Text Or UpdateRow.City = CheckBox207.Text Then
@@ -1006,10 +1006,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox207.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox207.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox207, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox207.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox207, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox208.Text Or UpdateRow.City = CheckBox208.Text Then
@@ -1019,10 +1019,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox208.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox208.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox208, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox208.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox208, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox209.Text Or UpdateRow.City = CheckBox209.Text Then
@@ -1032,10 +1032,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox209.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox209.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox209, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox209.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox209, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox210.Text Or UpdateRow.City = CheckBox210.Text Then
@@ -1045,10 +1045,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox210.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox210.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox210, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox210.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox210, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox211.Text Or UpdateRow.City = CheckBox211.Text Then
@@ -1058,10 +1058,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox211.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox211.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox211, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox211.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox211, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox212.Text Or UpdateRow.City = CheckBox212.Text Then
@@ -1071,10 +1071,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox212.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox212.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox212, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox212.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox212, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox213.Text Or UpdateRow.City = CheckBox213.Text Then
@@ -1084,10 +1084,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox213.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox213.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox213, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox213.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox213, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox214.Text Or UpdateRow.City = CheckBox214.Text Then
@@ -1097,10 +1097,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox214.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox214.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox214, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox214.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox214, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox215.Text Or UpdateRow.City = CheckBox215.Text Then
@@ -1110,10 +1110,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox215.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox215.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox215, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox215.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox215, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox216.Text Or UpdateRow.City = CheckBox216.Text Then
@@ -1123,10 +1123,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox216.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox216.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox216, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox216.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox216, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox217.Text Or UpdateRow.City = CheckBox217.Text Then
@@ -1136,10 +1136,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox217.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox217.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox217, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox217.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox217, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox218.Text Or UpdateRow.City = CheckBox218.Text Then
@@ -1149,10 +1149,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox218.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox218.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox218, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox218.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox218, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox219.Text Or UpdateRow.City = CheckBox219.Text Then
@@ -1162,10 +1162,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox219.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox219.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox219, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox219.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox219, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox220.Text Or UpdateRow.City = CheckBox220.Text Then
@@ -1175,10 +1175,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox220.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox220.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox220, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox220.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox220, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox221.Text Or UpdateRow.City = CheckBox221.Text Then
@@ -1188,10 +1188,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox221.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox221.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox221, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox221.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox221, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox222.Text Or UpdateRow.City = CheckBox222.Text Then
@@ -1201,10 +1201,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox222.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox222.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox222, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox222.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox222, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox223.Text Or UpdateRow.City = CheckBox223.Text Then
@@ -1214,10 +1214,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox223.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox223.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox223, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox223.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox223, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox224.Text Or UpdateRow.City = CheckBox224.Text Then
@@ -1227,10 +1227,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox224.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox224.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox224, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox224.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox224, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox225.Text Or UpdateRow.City = CheckBox225.Text Then
@@ -1240,10 +1240,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox225.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox225.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox225, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox225.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox225, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox226.Text Or UpdateRow.City = CheckBox226.Text Then
@@ -1253,10 +1253,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox226.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox226.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox226, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox226.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox226, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox227.Text Or UpdateRow.City = CheckBox227.Text Then
@@ -1266,10 +1266,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox227.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox227.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox227, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox227.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox227, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox228.Text Or UpdateRow.City = CheckBox228.Text Then
@@ -1279,10 +1279,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox228.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox228.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox228, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox228.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox228, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox229.Text Or UpdateRow.City = CheckBox229.Text Then
@@ -1292,10 +1292,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox229.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox229.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox229, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox229.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox229, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox230.Text Or UpdateRow.City = CheckBox230.Text Then
@@ -1305,10 +1305,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox230.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox230.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox230, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox230.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox230, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox231.Text Or UpdateRow.City = CheckBox231.Text Then
@@ -1318,10 +1318,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox231.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox231.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox231, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox231.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox231, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox232.Text Or UpdateRow.City = CheckBox232.Text Then
@@ -1331,10 +1331,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox232.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox232.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox232, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox232.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox232, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox233.Text Or UpdateRow.City = CheckBox233.Text Then
@@ -1344,10 +1344,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox233.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox233.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox233, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox233.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox233, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox234.Text Or UpdateRow.City = CheckBox234.Text Then
@@ -1357,10 +1357,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox234.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox234.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox234, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox234.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox234, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox235.Text Or UpdateRow.City = CheckBox235.Text Then
@@ -1370,10 +1370,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox235.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox235.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox235, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox235.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox235, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox236.Text Or UpdateRow.City = CheckBox236.Text Then
@@ -1383,10 +1383,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox236.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox236.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox236, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox236.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox236, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox237.Text Or UpdateRow.City = CheckBox237.Text Then
@@ -1396,10 +1396,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox237.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox237.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox237, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox237.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox237, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox238.Text Or UpdateRow.City = CheckBox238.Text Then
@@ -1409,10 +1409,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox238.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox238.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox238, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox238.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox238, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox239.Text Or UpdateRow.City = CheckBox239.Text Then
@@ -1422,10 +1422,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox239.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox239.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox239, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox239.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox239, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox240.Text Or UpdateRow.City = CheckBox240.Text Then
@@ -1435,10 +1435,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox240.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox240.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox240, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox240.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox240, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox241.Text Or UpdateRow.City = CheckBox241.Text Then
@@ -1448,10 +1448,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox241.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox241.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox241, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox241.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox241, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox242.Text Or UpdateRow.City = CheckBox242.Text Then
@@ -1461,10 +1461,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox242.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox242.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox242, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox242.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox242, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox243.Text Or UpdateRow.City = CheckBox243.Text Then
@@ -1474,10 +1474,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox243.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox243.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox243, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox243.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox243, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox244.Text Or UpdateRow.City = CheckBox244.Text Then
@@ -1487,10 +1487,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox244.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox244.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox244, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox244.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox244, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox245.Text Or UpdateRow.City = CheckBox245.Text Then
@@ -1500,10 +1500,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox245.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox245.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox245, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox245.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox245, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox246.Text Or UpdateRow.City = CheckBox246.Text Then
@@ -1513,10 +1513,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox246.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox246.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox246, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox246.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox246, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox247.Text Or UpdateRow.City = CheckBox247.Text Then
@@ -1526,10 +1526,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox247.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox247.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox247, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox247.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox247, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox248.Text Or UpdateRow.City = CheckBox248.Text Then
@@ -1539,10 +1539,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox248.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox248.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox248, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox248.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox248, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox249.Text Or UpdateRow.City = CheckBox249.Text Then
@@ -1552,10 +1552,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox249.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox249.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox249, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox249.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox249, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox250.Text Or UpdateRow.City = CheckBox250.Text Then
@@ -1565,10 +1565,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox250.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox250.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox250, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox250.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox250, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox251.Text Or UpdateRow.City = CheckBox251.Text Then
@@ -1578,10 +1578,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox251.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox251.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox251, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox251.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox251, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox252.Text Or UpdateRow.City = CheckBox252.Text Then
@@ -1591,10 +1591,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox252.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox252.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox252, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox252.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox252, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox253.Text Or UpdateRow.City = CheckBox253.Text Then
@@ -1604,10 +1604,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox253.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox253.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox253, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox253.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox253, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox254.Text Or UpdateRow.City = CheckBox254.Text Then
@@ -1617,10 +1617,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox254.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox254.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox254, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox254.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox254, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox255.Text Or UpdateRow.City = CheckBox255.Text Then
@@ -1630,10 +1630,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox255.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox255.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox255, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox255.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox255, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox256.Text Or UpdateRow.City = CheckBox256.Text Then
@@ -1643,10 +1643,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox256.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox256.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox256, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox256.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox256, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox257.Text Or UpdateRow.City = CheckBox257.Text Then
@@ -1656,10 +1656,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox257.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox257.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox257, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox257.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox257, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox258.Text Or UpdateRow.City = CheckBox258.Text Then
@@ -1669,10 +1669,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox258.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox258.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox258, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox258.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox258, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox259.Text Or UpdateRow.City = CheckBox259.Text Then
@@ -1682,10 +1682,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox259.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox259.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox259, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox259.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox259, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox260.Text Or UpdateRow.City = CheckBox260.Text Then
@@ -1695,10 +1695,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox260.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox260.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox260, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox260.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox260, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox261.Text Or UpdateRow.City = CheckBox261.Text Then
@@ -1708,10 +1708,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox261.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox261.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox261, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox261.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox261, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox262.Text Or UpdateRow.City = CheckBox262.Text Then
@@ -1721,10 +1721,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox262.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox262.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox262, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox262.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox262, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox263.Text Or UpdateRow.City = CheckBox263.Text Then
@@ -1734,10 +1734,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox263.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox263.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox263, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox263.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox263, FilePath & BlueColor)
                         End If
                     End If
                     If UpdateRow.City & " " & UpdateRow.State = CheckBox264.Text Or UpdateRow.City = CheckBox264.Text Then
@@ -1747,10 +1747,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox264.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox264.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox264, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox264.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox264, FilePath & BlueColor)
                         End If
                     End If
                     ' This is the last block in the scan. When it matches a row that an earlier
@@ -1765,10 +1765,10 @@ Partial Public Class WhatifAnalysis
                             CheckBox265.Checked = True
                             UpdateRow.SiteCategories = 817
                             CurrentDCCount += 1
-                            PictureBox265.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GreenColor)
+                            SetMarkerImage(PictureBox265, FilePath & GreenColor)
                         Else
                             UpdateRow.SiteCategories = 816
-                            PictureBox265.BackgroundImage = System.Drawing.Image.FromFile(FilePath & BlueColor)
+                            SetMarkerImage(PictureBox265, FilePath & BlueColor)
                         End If
                     End If
                 End If
@@ -1788,6 +1788,14 @@ Partial Public Class WhatifAnalysis
             SiteLocationTableAdapter.Update(SiteLocationData)
         End If
 
+    End Sub
+
+    Private Sub SetMarkerImage(ByVal Box As System.Windows.Forms.PictureBox, ByVal ImagePath As String)
+        Dim OldImage As System.Drawing.Image = Box.BackgroundImage
+        Using Loaded As System.Drawing.Image = System.Drawing.Image.FromFile(ImagePath)
+            Box.BackgroundImage = New System.Drawing.Bitmap(Loaded)
+        End Using
+        If OldImage IsNot Nothing Then OldImage.Dispose()
     End Sub
 
 #End Region
