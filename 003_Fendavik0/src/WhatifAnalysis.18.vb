@@ -14,6 +14,7 @@ Partial Public Class WhatifAnalysis
         ' toggle, the icon does not change, and AddDCs and ShowSelectedDCs do not run.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox0.BackgroundImage
             If (CheckBox0.Checked) Then
                 ' Setting Checked in code raises the CheckBox's CheckedChanged event. Any handler
                 ' for that event runs here, before the icon is swapped and before AddDCs is
@@ -40,6 +41,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox0.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox0.BackgroundImage Then oldImage.Dispose()
             ' This runs on both select and deselect with the same arguments. The new state exists
             ' only in CheckBox0.Checked, set above. The index 0 must match the 0 in CheckBox0,
             ' PictureBox0 and foundCityState(0). The country is always "US" in these handlers.
@@ -59,6 +61,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox1.BackgroundImage
             If (CheckBox1.Checked) Then
                 CheckBox1.Checked = False
                 If (foundCityState(1)) Then
@@ -74,6 +77,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox1.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox1.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(1, CheckBox1.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -86,6 +90,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox2.BackgroundImage
             If (CheckBox2.Checked) Then
                 CheckBox2.Checked = False
                 If (foundCityState(2)) Then
@@ -101,6 +106,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox2.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox2.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(2, CheckBox2.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -113,6 +119,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox3.BackgroundImage
             If (CheckBox3.Checked) Then
                 CheckBox3.Checked = False
                 If (foundCityState(3)) Then
@@ -128,6 +135,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox3.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox3.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(3, CheckBox3.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -140,6 +148,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox4.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox4.BackgroundImage
             If (CheckBox4.Checked) Then
                 CheckBox4.Checked = False
                 If (foundCityState(4)) Then
@@ -155,6 +164,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox4.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox4.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(4, CheckBox4.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -167,6 +177,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox5.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox5.BackgroundImage
             If (CheckBox5.Checked) Then
                 CheckBox5.Checked = False
                 If (foundCityState(5)) Then
@@ -182,6 +193,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox5.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox5.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(5, CheckBox5.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -194,6 +206,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox6.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox6.BackgroundImage
             If (CheckBox6.Checked) Then
                 CheckBox6.Checked = False
                 If (foundCityState(6)) Then
@@ -209,6 +222,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox6.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox6.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(6, CheckBox6.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -220,6 +234,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox7.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox7.BackgroundImage
             If (CheckBox7.Checked) Then
                 CheckBox7.Checked = False
                 If (foundCityState(7)) Then
@@ -235,6 +250,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox7.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox7.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(7, CheckBox7.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -247,6 +263,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox8.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox8.BackgroundImage
             If (CheckBox8.Checked) Then
                 CheckBox8.Checked = False
                 If (foundCityState(8)) Then
@@ -262,6 +279,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox8.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox8.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(8, CheckBox8.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -274,6 +292,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox9.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox9.BackgroundImage
             If (CheckBox9.Checked) Then
                 CheckBox9.Checked = False
                 If (foundCityState(9)) Then
@@ -289,6 +308,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox9.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox9.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(9, CheckBox9.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -301,6 +321,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox10.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox10.BackgroundImage
             If (CheckBox10.Checked) Then
                 CheckBox10.Checked = False
                 If (foundCityState(10)) Then
@@ -316,6 +337,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox10.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox10.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(10, CheckBox10.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -328,6 +350,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox11.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox11.BackgroundImage
             If (CheckBox11.Checked) Then
                 CheckBox11.Checked = False
                 If (foundCityState(11)) Then
@@ -343,6 +366,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox11.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox11.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(11, CheckBox11.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -355,6 +379,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox12.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox12.BackgroundImage
             If (CheckBox12.Checked) Then
                 CheckBox12.Checked = False
                 If (foundCityState(12)) Then
@@ -370,6 +395,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox12.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox12.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(12, CheckBox12.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -382,6 +408,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox13.BackgroundImage
             If (CheckBox13.Checked) Then
                 CheckBox13.Checked = False
                 If (foundCityState(13)) Then
@@ -397,6 +424,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox13.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox13.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(13, CheckBox13.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -409,6 +437,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox14.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox14.BackgroundImage
             If (CheckBox14.Checked) Then
                 CheckBox14.Checked = False
                 If (foundCityState(14)) Then
@@ -424,6 +453,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox14.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox14.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(14, CheckBox14.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -436,6 +466,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox15.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox15.BackgroundImage
             If (CheckBox15.Checked) Then
                 CheckBox15.Checked = False
                 If (foundCityState(15)) Then
@@ -451,6 +482,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox15.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox15.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(15, CheckBox15.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -463,6 +495,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox16.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox16.BackgroundImage
             If (CheckBox16.Checked) Then
                 CheckBox16.Checked = False
                 If (foundCityState(16)) Then
@@ -478,6 +511,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox16.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox16.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(16, CheckBox16.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -489,6 +523,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox17.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox17.BackgroundImage
             If (CheckBox17.Checked) Then
                 CheckBox17.Checked = False
                 If (foundCityState(17)) Then
@@ -504,6 +539,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox17.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox17.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(17, CheckBox17.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -516,6 +552,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox18.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox18.BackgroundImage
             If (CheckBox18.Checked) Then
                 CheckBox18.Checked = False
                 If (foundCityState(18)) Then
@@ -531,6 +568,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox18.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox18.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(18, CheckBox18.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -542,6 +580,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox19.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox19.BackgroundImage
             If (CheckBox19.Checked) Then
                 CheckBox19.Checked = False
                 If (foundCityState(19)) Then
@@ -557,6 +596,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox19.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox19.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(19, CheckBox19.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -569,6 +609,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox20.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox20.BackgroundImage
             If (CheckBox20.Checked) Then
                 CheckBox20.Checked = False
                 If (foundCityState(20)) Then
@@ -584,6 +625,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox20.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox20.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(20, CheckBox20.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -596,6 +638,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox21.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox21.BackgroundImage
             If (CheckBox21.Checked) Then
                 CheckBox21.Checked = False
                 If (foundCityState(21)) Then
@@ -611,6 +654,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox21.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox21.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(21, CheckBox21.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -623,6 +667,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox22.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox22.BackgroundImage
             If (CheckBox22.Checked) Then
                 CheckBox22.Checked = False
                 If (foundCityState(22)) Then
@@ -638,6 +683,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox22.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox22.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(22, CheckBox22.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -649,6 +695,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox23.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox23.BackgroundImage
             If (CheckBox23.Checked) Then
                 CheckBox23.Checked = False
                 If (foundCityState(23)) Then
@@ -664,6 +711,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox23.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox23.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(23, CheckBox23.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -676,6 +724,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox24.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox24.BackgroundImage
             If (CheckBox24.Checked) Then
                 CheckBox24.Checked = False
                 If (foundCityState(24)) Then
@@ -691,6 +740,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox24.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox24.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(24, CheckBox24.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -703,6 +753,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox25.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox25.BackgroundImage
             If (CheckBox25.Checked) Then
                 CheckBox25.Checked = False
                 If (foundCityState(25)) Then
@@ -718,6 +769,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox25.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox25.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(25, CheckBox25.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -730,6 +782,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox26.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox26.BackgroundImage
             If (CheckBox26.Checked) Then
                 CheckBox26.Checked = False
                 If (foundCityState(26)) Then
@@ -745,6 +798,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox26.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox26.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(26, CheckBox26.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -756,6 +810,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox27.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox27.BackgroundImage
             If (CheckBox27.Checked) Then
                 CheckBox27.Checked = False
                 If (foundCityState(27)) Then
@@ -771,6 +826,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox27.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox27.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(27, CheckBox27.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -783,6 +839,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox28.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox28.BackgroundImage
             If (CheckBox28.Checked) Then
                 CheckBox28.Checked = False
                 If (foundCityState(28)) Then
@@ -798,6 +855,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox28.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox28.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(28, CheckBox28.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -810,6 +868,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox29.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox29.BackgroundImage
             If (CheckBox29.Checked) Then
                 CheckBox29.Checked = False
                 If (foundCityState(29)) Then
@@ -825,6 +884,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox29.BackgroundImage = Image.FromFile(FilePath + GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox29.BackgroundImage Then oldImage.Dispose()
             Call AddDCs(29, CheckBox29.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
