@@ -19,6 +19,7 @@ Partial Public Class WhatifAnalysis
         ' recorded selection all stay as they were.
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox30.BackgroundImage
             ' The checkbox is the only record of whether this marker is selected. The image cannot
             ' show it, because a city that was not found is gray in both states.
             If CheckBox30.Checked = True Then
@@ -48,6 +49,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             ' This runs with the same arguments on both select and deselect. It receives the label
             ' text and the country, not the Checked flag. The country is "US" for every marker in
             ' this range.
@@ -72,6 +74,7 @@ Partial Public Class WhatifAnalysis
         ' An empty FilePath leaves marker 31 and its selection unchanged.
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox31.BackgroundImage
             If CheckBox31.Checked = True Then
                 CheckBox31.Checked = False
                 If foundCityState(31) = True Then
@@ -89,6 +92,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(31, CheckBox31.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -105,6 +109,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox32.BackgroundImage
             If CheckBox32.Checked = True Then
                 CheckBox32.Checked = False
                 If foundCityState(32) = True Then
@@ -122,6 +127,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(32, CheckBox32.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -138,6 +144,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox33.BackgroundImage
             If CheckBox33.Checked = True Then
                 CheckBox33.Checked = False
                 If foundCityState(33) = True Then
@@ -155,6 +162,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(33, CheckBox33.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -171,6 +179,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox34.BackgroundImage
             If CheckBox34.Checked = True Then
                 CheckBox34.Checked = False
                 If foundCityState(34) = True Then
@@ -188,6 +197,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             ' This runs on deselect as well as select, after CheckBox34 has already flipped.
             AddDCs(34, CheckBox34.Text, "US")
             CheckBox_Checked = True
@@ -205,6 +215,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox35.BackgroundImage
             If CheckBox35.Checked = True Then
                 CheckBox35.Checked = False
                 If foundCityState(35) = True Then
@@ -222,6 +233,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(35, CheckBox35.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -238,6 +250,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox36.BackgroundImage
             If CheckBox36.Checked = True Then
                 CheckBox36.Checked = False
                 If foundCityState(36) = True Then
@@ -255,6 +268,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(36, CheckBox36.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -271,6 +285,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox37.BackgroundImage
             If CheckBox37.Checked = True Then
                 CheckBox37.Checked = False
                 If foundCityState(37) = True Then
@@ -288,6 +303,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(37, CheckBox37.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -304,6 +320,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox38.BackgroundImage
             If CheckBox38.Checked = True Then
                 CheckBox38.Checked = False
                 If foundCityState(38) = True Then
@@ -321,6 +338,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(38, CheckBox38.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -337,6 +355,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox39.BackgroundImage
             If CheckBox39.Checked = True Then
                 CheckBox39.Checked = False
                 If foundCityState(39) = True Then
@@ -354,6 +373,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(39, CheckBox39.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -370,6 +390,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox40.BackgroundImage
             ' The checkbox alone records the selection, since a gray marker looks the same whether
             ' it is selected or not.
             If CheckBox40.Checked = True Then
@@ -389,6 +410,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(40, CheckBox40.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -405,6 +427,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox41.BackgroundImage
             If CheckBox41.Checked = True Then
                 CheckBox41.Checked = False
                 If foundCityState(41) = True Then
@@ -422,6 +445,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(41, CheckBox41.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -438,6 +462,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox42.BackgroundImage
             If CheckBox42.Checked = True Then
                 CheckBox42.Checked = False
                 If foundCityState(42) = True Then
@@ -455,6 +480,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(42, CheckBox42.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -471,6 +497,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox43.BackgroundImage
             If CheckBox43.Checked = True Then
                 CheckBox43.Checked = False
                 If foundCityState(43) = True Then
@@ -488,6 +515,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(43, CheckBox43.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -504,6 +532,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox44.BackgroundImage
             If CheckBox44.Checked = True Then
                 CheckBox44.Checked = False
                 If foundCityState(44) = True Then
@@ -521,6 +550,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(44, CheckBox44.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -537,6 +567,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox45.BackgroundImage
             If CheckBox45.Checked = True Then
                 CheckBox45.Checked = False
                 If foundCityState(45) = True Then
@@ -554,6 +585,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             ' This runs on deselect as well as select, after CheckBox45 has already flipped.
             AddDCs(45, CheckBox45.Text, "US")
             CheckBox_Checked = True
@@ -571,6 +603,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox46.BackgroundImage
             If CheckBox46.Checked = True Then
                 CheckBox46.Checked = False
                 If foundCityState(46) = True Then
@@ -588,6 +621,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(46, CheckBox46.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -604,6 +638,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox47.BackgroundImage
             If CheckBox47.Checked = True Then
                 CheckBox47.Checked = False
                 If foundCityState(47) = True Then
@@ -621,6 +656,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(47, CheckBox47.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -637,6 +673,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox48.BackgroundImage
             If CheckBox48.Checked = True Then
                 CheckBox48.Checked = False
                 If foundCityState(48) = True Then
@@ -654,6 +691,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(48, CheckBox48.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -670,6 +708,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox49.BackgroundImage
             If CheckBox49.Checked = True Then
                 CheckBox49.Checked = False
                 If foundCityState(49) = True Then
@@ -687,6 +726,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(49, CheckBox49.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -703,6 +743,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox50.BackgroundImage
             If CheckBox50.Checked = True Then
                 CheckBox50.Checked = False
                 If foundCityState(50) = True Then
@@ -720,6 +761,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(50, CheckBox50.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -736,6 +778,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox51.BackgroundImage
             If CheckBox51.Checked = True Then
                 CheckBox51.Checked = False
                 If foundCityState(51) = True Then
@@ -753,6 +796,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(51, CheckBox51.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -769,6 +813,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox52.BackgroundImage
             If CheckBox52.Checked = True Then
                 CheckBox52.Checked = False
                 If foundCityState(52) = True Then
@@ -786,6 +831,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(52, CheckBox52.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -802,6 +848,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox53.BackgroundImage
             If CheckBox53.Checked = True Then
                 CheckBox53.Checked = False
                 If foundCityState(53) = True Then
@@ -819,6 +866,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(53, CheckBox53.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -835,6 +883,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox54.BackgroundImage
             If CheckBox54.Checked = True Then
                 CheckBox54.Checked = False
                 If foundCityState(54) = True Then
@@ -852,6 +901,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(54, CheckBox54.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -868,6 +918,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox55.BackgroundImage
             If CheckBox55.Checked = True Then
                 CheckBox55.Checked = False
                 If foundCityState(55) = True Then
@@ -885,6 +936,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(55, CheckBox55.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -901,6 +953,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox56.BackgroundImage
             If CheckBox56.Checked = True Then
                 CheckBox56.Checked = False
                 If foundCityState(56) = True Then
@@ -918,6 +971,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(56, CheckBox56.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -934,6 +988,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox57.BackgroundImage
             If CheckBox57.Checked = True Then
                 CheckBox57.Checked = False
                 If foundCityState(57) = True Then
@@ -951,6 +1006,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(57, CheckBox57.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -967,6 +1023,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox58.BackgroundImage
             If CheckBox58.Checked = True Then
                 CheckBox58.Checked = False
                 If foundCityState(58) = True Then
@@ -984,6 +1041,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(58, CheckBox58.Text, "US")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -1000,6 +1058,7 @@ Partial Public Class WhatifAnalysis
 
         If FilePath <> "" Then
 
+            Dim previousImage As Image = PictureBox59.BackgroundImage
             If CheckBox59.Checked = True Then
                 CheckBox59.Checked = False
                 If foundCityState(59) = True Then
@@ -1017,6 +1076,7 @@ Partial Public Class WhatifAnalysis
                 End If
 
             End If
+            If previousImage IsNot Nothing Then previousImage.Dispose()
             AddDCs(59, CheckBox59.Text, "US")
             CheckBox_Checked = True
             ' The list is refreshed only after AddDCs, so it includes the change to marker 59.
