@@ -23,6 +23,7 @@ Partial Public Class WhatifAnalysis
         If FilePath <> "" Then
             ' The checkbox holds the selection state. The marker image is chosen from the checkbox
             ' state after it flips, and the checkbox is never set from the image.
+            Dim oldImage60 As System.Drawing.Image = PictureBox60.BackgroundImage
             If CheckBox60.Checked = True Then
                 ' Setting Checked raises the checkbox's CheckedChanged event, and it does so
                 ' before the marker image is replaced.
@@ -50,6 +51,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox60.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage60 IsNot Nothing AndAlso oldImage60 IsNot PictureBox60.BackgroundImage Then oldImage60.Dispose()
 
             ' This runs after the flip, so AddDCs and ShowSelectedDCs see the new checkbox state.
             ' AddDCs receives no checked flag and is called both when a site is selected and when
@@ -67,6 +69,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox200_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox200.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage200 As System.Drawing.Image = PictureBox200.BackgroundImage
             If CheckBox200.Checked = True Then
                 CheckBox200.Checked = False
                 If foundCityState(200) = True Then
@@ -82,6 +85,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox200.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage200 IsNot Nothing AndAlso oldImage200 IsNot PictureBox200.BackgroundImage Then oldImage200.Dispose()
             AddDCs(200, CheckBox200.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -93,6 +97,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox201_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox201.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage201 As System.Drawing.Image = PictureBox201.BackgroundImage
             If CheckBox201.Checked = True Then
                 CheckBox201.Checked = False
                 If foundCityState(201) = True Then
@@ -108,6 +113,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox201.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage201 IsNot Nothing AndAlso oldImage201 IsNot PictureBox201.BackgroundImage Then oldImage201.Dispose()
             AddDCs(201, CheckBox201.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -118,6 +124,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox202_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox202.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage202 As System.Drawing.Image = PictureBox202.BackgroundImage
             If CheckBox202.Checked = True Then
                 CheckBox202.Checked = False
                 If foundCityState(202) = True Then
@@ -133,6 +140,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox202.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage202 IsNot Nothing AndAlso oldImage202 IsNot PictureBox202.BackgroundImage Then oldImage202.Dispose()
             AddDCs(202, CheckBox202.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -143,6 +151,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox203_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox203.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage203 As System.Drawing.Image = PictureBox203.BackgroundImage
             If CheckBox203.Checked = True Then
                 CheckBox203.Checked = False
                 If foundCityState(203) = True Then
@@ -158,6 +167,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox203.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage203 IsNot Nothing AndAlso oldImage203 IsNot PictureBox203.BackgroundImage Then oldImage203.Dispose()
             AddDCs(203, CheckBox203.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -168,6 +178,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox204_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox204.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage204 As System.Drawing.Image = PictureBox204.BackgroundImage
             If CheckBox204.Checked = True Then
                 CheckBox204.Checked = False
                 If foundCityState(204) = True Then
@@ -183,6 +194,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox204.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage204 IsNot Nothing AndAlso oldImage204 IsNot PictureBox204.BackgroundImage Then oldImage204.Dispose()
             AddDCs(204, CheckBox204.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -193,6 +205,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox205_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox205.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage205 As System.Drawing.Image = PictureBox205.BackgroundImage
             If CheckBox205.Checked = True Then
                 CheckBox205.Checked = False
                 If foundCityState(205) = True Then
@@ -208,6 +221,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox205.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage205 IsNot Nothing AndAlso oldImage205 IsNot PictureBox205.BackgroundImage Then oldImage205.Dispose()
             AddDCs(205, CheckBox205.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -217,6 +231,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox206_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox206.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage206 As System.Drawing.Image = PictureBox206.BackgroundImage
             If CheckBox206.Checked = True Then
                 CheckBox206.Checked = False
                 If foundCityState(206) = True Then
@@ -232,6 +247,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox206.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage206 IsNot Nothing AndAlso oldImage206 IsNot PictureBox206.BackgroundImage Then oldImage206.Dispose()
             AddDCs(206, CheckBox206.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -242,6 +258,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox207_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox207.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage207 As System.Drawing.Image = PictureBox207.BackgroundImage
             If CheckBox207.Checked = True Then
                 CheckBox207.Checked = False
                 If foundCityState(207) = True Then
@@ -257,6 +274,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox207.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage207 IsNot Nothing AndAlso oldImage207 IsNot PictureBox207.BackgroundImage Then oldImage207.Dispose()
             AddDCs(207, CheckBox207.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -266,6 +284,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox208_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox208.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage208 As System.Drawing.Image = PictureBox208.BackgroundImage
             If CheckBox208.Checked = True Then
                 CheckBox208.Checked = False
                 If foundCityState(208) = True Then
@@ -281,6 +300,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox208.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage208 IsNot Nothing AndAlso oldImage208 IsNot PictureBox208.BackgroundImage Then oldImage208.Dispose()
             AddDCs(208, CheckBox208.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -291,6 +311,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox209_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox209.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage209 As System.Drawing.Image = PictureBox209.BackgroundImage
             If CheckBox209.Checked = True Then
                 CheckBox209.Checked = False
                 If foundCityState(209) = True Then
@@ -306,6 +327,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox209.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage209 IsNot Nothing AndAlso oldImage209 IsNot PictureBox209.BackgroundImage Then oldImage209.Dispose()
             AddDCs(209, CheckBox209.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -315,6 +337,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox210_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox210.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage210 As System.Drawing.Image = PictureBox210.BackgroundImage
             If CheckBox210.Checked = True Then
                 CheckBox210.Checked = False
                 If foundCityState(210) = True Then
@@ -330,6 +353,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox210.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage210 IsNot Nothing AndAlso oldImage210 IsNot PictureBox210.BackgroundImage Then oldImage210.Dispose()
             AddDCs(210, CheckBox210.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -339,6 +363,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox211_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox211.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage211 As System.Drawing.Image = PictureBox211.BackgroundImage
             If CheckBox211.Checked = True Then
                 CheckBox211.Checked = False
                 If foundCityState(211) = True Then
@@ -354,6 +379,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox211.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage211 IsNot Nothing AndAlso oldImage211 IsNot PictureBox211.BackgroundImage Then oldImage211.Dispose()
             AddDCs(211, CheckBox211.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -363,6 +389,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox212_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox212.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage212 As System.Drawing.Image = PictureBox212.BackgroundImage
             If CheckBox212.Checked = True Then
                 CheckBox212.Checked = False
                 If foundCityState(212) = True Then
@@ -378,6 +405,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox212.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage212 IsNot Nothing AndAlso oldImage212 IsNot PictureBox212.BackgroundImage Then oldImage212.Dispose()
             AddDCs(212, CheckBox212.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -388,6 +416,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox213_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox213.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage213 As System.Drawing.Image = PictureBox213.BackgroundImage
             If CheckBox213.Checked = True Then
                 CheckBox213.Checked = False
                 If foundCityState(213) = True Then
@@ -403,6 +432,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox213.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage213 IsNot Nothing AndAlso oldImage213 IsNot PictureBox213.BackgroundImage Then oldImage213.Dispose()
             AddDCs(213, CheckBox213.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -413,6 +443,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox214_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox214.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage214 As System.Drawing.Image = PictureBox214.BackgroundImage
             If CheckBox214.Checked = True Then
                 CheckBox214.Checked = False
                 If foundCityState(214) = True Then
@@ -428,6 +459,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox214.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage214 IsNot Nothing AndAlso oldImage214 IsNot PictureBox214.BackgroundImage Then oldImage214.Dispose()
             AddDCs(214, CheckBox214.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -437,6 +469,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox215_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox215.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage215 As System.Drawing.Image = PictureBox215.BackgroundImage
             If CheckBox215.Checked = True Then
                 CheckBox215.Checked = False
                 If foundCityState(215) = True Then
@@ -452,6 +485,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox215.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage215 IsNot Nothing AndAlso oldImage215 IsNot PictureBox215.BackgroundImage Then oldImage215.Dispose()
             AddDCs(215, CheckBox215.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -461,6 +495,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox216_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox216.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage216 As System.Drawing.Image = PictureBox216.BackgroundImage
             If CheckBox216.Checked = True Then
                 CheckBox216.Checked = False
                 If foundCityState(216) = True Then
@@ -476,6 +511,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox216.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage216 IsNot Nothing AndAlso oldImage216 IsNot PictureBox216.BackgroundImage Then oldImage216.Dispose()
             AddDCs(216, CheckBox216.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -485,6 +521,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox217_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox217.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage217 As System.Drawing.Image = PictureBox217.BackgroundImage
             If CheckBox217.Checked = True Then
                 CheckBox217.Checked = False
                 If foundCityState(217) = True Then
@@ -500,6 +537,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox217.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage217 IsNot Nothing AndAlso oldImage217 IsNot PictureBox217.BackgroundImage Then oldImage217.Dispose()
             AddDCs(217, CheckBox217.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -510,6 +548,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox218_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox218.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage218 As System.Drawing.Image = PictureBox218.BackgroundImage
             If CheckBox218.Checked = True Then
                 CheckBox218.Checked = False
                 If foundCityState(218) = True Then
@@ -525,6 +564,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox218.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage218 IsNot Nothing AndAlso oldImage218 IsNot PictureBox218.BackgroundImage Then oldImage218.Dispose()
             AddDCs(218, CheckBox218.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -535,6 +575,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox219_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox219.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage219 As System.Drawing.Image = PictureBox219.BackgroundImage
             If CheckBox219.Checked = True Then
                 CheckBox219.Checked = False
                 If foundCityState(219) = True Then
@@ -550,6 +591,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox219.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage219 IsNot Nothing AndAlso oldImage219 IsNot PictureBox219.BackgroundImage Then oldImage219.Dispose()
             AddDCs(219, CheckBox219.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -559,6 +601,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox220_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox220.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage220 As System.Drawing.Image = PictureBox220.BackgroundImage
             If CheckBox220.Checked = True Then
                 CheckBox220.Checked = False
                 If foundCityState(220) = True Then
@@ -574,6 +617,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox220.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage220 IsNot Nothing AndAlso oldImage220 IsNot PictureBox220.BackgroundImage Then oldImage220.Dispose()
             AddDCs(220, CheckBox220.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -585,6 +629,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox221_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox221.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage221 As System.Drawing.Image = PictureBox221.BackgroundImage
             If CheckBox221.Checked = True Then
                 CheckBox221.Checked = False
                 If foundCityState(221) = True Then
@@ -600,6 +645,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox221.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage221 IsNot Nothing AndAlso oldImage221 IsNot PictureBox221.BackgroundImage Then oldImage221.Dispose()
             AddDCs(221, CheckBox221.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -610,6 +656,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox222_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox222.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage222 As System.Drawing.Image = PictureBox222.BackgroundImage
             If CheckBox222.Checked = True Then
                 CheckBox222.Checked = False
                 If foundCityState(222) = True Then
@@ -625,6 +672,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox222.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage222 IsNot Nothing AndAlso oldImage222 IsNot PictureBox222.BackgroundImage Then oldImage222.Dispose()
             AddDCs(222, CheckBox222.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -634,6 +682,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox223_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox223.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage223 As System.Drawing.Image = PictureBox223.BackgroundImage
             If CheckBox223.Checked = True Then
                 CheckBox223.Checked = False
                 If foundCityState(223) = True Then
@@ -649,6 +698,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox223.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage223 IsNot Nothing AndAlso oldImage223 IsNot PictureBox223.BackgroundImage Then oldImage223.Dispose()
             AddDCs(223, CheckBox223.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -659,6 +709,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox224_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox224.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage224 As System.Drawing.Image = PictureBox224.BackgroundImage
             If CheckBox224.Checked = True Then
                 CheckBox224.Checked = False
                 If foundCityState(224) = True Then
@@ -674,6 +725,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox224.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage224 IsNot Nothing AndAlso oldImage224 IsNot PictureBox224.BackgroundImage Then oldImage224.Dispose()
             AddDCs(224, CheckBox224.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -683,6 +735,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox225_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox225.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage225 As System.Drawing.Image = PictureBox225.BackgroundImage
             If CheckBox225.Checked = True Then
                 CheckBox225.Checked = False
                 If foundCityState(225) = True Then
@@ -698,6 +751,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox225.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage225 IsNot Nothing AndAlso oldImage225 IsNot PictureBox225.BackgroundImage Then oldImage225.Dispose()
             AddDCs(225, CheckBox225.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -708,6 +762,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox226_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox226.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage226 As System.Drawing.Image = PictureBox226.BackgroundImage
             If CheckBox226.Checked = True Then
                 CheckBox226.Checked = False
                 If foundCityState(226) = True Then
@@ -723,6 +778,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox226.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage226 IsNot Nothing AndAlso oldImage226 IsNot PictureBox226.BackgroundImage Then oldImage226.Dispose()
             AddDCs(226, CheckBox226.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -733,6 +789,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox227_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox227.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage227 As System.Drawing.Image = PictureBox227.BackgroundImage
             If CheckBox227.Checked = True Then
                 CheckBox227.Checked = False
                 If foundCityState(227) = True Then
@@ -748,6 +805,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox227.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage227 IsNot Nothing AndAlso oldImage227 IsNot PictureBox227.BackgroundImage Then oldImage227.Dispose()
             AddDCs(227, CheckBox227.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
@@ -758,6 +816,7 @@ Partial Public Class WhatifAnalysis
     Private Sub PictureBox228_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox228.Click
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage228 As System.Drawing.Image = PictureBox228.BackgroundImage
             If CheckBox228.Checked = True Then
                 CheckBox228.Checked = False
                 If foundCityState(228) = True Then
@@ -773,6 +832,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox228.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage228 IsNot Nothing AndAlso oldImage228 IsNot PictureBox228.BackgroundImage Then oldImage228.Dispose()
             AddDCs(228, CheckBox228.Text, "EU") : CheckBox_Checked = True : ShowSelectedDCs()
         End If
     End Sub
