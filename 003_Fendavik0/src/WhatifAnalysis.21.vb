@@ -15,6 +15,7 @@ Partial Public Class WhatifAnalysis
         ' all stay as they were. Only BlueColor is passed, but the green and gray files are loaded
         ' from the same folder.
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox229.BackgroundImage
             ' The checkbox holds the selection, not the marker. A gray marker looks the same
             ' whether the DC is selected or not.
             If CheckBox229.Checked Then
@@ -42,6 +43,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox229.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This runs for both select and deselect, after Checked has flipped, so any read of
             ' CheckBox229 inside AddDCs sees the new state. The label text and the "EU" region are
             ' passed along with the index.
@@ -60,6 +62,7 @@ Partial Public Class WhatifAnalysis
         ' foundCityState and in AddDCs.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox230.BackgroundImage
             If CheckBox230.Checked Then
                 CheckBox230.Checked = False
                 If foundCityState(230) Then
@@ -75,6 +78,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox230.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This comes after the toggle so it sees the new state of CheckBox230.
             AddDCs(230, CheckBox230.Text, "EU")
             CheckBox_Checked = True
@@ -86,6 +90,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 231. An empty path leaves everything unchanged.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox231.BackgroundImage
             If CheckBox231.Checked Then
                 CheckBox231.Checked = False
                 If foundCityState(231) Then
@@ -103,6 +108,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox231.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             AddDCs(231, CheckBox231.Text, "EU")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -113,6 +119,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 232. Its four index uses must stay equal.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox232.BackgroundImage
             If CheckBox232.Checked Then
                 CheckBox232.Checked = False
                 If foundCityState(232) Then
@@ -128,6 +135,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox232.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' AddDCs is called in both directions, so it must handle a deselect as well as a
             ' select.
             AddDCs(232, CheckBox232.Text, "EU")
@@ -140,6 +148,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 233.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox233.BackgroundImage
             If CheckBox233.Checked Then
                 CheckBox233.Checked = False
                 If foundCityState(233) Then
@@ -155,6 +164,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox233.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             AddDCs(233, CheckBox233.Text, "EU")
             CheckBox_Checked = True
             ' The list is refreshed only after the checkbox and AddDCs agree.
@@ -166,6 +176,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 234. The index must match in all four places.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox234.BackgroundImage
             If CheckBox234.Checked Then
                 CheckBox234.Checked = False
                 If foundCityState(234) Then
@@ -181,6 +192,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox234.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This runs after Checked has flipped, so it sees the new state.
             AddDCs(234, CheckBox234.Text, "EU")
             CheckBox_Checked = True
@@ -192,6 +204,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 235.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox235.BackgroundImage
             If CheckBox235.Checked Then
                 CheckBox235.Checked = False
                 If foundCityState(235) Then
@@ -207,6 +220,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox235.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             AddDCs(235, CheckBox235.Text, "EU")
             ' True after either direction. It does not mirror CheckBox235.Checked.
             CheckBox_Checked = True
@@ -218,6 +232,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 236. An empty path leaves the selection untouched.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox236.BackgroundImage
             If CheckBox236.Checked Then
                 CheckBox236.Checked = False
                 If foundCityState(236) Then
@@ -233,6 +248,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox236.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This follows the toggle so AddDCs sees the new state of CheckBox236.
             AddDCs(236, CheckBox236.Text, "EU")
             CheckBox_Checked = True
@@ -244,6 +260,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 237.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox237.BackgroundImage
             If CheckBox237.Checked Then
                 CheckBox237.Checked = False
                 If foundCityState(237) Then
@@ -259,6 +276,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox237.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This is called for select and deselect alike.
             AddDCs(237, CheckBox237.Text, "EU")
             CheckBox_Checked = True
@@ -271,6 +289,7 @@ Partial Public Class WhatifAnalysis
         ' foundCityState and in AddDCs.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox238.BackgroundImage
             If CheckBox238.Checked Then
                 CheckBox238.Checked = False
                 If foundCityState(238) Then
@@ -287,6 +306,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox238.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             AddDCs(238, CheckBox238.Text, "EU")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -297,6 +317,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 239.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox239.BackgroundImage
             If CheckBox239.Checked Then
                 CheckBox239.Checked = False
                 If foundCityState(239) Then
@@ -312,6 +333,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox239.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' AddDCs runs after the flip, so it sees the new state.
             AddDCs(239, CheckBox239.Text, "EU")
             CheckBox_Checked = True
@@ -323,6 +345,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 240. The index must match in all four places.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox240.BackgroundImage
             If CheckBox240.Checked Then
                 CheckBox240.Checked = False
                 If foundCityState(240) Then
@@ -338,6 +361,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox240.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             AddDCs(240, CheckBox240.Text, "EU")
             CheckBox_Checked = True
             ' This runs last, after the checkbox and AddDCs are updated.
@@ -349,6 +373,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 241.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox241.BackgroundImage
             If CheckBox241.Checked Then
                 CheckBox241.Checked = False
                 If foundCityState(241) Then
@@ -364,6 +389,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox241.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This is called in both directions, after CheckBox241 has flipped.
             AddDCs(241, CheckBox241.Text, "EU")
             CheckBox_Checked = True
@@ -375,6 +401,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 242. An empty path leaves everything as it was.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox242.BackgroundImage
             If CheckBox242.Checked Then
                 CheckBox242.Checked = False
                 If foundCityState(242) Then
@@ -390,6 +417,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox242.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This comes after the toggle so it sees the new state.
             AddDCs(242, CheckBox242.Text, "EU")
             CheckBox_Checked = True
@@ -401,6 +429,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 243.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox243.BackgroundImage
             If CheckBox243.Checked Then
                 CheckBox243.Checked = False
                 If foundCityState(243) Then
@@ -416,6 +445,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox243.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This is called for both select and deselect.
             AddDCs(243, CheckBox243.Text, "EU")
             CheckBox_Checked = True
@@ -427,6 +457,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 244. Its four index uses must stay equal.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox244.BackgroundImage
             If CheckBox244.Checked Then
                 CheckBox244.Checked = False
                 If foundCityState(244) Then
@@ -442,6 +473,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox244.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             AddDCs(244, CheckBox244.Text, "EU")
             ' Set on deselect too, so it does not mirror CheckBox244.Checked.
             CheckBox_Checked = True
@@ -453,6 +485,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 245.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox245.BackgroundImage
             If CheckBox245.Checked Then
                 CheckBox245.Checked = False
                 If foundCityState(245) Then
@@ -468,6 +501,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox245.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This runs after the flip, so CheckBox245 already holds the new state.
             AddDCs(245, CheckBox245.Text, "EU")
             CheckBox_Checked = True
@@ -480,6 +514,7 @@ Partial Public Class WhatifAnalysis
         ' foundCityState and in AddDCs.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox246.BackgroundImage
             If CheckBox246.Checked Then
                 CheckBox246.Checked = False
                 If foundCityState(246) Then
@@ -496,6 +531,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox246.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             AddDCs(246, CheckBox246.Text, "EU")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -506,6 +542,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 247.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox247.BackgroundImage
             If CheckBox247.Checked Then
                 CheckBox247.Checked = False
                 If foundCityState(247) Then
@@ -521,6 +558,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox247.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This is called in both directions, after the toggle.
             AddDCs(247, CheckBox247.Text, "EU")
             CheckBox_Checked = True
@@ -532,6 +570,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 248.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox248.BackgroundImage
             If CheckBox248.Checked Then
                 CheckBox248.Checked = False
                 If foundCityState(248) Then
@@ -547,6 +586,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox248.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This comes after CheckBox248 has flipped, so it sees the new state.
             AddDCs(248, CheckBox248.Text, "EU")
             CheckBox_Checked = True
@@ -558,6 +598,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 249. An empty path leaves the selection untouched.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox249.BackgroundImage
             If CheckBox249.Checked Then
                 CheckBox249.Checked = False
                 If foundCityState(249) Then
@@ -573,6 +614,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox249.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This is called for select and deselect alike.
             AddDCs(249, CheckBox249.Text, "EU")
             CheckBox_Checked = True
@@ -584,6 +626,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 250.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox250.BackgroundImage
             If CheckBox250.Checked Then
                 CheckBox250.Checked = False
                 If foundCityState(250) Then
@@ -599,6 +642,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox250.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             AddDCs(250, CheckBox250.Text, "EU")
             CheckBox_Checked = True
             ' The list is refreshed after the checkbox and AddDCs are updated.
@@ -610,6 +654,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 251. The index must match in all four places.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox251.BackgroundImage
             If CheckBox251.Checked Then
                 CheckBox251.Checked = False
                 If foundCityState(251) Then
@@ -625,6 +670,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox251.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This runs after CheckBox251 has flipped.
             AddDCs(251, CheckBox251.Text, "EU")
             CheckBox_Checked = True
@@ -636,6 +682,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 252.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox252.BackgroundImage
             If CheckBox252.Checked Then
                 CheckBox252.Checked = False
                 If foundCityState(252) Then
@@ -651,6 +698,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox252.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This is called in both directions, after the toggle.
             AddDCs(252, CheckBox252.Text, "EU")
             CheckBox_Checked = True
@@ -663,6 +711,7 @@ Partial Public Class WhatifAnalysis
         ' foundCityState and in AddDCs.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox253.BackgroundImage
             If CheckBox253.Checked Then
                 CheckBox253.Checked = False
                 If foundCityState(253) Then
@@ -678,6 +727,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox253.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This comes after the flip so it sees the new state.
             AddDCs(253, CheckBox253.Text, "EU")
             CheckBox_Checked = True
@@ -689,6 +739,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 254.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox254.BackgroundImage
             If CheckBox254.Checked Then
                 CheckBox254.Checked = False
                 If foundCityState(254) Then
@@ -704,6 +755,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox254.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This is called for select and deselect alike.
             AddDCs(254, CheckBox254.Text, "EU")
             CheckBox_Checked = True
@@ -715,6 +767,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 255. An empty path leaves everything as it was.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox255.BackgroundImage
             If CheckBox255.Checked Then
                 CheckBox255.Checked = False
                 If foundCityState(255) Then
@@ -730,6 +783,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox255.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This runs after CheckBox255 has flipped.
             AddDCs(255, CheckBox255.Text, "EU")
             CheckBox_Checked = True
@@ -741,6 +795,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 256.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox256.BackgroundImage
             If CheckBox256.Checked Then
                 CheckBox256.Checked = False
                 If foundCityState(256) Then
@@ -756,6 +811,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox256.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This is called in both directions, after the toggle.
             AddDCs(256, CheckBox256.Text, "EU")
             CheckBox_Checked = True
@@ -767,6 +823,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 257. Its four index uses must stay equal.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox257.BackgroundImage
             If CheckBox257.Checked Then
                 CheckBox257.Checked = False
                 If foundCityState(257) Then
@@ -782,6 +839,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox257.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This comes after the flip so it sees the new state.
             AddDCs(257, CheckBox257.Text, "EU")
             CheckBox_Checked = True
@@ -793,6 +851,7 @@ Partial Public Class WhatifAnalysis
         ' This is the same toggle for DC 258.
         FilePath = FilePath_Definition(BlueColor)
         If FilePath <> "" Then
+            Dim oldImage As Image = PictureBox258.BackgroundImage
             If CheckBox258.Checked Then
                 CheckBox258.Checked = False
                 If foundCityState(258) Then
@@ -808,6 +867,7 @@ Partial Public Class WhatifAnalysis
                     PictureBox258.BackgroundImage = Image.FromFile(FilePath & GrayColor)
                 End If
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ' This is called for select and deselect alike, after CheckBox258 has flipped.
             AddDCs(258, CheckBox258.Text, "EU")
             CheckBox_Checked = True
