@@ -10,6 +10,7 @@ Partial Public Class WhatifAnalysis
         FilePath = FilePath_Definition(BlueColor)
 
         If FilePath <> "" Then
+            Dim oldImage As System.Drawing.Image = PictureBox259.BackgroundImage
             If CheckBox259.Checked = True Then
                 CheckBox259.Checked = False
 
@@ -32,6 +33,10 @@ Partial Public Class WhatifAnalysis
 
             End If
 
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox259.BackgroundImage Then
+                oldImage.Dispose()
+            End If
+
             ' AddDCs and ShowSelectedDCs run on both check and uncheck, and always after the
             ' checkbox has taken its new state.
             AddDCs(259, CheckBox259.Text, "EU")
@@ -48,6 +53,7 @@ Partial Public Class WhatifAnalysis
         FilePath = FilePath_Definition(BlueColor)
 
         If FilePath <> "" Then
+            Dim oldImage As System.Drawing.Image = PictureBox260.BackgroundImage
             If CheckBox260.Checked = True Then
                 CheckBox260.Checked = False
 
@@ -68,6 +74,10 @@ Partial Public Class WhatifAnalysis
 
             End If
 
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox260.BackgroundImage Then
+                oldImage.Dispose()
+            End If
+
             AddDCs(260, CheckBox260.Text, "EU")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -82,6 +92,7 @@ Partial Public Class WhatifAnalysis
         FilePath = FilePath_Definition(BlueColor)
 
         If FilePath <> "" Then
+            Dim oldImage As System.Drawing.Image = PictureBox261.BackgroundImage
             If CheckBox261.Checked = True Then
                 CheckBox261.Checked = False
 
@@ -102,6 +113,10 @@ Partial Public Class WhatifAnalysis
 
             End If
 
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox261.BackgroundImage Then
+                oldImage.Dispose()
+            End If
+
             AddDCs(261, CheckBox261.Text, "EU")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -117,6 +132,7 @@ Partial Public Class WhatifAnalysis
         FilePath = FilePath_Definition(BlueColor)
 
         If FilePath <> "" Then
+            Dim oldImage As System.Drawing.Image = PictureBox262.BackgroundImage
             If CheckBox262.Checked = True Then
                 CheckBox262.Checked = False
 
@@ -137,6 +153,10 @@ Partial Public Class WhatifAnalysis
 
             End If
 
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox262.BackgroundImage Then
+                oldImage.Dispose()
+            End If
+
             AddDCs(262, CheckBox262.Text, "EU")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -152,6 +172,7 @@ Partial Public Class WhatifAnalysis
         FilePath = FilePath_Definition(BlueColor)
 
         If FilePath <> "" Then
+            Dim oldImage As System.Drawing.Image = PictureBox263.BackgroundImage
             If CheckBox263.Checked = True Then
                 CheckBox263.Checked = False
 
@@ -172,6 +193,10 @@ Partial Public Class WhatifAnalysis
 
             End If
 
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox263.BackgroundImage Then
+                oldImage.Dispose()
+            End If
+
             AddDCs(263, CheckBox263.Text, "EU")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -187,6 +212,7 @@ Partial Public Class WhatifAnalysis
         FilePath = FilePath_Definition(BlueColor)
 
         If FilePath <> "" Then
+            Dim oldImage As System.Drawing.Image = PictureBox264.BackgroundImage
             If CheckBox264.Checked = True Then
                 CheckBox264.Checked = False
 
@@ -207,6 +233,10 @@ Partial Public Class WhatifAnalysis
 
             End If
 
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox264.BackgroundImage Then
+                oldImage.Dispose()
+            End If
+
             AddDCs(264, CheckBox264.Text, "EU")
             CheckBox_Checked = True
             ShowSelectedDCs()
@@ -222,6 +252,7 @@ Partial Public Class WhatifAnalysis
         FilePath = FilePath_Definition(BlueColor)
 
         If FilePath <> "" Then
+            Dim oldImage As System.Drawing.Image = PictureBox265.BackgroundImage
             If CheckBox265.Checked = True Then
                 CheckBox265.Checked = False
 
@@ -240,6 +271,10 @@ Partial Public Class WhatifAnalysis
                     PictureBox265.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
                 End If
 
+            End If
+
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox265.BackgroundImage Then
+                oldImage.Dispose()
             End If
 
             AddDCs(265, CheckBox265.Text, "EU")
@@ -341,7 +376,8 @@ Partial Public Class WhatifAnalysis
 
 
         ' An empty or "0" distance loads the defaults from the DEFAULT site row in the Else
-        ' branch. Any other value keeps the typed distance and only refreshes mileageScaleFactor.
+        ' branch. Any other value keeps the typed distance and only refreshes mileageScaleFactor
+        ' and the unit.
         If Not IsDBNull(tbxMilesperDay.Text) And tbxMilesperDay.Text <> "" And tbxMilesperDay.Text <> "0" Then
             If IsNumeric(tbxMilesperDay.Text) Then
                 ' This copy is overwritten below whenever HoursperDay is above zero and the
@@ -359,6 +395,10 @@ Partial Public Class WhatifAnalysis
                 ' Exit For stops the search there.
                 If ReadSiteCategory(rowData.SiteCategories, "SiteCategories") = 1 And rowData.NewSiteName.Contains("DEFAULT") Then
                     LocationCounter = LocationCounter + 1
+
+                    If rowData.State.Trim.Length > 17 AndAlso rowData.State.Chars(0) <> "1" Then
+                        strMiKm = "Km"
+                    End If
 
                     ' The trimmed length of at least 20 guarantees that State has indexes 18 and
                     ' 19. Those two characters become the decimals of the factor, so "...16" gives
