@@ -62,7 +62,7 @@ Partial Public Class WhatifAnalysis
                             lblMilesperHour.Text = "KM per Hour"
                         End If
                     End If
-                    If dataRow.State.Trim.Length >= 18 Then
+                    If dataRow.State.Trim.Length >= 20 Then
                         ' Builds the factor as text, e.g. characters "23" give "1.23".
                         mileageScaleFactor = "1." & dataRow.State(18) & dataRow.State(19)
                     Else : mileageScaleFactor = "1.23" 'default
@@ -278,6 +278,7 @@ Partial Public Class WhatifAnalysis
                         If (rescCategory >= 1 And rescCategory <= 17) Then
                             If tbxNonLTLRate1.Text.Contains("%") Or tbxNonLTLRate2.Text.Contains("%") Or tbxNonLTLRate3.Text.Contains("%") Or tbxNonLTLRate4.Text.Contains("%") Or tbxNonLTLRate5.Text.Contains("%") Then
                                 MessageBox.Show("Enter Percentage (e.g., 25).  DO NOT Enter a Percent Sign.")
+                                Exit For
                             Else
                                 If dataRow.NewSiteName.Contains("LTL") Then
                                     MessageBox.Show("This is an LTL/TL Rate.  DO NOT use Non-LTL rate changer for LTL/TL Rates.")
