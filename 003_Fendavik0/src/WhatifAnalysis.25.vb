@@ -39,15 +39,13 @@ Partial Public Class WhatifAnalysis
         ' remove last AddDC if 2nd run
         If i = 270 Then
             ' With i = 270, only the first category 16 or 17 row that matches the last added
-            ' centre is deleted. A match on the city alone is enough, so a city of the same name
-            ' in another state can be the one removed.
+            ' centre is deleted. Both the city and the state must match.
             Dim DCco As Integer = 0
             For Each SiteLocationRow As Database1DataSet.SiteLocationRow In dtSiteLocation.Rows
                 Dim siteType As Integer = ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories")
                 If siteType = 16 Or siteType = 17 Then
                     DCco += 1
-                    If SiteLocationRow.City & " " & SiteLocationRow.State = wLastAddedSiteCity & " " & wLastAddedSiteState _
-                    Or SiteLocationRow.City = wLastAddedSiteCity Then
+                    If SiteLocationRow.City & " " & SiteLocationRow.State = wLastAddedSiteCity & " " & wLastAddedSiteState Then
                         SiteLocationRow.Delete()
                         ' Written to the database at once because the jump below leaves the loop;
                         ' any further matching rows stay.
@@ -106,23 +104,23 @@ Data269:
         Loop Until j > 270
 
         If found Then
-            ' The last added centre is taken from row 0 for US and any other region, or row 200
-            ' for EU, not from the matched row j. The removal step above looks for these values.
+            ' The last added centre is taken from the matched row j for every region. The removal
+            ' step above looks for these values.
             If Region = "US" Then
-                wLastAddedSiteCity = Top_DC_Data(1, 0)
-                wLastAddedSiteState = Top_DC_Data(2, 0)
-                wLastAddedSiteLatitude = Top_DC_Data(3, 0)
-                wLastAddedSiteLongitude = Top_DC_Data(4, 0)
+                wLastAddedSiteCity = Top_DC_Data(1, j)
+                wLastAddedSiteState = Top_DC_Data(2, j)
+                wLastAddedSiteLatitude = Top_DC_Data(3, j)
+                wLastAddedSiteLongitude = Top_DC_Data(4, j)
             ElseIf Region = "EU" Then
-                wLastAddedSiteCity = Top_DC_Data(1, 200)
-                wLastAddedSiteState = Top_DC_Data(2, 200)
-                wLastAddedSiteLatitude = Top_DC_Data(3, 200)
-                wLastAddedSiteLongitude = Top_DC_Data(4, 200)
+                wLastAddedSiteCity = Top_DC_Data(1, j)
+                wLastAddedSiteState = Top_DC_Data(2, j)
+                wLastAddedSiteLatitude = Top_DC_Data(3, j)
+                wLastAddedSiteLongitude = Top_DC_Data(4, j)
             Else
-                wLastAddedSiteCity = Top_DC_Data(1, 0)
-                wLastAddedSiteState = Top_DC_Data(2, 0)
-                wLastAddedSiteLatitude = Top_DC_Data(3, 0)
-                wLastAddedSiteLongitude = Top_DC_Data(4, 0)
+                wLastAddedSiteCity = Top_DC_Data(1, j)
+                wLastAddedSiteState = Top_DC_Data(2, j)
+                wLastAddedSiteLatitude = Top_DC_Data(3, j)
+                wLastAddedSiteLongitude = Top_DC_Data(4, j)
             End If
             With tmpSites
                 ' A blank name, city, state, latitude or longitude clears found and skips the add.
