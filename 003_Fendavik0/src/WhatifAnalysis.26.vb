@@ -29,6 +29,14 @@ Partial Public Class WhatifAnalysis
 
     '****************** Graying all DCs
     Private Sub GrayColorDCs()
+        Dim oldImages As New System.Collections.Generic.List(Of System.Drawing.Image)
+        For n As Integer = 0 To 265
+            If n <= 60 OrElse n >= 200 Then
+                For Each c As Control In Me.Controls.Find("PictureBox" & n, True)
+                    If c.BackgroundImage IsNot Nothing Then oldImages.Add(c.BackgroundImage)
+                Next
+            End If
+        Next
         ' Setting Checked to False raises CheckedChanged only for boxes that were checked. Any
         ' handler on those boxes runs during this reset, before the gray image is assigned on the
         ' next line.
@@ -294,6 +302,9 @@ Partial Public Class WhatifAnalysis
         PictureBox264.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
         CheckBox265.Checked = False
         PictureBox265.BackgroundImage = System.Drawing.Image.FromFile(FilePath & GrayColor)
+        For Each img As System.Drawing.Image In oldImages
+            img.Dispose()
+        Next
     End Sub
 
 #End Region
