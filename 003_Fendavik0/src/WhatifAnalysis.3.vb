@@ -451,8 +451,8 @@ Partial Public Class WhatifAnalysis
                                     ' as 3.61.
                                     If CDec(txtAdjustA.Text) = 0 Then
                                         row.Trans1 = Sqrt(2 * lngTFctr * dblCummulativeDemandAdjustment(1) / (dblCummulativeSize(1) * CDec(Quanty))).ToString("###.##")
-                                    ElseIf CDec(txtAdjustA.Text) * (CDec(Quanty) / lngTFctr) > CDbl(CDec(row.Quantity1)) Then
-                                        row.Trans1 = (CDec(txtAdjustA.Text) * (CDec(Quanty) / lngTFctr) - CDbl(CDec(row.Quantity1))).ToString("###.##")
+                                    ElseIf CDec(txtAdjustA.Text) * (CDec(Quanty) / lngTFctr) > CDbl(If(row.Quantity1 = "", 0D, CDec(row.Quantity1))) Then
+                                        row.Trans1 = (CDec(txtAdjustA.Text) * (CDec(Quanty) / lngTFctr) - CDbl(If(row.Quantity1 = "", 0D, CDec(row.Quantity1)))).ToString("###.##")
                                     Else
                                         row.Trans1 = CDbl(CDec(txtAdjustA.Text) * (CDec(Quanty) / lngTFctr)).ToString("###.##")
                                     End If
@@ -595,8 +595,8 @@ Partial Public Class WhatifAnalysis
                                 If IsNumeric(Quanty) And IsNumeric(txtAdjustB.Text) Then
                                     If CDec(txtAdjustB.Text) = 0 Then
                                         row.Trans2 = Sqrt(2 * lngTFctr * dblCummulativeDemandAdjustment(2) / (dblCummulativeSize(2) * CDec(Quanty))).ToString("###.##")
-                                    ElseIf CDec(txtAdjustB.Text) * (CDec(Quanty) / lngTFctr) > CDbl(CDec(row.Quantity2)) Then
-                                        row.Trans2 = (CDec(txtAdjustB.Text) * (CDec(Quanty) / lngTFctr) - CDbl(CDec(row.Quantity2))).ToString("###.##")
+                                    ElseIf CDec(txtAdjustB.Text) * (CDec(Quanty) / lngTFctr) > CDbl(If(row.Quantity2 = "", 0D, CDec(row.Quantity2))) Then
+                                        row.Trans2 = (CDec(txtAdjustB.Text) * (CDec(Quanty) / lngTFctr) - CDbl(If(row.Quantity2 = "", 0D, CDec(row.Quantity2)))).ToString("###.##")
                                     Else
                                         row.Trans2 = CDbl(CDec(txtAdjustB.Text) * (CDec(Quanty) / lngTFctr)).ToString("###.##")
                                     End If
@@ -721,8 +721,8 @@ Partial Public Class WhatifAnalysis
                                 If IsNumeric(Quanty) And IsNumeric(txtAdjustC.Text) Then
                                     If CDec(txtAdjustC.Text) = 0 Then
                                         row.Trans3 = Sqrt(2 * lngTFctr * dblCummulativeDemandAdjustment(3) / (dblCummulativeSize(3) * CDec(Quanty))).ToString("###.##")
-                                    ElseIf CDec(txtAdjustC.Text) * (CDec(Quanty) / lngTFctr) > CDbl(CDec(row.Quantity3)) Then
-                                        row.Trans3 = (CDec(txtAdjustC.Text) * (CDec(Quanty) / lngTFctr) - CDbl(CDec(row.Quantity3))).ToString("###.##")
+                                    ElseIf CDec(txtAdjustC.Text) * (CDec(Quanty) / lngTFctr) > CDbl(If(row.Quantity3 = "", 0D, CDec(row.Quantity3))) Then
+                                        row.Trans3 = (CDec(txtAdjustC.Text) * (CDec(Quanty) / lngTFctr) - CDbl(If(row.Quantity3 = "", 0D, CDec(row.Quantity3)))).ToString("###.##")
                                     Else
                                         row.Trans3 = CDbl(CDec(txtAdjustC.Text) * (CDec(Quanty) / lngTFctr)).ToString("###.##")
                                     End If
@@ -847,8 +847,8 @@ Partial Public Class WhatifAnalysis
                                 If IsNumeric(Quanty) And IsNumeric(txtAdjustD.Text) Then
                                     If CDec(txtAdjustD.Text) = 0 Then
                                         row.Trans4 = Sqrt(2 * lngTFctr * dblCummulativeDemandAdjustment(4) / (dblCummulativeSize(4) * CDec(Quanty))).ToString("###.##")
-                                    ElseIf CDec(txtAdjustD.Text) * (CDec(Quanty) / lngTFctr) > CDbl(CDec(row.Quantity4)) Then
-                                        row.Trans4 = (CDec(txtAdjustD.Text) * (CDec(Quanty) / lngTFctr) - CDbl(CDec(row.Quantity4))).ToString("###.##")
+                                    ElseIf CDec(txtAdjustD.Text) * (CDec(Quanty) / lngTFctr) > CDbl(If(row.Quantity4 = "", 0D, CDec(row.Quantity4))) Then
+                                        row.Trans4 = (CDec(txtAdjustD.Text) * (CDec(Quanty) / lngTFctr) - CDbl(If(row.Quantity4 = "", 0D, CDec(row.Quantity4)))).ToString("###.##")
                                     Else
                                         row.Trans4 = CDbl(CDec(txtAdjustD.Text) * (CDec(Quanty) / lngTFctr)).ToString("###.##")
                                     End If
@@ -973,8 +973,8 @@ Partial Public Class WhatifAnalysis
                                 If IsNumeric(Quanty) And IsNumeric(txtAdjustE.Text) Then
                                     If CDec(txtAdjustE.Text) = 0 Then
                                         row.Trans5 = Sqrt(2 * lngTFctr * dblCummulativeDemandAdjustment(5) / (dblCummulativeSize(5) * CDec(Quanty))).ToString("###.##")
-                                    ElseIf CDec(txtAdjustE.Text) * (CDec(Quanty) / lngTFctr) > CDbl(CDec(row.Quantity5)) Then
-                                        row.Trans5 = (CDec(txtAdjustE.Text) * (CDec(Quanty) / lngTFctr) - CDbl(CDec(row.Quantity5))).ToString("###.##")
+                                    ElseIf CDec(txtAdjustE.Text) * (CDec(Quanty) / lngTFctr) > CDbl(If(row.Quantity5 = "", 0D, CDec(row.Quantity5))) Then
+                                        row.Trans5 = (CDec(txtAdjustE.Text) * (CDec(Quanty) / lngTFctr) - CDbl(If(row.Quantity5 = "", 0D, CDec(row.Quantity5)))).ToString("###.##")
                                     Else
                                         row.Trans5 = CDbl(CDec(txtAdjustE.Text) * (CDec(Quanty) / lngTFctr)).ToString("###.##")
                                     End If
@@ -1362,7 +1362,7 @@ Partial Public Class WhatifAnalysis
             MessageBox.Show("Updated " & intAdjustedCount.ToString & " records.")
             lblWhatifAnalysis.Text = "Adjusted " & intAdjustedCount.ToString & " records.  Press CLOSE then press SHOW to view changes   >  >  >  >  >  >  >  >  >  >  >  >"
         Catch ex As Exception
-            MessageBox.Show("Probable cause ... number too large.", "Processing Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "Processing Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
 
