@@ -41,10 +41,9 @@ Partial Public Class WhatifAnalysis
             '''''''''''''''''
             Dim CustomerDT As New GarlaNex_Excel_Data_CustomersDataSet.Sheet1DataTable()
             CustomerDT.ReadXml(strFileName)
-            If IsNumeric(CustomerDT.Count) Then
+            If CustomerDT.Count > 0 Then
                 Dim intCount As Integer = CustomerDT.Count
-                ' With this format 1234 shows as "1,234", and a count of 0 gives an empty string
-                ' rather than "0".
+                ' With this format 1234 shows as "1,234".
                 Dim strCount As String = intCount.ToString("###,###")
                 Label19.Visible = True
                 Label20.Visible = True
