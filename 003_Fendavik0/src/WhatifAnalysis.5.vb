@@ -134,13 +134,14 @@ Partial Public Class WhatifAnalysis
                 ' change to A. Text that is not a number throws here when it is converted.
                 If txtAdjustA.Text <> "" And txtAdjustA.Text <> "0" And cbxAdjA.Checked = True Then
                     'Apply this change accross all alternatives
+                    Dim bChangedA As Boolean = cbxTransVarRate.Checked Or (cbxTransFixedRate.Checked And SiteLocationRow.NewSiteName1 <> "") Or (cbxLaborRate.Checked And (intCurrentSiteCategory = 16 Or intCurrentSiteCategory = 17)) Or (cbxTariffRate.Checked And (intCurrentSiteCategory = 2 Or intCurrentSiteCategory = 3))
 
                     If cbxTransVarRate.Checked = True Then
                         ' The new value is old times (1 + percent / 100). For example, 12.5 at +10
                         ' gives 13.75, and at -10 gives 11.25. The format keeps at most five
                         ' decimals and drops trailing zeros. Each run multiplies the stored value
                         ' again, so two runs at +10 give a factor of 1.21.
-                        SiteLocationRow.Trans1 = (CType(SiteLocationRow.Trans1.Trim, Decimal) * (1 + (CType(txtAdjustA.Text, Decimal) / 100))).ToString("####.#####")
+                        SiteLocationRow.Trans1 = (CType(SiteLocationRow.Trans1.Trim, Decimal) * (1 + (CType(txtAdjustA.Text, Decimal) / 100))).ToString("###0.#####")
                     End If
                     ' Fixed transport rates are rounded to a whole number: 1234 at +5 gives
                     ' 1295.7, stored as "1296". A blank field is skipped because it cannot be
@@ -159,10 +160,10 @@ Partial Public Class WhatifAnalysis
                     If cbxTariffRate.Checked = True And (intCurrentSiteCategory = 2 Or intCurrentSiteCategory = 3) Then
                         SiteLocationRow.AddSiteName1 = (CType(SiteLocationRow.AddSiteName1.Trim, Decimal) * (1 + (CType(txtAdjustA.Text, Decimal) / 100))).ToString("#####.###")
                     End If
-                    If bSkip = False Then
+                    If bSkip = False And bChangedA Then
                         iCount = iCount + 1
                     End If
-                    bSkip = 1
+                    If bChangedA Then bSkip = 1
                 Else
                     If txtAdjustA.Text <> "" And txtAdjustA.Text <> "0" Then
                         ' Start and finish may be chosen in either order. Both ends are inclusive,
@@ -174,7 +175,7 @@ Partial Public Class WhatifAnalysis
                                 If ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = PrevSiteCategory Or ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = (PrevSiteCategory + 1) Then
 
                                     If cbxTransVarRate.Checked = True Then
-                                        SiteLocationRow.Trans1 = (CType(SiteLocationRow.Trans1.Trim, Decimal) * (1 + (CType(txtAdjustA.Text, Decimal) / 100))).ToString("####.#####")
+                                        SiteLocationRow.Trans1 = (CType(SiteLocationRow.Trans1.Trim, Decimal) * (1 + (CType(txtAdjustA.Text, Decimal) / 100))).ToString("###0.#####")
                                     End If
                                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName1 <> "" Then
                                         SiteLocationRow.NewSiteName1 = (CType(SiteLocationRow.NewSiteName1.Trim, Decimal) * (1 + (CType(txtAdjustA.Text, Decimal) / 100))).ToString("##########")
@@ -198,7 +199,7 @@ Partial Public Class WhatifAnalysis
                                 If ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = PrevSiteCategory Or ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = (PrevSiteCategory + 1) Then
 
                                     If cbxTransVarRate.Checked = True Then
-                                        SiteLocationRow.Trans1 = (CType(SiteLocationRow.Trans1.Trim, Decimal) * (1 + (CType(txtAdjustA.Text, Decimal) / 100))).ToString("####.#####")
+                                        SiteLocationRow.Trans1 = (CType(SiteLocationRow.Trans1.Trim, Decimal) * (1 + (CType(txtAdjustA.Text, Decimal) / 100))).ToString("###0.#####")
                                     End If
                                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName1 <> "" Then
                                         SiteLocationRow.NewSiteName1 = (CType(SiteLocationRow.NewSiteName1.Trim, Decimal) * (1 + (CType(txtAdjustA.Text, Decimal) / 100))).ToString("##########")
@@ -224,7 +225,7 @@ Partial Public Class WhatifAnalysis
                 ' counted again.
                 If txtAdjustB.Text <> "" And txtAdjustB.Text <> "0" And cbxAdjB.Checked = True Then
                     If cbxTransVarRate.Checked = True Then
-                        SiteLocationRow.Trans2 = (CType(SiteLocationRow.Trans2.Trim, Decimal) * (1 + (CType(txtAdjustB.Text, Decimal) / 100))).ToString("####.#####")
+                        SiteLocationRow.Trans2 = (CType(SiteLocationRow.Trans2.Trim, Decimal) * (1 + (CType(txtAdjustB.Text, Decimal) / 100))).ToString("###0.#####")
                     End If
                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName2 <> "" Then
                         SiteLocationRow.NewSiteName2 = (CType(SiteLocationRow.NewSiteName2.Trim, Decimal) * (1 + (CType(txtAdjustB.Text, Decimal) / 100))).ToString("##########")
@@ -245,7 +246,7 @@ Partial Public Class WhatifAnalysis
                             If (SiteLocationRow.ID <= intStart) And (SiteLocationRow.ID >= intFinish) Then
                                 If ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = PrevSiteCategory Or ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = (PrevSiteCategory + 1) Then
                                     If cbxTransVarRate.Checked = True Then
-                                        SiteLocationRow.Trans2 = (CType(SiteLocationRow.Trans2.Trim, Decimal) * (1 + (CType(txtAdjustB.Text, Decimal) / 100))).ToString("####.#####")
+                                        SiteLocationRow.Trans2 = (CType(SiteLocationRow.Trans2.Trim, Decimal) * (1 + (CType(txtAdjustB.Text, Decimal) / 100))).ToString("###0.#####")
                                     End If
                                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName2 <> "" Then
                                         SiteLocationRow.NewSiteName2 = (CType(SiteLocationRow.NewSiteName2.Trim, Decimal) * (1 + (CType(txtAdjustB.Text, Decimal) / 100))).ToString("##########")
@@ -266,7 +267,7 @@ Partial Public Class WhatifAnalysis
                             If SiteLocationRow.ID >= intStart And SiteLocationRow.ID <= intFinish Then
                                 If ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = PrevSiteCategory Or ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = (PrevSiteCategory + 1) Then
                                     If cbxTransVarRate.Checked = True Then
-                                        SiteLocationRow.Trans2 = (CType(SiteLocationRow.Trans2.Trim, Decimal) * (1 + (CType(txtAdjustB.Text, Decimal) / 100))).ToString("####.#####")
+                                        SiteLocationRow.Trans2 = (CType(SiteLocationRow.Trans2.Trim, Decimal) * (1 + (CType(txtAdjustB.Text, Decimal) / 100))).ToString("###0.#####")
                                     End If
                                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName2 <> "" Then
                                         SiteLocationRow.NewSiteName2 = (CType(SiteLocationRow.NewSiteName2.Trim, Decimal) * (1 + (CType(txtAdjustB.Text, Decimal) / 100))).ToString("##########")
@@ -290,7 +291,7 @@ Partial Public Class WhatifAnalysis
                 ' Alternative C uses Trans3, NewSiteName3 and AddSiteName3 under the same rules.
                 If txtAdjustC.Text <> "" And txtAdjustC.Text <> "0" And cbxAdjC.Checked = True Then
                     If cbxTransVarRate.Checked = True Then
-                        SiteLocationRow.Trans3 = (CType(SiteLocationRow.Trans3.Trim, Decimal) * (1 + (CType(txtAdjustC.Text, Decimal) / 100))).ToString("####.#####")
+                        SiteLocationRow.Trans3 = (CType(SiteLocationRow.Trans3.Trim, Decimal) * (1 + (CType(txtAdjustC.Text, Decimal) / 100))).ToString("###0.#####")
                     End If
                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName3 <> "" Then
                         SiteLocationRow.NewSiteName3 = (CType(SiteLocationRow.NewSiteName3.Trim, Decimal) * (1 + (CType(txtAdjustC.Text, Decimal) / 100))).ToString("##########")
@@ -312,7 +313,7 @@ Partial Public Class WhatifAnalysis
                                 If ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = PrevSiteCategory Or ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = (PrevSiteCategory + 1) Then
 
                                     If cbxTransVarRate.Checked = True Then
-                                        SiteLocationRow.Trans3 = (CType(SiteLocationRow.Trans3.Trim, Decimal) * (1 + (CType(txtAdjustC.Text, Decimal) / 100))).ToString("####.#####")
+                                        SiteLocationRow.Trans3 = (CType(SiteLocationRow.Trans3.Trim, Decimal) * (1 + (CType(txtAdjustC.Text, Decimal) / 100))).ToString("###0.#####")
                                     End If
                                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName3 <> "" Then
                                         SiteLocationRow.NewSiteName3 = (CType(SiteLocationRow.NewSiteName3.Trim, Decimal) * (1 + (CType(txtAdjustC.Text, Decimal) / 100))).ToString("##########")
@@ -334,7 +335,7 @@ Partial Public Class WhatifAnalysis
                                 If ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = PrevSiteCategory Or ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = (PrevSiteCategory + 1) Then
 
                                     If cbxTransVarRate.Checked = True Then
-                                        SiteLocationRow.Trans3 = (CType(SiteLocationRow.Trans3.Trim, Decimal) * (1 + (CType(txtAdjustC.Text, Decimal) / 100))).ToString("####.#####")
+                                        SiteLocationRow.Trans3 = (CType(SiteLocationRow.Trans3.Trim, Decimal) * (1 + (CType(txtAdjustC.Text, Decimal) / 100))).ToString("###0.#####")
                                     End If
                                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName3 <> "" Then
                                         SiteLocationRow.NewSiteName3 = (CType(SiteLocationRow.NewSiteName3.Trim, Decimal) * (1 + (CType(txtAdjustC.Text, Decimal) / 100))).ToString("##########")
@@ -358,7 +359,7 @@ Partial Public Class WhatifAnalysis
                 ' Alternative D uses Trans4, NewSiteName4 and AddSiteName4 under the same rules.
                 If txtAdjustD.Text <> "" And txtAdjustD.Text <> "0" And cbxAdjD.Checked = True Then
                     If cbxTransVarRate.Checked = True Then
-                        SiteLocationRow.Trans4 = (CType(SiteLocationRow.Trans4.Trim, Decimal) * (1 + (CType(txtAdjustD.Text, Decimal) / 100))).ToString("####.#####")
+                        SiteLocationRow.Trans4 = (CType(SiteLocationRow.Trans4.Trim, Decimal) * (1 + (CType(txtAdjustD.Text, Decimal) / 100))).ToString("###0.#####")
                     End If
                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName4 <> "" Then
                         SiteLocationRow.NewSiteName4 = (CType(SiteLocationRow.NewSiteName4.Trim, Decimal) * (1 + (CType(txtAdjustD.Text, Decimal) / 100))).ToString("##########")
@@ -380,7 +381,7 @@ Partial Public Class WhatifAnalysis
                                 If ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = PrevSiteCategory Or ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = (PrevSiteCategory + 1) Then
 
                                     If cbxTransVarRate.Checked = True Then
-                                        SiteLocationRow.Trans4 = (CType(SiteLocationRow.Trans4.Trim, Decimal) * (1 + (CType(txtAdjustD.Text, Decimal) / 100))).ToString("####.#####")
+                                        SiteLocationRow.Trans4 = (CType(SiteLocationRow.Trans4.Trim, Decimal) * (1 + (CType(txtAdjustD.Text, Decimal) / 100))).ToString("###0.#####")
                                     End If
                                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName4 <> "" Then
                                         SiteLocationRow.NewSiteName4 = (CType(SiteLocationRow.NewSiteName4.Trim, Decimal) * (1 + (CType(txtAdjustD.Text, Decimal) / 100))).ToString("##########")
@@ -402,7 +403,7 @@ Partial Public Class WhatifAnalysis
                                 If ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = PrevSiteCategory Or ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = (PrevSiteCategory + 1) Then
 
                                     If cbxTransVarRate.Checked = True Then
-                                        SiteLocationRow.Trans4 = (CType(SiteLocationRow.Trans4.Trim, Decimal) * (1 + (CType(txtAdjustD.Text, Decimal) / 100))).ToString("####.#####")
+                                        SiteLocationRow.Trans4 = (CType(SiteLocationRow.Trans4.Trim, Decimal) * (1 + (CType(txtAdjustD.Text, Decimal) / 100))).ToString("###0.#####")
                                     End If
                                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName4 <> "" Then
                                         SiteLocationRow.NewSiteName4 = (CType(SiteLocationRow.NewSiteName4.Trim, Decimal) * (1 + (CType(txtAdjustD.Text, Decimal) / 100))).ToString("##########")
@@ -426,7 +427,7 @@ Partial Public Class WhatifAnalysis
                 ' Alternative E uses Trans5, NewSiteName5 and AddSiteName5 under the same rules.
                 If txtAdjustE.Text <> "" And txtAdjustE.Text <> "0" And cbxAdjE.Checked = True Then
                     If cbxTransVarRate.Checked = True Then
-                        SiteLocationRow.Trans5 = (CType(SiteLocationRow.Trans5.Trim, Decimal) * (1 + (CType(txtAdjustE.Text, Decimal) / 100))).ToString("####.#####")
+                        SiteLocationRow.Trans5 = (CType(SiteLocationRow.Trans5.Trim, Decimal) * (1 + (CType(txtAdjustE.Text, Decimal) / 100))).ToString("###0.#####")
                     End If
                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName5 <> "" Then
                         SiteLocationRow.NewSiteName5 = (CType(SiteLocationRow.NewSiteName5.Trim, Decimal) * (1 + (CType(txtAdjustE.Text, Decimal) / 100))).ToString("##########")
@@ -448,7 +449,7 @@ Partial Public Class WhatifAnalysis
                                 If ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = PrevSiteCategory Or ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = (PrevSiteCategory + 1) Then
 
                                     If cbxTransVarRate.Checked = True Then
-                                        SiteLocationRow.Trans5 = (CType(SiteLocationRow.Trans5.Trim, Decimal) * (1 + (CType(txtAdjustE.Text, Decimal) / 100))).ToString("####.#####")
+                                        SiteLocationRow.Trans5 = (CType(SiteLocationRow.Trans5.Trim, Decimal) * (1 + (CType(txtAdjustE.Text, Decimal) / 100))).ToString("###0.#####")
                                     End If
                                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName5 <> "" Then
                                         SiteLocationRow.NewSiteName5 = (CType(SiteLocationRow.NewSiteName5.Trim, Decimal) * (1 + (CType(txtAdjustE.Text, Decimal) / 100))).ToString("##########")
@@ -471,7 +472,7 @@ Partial Public Class WhatifAnalysis
                                 If ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = PrevSiteCategory Or ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") = (PrevSiteCategory + 1) Then
 
                                     If cbxTransVarRate.Checked = True Then
-                                        SiteLocationRow.Trans5 = (CType(SiteLocationRow.Trans5.Trim, Decimal) * (1 + (CType(txtAdjustE.Text, Decimal) / 100))).ToString("####.#####")
+                                        SiteLocationRow.Trans5 = (CType(SiteLocationRow.Trans5.Trim, Decimal) * (1 + (CType(txtAdjustE.Text, Decimal) / 100))).ToString("###0.#####")
                                     End If
                                     If cbxTransFixedRate.Checked = True And SiteLocationRow.NewSiteName5 <> "" Then
                                         SiteLocationRow.NewSiteName5 = (CType(SiteLocationRow.NewSiteName5.Trim, Decimal) * (1 + (CType(txtAdjustE.Text, Decimal) / 100))).ToString("##########")
