@@ -10,7 +10,7 @@ Partial Public Class WhatifAnalysis
     ''' Shared handler for the mode options. The branches are tested in the order Multi Period,
     ''' Demand, EOQ, and any other state falls through to the rate view.
     ''' </summary>
-    Private Sub TSBAnalysis(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radDemandAnalysis.Click, radRateAnalysis.Click, radMultiPeriod.Click
+    Private Sub TSBAnalysis(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radDemandAnalysis.Click, radRateAnalysis.Click, radMultiPeriod.Click, radEOQ.Click
         '*****************************************************************
         '*****This section defines the size and location of the form *****
         Dim AdjustPanelSize As New System.Drawing.Size(pnlAdjustSizeX, pnlAdjustSizeY)
@@ -415,7 +415,7 @@ Partial Public Class WhatifAnalysis
                         Exit For
                     End If
                 Else
-                    z_value = unl_array(z)
+                    z_value = unl_array(20)
                     Exit For
                 End If
             Next z
@@ -449,9 +449,9 @@ Partial Public Class WhatifAnalysis
         Dim decField As Decimal
         If Not (String.IsNullOrEmpty(tbxNewFuelCost.Text)) And Not (String.IsNullOrEmpty(tbxBaseFuelCost.Text)) And Not (String.IsNullOrEmpty(tbxMilesperGallon.Text)) And Not (String.IsNullOrEmpty(tbxBaseCostPerMile.Text)) And Not (String.IsNullOrEmpty(tbxNewFuelCost.Text)) Then
             ' Both divisors must be positive, otherwise the surcharge box keeps its old text. Only
-            ' empty boxes are screened before this point, so every box must hold numeric text for
-            ' CDec.
-            If CDec(tbxMilesperGallon.Text) > 0 And CDec(tbxBaseCostPerMile.Text) > 0 Then
+            ' empty boxes are screened before this point, so this test also requires numeric text
+            ' in every box before CDec.
+            If IsNumeric(tbxNewFuelCost.Text) AndAlso IsNumeric(tbxBaseFuelCost.Text) AndAlso IsNumeric(tbxMilesperGallon.Text) AndAlso IsNumeric(tbxBaseCostPerMile.Text) AndAlso CDec(tbxMilesperGallon.Text) > 0 AndAlso CDec(tbxBaseCostPerMile.Text) > 0 Then
                 ' Surcharge percent = ((base cost per mile + fuel price change / mpg) / base cost
                 ' per mile - 1) * 100. Example: new 4.00, base 3.00, 6 mpg and a base of 2.00 per
                 ' mile give 1.00 / 6 = 0.1667 and 2.1667 / 2 = 1.0833, so the surcharge is 8.33.
@@ -528,7 +528,7 @@ Partial Public Class WhatifAnalysis
         InvCCIndex(49) = "w"
         InvCCIndex(50) = "x"
         InvCCIndex(51) = "y"
-        InvCCIndex(52) = "Z"
+        InvCCIndex(52) = "z"
         InvCCIndex(53) = "1"
         InvCCIndex(54) = "2"
         InvCCIndex(55) = "3"
@@ -609,27 +609,27 @@ Partial Public Class WhatifAnalysis
             ' read wins. If none exists, both arrays keep their zero defaults. Index 0 of each
             ' array is never used.
             If sitelocrow.SiteCategories = 1 And sitelocrow.NewSiteName.Contains("DEFAULTS") Then
-                If IsNumeric(sitelocrow.NewSiteName1) Then
+                If IsNumeric(sitelocrow.AddSiteName1) Then
                     Qty(1) = CDec(sitelocrow.AddSiteName1)
                 Else
                     Qty(1) = 1
                 End If
-                If IsNumeric(sitelocrow.NewSiteName2) Then
+                If IsNumeric(sitelocrow.AddSiteName2) Then
                     Qty(2) = CDec(sitelocrow.AddSiteName2)
                 Else
                     Qty(2) = 1
                 End If
-                If IsNumeric(sitelocrow.NewSiteName3) Then
+                If IsNumeric(sitelocrow.AddSiteName3) Then
                     Qty(3) = CDec(sitelocrow.AddSiteName3)
                 Else
                     Qty(3) = 1
                 End If
-                If IsNumeric(sitelocrow.NewSiteName4) Then
+                If IsNumeric(sitelocrow.AddSiteName4) Then
                     Qty(4) = CDec(sitelocrow.AddSiteName4)
                 Else
                     Qty(4) = 1
                 End If
-                If IsNumeric(sitelocrow.NewSiteName5) Then
+                If IsNumeric(sitelocrow.AddSiteName5) Then
                     Qty(5) = CDec(sitelocrow.AddSiteName5)
                 Else
                     Qty(5) = 1
@@ -743,40 +743,40 @@ Partial Public Class WhatifAnalysis
                     Order(5) = Order(5) + sitelocrow.Quantity5
                 End If
                 ' A positive Trans value is added as given. Zero or a negative value falls back to
-                ' Quantity times that group's default Qty. A blank or non-numeric Trans adds
-                ' nothing, while Order still counts the quantity.
+                ' Quantity times that group's default Qty when Quantity is numeric. A blank or
+                ' non-numeric Trans adds nothing, while Order still counts the quantity.
                 If Not String.IsNullOrWhiteSpace(sitelocrow.Trans1) And IsNumeric(sitelocrow.Trans1) Then
                     If CDbl(sitelocrow.Trans1) > 0 Then
                         Trans(1) = Trans(1) + CDbl(sitelocrow.Trans1)
-                    Else
+                    ElseIf IsNumeric(sitelocrow.Quantity1) Then
                         Trans(1) = Trans(1) + CDbl(sitelocrow.Quantity1) * CDbl(Qty(1))
                     End If
                 End If
                 If Not String.IsNullOrWhiteSpace(sitelocrow.Trans2) And IsNumeric(sitelocrow.Trans2) Then
                     If CDbl(sitelocrow.Trans2) > 0 Then
                         Trans(2) = Trans(2) + CDbl(sitelocrow.Trans2)
-                    Else
+                    ElseIf IsNumeric(sitelocrow.Quantity2) Then
                         Trans(2) = Trans(2) + CDbl(sitelocrow.Quantity2) * CDbl(Qty(2))
                     End If
                 End If
                 If Not String.IsNullOrWhiteSpace(sitelocrow.Trans3) And IsNumeric(sitelocrow.Trans3) Then
                     If CDbl(sitelocrow.Trans3) > 0 Then
                         Trans(3) = Trans(3) + CDbl(sitelocrow.Trans3)
-                    Else
+                    ElseIf IsNumeric(sitelocrow.Quantity3) Then
                         Trans(3) = Trans(3) + CDbl(sitelocrow.Quantity3) * CDbl(Qty(3))
                     End If
                 End If
                 If Not String.IsNullOrWhiteSpace(sitelocrow.Trans4) And IsNumeric(sitelocrow.Trans4) Then
                     If CDbl(sitelocrow.Trans4) > 0 Then
                         Trans(4) = Trans(4) + CDbl(sitelocrow.Trans4)
-                    Else
+                    ElseIf IsNumeric(sitelocrow.Quantity4) Then
                         Trans(4) = Trans(4) + CDbl(sitelocrow.Quantity4) * CDbl(Qty(4))
                     End If
                 End If
                 If Not String.IsNullOrWhiteSpace(sitelocrow.Trans5) And IsNumeric(sitelocrow.Trans5) Then
                     If CDbl(sitelocrow.Trans5) > 0 Then
                         Trans(5) = Trans(5) + CDbl(sitelocrow.Trans5)
-                    Else
+                    ElseIf IsNumeric(sitelocrow.Quantity5) Then
                         Trans(5) = Trans(5) + CDbl(sitelocrow.Quantity5) * CDbl(Qty(5))
                     End If
                 End If
