@@ -39,6 +39,30 @@ Public Class SiteCountSweepTests
     End Sub
 
     <Test>
+    Public Sub BlankNumberOfSites_SvcInfoOnly_CheapestAtTheLastCount_IsShown()
+        ' Customers beside each of the three DCs: three DCs, the sweep's last count, cost least.
+        Dim user As Integer = StoreSites()
+        StoreSite(user, "Marietta", 33.95, -84.55, 32, "100")
+        StoreSite(user, "Decatur", 33.77, -84.3, 32, "100")
+
+        Dim main As New frmMainForm
+        Try
+            main.Show()
+            Application.DoEvents()
+            Ctl(Of RadioButton)(main, "radSvcInfoOnly").PerformClick()
+            Ctl(Of TextBox)(main, "txtNumberSites").Text = ""
+            AnswerMessageBoxes(DialogResult.Yes, 200)
+            Ctl(Of ToolStripButton)(main, "tsbDistributionOptimization").PerformClick()
+            Application.DoEvents()
+
+            Dim list As SiteList = Ctl(Of SiteList)(main, "objSiteList")
+            Assert.That(Ctl(Of Control)(list, "txtTotals").Text, Does.StartWith("- Total -  3 DCs, 5 customers"))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Test>
     Public Sub BlankNumberOfSites_StrictLimits_TakesTheFirstCountMeetingTheServiceTarget()
         ' One DC serves Plano and Irving within 100 miles but not Evanston: 2 of 3 customers,
         ' 67 %, meets a target of 60, so Strict Limits takes one DC.
