@@ -43,6 +43,15 @@ Public Class ReportsMapsTests
     End Sub
 
     <Test>
+    Public Sub Reports_DataDetail_MoreSitesAskedThanDCs_ListsEverySite()
+        Ctl(Of TextBox)("txtNumberSites").Text = "4"
+        Item("DataDetailToolStripMenuItem").PerformClick()
+
+        Dim detail As String = ReadReport("LS_DataDetail.txt")
+        Assert.That(detail, Does.Contain("Atlanta DC").And.Contains("Oak Park").And.Contains("SUMMARY TOTALS:"))
+    End Sub
+
+    <Test>
     Public Sub Print_WithNoReportRun_PrintsNotTheModelParameters()
         File.WriteAllText(Path.Combine(work, "c:/LSTemp/LS_ModelParameters.txt"), "txtNumberSites=2")
         Item("PrintToolStripMenuItem").PerformClick()
