@@ -77,6 +77,26 @@ Public Class AnalyticsTests
     End Sub
 
     <Test>
+    Public Sub MetricsChart_ACategory26Row_LabelsThePointsWithItsText()
+        StoreSite("Dallas DC", 32.78, -96.8, 16, "1000")
+        StoreSite("Chicago DC", 41.88, -87.63, 16, "1000")
+        StoreSite("Plano", 33.02, -96.7, 32, "100")
+        StoreSite("Evanston", 42.05, -87.69, 32, "100")
+        ' The row the metrics chart details (metric 0: name, city, state and region).
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        Dim row As Database1DataSet.SiteLocationRow = SiteRow(sites, userID, "Austin Office", 30.27, -97.74, 26, "0", "TX", True)
+        row.City = "Austin" : row._Region = "South"
+        Call New SiteLocationTableAdapter().Update(sites)
+
+        Dim main As frmMainForm = DefaultMain()
+        main.Show()
+        Application.DoEvents()
+        Dim points As Object = Ctl(Of Object)(RunAndOpenDashboard(main), "ChartMetrics").Series(0).Points
+        Assert.That(messages, Has.None.Contains("Error"))
+        Assert.That({points(0).Label, points(1).Label, points(2).Label, points(3).Label}, [Is].EqualTo({"Austin Office", "Austin", "TX", "South"}))
+    End Sub
+
+    <Test>
     Public Sub ServiceView_SharesOfDemandByDaysOfDelivery()
         ' From Dallas at 600 miles a day (road miles 1.23 times the great circle): Plano within a
         ' day, Denver 1 to 2 days, Los Angeles 2 to 3, Seattle beyond 3.
