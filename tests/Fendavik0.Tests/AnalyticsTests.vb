@@ -138,6 +138,19 @@ Public Class AnalyticsTests
         Assert.That(messages, [Is].Empty)
     End Sub
 
+    <Test>
+    Public Sub CO2Label_AboveAMillionTons_ShowsThousandsOfTons()
+        StoreSite("Dallas DC", 32.78, -96.8, 16, "999999999")
+        StoreSite("Seattle", 47.61, -122.33, 32, "90000000")
+        Dim list As SiteList = Optimized(1)
+
+        Handler(list, "btnAnalysis_Click")
+        Dim opt As Double = CDbl(Ctl(Of Label)(DefaultMain(), "lblMainOptCO2").Text)
+        Assert.That(opt / 2000, [Is].GreaterThan(1000000.0).And.LessThan(1000000000.0))
+        Assert.That(Ctl(Of Label)(list, "Label141").Text, [Is].EqualTo("Tons000"))
+        Assert.That(CDbl(Ctl(Of Label)(list, "lblOptCO2").Text), [Is].EqualTo(opt / 2000000).Within(1.0))
+    End Sub
+
     ' Runs Distribution Optimization for two DCs and opens the dashboard from the Reports menu.
     Private Shared Function RunAndOpenDashboard(ByVal main As frmMainForm) As SiteList
         Ctl(Of TextBox)(main, "txtNumberSites").Text = "2"
