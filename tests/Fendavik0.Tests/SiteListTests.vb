@@ -38,6 +38,23 @@ Public Class SiteListTests
         End Try
     End Sub
 
+    ' A selected DC whose other product quantities are blank, as a new site holds them, is counted
+    ' when no product filter is set.
+    <Test>
+    Public Sub SelectedSites_SelectedDCWithBlankQuantities_IsCounted()
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        SiteRow(sites, StoreUser("tester", "secret", Today), "Dallas DC", 32.78, -96.8, 17, "1000", "TX").Quantity2 = ""
+        Call New SiteLocationTableAdapter().Update(sites)
+
+        Dim list As New SiteList
+        list.ProductID = ""
+        list.RegionID = ""
+        list.ProductGrp = ""
+        Invoke(list, "SelectedSites")
+
+        Assert.That(GetType(SiteList).GetField("intNumberUserSelectedSites", Flags).GetValue(list), [Is].EqualTo(1))
+    End Sub
+
     <Test>
     Public Sub OptimumSolution_FixedAndHandlingRates_AddUpWithTheFreight()
         StoreNetwork()
