@@ -139,6 +139,23 @@ Public Class WhatifTests
                     [Is].EqualTo("32.78"))
     End Sub
 
+    ' Stops highlighted from the higher ID up to the lower one all take the stop type.
+    <Test>
+    Public Sub CopyStopType_HighlightedFromTheHigherID_WritesTheWholeRange()
+        StoreSite("Stop 0", 33, "10", "")
+        Dim low As Integer = StoreSite("Stop 1", 33, "10", "")
+        Dim high As Integer = StoreSite("Stop 2", 33, "10", "")
+        Dim panel As WhatifAnalysis = OpenPanel()
+        panel.SelectedItems_Start = high
+        panel.SelectedItems_Finish = low
+        Find(Of RadioButton)(panel, "radPickUp").Checked = True
+
+        AnswerMessageBox("", DialogResult.OK)
+        Click(Find(Of Button)(panel, "btnCopyStopType"))
+
+        Assert.That(ReadSite(low)("NewSiteName2").ToString & " " & ReadSite(high)("NewSiteName2").ToString, [Is].EqualTo("Pickup Pickup"))
+    End Sub
+
     ' The NMFC code goes to the highlighted LTL rate rows; a blank code is asked for and changes nothing.
     <Test>
     Public Sub CopyNMFCCode_BlankIsAskedFor_ThenTheHighlightedLTLRowTakesIt()
