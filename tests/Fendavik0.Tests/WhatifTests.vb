@@ -179,6 +179,23 @@ Public Class WhatifTests
         Assert.That(ReadSite(other)("Address").ToString, [Is].EqualTo(""))
     End Sub
 
+    ' In a highlighted range the non-LTL rate changer warns at an LTL rate and goes on with the rows after it.
+    <Test>
+    Public Sub ChangeNonLTLRates_AnLTLRateIsSkipped_TheRatesAfterItChange()
+        Dim ltl As Integer = StoreSite("Rate 1", 1, "0", "", "LTL Dallas")
+        Dim rate As Integer = StoreSite("Rate 2", 1, "0", "", "Dallas")
+        Dim panel As WhatifAnalysis = OpenPanel()
+        panel.SelectedItems_Start = ltl
+        panel.SelectedItems_Finish = rate
+        Find(Of TextBox)(panel, "tbxNonLTLRate1").Text = "25"
+
+        AnswerMessageBoxes(DialogResult.OK)
+        Click(Find(Of Button)(panel, "btnChangeNonLTLRatePercentage"))
+
+        Assert.That(ReadSite(ltl)("Trans1").ToString, [Is].EqualTo("1"))
+        Assert.That(ReadSite(rate)("Trans1").ToString, [Is].EqualTo("1.25"))
+    End Sub
+
     ' Hovering a reference DC of the US and of the European map shows its listed data; clicking
     ' it stores it as a site at those coordinates.
     <Test>
