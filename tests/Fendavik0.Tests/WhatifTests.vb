@@ -196,6 +196,19 @@ Public Class WhatifTests
         Assert.That(ReadSite(rate)("Trans1").ToString, [Is].EqualTo("1.25"))
     End Sub
 
+    ' Defaults whose State holds no factor digits (18 characters) still give the miles per day.
+    <Test>
+    Public Sub VehicleSpeedAdjustment_DefaultsWithoutFactorDigits_FillMilesPerDay()
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        SiteRow(sites, 1, "Defaults", 0, 0, 1, "0", "106000045008000600").NewSiteName = "DEFAULTS"
+        Call New SiteLocationTableAdapter().Update(sites)
+        Dim panel As WhatifAnalysis = OpenPanel()
+
+        Click(Find(Of Button)(panel, "btnVehicleSpeedAdjustment"))
+
+        Assert.That(Find(Of TextBox)(panel, "tbxMilesperDay").Text, [Is].EqualTo("600"))
+    End Sub
+
     ' Hovering a reference DC of the US and of the European map shows its listed data; clicking
     ' it stores it as a site at those coordinates.
     <Test>
