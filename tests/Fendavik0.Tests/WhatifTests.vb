@@ -38,6 +38,29 @@ Public Class WhatifTests
         Assert.That(Find(Of Label)(panel, "lblWhatifAnalysis").Text, Does.StartWith("Adjusted 2 records"))
     End Sub
 
+    ' A zero variable rate is raised to "0", not to blank text, so the next raise can read it again.
+    <Test>
+    Public Sub UpdateRates_ZeroVariableRate_CanBeRaisedTwice()
+        Dim dc As Integer = StoreSite("Dallas DC", 16, "200", "")
+        Dim adapter As New SiteLocationTableAdapter
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        adapter.Fill(sites)
+        sites.FindByID(dc).Trans1 = "0"
+        adapter.Update(sites)
+        Dim panel As WhatifAnalysis = OpenPanel()
+        Click(Find(Of RadioButton)(panel, "radRateAnalysis"))
+        Find(Of TextBox)(panel, "txtAdjustA").Text = "10"
+        Find(Of CheckBox)(panel, "cbxAdjA").Checked = True
+        Find(Of CheckBox)(panel, "cbxTransVarRate").Checked = True
+
+        For run As Integer = 1 To 2
+            AnswerMessageBox("", DialogResult.OK)
+            Click(Find(Of Button)(panel, "btnUpdateDemand"))
+        Next
+
+        Assert.That(ReadSite(dc)("Trans1").ToString.Trim, [Is].EqualTo("0"))
+    End Sub
+
     <Test>
     Public Sub MoveDemand_AtoB_OnlyTheHighlightedSite()
         Dim moved As Integer = StoreSite("Cust 1", 33, "120", "")
