@@ -127,6 +127,15 @@ Public Class WhatifTests
         Assert.That(Find(Of Button)(panel, "btnUndo").Enabled, [Is].False)
     End Sub
 
+    <Test>
+    Public Sub EOQOption_ShowsTheEOQView()
+        Dim panel As WhatifAnalysis = OpenPanel()
+
+        Click(Find(Of RadioButton)(panel, "radEOQ"))
+
+        Assert.That(Find(Of Label)(panel, "lblAdjustment").Text, [Is].EqualTo("Inventory - Economic Order Quantity"))
+    End Sub
+
     ' Lat/long, dates, times and stop type go to the highlighted stop only; a stop that already
     ' has coordinates is overwritten after the question is answered Yes.
     <Test>
