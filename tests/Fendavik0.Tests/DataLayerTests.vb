@@ -83,6 +83,25 @@ Public Class DataLayerTests
         Assert.That(opened.Select(Function(r) r.SiteName).ToArray(), [Is].EqualTo({"Dallas DC"}))
     End Sub
 
+    <Test>
+    Public Sub Project_SavedOnADayMonthMachine_KeepsTheGeocodeDatabase()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        AnswerMessageBoxes(DialogResult.OK)
+        Try
+            Dim id As Integer = StoreUser("tester", "secret", Today.AddDays(-1))
+            Dim sites As New Database1DataSet.SiteLocationDataTable
+            AddSite(sites, id, "Leeds DC", "Leeds", "YK", "LS1 4AP")
+            Call New SiteLocationTableAdapter().Update(sites)
+            Assert.That(CallModule("ExportLSData", id, "tester", "secret", Path.Combine(work, "Test.per"), "ZipLoc5.xml"), [Is].True)
+            Dim args() As Object = {0, Path.Combine(work, "Test.per"), "tester", "", "", 0, False, False, ""}
+            Assert.That(CallModule("ImportLSData", args), [Is].EqualTo(id))
+            Assert.That(args(8), [Is].EqualTo("USA ZipCodes Database"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
     ' A new, empty database Database1.db in a folder of its own.
     Private Sub UseDatabase(folder As String)
         AppDomain.CurrentDomain.SetData("DataDirectory", Directory.CreateDirectory(Path.Combine(work, folder)).FullName)
