@@ -35,6 +35,26 @@ Public Class RatesDistanceTests
     End Sub
 
     <Test>
+    Public Sub Rates_ImportSheet_RowWithAnEmptyModeCell_IsStored()
+        Start(16, 32)
+        Dim sheet As New GarlaNex_Excel_Data_RatesDataSet.Sheet1DataTable
+        Dim r As System.Data.DataRow = sheet.NewRow()
+        For Each c As System.Data.DataColumn In sheet.Columns
+            r(c) = "1"
+        Next
+        r("SiteName") = "Dayton lane" : r("City") = "Dayton" : r("State") = "OH" : r("Mode") = DBNull.Value
+        sheet.Rows.Add(r)
+        Dim file As String = Path.Combine(work, "rates.xml")
+        sheet.WriteXml(file)
+
+        Answer(file)
+        Item("RateDataLTLTLToolStripMenuItem").PerformClick()
+
+        Dim rates As New Database1DataSet.RatesDataTable
+        Assert.That(New RatesTableAdapter().Fill(rates), [Is].EqualTo(1))
+    End Sub
+
+    <Test>
     Public Sub Geocode_Activate5Digit_ImportsTheZipCodesGeocodingThenUses()
         Start(16, 32)
         WriteZips("ZipLoc5.xml", "39.7589", "-84.1916")
