@@ -18,16 +18,7 @@ Public Class SiteCountSweepTests
 
         Dim main As New frmMainForm
         Try
-            main.Show()
-            Application.DoEvents()
-            ' Svc Info Only: the sweep keeps the cheapest count that meets the service target.
-            Ctl(Of RadioButton)(main, "radSvcInfoOnly").PerformClick()
-            Ctl(Of TextBox)(main, "txtNumberSites").Text = ""
-            AnswerMessageBoxes(DialogResult.Yes, 200)
-            Ctl(Of ToolStripButton)(main, "tsbDistributionOptimization").PerformClick()
-            Application.DoEvents()
-
-            Dim list As SiteList = Ctl(Of SiteList)(main, "objSiteList")
+            Dim list As SiteList = RunSvcInfoOnlySweep(main)
             Dim chosen = Ctl(Of ListBox)(list, "lstSites").SelectedItems.Cast(Of Sites).Select(Function(s) s.SiteName)
             Assert.That(chosen, [Is].EquivalentTo({"Dallas DC", "Chicago DC"}))
             Assert.That(Ctl(Of Control)(list, "txtTotals").Text, Does.StartWith("- Total -  2 DCs, 4 customers"))
@@ -38,6 +29,18 @@ Public Class SiteCountSweepTests
         End Try
     End Sub
 
+    ' Svc Info Only with a blank count: the sweep keeps the cheapest count that meets the service target.
+    Private Function RunSvcInfoOnlySweep(main As frmMainForm) As SiteList
+        main.Show()
+        Application.DoEvents()
+        Ctl(Of RadioButton)(main, "radSvcInfoOnly").PerformClick()
+        Ctl(Of TextBox)(main, "txtNumberSites").Text = ""
+        AnswerMessageBoxes(DialogResult.Yes, 200)
+        Ctl(Of ToolStripButton)(main, "tsbDistributionOptimization").PerformClick()
+        Application.DoEvents()
+        Return Ctl(Of SiteList)(main, "objSiteList")
+    End Function
+
     <Test>
     Public Sub BlankNumberOfSites_SvcInfoOnly_CheapestAtTheLastCount_IsShown()
         ' Customers beside each of the three DCs: three DCs, the sweep's last count, cost least.
@@ -47,15 +50,7 @@ Public Class SiteCountSweepTests
 
         Dim main As New frmMainForm
         Try
-            main.Show()
-            Application.DoEvents()
-            Ctl(Of RadioButton)(main, "radSvcInfoOnly").PerformClick()
-            Ctl(Of TextBox)(main, "txtNumberSites").Text = ""
-            AnswerMessageBoxes(DialogResult.Yes, 200)
-            Ctl(Of ToolStripButton)(main, "tsbDistributionOptimization").PerformClick()
-            Application.DoEvents()
-
-            Dim list As SiteList = Ctl(Of SiteList)(main, "objSiteList")
+            Dim list As SiteList = RunSvcInfoOnlySweep(main)
             Assert.That(Ctl(Of Control)(list, "txtTotals").Text, Does.StartWith("- Total -  3 DCs, 5 customers"))
         Finally
             main.Dispose()
