@@ -67,7 +67,7 @@ Partial Public Class WhatifAnalysis
         strBrowserCall = "https://maps.googleapis.com/maps/api/geocode/json?address=1600+Amphitheatre+Parkway,+Mountain+View,+CA&key=YOUR_GOOGLE_API_KEY"
 
         strAddress = strGoogleGeocodeCallReturn         'Geocode Data base
-        strAddress = strBrowserCall
+        strBrowserCall = strAddress
 
         ' Copying a template and then deleting it leaves a fresh MapFile.html holding only the
         ' URL. Append mode adds nothing, because the file was just deleted. If no source file
@@ -412,8 +412,8 @@ Partial Public Class WhatifAnalysis
 
                 Loop
                 'Compile data for each stop
-                If strLatitude(intStopCounter) <> "" And strLongitude(intStopCounter) <> "" Then
-                    If strLatitude(intStopCounter) = "" Or String.IsNullOrEmpty(strLatitude(intStopCounter)) Then
+                If (strLatitude(intStopCounter) <> "" And strLongitude(intStopCounter) <> "") Or intClosingBracketPosition >= 0 Then
+                    If strLatitude(intStopCounter) = "" Or String.IsNullOrEmpty(strLongitude(intStopCounter)) Then
 
                         If intStopCounter = 1 Then
                             GeoCodeText(1) = "NO_MATCH"
@@ -561,8 +561,8 @@ Partial Public Class WhatifAnalysis
                         ' Exact, case-sensitive comparison against either the short or the long
                         ' address from the reply. The first stop that matches supplies the
                         ' coordinates.
-                        If Row.Address = strAddress(intGeocodeIndex) Or Row.Address = strLongAddress(intGeocodeIndex) Or
-                                Row.AddSiteName4 = strAddress(intGeocodeIndex) Or Row.AddSiteName4 = strLongAddress(intGeocodeIndex) Then
+                        If Row.Address <> "" And (Row.Address = strAddress(intGeocodeIndex) Or Row.Address = strLongAddress(intGeocodeIndex)) Or
+                                Row.AddSiteName4 <> "" And (Row.AddSiteName4 = strAddress(intGeocodeIndex) Or Row.AddSiteName4 = strLongAddress(intGeocodeIndex)) Then
                             strCount(i, 0) = "Match"
                             Row.Latitude = strLatitude(intGeocodeIndex)
                             Row.Longitude = strLongitude(intGeocodeIndex)
@@ -577,6 +577,7 @@ Partial Public Class WhatifAnalysis
                         ' Retries with the first direction word found removed, checked in the
                         ' order S, South, E, East, N, North, W, West. For example, "12 N Main St"
                         ' becomes "12" & " " & "Main St" = "12 Main St".
+                        strSearch = ""
                         If Not String.IsNullOrEmpty(Row.AddSiteName4) Then
                             If (Row.AddSiteName4.Contains(" S ")) Then
                                 strSearch = Row.AddSiteName4.Remove(Row.AddSiteName4.IndexOf(" S "))
@@ -608,7 +609,7 @@ Partial Public Class WhatifAnalysis
 
                         'Obtain geocode data from Google matching shortened strStreetAddress
                         For intGeocodeIndex = 1 To intStopCount
-                            If strSearch = strAddress(intGeocodeIndex) Or strSearch = strLongAddress(intGeocodeIndex) Then
+                            If strSearch <> "" And (strSearch = strAddress(intGeocodeIndex) Or strSearch = strLongAddress(intGeocodeIndex)) Then
                                 strCount(i, 0) = "Match"
                                 Row.Latitude = strLatitude(intGeocodeIndex)
                                 Row.Longitude = strLongitude(intGeocodeIndex)
