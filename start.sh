@@ -71,8 +71,8 @@ case "$name" in
     for d in "$lit" 'c:/Program Files/Logix9.0'; do
       install -m 755 "$tm/TaskMonitor.exe" "$d/Task Monitor.exe"; ln -sfn "$tm/Charting.Stub.dll" "$d/Charting.Stub.dll"
     done
-    # Map seeds: the map job writes c:/LSTemp/MapFile.html and MapPoint.txt only when its seed is in
-    # "C:/Program Files (x86)/Logix9.0/Data/". Reports open in "Notepad.exe" (the stand-in, on PATH).
+    # Map seeds: the install's templates of c:/LSTemp/MapFile.html and MapPoint.txt, which the map job
+    # copies from "C:/Program Files (x86)/Logix9.0/Data/" before it writes them. Reports open in "Notepad.exe" (the stand-in, on PATH).
     mkdir -p "$wif/Data" bin; for n in MapFile.html MapPoint.txt; do ln -sfn "$root/$src/Data/$n" "$wif/Data/$n"; done
     # The What-if map clicks test "<x86 root>/Data\<file>" for ZipLoc5.xml (US) and EUROPE_Geocodes.xml;
     # ReadXml then opens that name with "\" for "/", a literal file name in this folder.

@@ -2241,10 +2241,8 @@ compare_site1:
                 lblTargetStop.Text = "Carrier?"
             End If
         End If
-        ' Both files are written only where one already exists: the output file itself, or a
-        ' template in one of the install folders. The template is copied and deleted straight
-        ' away, so only its presence matters. If none exists, nothing is written, and any
-        ' exception here is swallowed.
+        ' Both files are written fresh. Where the output file or a template in one of the install
+        ' folders exists, it is copied or deleted first. Any exception here is swallowed.
         Try
             DisplayLocation = LSFileFolder & "MapFile.html"
             With My.Computer.FileSystem
@@ -2262,6 +2260,8 @@ compare_site1:
                 ElseIf .FileExists(strInstallFolder & "Data/Mapfile.html") Then
                     .CopyFile(strInstallFolder & "Data/MapFile.html", DisplayLocation)
                     .DeleteFile(DisplayLocation)
+                    .WriteAllText(DisplayLocation, mapping, True)
+                Else
                     .WriteAllText(DisplayLocation, mapping, True)
                 End If
             End With
@@ -2282,6 +2282,8 @@ compare_site1:
                 ElseIf .FileExists(strInstallFolder & "Data/MapPoint.txt") Then
                     .CopyFile(strInstallFolder & "Data/MapPoint.txt", DisplayPoints)
                     .DeleteFile(DisplayPoints)
+                    .WriteAllText(DisplayPoints, MapStringTarget, True)
+                Else
                     .WriteAllText(DisplayPoints, MapStringTarget, True)
                 End If
             End With

@@ -71,7 +71,7 @@ Partial Public Class WhatifAnalysis
 
         ' Copying a template and then deleting it leaves a fresh MapFile.html holding only the
         ' URL. Append mode adds nothing, because the file was just deleted. If no source file
-        ' exists, nothing is written.
+        ' exists, the URL alone makes the new file.
         With My.Computer.FileSystem
             Dim strFileCreate As String = strCurrentFileFolder & "MapFile.html"
 
@@ -89,6 +89,8 @@ Partial Public Class WhatifAnalysis
             ElseIf .FileExists(strInstallFolder & "Data/Mapfile.html") Then
                 .CopyFile(strInstallFolder & "Data/MapFile.html", strFileCreate)
                 .DeleteFile(strFileCreate)
+                .WriteAllText(strFileCreate, strAddress, True)
+            Else
                 .WriteAllText(strFileCreate, strAddress, True)
             End If
 

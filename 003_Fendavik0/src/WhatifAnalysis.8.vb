@@ -198,7 +198,7 @@ Partial Public Class WhatifAnalysis
                             Or GRow.B.Trim.ToLower = tempGeocodingCountry.ToLower And GRow.B <> "" And GRow.B <> "0" _
                             Or GRow.D.Trim.ToLower = tempGeocodingCountry.ToLower And GRow.D <> "" And GRow.D <> "0" _
                             Or GRow.E.Trim.ToLower = tempGeocodingCountry.ToLower And GRow.E <> "" And GRow.E <> "0") _
-                       Or tempGeocodingCity = "" And tempGeocodingState = "" And (GRow.E.Trim.ToLower = tempGeocodingState.ToLower _
+                       Or tempGeocodingCity = "" And tempGeocodingState = "" And (GRow.E.Trim.ToLower = tempGeocodingState.ToLower And GRow.E <> "" And GRow.E <> "0" _
                             Or GRow.B.Trim.ToLower = tempGeocodingCountry.ToLower And GRow.B <> "" And GRow.B <> "0" _
                             Or GRow.D.Trim.ToLower = tempGeocodingCountry.ToLower And GRow.D <> "" And GRow.D <> "0" _
                             Or GRow.E.Trim.ToLower = tempGeocodingCountry.ToLower And GRow.E <> "" And GRow.E <> "0") _
@@ -382,8 +382,8 @@ Partial Public Class WhatifAnalysis
                         .DeleteFile(LS_RIFile)
                         .WriteAllText(LS_RIFile, mGridMapData, bDefault)
                     ' The copied template is deleted at once, so each path ends with a file
-                    ' holding only the generated page. If no file or template exists, nothing is
-                    ' written, but the launch below still runs.
+                    ' holding only the generated page. If no file or template exists, the page
+                    ' alone makes the new file.
                     ElseIf .FileExists("C:/Program Files (x86)/Lanlerix" & FilePathFolder & "Data/MapFile.html") Then
                         .CopyFile("C:/Program Files (x86)/Lanlerix" & FilePathFolder & "Data/MapFile.html", LS_RIFile)
                         .DeleteFile(LS_RIFile)
@@ -395,6 +395,8 @@ Partial Public Class WhatifAnalysis
                     ElseIf .FileExists(strInstallFolder & "Data/MapFile.html") Then
                         .CopyFile(strInstallFolder & "Data/MapFile.html", LS_RIFile)
                         .DeleteFile(LS_RIFile)
+                        .WriteAllText(LS_RIFile, mGridMapData, bDefault)
+                    Else
                         .WriteAllText(LS_RIFile, mGridMapData, bDefault)
                     End If
                 End With

@@ -2412,10 +2412,9 @@ Partial Public Class frmMainForm
             Try
                 With My.Computer.FileSystem
                     Try
-                        ' The page is written only when MapFile.html already exists or a template
-                        ' is found under one of the install folders. The template is copied in and
-                        ' then deleted, so only its presence matters. If nothing is found, nothing
-                        ' is written, and errors in this block are ignored.
+                        ' The page is written fresh. Where MapFile.html or a template under one of the
+                        ' install folders exists, it is copied or deleted first. Errors in this block
+                        ' are ignored.
                         If .FileExists(MapFileName) Then
                             .DeleteFile(MapFileName)
                             ' The file was just deleted, so the append writes a fresh file.
@@ -2432,11 +2431,13 @@ Partial Public Class frmMainForm
                             .CopyFile(strInstallFolder & "Data/MapFile.html", MapFileName)
                             .DeleteFile(MapFileName)
                             .WriteAllText(MapFileName, Webpage, True)
+                        Else
+                            .WriteAllText(MapFileName, Webpage, True)
                         End If
                     Catch ex As Exception
                     End Try
                 End With
-                ' The site list follows the same existence rule. Errors here are not ignored: they
+                ' The site list is written the same way. Errors here are not ignored: they
                 ' reach the outer handler, which shows the map error message.
                 MapPointFileName = LSFileFolder & "MapPoint.txt"
                 With My.Computer.FileSystem
@@ -2454,6 +2455,8 @@ Partial Public Class frmMainForm
                     ElseIf .FileExists(strInstallFolder & "Data/MapPoint.txt") Then
                         .CopyFile(strInstallFolder & "Data/MapPoint.txt", MapPointFileName)
                         .DeleteFile(MapPointFileName)
+                        .WriteAllText(MapPointFileName, MapSheet, True)
+                    Else
                         .WriteAllText(MapPointFileName, MapSheet, True)
                     End If
                 End With

@@ -61,7 +61,7 @@ Public Class ReportsMapsTests
 
     <Test>
     Public Sub Maps_AfterARun_PageAndMapPointHoldEverySiteWithItsDC()
-        ' The map job writes its files only where a seed page and sheet sit in the install folder.
+        ' A seed page and sheet sit in the install folder, as start.sh links them.
         Dim seeds As String = Path.Combine(work, "C:/Program Files (x86)/Logix9.0/Data")
         Directory.CreateDirectory(seeds)
         File.WriteAllText(Path.Combine(seeds, "MapFile.html"), "<html></html>")
