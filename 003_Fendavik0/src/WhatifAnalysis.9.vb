@@ -219,7 +219,7 @@ Partial Public Class WhatifAnalysis
         End With
 
         'Map the buttons to an event handler
-        AddHandler btnSave.Click, AddressOf ButtonClickedHandler
+        AddHandler btnSave.Click, AddressOf tempClickedHandler
         AddHandler btnCancel.Click, AddressOf ButtonClickedHandler
     End Sub
     Public Sub RemoveButtons()
