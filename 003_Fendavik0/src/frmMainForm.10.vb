@@ -149,7 +149,7 @@ Partial Public Class frmMainForm
                                     ' ratio is MilesPerDay per drive hour. For example,
                                     ' MilesPerDay 500 with "10:00" gives 500 / 10 = 50, which is
                                     ' within 55, so one full day's travel is used.
-                                    If ((MilesPerDay / (mSrvMiles / 60)) <= 55) Then
+                                    If MilesPerDay <> 0 AndAlso ((MilesPerDay / (mSrvMiles / 60)) <= 55) Then
                                         'Use one days travel
                                         mMaxDriveHours = Convert.ToInt32(mSrvMiles / 60)
                                         mSrvMiles = MilesPerDay
@@ -507,6 +507,7 @@ Partial Public Class frmMainForm
         ' runs.
         If Not objSiteDetails Is Nothing Then
             Me.pnlMain.Controls.Remove(objSiteDetails)
+            objSiteDetails.Dispose()
             objSiteDetails = Nothing
         End If
 
@@ -537,6 +538,7 @@ Partial Public Class frmMainForm
             'SHOW PICTURE
             If lblShow_DesignCenter = "Sourcing" Then
                 strfile = "DC Capacity Limits_OFF.png"
+                Dim oldImage As Image = pnlLogixDesign_Simulation.BackgroundImage
                 ' The image is looked up under the 32-bit path, then the 64-bit path, then
                 ' FilePath. If none exists, the panel background is left as it is.
                 If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) = True Then
@@ -546,6 +548,7 @@ Partial Public Class frmMainForm
                 ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) = True Then
                     pnlLogixDesign_Simulation.BackgroundImage = Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
                 End If
+                If oldImage IsNot Nothing AndAlso oldImage IsNot pnlLogixDesign_Simulation.BackgroundImage Then oldImage.Dispose()
             End If
         ElseIf cbxCapLimits.Checked Then
             CapLimitsOn = True
@@ -562,6 +565,7 @@ Partial Public Class frmMainForm
             'SHOW PICTURE
             If lblShow_DesignCenter = "Sourcing" Then
                 strfile = "DC Capacity Limits_ON.png"
+                Dim oldImage As Image = pnlLogixDesign_Simulation.BackgroundImage
                 If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) = True Then
                     pnlLogixDesign_Simulation.BackgroundImage = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) = True Then
@@ -569,6 +573,7 @@ Partial Public Class frmMainForm
                 ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) = True Then
                     pnlLogixDesign_Simulation.BackgroundImage = Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
                 End If
+                If oldImage IsNot Nothing AndAlso oldImage IsNot pnlLogixDesign_Simulation.BackgroundImage Then oldImage.Dispose()
             End If
         End If
         If cbxCapLimits.Checked Then
@@ -585,20 +590,20 @@ Partial Public Class frmMainForm
         ' If chain acts only on whichever radio is checked now.
         If rad0_Overload.Checked Then
             'Logix Default is 0-10% Capacity Window
-            CapLimitOverload = 0
             Me.tbxCapOverload.Text = "User Defined %"
+            CapLimitOverload = 0
 
         ElseIf rad10_Overload.Checked Then
             'Logix is allowed to "Try" to exceed usable capacity by 10%
             'e.g. if DC has 1000 usuable capacity we can exceed it by 10%
-            CapLimitOverload = 10
             Me.tbxCapOverload.Text = "User Defined %"
+            CapLimitOverload = 10
 
         ElseIf rad20_Overload.Checked Then
             'Logix is allowed to "Try" to exceed usable capacity by 20%
             'e.g. if DC has 1000 usuable capacity we can exceed it by 20%
-            CapLimitOverload = 20
             Me.tbxCapOverload.Text = "User Defined %"
+            CapLimitOverload = 20
 
         ElseIf rad_CapLimit.Checked Then
             ' Clearing the box raises tbxCapOverload.TextChanged, and the empty text sets

@@ -143,7 +143,7 @@ Partial Public Class frmMainForm
                         ' 600 minutes and 500 / 10 = 50, so mMaxDriveHours = 10 and the radius is
                         ' 500. "2:30" is 150 minutes and 500 / 2.5 = 200, so the radius is 150 *
                         ' 500 / 10 / 60 = 125 miles.
-                        If (MilesPerDay / (mSrvMiles / 60)) <= 55 Then
+                        If MilesPerDay <> 0 AndAlso (MilesPerDay / (mSrvMiles / 60)) <= 55 Then
                             mMaxDriveHours = CInt(mSrvMiles / 60)
                             mSrvMiles = MilesPerDay
                         Else

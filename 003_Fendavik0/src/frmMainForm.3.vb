@@ -576,7 +576,7 @@ Partial Public Class frmMainForm
                             ' MilesPerDay 500 and "10:00", 500/10 = 50, which is within 55, so the
                             ' time becomes the drive-hour limit and a full day's miles become the
                             ' radius.
-                            If (MilesPerDay / (mSrvMiles / 60)) <= 55 Then
+                            If MilesPerDay <> 0 AndAlso (MilesPerDay / (mSrvMiles / 60)) <= 55 Then
 
                                 mMaxDriveHours = mSrvMiles / 60
                                 mSrvMiles = MilesPerDay

@@ -666,7 +666,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
                                 If mSrvMiles > 0 Then
 
                                     'Convert number of hours to miles
-                                    If MilesPerDay / (mSrvMiles / 60) <= 55 Then
+                                    If MilesPerDay <> 0 AndAlso MilesPerDay / (mSrvMiles / 60) <= 55 Then
                                         mMaxDriveHours = mSrvMiles / 60
                                         mSrvMiles = MilesPerDay
                                     Else
@@ -1312,7 +1312,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
                                 If mSrvMiles > 0 Then
 
                                     'Convert number of hours to miles
-                                    If MilesPerDay / (mSrvMiles / 60) <= 55 Then
+                                    If MilesPerDay <> 0 AndAlso MilesPerDay / (mSrvMiles / 60) <= 55 Then
                                         mMaxDriveHours = mSrvMiles / 60
                                         mSrvMiles = MilesPerDay
                                     Else
@@ -1863,7 +1863,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
                                     If mSrvMiles > 0 Then
 
                                         'Convert number of hours to miles
-                                        If MilesPerDay / (mSrvMiles / 60) <= 55 Then
+                                        If MilesPerDay <> 0 AndAlso MilesPerDay / (mSrvMiles / 60) <= 55 Then
                                             mMaxDriveHours = mSrvMiles / 60
                                             mSrvMiles = MilesPerDay
                                         Else
