@@ -595,7 +595,7 @@ Partial Public Class frmMainForm
                 start.WindowStyle = ProcessWindowStyle.Normal
                 start.ErrorDialog = False
                 start.FileName = M
-                start.UseShellExecute = False
+                start.UseShellExecute = M.EndsWith(".lnk")
                 Process.Start(start)
                 tsCurrentSolutionText("Msg", "                                                  Msg:  " & "TASK MONITOR is currently ON.")
             End If
