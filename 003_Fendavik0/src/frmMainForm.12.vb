@@ -490,6 +490,30 @@ Partial Public Class frmMainForm
                                         a.NewSiteName = "0"
                                         lngCnt += 1
                                     End If
+                                ElseIf _SiteCategories = 16 Or _SiteCategories = 17 Then
+                                    If strLocked = "L" Then
+                                        If a.LSZipLocID <= 100 Then
+                                            a.LSZipLocID = a.LSZipLocID + 100
+                                            lngCnt += 1
+                                        End If
+                                    Else
+                                        If a.LSZipLocID > 100 Then
+                                            a.LSZipLocID = a.LSZipLocID - 100
+                                            lngCnt += 1
+                                        End If
+                                    End If
+                                ElseIf _SiteCategories = 2 Or _SiteCategories = 3 Then
+                                    If strLocked = "L" Then
+                                        If a.LSZipLocID <= 100 Then
+                                            a.LSZipLocID = a.LSZipLocID + 100
+                                            lngCnt += 1
+                                        End If
+                                    Else
+                                        If a.LSZipLocID > 100 Then
+                                            a.LSZipLocID = a.LSZipLocID - 100
+                                            lngCnt += 1
+                                        End If
+                                    End If
                                 End If
                             End If
                             ' Stopping at the first ID past lngPnt2 assumes the table was filled
@@ -533,7 +557,7 @@ Partial Public Class frmMainForm
                                 End If
 
                             End If
-                            If intPointChosenB4 < lngPnt2 Then Exit For
+                            If intPointChosenB4 > lngPnt Then Exit For
                         End If
                     Next
                     SiteLocationAdapter2nd.Update(SiteLocationTable2nd)
