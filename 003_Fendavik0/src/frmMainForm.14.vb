@@ -155,7 +155,7 @@ Partial Public Class frmMainForm
                                 End If
                             End If
 
-                            If mNewID < mSiteNameHigh Then Exit For
+                            If mNewID > mSiteNameLow Then Exit For
                         End If
                     Next
                     dta0.Update(objData0)
