@@ -128,7 +128,7 @@ Partial Public Class frmMainForm
 
         Try
             If Not objSiteList Is Nothing Then
-                If objSiteList.AnalyticsScreen.TabCount >= 2 Then
+                If objSiteList.AnalyticsScreen.TabCount >= 3 Then
                     ' SelectTab takes a zero-based index, so 2 is the third tab.
                     objSiteList.AnalyticsScreen.SelectTab(2)
                 Else
@@ -403,6 +403,7 @@ Partial Public Class frmMainForm
 
             ' The paths are tried in order: 32-bit, then 64-bit, then FilePath. The first one that
             ' has the file wins. If none has it, the background stays unchanged.
+            Dim oldBackground As Image = pnlLogixDesign_Analytics.BackgroundImage
             If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
                 pnlLogixDesign_Analytics.BackgroundImage = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
@@ -410,6 +411,7 @@ Partial Public Class frmMainForm
             ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
                 pnlLogixDesign_Analytics.BackgroundImage = Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
             End If
+            DisposeReplacedImage(oldBackground, pnlLogixDesign_Analytics.BackgroundImage)
 
         End If
     End Sub
@@ -490,6 +492,10 @@ Partial Public Class frmMainForm
         ' from it. In heat-map mode the probe is Large-Heat-Map-Copy.png, so the three per-size
         ' files must sit in the same Data\Markers folder or Image.FromFile throws. If no folder
         ' has strfile, all four images stay as they were.
+        Dim oldCustomers As Image = pbCustomers.Image
+        Dim oldSmall As Image = pbxSmall.Image
+        Dim oldMedium As Image = pbxMedium.Image
+        Dim oldLarge As Image = pbxLarge.Image
         If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
             pbCustomers.Image = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile_LargeIcon)
             pbxSmall.Image = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile_SmallIcon)
@@ -505,6 +511,16 @@ Partial Public Class frmMainForm
             pbxSmall.Image = Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile_SmallIcon)
             pbxMedium.Image = Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile_MedIcon)
             pbxLarge.Image = Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile_LargeIcon)
+        End If
+        DisposeReplacedImage(oldCustomers, pbCustomers.Image)
+        DisposeReplacedImage(oldSmall, pbxSmall.Image)
+        DisposeReplacedImage(oldMedium, pbxMedium.Image)
+        DisposeReplacedImage(oldLarge, pbxLarge.Image)
+    End Sub
+
+    Private Sub DisposeReplacedImage(ByVal oldImage As Image, ByVal newImage As Image)
+        If oldImage IsNot Nothing AndAlso oldImage IsNot newImage Then
+            oldImage.Dispose()
         End If
     End Sub
 
