@@ -253,7 +253,7 @@ Partial Public Class frmMainForm
                                                And currentSite._Region.ToLower <> "all" Then intRegionSuppliers += 1
             End If
 
-            If SiteRowID >= 4 Or SiteRowID <= 15 And Me.mDeselected = False Then
+            If SiteRowID >= 4 And SiteRowID <= 15 And Me.mDeselected = False Then
                 If currentSite._Region <> "" And currentSite._Region <> "0" And currentSite._Region <> "*" _
                                                And currentSite._Region.ToLower <> "all" Then IntRegionPorts += 1
             End If
@@ -602,9 +602,9 @@ Partial Public Class frmMainForm
                                     ClosestSiteID += 1
                                     If ClosestSiteID > candSite Then Exit For
                                     SiteRowID = ReadSiteCategory(TestedSite.SiteCategories, "SiteCategories")
-                                    If (SiteRowID = 16 Or SiteRowID = 17 And Me.mDeselected = False) And
-                                        (CDec(FindSite.Latitude.Trim) <= CDec(WkLatMax) + NewMinLaunchCandLatlng And CDec(FindSite.Latitude.Trim) >= CDec(WkLatMin) - NewMinLaunchCandLatlng And
-                                        (CDec(FindSite.Longitude.Trim) <= CDec(WkLongMax) + NewMinLaunchCandLatlng And CDec(FindSite.Longitude.Trim) >= CDec(WkLongMin) - NewMinLaunchCandLatlng)) Then
+                                    If (SiteRowID = 16 Or SiteRowID = 17 And Me.mDeselected = False) AndAlso
+                                        (CDec(TestedSite.Latitude.Trim) <= CDec(WkLatMax) + NewMinLaunchCandLatlng And CDec(TestedSite.Latitude.Trim) >= CDec(WkLatMin) - NewMinLaunchCandLatlng And
+                                        (CDec(TestedSite.Longitude.Trim) <= CDec(WkLongMax) + NewMinLaunchCandLatlng And CDec(TestedSite.Longitude.Trim) >= CDec(WkLongMin) - NewMinLaunchCandLatlng)) Then
                                         x += 1
                                         CurrMinCandLg = CDec(Distance(0, 0, TestedSite.Latitude, TestedSite.Longitude, FindSite.Latitude, FindSite.Longitude))
                                         If CurrMinCandLg < LowestDist Then
