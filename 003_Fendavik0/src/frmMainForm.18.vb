@@ -84,7 +84,7 @@ Partial Public Class frmMainForm
                     lstbxMasterData.Items.Add((Lp2.ToString & " ... CurrentRow.SiteName = " & CurrentRow.SiteName).PadRight(60) & _
                                               "  Category = " & CurrentRow.SiteCategories.ToString)
                 Next
-                lstbxMasterData.Items.Add(vbCrLf & "Begin PreSort" & vbCrLf)
+                lstbxMasterData.Items.Add(vbCrLf & "End PreSort" & vbCrLf)
             End If
         End If
 
