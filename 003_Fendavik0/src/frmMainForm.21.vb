@@ -19,10 +19,10 @@ Partial Public Class frmMainForm
 
     Friend Function WebHeaderInsert() As String
 
-        Dim LatMin As String = objSiteList.LatMin
-        Dim LatMax As String = objSiteList.LatMax
-        Dim LongMin As String = objSiteList.LongMin
-        Dim LongMax As String = objSiteList.LongMax
+        Dim LatMin As String = If(IsNothing(objSiteList), Nothing, objSiteList.LatMin)
+        Dim LatMax As String = If(IsNothing(objSiteList), Nothing, objSiteList.LatMax)
+        Dim LongMin As String = If(IsNothing(objSiteList), Nothing, objSiteList.LongMin)
+        Dim LongMax As String = If(IsNothing(objSiteList), Nothing, objSiteList.LongMax)
 
         Dim CenterLat As Decimal
         Dim CenterLong As Decimal
@@ -44,9 +44,9 @@ Partial Public Class frmMainForm
         ElseIf Not IsNothing(objSiteList.SelectedLat) And objSiteList.SelectedLat <> "" And objSiteList.SelectedLat <> "0" And (Not IsNothing(objSiteList.SelectedLat) And objSiteList.Selectedlong <> "" And objSiteList.Selectedlong <> "0") Then
             CenterLat = CDec(objSiteList.SelectedLat)
             CenterLong = CDec(objSiteList.Selectedlong)
-            ' The raw box text is used here. Zoom 3, which is also the fallback above, is raised
+            ' The checked zoom from above is used here. Zoom 3, which is also the fallback above, is raised
             ' to 9 so a single site is shown close up.
-            If txtZoom.Text <> "3" Then
+            If CenterZoom <> "3" Then
                 CenterZoom = txtZoom.Text
             Else
                 CenterZoom = "9"
@@ -97,7 +97,7 @@ Partial Public Class frmMainForm
         "  var mapOptions = {" & vbCrLf & _
         "    zoom: " & CenterZoom & "," & vbCrLf & _
         "    scaleControl: true," & vbCrLf & _
-        "    center: new google.maps.LatLng(" & CenterLat & "," & CenterLong & ")" & vbCrLf & _
+        "    center: new google.maps.LatLng(" & CenterLat.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & CenterLong.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")" & vbCrLf & _
         "    };" & vbCrLf & _
         "  map = new google.maps.Map(document.getElementById(""map-canvas"")," & vbCrLf & _
         "    mapOptions);" & vbCrLf & _
