@@ -240,7 +240,7 @@ Partial Public Class frmMainForm
             ElseIf My.Computer.FileSystem.FileExists(strInstallFolder & "Data/Markers/" & WebColor) Then
                 Color = strInstallFolder & "Data/Markers/"
             Else
-                Color = "http://google.com/mapfiles/kml/paddle"
+                Color = "http://google.com/mapfiles/kml/paddle/"
             End If
             If radSmallIcons.Checked Then
                 IconSize = "25"
@@ -346,7 +346,7 @@ Partial Public Class frmMainForm
             ElseIf My.Computer.FileSystem.FileExists(strInstallFolder & "Data/Markers/" & WebColor) Then
                 Color = strInstallFolder & "Data/Markers/"
             Else
-                Color = "http://google.com/mapfiles/kml/paddle"
+                Color = "http://google.com/mapfiles/kml/paddle/"
             End If
         End If
 

@@ -180,7 +180,7 @@ Partial Public Class frmMainForm
 
         Dim WebText1 As String
         WebText1 = "// Add Selected location on the map" & vbCrLf & _
-                       " var imageSelected = new google.maps.MarkerImage(""" & ImagePath & "Selected_Red.png" & """, null, null, null, new google.maps.Size(60,60));" & vbCrLf
+                       " var imageSelected = new google.maps.MarkerImage(""" & ImagePath & WebColor & ".png" & """, null, null, null, new google.maps.Size(60,60));" & vbCrLf
         Return WebText1
     End Function
     ''' <summary>
@@ -249,7 +249,7 @@ Partial Public Class frmMainForm
                             Sourcepng = "Italy_Port.png"
                             ImageSize = "40"
                         ElseIf Source_Country = "JPN" Or Source_Country.ToLower = "japan" Or Source_Country = "JP" Then
-                            Sourcepng = "Japan_Port.jpb"
+                            Sourcepng = "Japan_Port.png"
                             ImageSize = "40"
                         ElseIf Source_Country = "NL" Or Source_Country.ToLower = "netherlands" Or Source_Country = "NLD" Then
                             Sourcepng = "Netherlands_Port.png"
@@ -341,7 +341,7 @@ Partial Public Class frmMainForm
             ElseIf My.Computer.FileSystem.FileExists(strInstallFolder & "Data/Markers/" & Sourcepng) = True Then
                 sb = strInstallFolder & "Data/Markers/"
             Else
-                sb = "http://google.com/mapfiles/kml/paddle"
+                sb = "http://google.com/mapfiles/kml/paddle/"
             End If
         Else
             sb = "c:/Program Files (x86)/Lanlerix" & FilePathFolder & "Data/Markers/"
