@@ -252,24 +252,24 @@ Partial Public Class frmMainForm
                 fillopacity = "0.12"
                 strokewt = "1.2"
             Else
-                fillopacity = (1.2 / dcCounter)
-                strokewt = (12 / dcCounter)
+                fillopacity = (1.2 / dcCounter).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                strokewt = (12 / dcCounter).ToString(System.Globalization.CultureInfo.InvariantCulture)
             End If
         ElseIf LineWeight.Text = "2" Then
             If dcCounter <= 10 Then
                 fillopacity = "0.08"
                 strokewt = "0.8"
             Else
-                fillopacity = (0.8 / dcCounter)
-                strokewt = (8 / dcCounter)
+                fillopacity = (0.8 / dcCounter).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                strokewt = (8 / dcCounter).ToString(System.Globalization.CultureInfo.InvariantCulture)
             End If
         Else
             If dcCounter <= 10 Then
                 fillopacity = "0.15"
                 strokewt = "1.5"
             Else
-                fillopacity = (1.5 / dcCounter)
-                strokewt = (15 / dcCounter)
+                fillopacity = (1.5 / dcCounter).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                strokewt = (15 / dcCounter).ToString(System.Globalization.CultureInfo.InvariantCulture)
             End If
         End If
         ' Stroke is always grey. Odd palettes 1 to 9 fill red, even 2 to 8 fill blue, and anything
