@@ -890,7 +890,7 @@ Partial Public Class frmMainForm
                                             Next
                                         End If
                                     End If
-                                ElseIf SiteCategory = 17 And cbxMapDisplay.SelectedIndices.Contains(7) Or Not cbxMapDisplay.SelectedIndices.Contains(7) Then
+                                ElseIf SiteCategory = 17 And cbxMapDisplay.GetItemChecked(7) Or Not cbxMapDisplay.GetItemChecked(7) Then
                                     DCLat = DCRow.Latitude
                                     DCLong = DCRow.Longitude
                                     DCCt += 1
@@ -1282,7 +1282,7 @@ Partial Public Class frmMainForm
                                         ' only the route's customers are drawn.
                                         If SelectedRoute = "" Then
                                             DCCt += 1
-                                            If SiteCategory = 17 And cbxMapDisplay.SelectedIndices.Contains(7) Or Not cbxMapDisplay.SelectedIndices.Contains(7) Then
+                                            If SiteCategory = 17 And cbxMapDisplay.GetItemChecked(7) Or Not cbxMapDisplay.GetItemChecked(7) Then
                                                 ImageText &= WebOptImageInsert(DCLat, DCLong, DCCt)
                                                 If SiteCategory = 32 Or SiteCategory = 33 Then
                                                     ImageText &= WebInfoWindowInsert("DC", DCCt, DisplayName, DisplayCity, DisplayState, DisplayZip, "999,999,999", "")
@@ -2120,7 +2120,7 @@ Partial Public Class frmMainForm
                         End If
                         If (mCurrentDisplayRegion.Trim = "*" Or mCurrentDisplayRegion.Trim = "" Or DCSite._Region.Trim = "" Or DCSite._Region.Trim = "*" Or DCSite._Region.Trim.ToLower = "all" Or (mCurrentDisplayRegion.Contains("*") And DCSite._Region.Trim.TrimEnd("*"c).StartsWith(mCurrentDisplayRegion.Trim.TrimEnd("*"c)) Or DCSite._Region.Trim = mCurrentDisplayRegion.Trim Or DCSite._Region.Contains("*") And DCSite._Region.Trim <> "*" And mCurrentDisplayRegion.TrimEnd("*"c).StartsWith(DCSite._Region.TrimEnd("*"c)) Or mCurrentDisplayRegion.Trim.StartsWith("*") And DCSite._Region.Trim.Contains(mCurrentDisplayRegion.Trim.TrimStart("*"c)))) And (mradBoundaryNone Or mradBoundaryOn And InBoundary = 1) AndAlso (mCurrentDisplayProduct.Trim = "" Or CDec(DCSite.Quantity1.Trim) > 0 And mCurrentDisplayProduct.Trim.Contains("A") Or CDec(DCSite.Quantity2.Trim) > 0 And mCurrentDisplayProduct.Trim.Contains("B") Or CDec(DCSite.Quantity3.Trim) > 0 And mCurrentDisplayProduct.Trim.Contains("C") Or CDec(DCSite.Quantity4.Trim) > 0 And mCurrentDisplayProduct.Trim.Contains("D") Or CDec(DCSite.Quantity5.Trim) > 0 And mCurrentDisplayProduct.Trim.Contains("E")) Then
                             DCCt += 1
-                            If SiteCategory = 17 And cbxMapDisplay.SelectedIndices.Contains(7) Or Not cbxMapDisplay.SelectedIndices.Contains(7) Then
+                            If SiteCategory = 17 And cbxMapDisplay.GetItemChecked(7) Or Not cbxMapDisplay.GetItemChecked(7) Then
                                 ImageText &= WebOptImageInsert(DCSite.Latitude, DCSite.Longitude, DCCt)
                                 ImageText &= WebInfoWindowInsert("DC", DCCt, DCSite.SiteName, DCSite.City, DCSite.State, DCSite.ZipCode, DCSite.Address, "")
                                 ' Under mPremiumVersion or mLannoTro 1 or 9, category 17 DCs go
@@ -2235,7 +2235,7 @@ Partial Public Class frmMainForm
                         End If
                         If (mCurrentDisplayRegion.Trim = "*" Or mCurrentDisplayRegion.Trim = "" Or DCSite._Region.Trim = "" Or DCSite._Region.Trim = "*" Or DCSite._Region.Trim.ToLower = "all" Or (mCurrentDisplayRegion.Contains("*") And DCSite._Region.Trim.TrimEnd("*"c).StartsWith(mCurrentDisplayRegion.Trim.TrimEnd("*"c)) Or DCSite._Region.Trim = mCurrentDisplayRegion.Trim Or DCSite._Region.Contains("*") And DCSite._Region.Trim <> "*" And mCurrentDisplayRegion.TrimEnd("*"c).StartsWith(DCSite._Region.TrimEnd("*"c)) Or mCurrentDisplayRegion.Trim.StartsWith("*") And DCSite._Region.Trim.Contains(mCurrentDisplayRegion.Trim.TrimStart("*"c)))) And (mradBoundaryNone Or mradBoundaryOn And InBoundary = 1) AndAlso (mCurrentDisplayProduct.Trim = "" Or CDec(DCSite.Quantity1.Trim) > 0 And mCurrentDisplayProduct.Trim.Contains("A") Or CDec(DCSite.Quantity2.Trim) > 0 And mCurrentDisplayProduct.Trim.Contains("B") Or CDec(DCSite.Quantity3.Trim) > 0 And mCurrentDisplayProduct.Trim.Contains("C") Or CDec(DCSite.Quantity4.Trim) > 0 And mCurrentDisplayProduct.Trim.Contains("D") Or CDec(DCSite.Quantity5.Trim) > 0 And mCurrentDisplayProduct.Trim.Contains("E")) Then
                             DCCt += 1
-                            If SiteCategory = 17 And cbxMapDisplay.SelectedIndices.Contains(7) Or Not cbxMapDisplay.SelectedIndices.Contains(7) Then
+                            If SiteCategory = 17 And cbxMapDisplay.GetItemChecked(7) Or Not cbxMapDisplay.GetItemChecked(7) Then
                                 If SiteCategory = 17 And (mPremiumVersion Or mLannoTro = 1 Or mLannoTro = 9) Then
                                     SelectedDCText &= WebOptImageInsert(DCSite.Latitude, DCSite.Longitude, DCCt)
                                     SelectedDCText &= WebInfoWindowInsert("DC", DCCt, DCSite.SiteName, DCSite.City, DCSite.State, DCSite.ZipCode, DCSite.Address, "")

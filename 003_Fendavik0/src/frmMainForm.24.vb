@@ -41,7 +41,7 @@ Partial Public Class frmMainForm
     ''' </summary>
     Private Sub SiteInformationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If cbxMapDisplay.GetItemChecked(1) Then
-            If cbxMapDisplay.SelectedIndices.Contains(7) Then
+            If cbxMapDisplay.GetItemChecked(7) Then
                 mSiteInformation = 3 'DC and Customer labels
             Else
                 mSiteInformation = 1 'Customer labels only
@@ -197,10 +197,6 @@ Partial Public Class frmMainForm
             ' turns it on, checked turns it off and restores the parameter view.
             If Not radBoundedAreaRadius.Checked Then
                 radBoundedAreaRadius.Checked = True
-                ' This can raise the Click event of this same menu item and run this handler
-                ' again. The radius option was just checked, so the nested call runs the Else
-                ' branch before the lines below execute.
-                RateOptimizationToolStripMenuItem.PerformClick()
 
                 TSBRateOptimization.CheckOnClick = True
                 lblBoundary.Visible = True
@@ -260,11 +256,13 @@ Partial Public Class frmMainForm
 
         If objLSWebBrowser IsNot Nothing Then
             pnlMain.Controls.Remove(objLSWebBrowser)
+            objLSWebBrowser.Dispose()
             objLSWebBrowser = Nothing
         End If
 
         If objWhatifAnalysis IsNot Nothing Then
             pnlMain.Controls.Remove(objWhatifAnalysis)
+            objWhatifAnalysis.Dispose()
             objWhatifAnalysis = Nothing
         End If
 
