@@ -218,14 +218,14 @@ Partial Public Class frmMainForm
                     End If
                 Next
 
-                ' Every row whose ID lies between the two ends is processed, highlighted or not.
-                ' Highlighting IDs 5 and 9 also takes rows 6 to 8 if they qualify.
+                ' Only rows whose ID matches a highlighted stop are processed. Highlighting IDs 5
+                ' and 9 takes those two rows only, not rows 6 to 8.
                 For Each rowDispatchedLocations In tblDispatchedLocations.Rows
 
                     locationIndex = rowDispatchedLocations.ID
                     SiteCategory = ReadSiteCategory(rowDispatchedLocations.SiteCategories, "SiteCategories")
                     If StartID <= EndID Then
-                        If rowDispatchedLocations.ID >= StartID And rowDispatchedLocations.ID <= EndID Then
+                        If IsHighlightedSite(rowDispatchedLocations.ID) Then
                             If SiteCategory = 32 Or SiteCategory = 33 Then ' PXDX or Removed Dispatched
                                 If Not ((rowDispatchedLocations.SiteName1 = "" Or rowDispatchedLocations.SiteName1 = "0") And (rowDispatchedLocations.SiteName2 = "" Or rowDispatchedLocations.SiteName2 = "0") And (rowDispatchedLocations.SiteName3 = "" Or rowDispatchedLocations.SiteName3 = "0") And (rowDispatchedLocations.SiteName4 = "" Or rowDispatchedLocations.SiteName4 = "0") And (rowDispatchedLocations.SiteName5 = "" Or rowDispatchedLocations.SiteName5 = "0")) Then
                                     If rowDispatchedLocations.NewSiteName2.ToLower.Contains("delivery") Or rowDispatchedLocations.NewSiteName2.ToLower.Contains("del") Or rowDispatchedLocations.NewSiteName2.ToLower.Contains("dl") Then
@@ -254,11 +254,11 @@ Partial Public Class frmMainForm
                                     NumberSites += 1
                                 End If ' Not all Site fields are empty or 0
                             End If ' Site Category = PXDX or Removed Dispatched
-                        End If ' location ID is in range of Selected sites.
+                        End If ' location ID is a highlighted stop.
                     Else ' End is less then start
                         ' The selection order can put the larger ID first, for example StartID 9
-                        ' and EndID 5, so the range is tested in reverse.
-                        If rowDispatchedLocations.ID <= StartID And rowDispatchedLocations.ID >= EndID Then
+                        ' and EndID 5. The same highlighted-stop test applies.
+                        If IsHighlightedSite(rowDispatchedLocations.ID) Then
                             If SiteCategory = 32 Or SiteCategory = 33 Then ' PXDX or Removed Dispatched
                                 If Not ((rowDispatchedLocations.SiteName1 = "" Or rowDispatchedLocations.SiteName1 = "0") And (rowDispatchedLocations.SiteName2 = "" Or rowDispatchedLocations.SiteName2 = "0") And (rowDispatchedLocations.SiteName3 = "" Or rowDispatchedLocations.SiteName3 = "0") And (rowDispatchedLocations.SiteName4 = "" Or rowDispatchedLocations.SiteName4 = "0") And (rowDispatchedLocations.SiteName5 = "" Or rowDispatchedLocations.SiteName5 = "0")) Then
                                     If rowDispatchedLocations.NewSiteName2.ToLower.Contains("delivery") Or rowDispatchedLocations.NewSiteName2.ToLower.Contains("del") Or rowDispatchedLocations.NewSiteName2.ToLower.Contains("dl") Then
@@ -286,7 +286,7 @@ Partial Public Class frmMainForm
                                     NumberSites += 1
                                 End If ' Not all Site fields are empty or 0
                             End If ' Site Category = PXDX or Removed Dispatched
-                        End If ' location ID is in range of Selected sites.
+                        End If ' location ID is a highlighted stop.
                     End If
                 Next rowDispatchedLocations
                 daDispatchedLocations.Update(tblDispatchedLocations)
@@ -327,6 +327,17 @@ Partial Public Class frmMainForm
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Returns True when siteID matches a highlighted stop in the site list.
+    ''' </summary>
+    Private Function IsHighlightedSite(ByVal siteID As Integer) As Boolean
+        Dim eclasSite As Sites
+        For Each eclasSite In objSiteList.lstSites.SelectedItems
+            If eclasSite.ID = siteID Then Return True
+        Next
+        Return False
+    End Function
 
     ''' <summary>
     ''' Returns the quantity listed for stop number counter in a demand text such as "1(20),2[15]".
