@@ -119,14 +119,15 @@ Partial Public Class frmMainForm
                     Dim strMode4 As String
                     Dim strMode5 As String
                     ' The first five characters of LSZipLocID are the per-lane flags, so 10110
-                    ' gives 1,0,1,1,0. Shorter values give five zeros, and characters after the
-                    ' fifth are ignored.
-                    If rw.LSZipLocID.ToString.Length >= 5 Then
-                        strMode1 = rw.LSZipLocID.ToString().Chars(0)
-                        strMode2 = rw.LSZipLocID.ToString().Chars(1)
-                        strMode3 = rw.LSZipLocID.ToString().Chars(2)
-                        strMode4 = rw.LSZipLocID.ToString().Chars(3)
-                        strMode5 = rw.LSZipLocID.ToString().Chars(4)
+                    ' gives 1,0,1,1,0. Shorter values are padded with leading zeros, and characters
+                    ' after the fifth are ignored.
+                    Dim strFlags As String = rw.LSZipLocID.ToString().PadLeft(5, "0"c)
+                    If strFlags.Length >= 5 Then
+                        strMode1 = strFlags.Chars(0)
+                        strMode2 = strFlags.Chars(1)
+                        strMode3 = strFlags.Chars(2)
+                        strMode4 = strFlags.Chars(3)
+                        strMode5 = strFlags.Chars(4)
                     Else
                         strMode1 = "0"
                         strMode2 = "0"
@@ -306,7 +307,6 @@ Partial Public Class frmMainForm
                     Else
                         strOrderPO = "0"
                     End If
-                    intrecCount += 1
                     ' And binds tighter than Or, so a row is written when the flag is set or any
                     ' quantity is neither "0" nor blank. The test is on text, so "0.0" counts as
                     ' demand.
@@ -316,6 +316,7 @@ Partial Public Class frmMainForm
                        (rw.Quantity4.Trim <> "0" And rw.Quantity4.Trim <> "") Or _
                        (rw.Quantity5.Trim <> "0" And rw.Quantity5.Trim <> "") Or _
                        (mShowCustomersWithNoDemand) Then
+                        intrecCount += 1
                         ' Mode A-E takes NewSiteName1-5. The three zeros fill the blank columns,
                         ' SuppLnk A-E takes SiteName1-5 and AddSiteName1-5 fill the trailing
                         ' blanks.
@@ -377,9 +378,9 @@ Partial Public Class frmMainForm
 
             Catch ex As Exception
 
-                ' Every exception from writing, loading or reporting ends here and shows this same
+                ' Every exception from writing, loading or reporting ends here and shows its own
                 ' message.
-                MessageBox.Show("File " & strFileName & " is open in another process.", "Close the file and Try Again.")
+                MessageBox.Show("File " & strFileName & ": " & ex.Message, "Export")
 
             End Try
         End If
