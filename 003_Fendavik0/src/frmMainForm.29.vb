@@ -356,7 +356,7 @@ Partial Public Class frmMainForm
                     Me.lblModelResultsOptSvcLevel.Text = "Svc .."
                     Me.lblModelResultsOptSvcLevel.ForeColor = Drawing.Color.White
                     Me.lblModelResultsOptSvcLevel.BackColor = Drawing.Color.Red
-                ElseIf CDbl(Me.lblModelresultsOptServiceLevel.Text.Remove(Me.lblModelresultsOptServiceLevel.Text.LastIndexOf("%"))) < CDbl(Me.tbxTargetSvcPerc.Text) * 0.85 Then
+                ElseIf CDbl(Me.lblModelresultsOptServiceLevel.Text.Remove(Me.lblModelresultsOptServiceLevel.Text.LastIndexOf("%"))) <= CDbl(Me.tbxTargetSvcPerc.Text) * 0.85 Then
                     Me.lblModelResultsOptSvcLevel.Text = "Svc ...."
                     Me.lblModelResultsOptSvcLevel.ForeColor = Drawing.Color.Gray
                     Me.lblModelResultsOptSvcLevel.BackColor = Drawing.Color.Yellow
