@@ -135,7 +135,7 @@ Partial Public Class frmMainForm
         '######
         ModelParameters_Color(Color.LightSteelBlue, Color.Black)
         '######
-        strProjectName = Login.txtProjectName.Text
+        If Not String.IsNullOrEmpty(Login.txtProjectName.Text) Then strProjectName = Login.txtProjectName.Text
         If String.IsNullOrEmpty(strCompanyName) Then strCompanyName = "Company Name"
         If String.IsNullOrEmpty(strInstallFolder) Then
             strInstallFolder = "Install Folder"
@@ -767,7 +767,7 @@ Partial Public Class frmMainForm
         '###############################################################
         ' TIME BETWEEN CUSTOMER STOPS (not shown)
         '###############################################################
-        If IsNumeric(txtMinTimeBtwnStops) Then
+        If IsNumeric(txtMinTimeBtwnStops.Text) Then
             mMinTimeBtwnStops = txtMinTimeBtwnStops.Text
         Else
             mMinTimeBtwnStops = "1" ' minimum time in minutes between customer stops
@@ -776,8 +776,8 @@ Partial Public Class frmMainForm
         '#################################################################
         ' MAXIMUM WAIT TIME per ROUTE
         '###################################################################'
-        If IsNumeric(tbxMaxWaitTimeperRoute) Then
-            mMaxWaitTimeperRoute = CInt(tbxMaxWaitTime.Text)
+        If IsNumeric(tbxMaxWaitTimeperRoute.Text) Then
+            mMaxWaitTimeperRoute = CInt(tbxMaxWaitTimeperRoute.Text)
         Else
             mMaxWaitTimeperRoute = 99999
         End If
