@@ -335,7 +335,7 @@ Partial Public Class frmMainForm
                             If rowSiteLocation.AddSiteName5.Trim = "0" Or rowSiteLocation.AddSiteName5.Trim = "" Then
                                 rowSiteLocation.AddSiteName5 = strAddSiteName5
                             End If
-                            If rowSiteLocation.Country.Trim = "" Or rowSiteLocation.Country.Trim = "" Then
+                            If rowSiteLocation.Country.Trim = "0" Or rowSiteLocation.Country.Trim = "" Then
                                 rowSiteLocation.Country = strCountry
                             End If
                         End If
