@@ -364,6 +364,7 @@ Partial Public Class frmMainForm
             Else
                 strfile = "cross dock OFF.png"
             End If
+            Dim oldBackgroundImage As Image = pnlLogixDesign_LogixAI.BackgroundImage
             ' Tries the 32-bit path, then the 64-bit path, then FilePath, and the first file found
             ' wins. If none exists, the background stays as it was. Image.FromFile keeps the file
             ' open while the image is in use.
@@ -374,6 +375,7 @@ Partial Public Class frmMainForm
             ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
                 pnlLogixDesign_LogixAI.BackgroundImage = Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
             End If
+            If oldBackgroundImage IsNot Nothing AndAlso oldBackgroundImage IsNot pnlLogixDesign_LogixAI.BackgroundImage Then oldBackgroundImage.Dispose()
         End If
 
       
