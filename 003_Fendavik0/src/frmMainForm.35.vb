@@ -59,11 +59,11 @@ Partial Public Class frmMainForm
                 If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
                     ' Image.FromFile keeps the file open for as long as the image object is
                     ' alive.
-                    pnlLogixDesign_Optimization.BackgroundImage = System.Drawing.Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Optimization, FilePath_32bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Optimization.BackgroundImage = System.Drawing.Image.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Optimization, FilePath_64bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Optimization.BackgroundImage = System.Drawing.Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Optimization, FilePath & FilePathFolder & "Data\" & strfile)
                 End If
             End If
 
@@ -85,11 +85,11 @@ Partial Public Class frmMainForm
             If lblShow_DesignCenter = "Sourcing" Then
                 strfile = "Greenfield_ON.png"
                 If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Optimization.BackgroundImage = System.Drawing.Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Optimization, FilePath_32bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Optimization.BackgroundImage = System.Drawing.Image.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Optimization, FilePath_64bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Optimization.BackgroundImage = System.Drawing.Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Optimization, FilePath & FilePathFolder & "Data\" & strfile)
                 End If
             End If
 
@@ -186,11 +186,11 @@ Partial Public Class frmMainForm
             If lblShow_DesignCenter = "Sourcing" Or lblShow_DesignCenter = "Source Opt" Then
                 strfile = "Supplier Inbound Optimization_OFF.png"
                 If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Maps.BackgroundImage = System.Drawing.Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Maps, FilePath_32bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Maps.BackgroundImage = System.Drawing.Image.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Maps, FilePath_64bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Maps.BackgroundImage = System.Drawing.Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Maps, FilePath & FilePathFolder & "Data\" & strfile)
                 End If
             End If
 
@@ -216,11 +216,11 @@ Partial Public Class frmMainForm
             If lblShow_DesignCenter = "Sourcing" Or lblShow_DesignCenter = "Source Opt" Then
                 strfile = "Supplier Inbound Optimization_ON.png"
                 If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Maps.BackgroundImage = System.Drawing.Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Maps, FilePath_32bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Maps.BackgroundImage = System.Drawing.Image.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Maps, FilePath_64bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Maps.BackgroundImage = System.Drawing.Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Maps, FilePath & FilePathFolder & "Data\" & strfile)
                 End If
             End If
 
@@ -270,11 +270,11 @@ Partial Public Class frmMainForm
             If lblShow_DesignCenter = "Sourcing" Then
                 strfile = "Proximity_OFF.png"
                 If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Proximity.BackgroundImage = System.Drawing.Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath_32bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Proximity.BackgroundImage = System.Drawing.Image.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath_64bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Proximity.BackgroundImage = System.Drawing.Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath & FilePathFolder & "Data\" & strfile)
                 End If
             End If
 
@@ -302,11 +302,11 @@ Partial Public Class frmMainForm
             If lblShow_DesignCenter = "Sourcing" Then
                 strfile = "Proximity_ON.png"
                 If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Proximity.BackgroundImage = System.Drawing.Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath_32bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Proximity.BackgroundImage = System.Drawing.Image.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath_64bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                    pnlLogixDesign_Proximity.BackgroundImage = System.Drawing.Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                    SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath & FilePathFolder & "Data\" & strfile)
                 End If
             End If
 
@@ -677,6 +677,12 @@ Partial Public Class frmMainForm
 
     Private Sub MapsOutboundToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
         TSBMaps.PerformClick()
+    End Sub
+
+    Private Sub SetPanelBackgroundImage(ByVal target As System.Windows.Forms.Control, ByVal imagePath As String)
+        Dim oldImage As System.Drawing.Image = target.BackgroundImage
+        target.BackgroundImage = System.Drawing.Image.FromFile(imagePath)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
 End Class
