@@ -195,7 +195,7 @@ Private Sub SCModelerCount(ByRef SitesSelected As Boolean)
 
                         siCatCount = siCatCount + 1
                     End If
-                    If row.ID < sslastID Then
+                    If row.ID > sslnextID Then
                         Exit For
                     End If
 
