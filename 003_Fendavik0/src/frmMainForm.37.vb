@@ -97,7 +97,7 @@ Partial Public Class frmMainForm
                               + vbCrLf + "  o Mode can be Road or Rail" _
                               + vbCrLf + "  o Run Network Optimization" _
                               + vbCrLf + "  o Follow Supplier Sourcing Rules for Inbound Optimization"
-            lblPorts.Text = SCMCounter("Ports")
+            lblPorts.Text = "___" & SCMCounter("Ports")
         Else
             ' txtModeler and the demo buttons are shared, so unchecking hides them even when
             ' another category's guidance is showing.
@@ -303,11 +303,11 @@ Partial Public Class frmMainForm
         ' Tries the 32-bit path, then the 64-bit path, then FilePath. If none exists, the
         ' background stays unchanged.
         If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg") Then
-            moveModeler.BackgroundImage = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
+            SetPanelBackgroundImage(moveModeler, FilePath_32bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
         ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg") Then
-            moveModeler.BackgroundImage = Image.FromFile(FilePath_64bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
+            SetPanelBackgroundImage(moveModeler, FilePath_64bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
         ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg") Then
-            moveModeler.BackgroundImage = Image.FromFile(FilePath & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
+            SetPanelBackgroundImage(moveModeler, FilePath & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
         End If
         pnlModeler.Size = newmodelersize
         btnmapsleft.Visible = False
@@ -367,11 +367,11 @@ Partial Public Class frmMainForm
         End If
         intMoveModeler = 0
         If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg") Then
-            moveModeler.BackgroundImage = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
+            SetPanelBackgroundImage(moveModeler, FilePath_32bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
         ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg") Then
-            moveModeler.BackgroundImage = Image.FromFile(FilePath_64bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
+            SetPanelBackgroundImage(moveModeler, FilePath_64bit & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
         ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg") Then
-            moveModeler.BackgroundImage = Image.FromFile(FilePath & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
+            SetPanelBackgroundImage(moveModeler, FilePath & FilePathFolder & "Data\Markers\move--left--down--right-and-up_318-822.jpg")
         End If
         'Find if we are pressing MapKey from Supply Chain Modeler
         If btnMapsRight.Visible = True Or value = 1 Then
