@@ -301,16 +301,19 @@ Partial Public Class frmMainForm
             'Close Site List Form if it is open
             If pnlMain.Controls.Contains(objSiteList) Then
                 pnlMain.Controls.Remove(objSiteList)
+                objSiteList.Dispose()
                 objSiteList = Nothing
             End If
             'Close Site Details Form if it is open
             If pnlMain.Controls.Contains(objSiteDetails) Then
                 pnlMain.Controls.Remove(objSiteDetails)
+                objSiteDetails.Dispose()
                 objSiteDetails = Nothing
             End If
             'Close WebBrowser Form if it is open
             If Not objLSWebBrowser Is Nothing Then
                 pnlMain.Controls.Remove(objLSWebBrowser)
+                objLSWebBrowser.Dispose()
                 objLSWebBrowser = Nothing
             End If
             If Not objWhatifAnalysis Is Nothing Then
