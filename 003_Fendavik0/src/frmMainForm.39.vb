@@ -354,7 +354,7 @@ jmpSelectedStop:
                                     drSiteLocation.NewSiteName2 = "Transfer"
                                     drSiteLocation.Address = "Transfer"
                                     If drSiteLocation.NewSiteName5.Length > 1 Then
-                                        drSiteLocation.NewSiteName5 = "5" & Mid(drSiteLocation.NewSiteName5, 2)
+                                        drSiteLocation.NewSiteName5 = "4" & Mid(drSiteLocation.NewSiteName5, 2)
                                     End If
                                     drSiteLocation.AddSiteName1 = ""
                                     drSiteLocation.AddSiteName2 = ""
@@ -407,7 +407,7 @@ jmpSelectedStop:
                                     drSiteLocation.NewSiteName2 = "Transfer"
                                     drSiteLocation.Address = "Transfer"
                                     If drSiteLocation.NewSiteName5.Length > 1 Then
-                                        drSiteLocation.NewSiteName5 = "5" & Mid(drSiteLocation.NewSiteName5, 2)
+                                        drSiteLocation.NewSiteName5 = "4" & Mid(drSiteLocation.NewSiteName5, 2)
                                     End If
                                     drSiteLocation.AddSiteName1 = ""
                                     drSiteLocation.AddSiteName2 = ""
