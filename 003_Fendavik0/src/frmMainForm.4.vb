@@ -40,11 +40,11 @@ Partial Public Class frmMainForm
             ElseIf mCurrentDisplayRegion.EndsWith("*") Then 'check for begin wild card
                 tsCurrentSolutionText("Msg", "                                                  Msg: Filter for all Sites that START WITH Region Code " + mCurrentDisplayRegion.TrimEnd("*"c))
             Else
-                If mDefaultRegion.Length > 1 Then
+                If mDefaultRegion.Length > 1 AndAlso mDefaultRegion.StartsWith(">") Then
                     If mDefaultRegion.StartsWith(">") Then
                         tsCurrentSolutionText("Msg", "                                                  Msg: Continuous Move using base Region Code " + mDefaultRegion.Substring(1))
                     End If
-                ElseIf mDefaultRegion.Length > 1 Then
+                ElseIf mDefaultRegion.Length > 1 AndAlso mDefaultRegion.StartsWith("?") Then
                     If mDefaultRegion.StartsWith("?") Then
                         tsCurrentSolutionText("Msg", "                                                  Msg: Continuous Move using base Region Code " + mDefaultRegion.Substring(1))
                     End If
