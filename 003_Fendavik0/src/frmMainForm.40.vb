@@ -316,6 +316,7 @@ Partial Public Class frmMainForm
 
         Dim strFile As String = "move--left_318-822.jpg"
         Dim strFile2 As String = "move--right_318-822.jpg"
+        Dim oldImage As Image = moveModeler.BackgroundImage
         ' Each hover flips the direction, and the arrow image follows the new sign. A direction of
         ' 0 stays 0 until moveModeler_Click sets it to 1.
         intMoveModeler = intMoveModeler * -1
@@ -339,6 +340,7 @@ Partial Public Class frmMainForm
                 moveModeler.BackgroundImage = Image.FromFile(FilePath & FilePathFolder & "Data\Markers\" & strFile)
             End If
         End If
+        If oldImage IsNot Nothing AndAlso oldImage IsNot moveModeler.BackgroundImage Then oldImage.Dispose()
 
     End Sub
     Private Sub moveModeler_Click(sender As Object, e As EventArgs) Handles moveModeler.Click
@@ -446,6 +448,7 @@ Partial Public Class frmMainForm
 
         ' The LSLogo3 fallback is checked only under the 64-bit path, and before the FilePath copy
         ' of the edition image. That copy is therefore used only when the logo is missing there.
+        Dim oldPicture As Image = PictureBox2.Image
         If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strFile) Then
             PictureBox2.Image = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strFile)
         ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strFile) Then
@@ -455,6 +458,7 @@ Partial Public Class frmMainForm
         ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strFile) Then
             PictureBox2.Image = Image.FromFile(FilePath & FilePathFolder & "Data\" & strFile)
         End If
+        If oldPicture IsNot Nothing AndAlso oldPicture IsNot PictureBox2.Image Then oldPicture.Dispose()
 
     End Sub
 
@@ -484,6 +488,7 @@ Partial Public Class frmMainForm
         cbxDriverVehicleSchedule.ForeColor = lblGroup1
         lblRushHourFactor.ForeColor = lblGroup1
         lblRateOptimization.ForeColor = lblGroup1
+        gbxDistanceTable.ForeColor = lblGroup2
         radGeocodeDB_China.ForeColor = lblGroup1
         radGeocodeDB_France.ForeColor = lblGroup1
         radGeocodeDB_Italy.ForeColor = lblGroup1
@@ -510,6 +515,7 @@ Partial Public Class frmMainForm
 
         ' Uses the same search order as the premium view: edition image, then LSLogo3 under the
         ' 64-bit path, then FilePath.
+        Dim oldPicture As Image = PictureBox2.Image
         If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strFile) Then
             PictureBox2.Image = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strFile)
         ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strFile) Then
@@ -519,6 +525,7 @@ Partial Public Class frmMainForm
         ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strFile) Then
             PictureBox2.Image = Image.FromFile(FilePath & FilePathFolder & "Data\" & strFile)
         End If
+        If oldPicture IsNot Nothing AndAlso oldPicture IsNot PictureBox2.Image Then oldPicture.Dispose()
 
     End Sub
     Private Sub cbxPopUpMaps_CheckedChanged(sender As Object, e As EventArgs)
