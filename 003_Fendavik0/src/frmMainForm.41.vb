@@ -25,8 +25,8 @@ Partial Public Class frmMainForm
 
                     ' Enabled is set before the click because PerformClick does nothing on a
                     ' disabled item.
-                    ImportItemMasterDataToolStripMenuItem.Enabled = True
-                    If ImportItemMasterDataToolStripMenuItem.Visible = True Then
+                    ImportItemMasterToolStripMenuItem.Enabled = True
+                    If ImportItemMasterToolStripMenuItem.Visible = True Then
                         ImportItemMasterToolStripMenuItem.PerformClick()
                     Else
                         ' ToolStripItem.PerformClick raises Click only while the item is enabled
@@ -37,7 +37,6 @@ Partial Public Class frmMainForm
                         ImportItemMasterToolStripMenuItem.Visible = False
                     End If
 
-                    ImportItemMasterToolStripMenuItem.PerformClick()
                     lblDataAvailable.Text = "Completed ..."
 
                     ' Index 3 must exist in cbxDisplayOptions, otherwise the exception is caught
