@@ -115,6 +115,12 @@ Partial Public Class frmMainForm
             Else
                 sDefaultRegion = ""
             End If
+            If sDefaultRegion = "" Then
+                MessageBox.Show("  Click on and highlight the Primary Depot ...  OR" & vbCrLf & vbCrLf & _
+                                        "  Enter the Primary Depot RegionID preceded" & vbCrLf & _
+                                        "   by a '?' in the Region Filter.", "Continuous Move Optimization - Missing Primary Depot", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
 
             sMessage1 = "STEP ONE " & "  Continuous Move ... Transport Optimization"
             ' The prompt wording depends on the selection and the solution mode. If none of these
