@@ -501,6 +501,7 @@ Partial Public Class frmMainForm
                 End If
                 ' Looked up under the 32-bit path, then 64-bit, then FilePath. If none exists, the
                 ' background stays as it was.
+                Dim imgPrevious As Image = pnlLogixDesign_LogixAI.BackgroundImage
                 If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
                     pnlLogixDesign_LogixAI.BackgroundImage = System.Drawing.Bitmap.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
                 ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
@@ -508,6 +509,7 @@ Partial Public Class frmMainForm
                 ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
                     pnlLogixDesign_LogixAI.BackgroundImage = System.Drawing.Bitmap.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
                 End If
+                If imgPrevious IsNot Nothing AndAlso imgPrevious IsNot pnlLogixDesign_LogixAI.BackgroundImage Then imgPrevious.Dispose()
             Else
                 System.Windows.Forms.MessageBox.Show("Please call Telvaren Solutions to upgrade your system.", "Sourcing Optimization required to access this feature.")
             End If
