@@ -338,11 +338,11 @@ Partial Public Class frmMainForm
             ' none holds the file, the background is left unchanged. Image.FromFile keeps the file
             ' open while the image is in use.
             If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Analytics.BackgroundImage = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Analytics, FilePath_32bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Analytics.BackgroundImage = Image.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Analytics, FilePath_64bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Analytics.BackgroundImage = Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Analytics, FilePath & FilePathFolder & "Data\" & strfile)
             End If
         End If
         gbxModelSettings.ForeColor = Color.Black
@@ -358,11 +358,11 @@ Partial Public Class frmMainForm
             Else : strfile = "Analysis2.png"
             End If
             If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Analytics.BackgroundImage = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Analytics, FilePath_32bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Analytics.BackgroundImage = Image.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Analytics, FilePath_64bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Analytics.BackgroundImage = Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Analytics, FilePath & FilePathFolder & "Data\" & strfile)
             End If
         End If
     End Sub
@@ -396,11 +396,11 @@ Partial Public Class frmMainForm
             ' three-folder lookup as the Analytics panel.
             strfile = "Proximity_OFFx.png"
             If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Proximity.BackgroundImage = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath_32bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Proximity.BackgroundImage = Image.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath_64bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Proximity.BackgroundImage = Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath & FilePathFolder & "Data\" & strfile)
             End If
         ElseIf lblShow_DesignCenter = "GeocodeDB" Then
             ' The hint follows the menu item's current caption. Renaming that item changes which

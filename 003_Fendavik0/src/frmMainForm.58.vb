@@ -903,11 +903,11 @@ Partial Public Class frmMainForm
         If lblShow_DesignCenter = "Service" Then
             If ProximityOn Then strfile = "Proximity_ON.png" Else strfile = "Proximity_OFF.png"
             If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Proximity.BackgroundImage = Image.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath_32bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Proximity.BackgroundImage = Image.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath_64bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                pnlLogixDesign_Proximity.BackgroundImage = Image.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                SetPanelBackgroundImage(pnlLogixDesign_Proximity, FilePath & FilePathFolder & "Data\" & strfile)
             End If
         End If
         If tsCurrentSolution.Text.Contains("Msg:") Then tsCurrentSolutionText("Msg", "")
