@@ -88,9 +88,9 @@ Partial Public Class frmMainForm
                 Top_Data_Row.Sitename.Trim.ToLower = "veh type" Then
                 blankname = True
             End If
-            ' A blank name leaves the loop, so no row after the first blank one is read.
+            ' A blank name skips the rest of this row, and reading goes on with the next one.
             If Top_Data_Row.Sitename.Trim = "" Then
-                GoTo nextsite
+                Continue For
             End If
             If blankname = False Then intsitecount1 += 1
             Try
@@ -187,7 +187,6 @@ Partial Public Class frmMainForm
                 DefineColumnList(4, intsitecount1) = strMode
             End If
         Next
-nextsite:
 
         ' Cleared before the scan, so an empty name afterwards means no company DC was
         ' missing.
