@@ -381,6 +381,7 @@ Partial Public Class frmMainForm
 
     Private Sub lblPorts_Click(sender As Object, e As EventArgs) Handles lblPorts.Click
         addsiteType = 8
+        AddTypes(addsiteType)
     End Sub
 
     Private Sub lblPorts_MouseHover(sender As Object, e As EventArgs) Handles lblPorts.MouseHover
