@@ -84,10 +84,11 @@ Partial Public Class frmMainForm
 
             With ImportDataLocationDialog
                 .Filter = "LS files (*.json)|*.json|All Files (*.*)|*.*"
-                ' If the dialog is cancelled, CurrentFilename keeps the previous value and that
-                ' file is read again if it still exists.
+                ' If the dialog is cancelled, nothing is imported.
                 If (.ShowDialog() = DialogResult.OK) Then
                     CurrentFilename = .FileName
+                Else
+                    Exit Sub
                 End If
 
                 If (ImportDataLocationDialog.FileName.Contains("\")) Then
@@ -127,7 +128,7 @@ Partial Public Class frmMainForm
                     End If
 
                     'exit if start of rows
-                    If txtString.Contains("row") Then
+                    If txtString = "rows" Then
                         Exit For
 
                     End If
@@ -204,6 +205,7 @@ Partial Public Class frmMainForm
                             originxyshifta(3) = ""
                             originxyshifta(4) = ""
                             originxyshifta(5) = ""
+                            originxyshifta(6) = ""
 
                             'reset
 
@@ -396,10 +398,14 @@ Partial Public Class frmMainForm
                                     ' just under one half makes it round down for positive values.
                                     ' Example: 5400 s gives 1.5 - 0.4999999999 = 1.0000000001, so
                                     ' 1 hour and (1.5 - 1) * 60 = 30 minutes. 7200 s gives 2
-                                    ' hours, and 0 s gives 0. Minutes are rounded, so 3599 s gives
-                                    ' 0 hours 60 minutes.
+                                    ' hours, and 0 s gives 0. Minutes are rounded and 60 carries
+                                    ' into the hours, so 3599 s gives 1 hour 0 minutes.
                                     timehours = CStr(CLng(CDec(originxyshifta(6)) / 3600 - 0.4999999999))
                                     timeminutes = CStr(CLng((CDec(originxyshifta(6)) / 3600 - CLng(timehours)) * 60))
+                                    If timeminutes = "60" Then
+                                        timehours = CStr(CLng(timehours) + 1)
+                                        timeminutes = "0"
+                                    End If
 
                                 Else
                                     timehours = "0"
@@ -530,7 +536,7 @@ Partial Public Class frmMainForm
                                                     3).Remove(originxyshifta(
                                                               3).IndexOf("M"))
                                             Else
-                                                If originxyshifta(3).Contains("ki") Then
+                                                If originxyshifta(3).Contains("ki") Or originxyshifta(3).Contains("km") Then
                                                     .Notes = originxyshifta(
                                                         3).Remove(originxyshifta(
                                                                   3).IndexOf("k"))
@@ -635,20 +641,20 @@ Partial Public Class frmMainForm
 
                     'advance to next table
                     Try
-                        ' The index advances before Update, so it moves on even when the write
-                        ' fails.
-                        intDistanceTableIndex += 1 'advance to new table
+                        ' The index advances only after Update succeeds.
                         RatesTableAdapter.Update(RatesDataTable) 'write the table to disk
+                        intDistanceTableIndex += 1 'advance to new table
 
                     Catch ex As Exception
-                        ' Any failure during Update replaces the listed results with this message.
-                        ' The flags below are still set.
+                        ' Any failure during Update replaces the listed results with this message
+                        ' and the error text, and the import stops.
                         lstbxMasterData.Items.Clear()
                         lstbxMasterData.Items.Add("Duplicate Data Base is being loaded")
+                        lstbxMasterData.Items.Add(ex.Message)
+                        Exit Sub
                     End Try
 
-                    ' These flags are set after every import that found data, whether or not
-                    ' Update succeeded.
+                    ' These flags are set only after Update succeeded.
                     ImportExternalRatesData = True
                     intCategory = 1
                     GetDistanceMasterDataON = True
