@@ -162,11 +162,11 @@ Partial Public Class frmMainForm ' Logix_MainForm
             strfile = "markers\yellow-marker.png"
 
             If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
-                pbCustomers.Image = Bitmap.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                LoadMarkerImage(FilePath_32bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                pbCustomers.Image = Bitmap.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                LoadMarkerImage(FilePath_64bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                pbCustomers.Image = Bitmap.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                LoadMarkerImage(FilePath & FilePathFolder & "Data\" & strfile)
             End If
 
             radHeatMap.Text = "Heat Map"
@@ -174,11 +174,11 @@ Partial Public Class frmMainForm ' Logix_MainForm
             strfile = "markers\yellow_marker.png"
 
             If My.Computer.FileSystem.FileExists(FilePath_32bit & FilePathFolder & "Data\" & strfile) Then
-                pbCustomers.Image = Bitmap.FromFile(FilePath_32bit & FilePathFolder & "Data\" & strfile)
+                LoadMarkerImage(FilePath_32bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath_64bit & FilePathFolder & "Data\" & strfile) Then
-                pbCustomers.Image = Bitmap.FromFile(FilePath_64bit & FilePathFolder & "Data\" & strfile)
+                LoadMarkerImage(FilePath_64bit & FilePathFolder & "Data\" & strfile)
             ElseIf My.Computer.FileSystem.FileExists(FilePath & FilePathFolder & "Data\" & strfile) Then
-                pbCustomers.Image = Bitmap.FromFile(FilePath & FilePathFolder & "Data\" & strfile)
+                LoadMarkerImage(FilePath & FilePathFolder & "Data\" & strfile)
             End If
 
             radHeatMap.Text = "Heat Map"
@@ -529,6 +529,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
 
                 If pnlMain.Controls.Contains(objSiteList) Then
                     pnlMain.Controls.Remove(objSiteList)
+                    objSiteList.Dispose()
                     objSiteList = Nothing
                 End If
 
@@ -944,7 +945,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
                             txtShipmentsPerPeriod.Text = intFrequency
 
                             'Assign Item Inventory Turns
-                            If Row1.Longitude.Length >= 5 Then
+                            If Row1.Longitude.Length >= 6 Then
                                 lblTurns1.Text = ReverseInventory(Row1.Longitude.Substring(0)(1)).ToString
                                 lblTurns2.Text = ReverseInventory(Row1.Longitude.Substring(0)(2)).ToString
                                 lblTurns3.Text = ReverseInventory(Row1.Longitude.Substring(0)(3)).ToString
@@ -1232,7 +1233,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
                             End If
 
                             'Assign Item Inventory Turns
-                            If Row1.Longitude.Length >= 5 Then
+                            If Row1.Longitude.Length >= 6 Then
                                 lblTurns1.Text = ReverseInventory(Row1.Longitude.Substring(0)(1)).ToString
                                 lblTurns2.Text = ReverseInventory(Row1.Longitude.Substring(0)(2)).ToString
                                 lblTurns3.Text = ReverseInventory(Row1.Longitude.Substring(0)(3)).ToString
@@ -2368,6 +2369,14 @@ Partial Public Class frmMainForm ' Logix_MainForm
         ' for this click only.
         mCurrentSolutionID = 0
 
+    End Sub
+
+    Private Sub LoadMarkerImage(ByVal path As String)
+        Dim oldImage As Image = pbCustomers.Image
+        Using loaded As Image = Image.FromFile(path)
+            pbCustomers.Image = New Bitmap(loaded)
+        End Using
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
 #End Region
