@@ -13,9 +13,10 @@ Partial Public Class frmMainForm
             result = MessageBox.Show("Save your data before exiting?", "LogOff Message", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         End If
 
-        Select Case result
-            Case Windows.Forms.DialogResult.Yes
+        ' Yes saves the project through Save first; Yes and No then both go on to exit.
+        If result = Windows.Forms.DialogResult.Yes Then SaveToolStripMenuItem.PerformClick()
 
+        Select Case result
             Case Windows.Forms.DialogResult.Cancel
                 Exit Sub
             Case Else
