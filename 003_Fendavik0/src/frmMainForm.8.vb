@@ -579,8 +579,8 @@ Partial Public Class frmMainForm
                                         ' fields.
                                         If _CurrentNewSiteName1.Contains("//") Then
                                             'find first occurrence of double slash
-                                            Dim doubleSlash As Integer = 0
-                                            For nxt As Integer = 1 To Len(_CurrentNewSiteName1) - 1
+                                            Dim doubleSlash As Integer = -1
+                                            For nxt As Integer = 0 To Len(_CurrentNewSiteName1) - 2
                                                 If _CurrentNewSiteName1(nxt) = _CurrentNewSiteName1(nxt + 1) And _CurrentNewSiteName1(nxt) = "/" Then
                                                     doubleSlash = nxt
                                                     Exit For
@@ -589,7 +589,7 @@ Partial Public Class frmMainForm
                                             ' For example, "ORD7//PO3" finds the slashes at index
                                             ' 4, giving order number "ORD7" and purchase order
                                             ' "PO3", which starts at index 6.
-                                            If doubleSlash > 0 Then
+                                            If doubleSlash >= 0 Then
                                                 objSiteDetails.txtOrderNumber.Text = _CurrentNewSiteName1.Remove(doubleSlash)
                                                 ' When nothing follows the "//", as in "ORD7//", the
                                                 ' length 6 is not greater than 4 + 2, so the
@@ -876,14 +876,13 @@ Partial Public Class frmMainForm
                                 objSiteDetails.radSCLinkIntermodal.Checked = True
                             End If
 
-                            ' These assign the control objects themselves, not their text.
-                            ' Afterwards each txtRateData name and its txt counterpart refer to
-                            ' the same text box.
-                            objSiteDetails.txtRateDataA = objSiteDetails.txtA
-                            objSiteDetails.txtRateDataB = objSiteDetails.txtB
-                            objSiteDetails.txtRateDataC = objSiteDetails.txtC
-                            objSiteDetails.txtRateDataD = objSiteDetails.txtD
-                            objSiteDetails.txtRateDataE = objSiteDetails.txtE
+                            ' These copy the text of each txt box into its txtRateData
+                            ' counterpart. The two remain separate text boxes.
+                            objSiteDetails.txtRateDataA.Text = objSiteDetails.txtA.Text
+                            objSiteDetails.txtRateDataB.Text = objSiteDetails.txtB.Text
+                            objSiteDetails.txtRateDataC.Text = objSiteDetails.txtC.Text
+                            objSiteDetails.txtRateDataD.Text = objSiteDetails.txtD.Text
+                            objSiteDetails.txtRateDataE.Text = objSiteDetails.txtE.Text
                         End If
 
                     Catch ex As Exception
