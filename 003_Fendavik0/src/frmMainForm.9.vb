@@ -149,8 +149,8 @@ Partial Public Class frmMainForm
     Private Sub txtBoundedAreaRadius_TextChanged(sender As Object, e As EventArgs) Handles txtBoundedAreaRadius.TextChanged
         ' Any edit marks the radius as unsaved until btnBoundedAreaSave turns the label red again.
         lblBoundedAreaRadius.ForeColor = Color.WhiteSmoke
-        btnBoundedAreaClose.Text = "Save"
-        btnBoundedAreaClose.ForeColor = Color.Red
+        btnBoundedAreaSave.Text = "Save"
+        btnBoundedAreaSave.ForeColor = Color.Red
     End Sub
 
     Private Sub btnBoundedAreaSave_Click(sender As Object, e As EventArgs) Handles btnBoundedAreaSave.Click
@@ -435,7 +435,7 @@ Partial Public Class frmMainForm
         Dim intSiteCategory As Integer
         For Each SiteDefaultsrow In dtSiteDefaults.Rows
             intSiteCategory = ReadSiteCategory(SiteDefaultsrow.SiteCategories, "SiteCategories")
-            If intSiteCategory > 1 And intSiteCategory <= 33 Then
+            If intSiteCategory > 1 And intSiteCategory <= 33 And intSiteCategory <> 24 And intSiteCategory <> 25 Then
                 intBoundary = 0
                 ' testBoundaryArea runs only with the radius option on, and a result of 1 is the
                 ' only one treated as inside.
@@ -463,7 +463,7 @@ Partial Public Class frmMainForm
             ' Categories 24 and 25 are matched on region alone, with no bounded-area test. Here 24
             ' is the unmarked value and 25 the marked one.
             If intSiteCategory = 24 Or intSiteCategory = 25 Then
-                If mCurrentDisplayRegion.Contains("*") And SiteDefaultsrow._Region.Trim.TrimEnd("*"c).StartsWith(mCurrentDisplayRegion.Trim.TrimEnd("*"c)) Or SiteDefaultsrow._Region.Trim = mCurrentDisplayRegion.Trim Or mCurrentDisplayRegion.Trim = "*" Or mCurrentDisplayRegion.Trim = "" Then
+                If mCurrentDisplayRegion.Contains("*") And SiteDefaultsrow._Region.Trim.TrimEnd("*"c).StartsWith(mCurrentDisplayRegion.Trim.TrimEnd("*"c)) Or SiteDefaultsrow._Region.Trim = mCurrentDisplayRegion.Trim Or mCurrentDisplayRegion.Trim.StartsWith("*") And SiteDefaultsrow._Region.Trim.Contains(mCurrentDisplayRegion.Trim.TrimStart("*"c)) Or mCurrentDisplayRegion.Trim = "*" Or mCurrentDisplayRegion.Trim = "" Then
                     intcount = intcount + 1
                     If intSiteCategory = 24 Then
                         SiteDefaultsrow.SiteCategories = SiteDefaultsrow.SiteCategories + 1
@@ -502,12 +502,12 @@ Partial Public Class frmMainForm
         Dim intSiteCategory As Integer
         For Each SiteDefaultsrow In dtSiteDefaults.Rows
             intSiteCategory = ReadSiteCategory(SiteDefaultsrow.SiteCategories, "SiteCategories")
-            If intSiteCategory > 1 And intSiteCategory <= 33 Then   'additional shape categories
+            If intSiteCategory > 1 And intSiteCategory <= 33 And intSiteCategory <> 24 And intSiteCategory <> 25 Then   'additional shape categories
                 intBoundary = 0
                 If mradBoundaryOn Then
                     intBoundary = testBoundaryArea(0, SiteDefaultsrow.Latitude, SiteDefaultsrow.Longitude, mBoundaryLat, mBoundaryLong, mBoundaryRadius)
                 End If
-                If ((mCurrentDisplayRegion.Contains("*") And SiteDefaultsrow._Region.Trim.TrimEnd("*"c).StartsWith(mCurrentDisplayRegion.Trim.TrimEnd("*"c))) Or SiteDefaultsrow._Region.Trim = mCurrentDisplayRegion.Trim Or mCurrentDisplayRegion.Trim = "*" Or mCurrentDisplayRegion.Trim = "") And (mradBoundaryNone = True Or (mradBoundaryOn = True And intBoundary = 1)) Then
+                If ((mCurrentDisplayRegion.Contains("*") And SiteDefaultsrow._Region.Trim.TrimEnd("*"c).StartsWith(mCurrentDisplayRegion.Trim.TrimEnd("*"c))) Or SiteDefaultsrow._Region.Trim = mCurrentDisplayRegion.Trim Or (mCurrentDisplayRegion.Trim.StartsWith("*") And SiteDefaultsrow._Region.Trim.Contains(mCurrentDisplayRegion.Trim.TrimStart("*"c))) Or mCurrentDisplayRegion.Trim = "*" Or mCurrentDisplayRegion.Trim = "") And (mradBoundaryNone = True Or (mradBoundaryOn = True And intBoundary = 1)) Then
                     intcount = intcount + 1
                     ' This is the same parity test with the result inverted. An odd category drops
                     ' by one to the even, unmarked value, so 7 becomes 6 and 6 is left alone.
