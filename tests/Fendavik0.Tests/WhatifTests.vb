@@ -273,6 +273,39 @@ Public Class WhatifTests
                     [Is].EquivalentTo({"Dallas DC 32.7767 -96.7970", "Madrid DC 40.4168 -3.7038"}))
     End Sub
 
+    ' Batch reads the reply saved as c:/LSTemp/json.json (Geocoding tab, empty address box): the
+    ' site whose address the reply holds takes its coordinates, the other keeps its placeholder.
+    <Test>
+    Public Sub GoogleBatch_ReplyGeocodesTheMatchingSiteOnly()
+        Dim found As Integer = StoreSite("Cust 1", 33, "100", "")
+        Dim other As Integer = StoreSite("Cust 2", 33, "100", "")
+        Dim adapter As New SiteLocationTableAdapter
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        adapter.Fill(sites)
+        For Each s In {New With {.ID = found, .Address = "12 Main St"}, New With {.ID = other, .Address = "9 Elm St"}}
+            sites.FindByID(s.ID).Address = s.Address
+            sites.FindByID(s.ID).Latitude = "000000"
+            sites.FindByID(s.ID).Longitude = "0000000"
+        Next
+        adapter.Update(sites)
+        WriteGoogleReply("{" & vbLf & "   ""results"" : [" & vbLf & "      {" & vbLf &
+            "         ""address_components"" : [" & vbLf &
+            "            { ""long_name"" : ""12"", ""short_name"" : ""12"", ""types"" : [ ""street_number"" ] }," & vbLf &
+            "            { ""long_name"" : ""Main Street"", ""short_name"" : ""Main St"", ""types"" : [ ""route"" ] }," & vbLf &
+            "            { ""long_name"" : ""Springdale"", ""short_name"" : ""Springdale"", ""types"" : [ ""locality"", ""political"" ] }" & vbLf &
+            "         ]," & vbLf &
+            "         ""geometry"" : {" & vbLf & "            ""location"" : {" & vbLf &
+            "               ""lat"" : 38.1234567," & vbLf & "               ""lng"" : -77.1234567" & vbLf & "            }" & vbLf & "         }" & vbLf &
+            "      }" & vbLf & "   ]," & vbLf & "   ""status"" : ""OK""" & vbLf & "}")
+        Dim panel As WhatifAnalysis = OpenPanel()
+
+        Click(Find(Of Button)(panel, "btnBatchGeocode"))
+
+        Assert.That(ReadSite(found)("Latitude").ToString.Trim, [Is].EqualTo("38.1234567"))
+        Assert.That(ReadSite(other)("Latitude").ToString.Trim, [Is].EqualTo("000000"))
+        Assert.That(ReadSite(other)("Longitude").ToString.Trim, [Is].EqualTo("0000000"))
+    End Sub
+
     ' From the start page the panel is opened with the start backdrop and links still on pnlMain;
     ' none of them may stay in front of it.
     <Test>
@@ -339,6 +372,12 @@ Public Class WhatifTests
         adapter.Fill(stored)
         Return stored.Select(Function(r) r).Last(Function(r) r.SiteName = name).ID
     End Function
+
+    ' The geocoding reply as the user saves it from the browser.
+    Private Sub WriteGoogleReply(ByVal json As String)
+        Directory.CreateDirectory(Path.Combine(work, "c:/LSTemp"))
+        File.WriteAllText(Path.Combine(work, "c:/LSTemp/json.json"), json)
+    End Sub
 
     Private Shared Sub Hover(ByVal c As Control)
         GetType(Control).GetMethod("OnMouseHover", Flags).Invoke(c, New Object() {EventArgs.Empty})
