@@ -306,6 +306,17 @@ Public Class WhatifTests
         Assert.That(ReadSite(other)("Longitude").ToString.Trim, [Is].EqualTo("0000000"))
     End Sub
 
+    ' A reply that found no place for the address sent is listed as NO_MATCH.
+    <Test>
+    Public Sub GoogleBatch_ReplyWithoutMatch_IsListedAsNoMatch()
+        WriteGoogleReply("{" & vbLf & "   ""results"" : []," & vbLf & "   ""status"" : ""ZERO_RESULTS""" & vbLf & "}")
+        Dim panel As WhatifAnalysis = OpenPanel()
+
+        Click(Find(Of Button)(panel, "btnBatchGeocode"))
+
+        Assert.That(Find(Of ListBox)(panel, "lbxGeocodeData").Items.Cast(Of Object).Select(Function(i) i.ToString), Has.Some.StartsWith("NO_MATCH"))
+    End Sub
+
     ' From the start page the panel is opened with the start backdrop and links still on pnlMain;
     ' none of them may stay in front of it.
     <Test>
