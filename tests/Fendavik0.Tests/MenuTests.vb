@@ -81,6 +81,21 @@ Public Class MenuTests
     End Sub
 
     <Test>
+    Public Sub Edit_SelectAllThenDeselectAll_MarksAndUnmarksATransferFacilityOnce()
+        ' A transfer facility is category 24 unmarked and 25 marked.
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        Dim facility As Database1DataSet.SiteLocationRow = SiteRow(sites, 1, "Joliet", 41.53, -88.08, 24, "100", "IL")
+        Call New SiteLocationTableAdapter().Update(sites)
+        AnswerMessageBoxes(DialogResult.OK)
+
+        Item("SelectAllToolStripMenuItem").PerformClick()
+        Assert.That(CInt(ReadSite(facility.ID)("SiteCategories")), [Is].EqualTo(25))
+
+        Item("DeSelectToolStripMenuItem").PerformClick()
+        Assert.That(CInt(ReadSite(facility.ID)("SiteCategories")), [Is].EqualTo(24))
+    End Sub
+
+    <Test>
     Public Sub Geocode_DatabaseRadio_IsTheFileGeocodingReads()
         WriteZips("Data\ZipLoc3.xml", "11.1", "-22.2")
         WriteZips("Data\ZipLoc5.xml", "39.7589", "-84.1916")
