@@ -38,6 +38,23 @@ Public Class SiteListTests
         End Try
     End Sub
 
+    ' The DEFAULTS record's Longitude holds the frequency code, then one turns code per product.
+    ' With codes for four products, Show lists the sites and every product takes product 1's turns.
+    <Test>
+    Public Sub Show_DefaultsWithTurnsForFourProducts_ListsTheSites()
+        StoreProject(16, 32)
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        Dim defaults As Database1DataSet.SiteLocationRow = SiteRow(sites, 1, "Defaults", 0, 0, 1, "0", "OH", imported:=True)
+        defaults.NewSiteName = "DEFAULTS" : defaults.Longitude = "4BCDE"
+        Call New SiteLocationTableAdapter().Update(sites)
+        ShowMain()
+
+        Item("TSBShow").PerformClick()
+
+        Assert.That(Ctl(Of SiteList)("objSiteList"), [Is].Not.Null)
+        Assert.That(Ctl(Of Label)("lblTurns5").Text, [Is].EqualTo(Ctl(Of Label)("lblTurns1").Text))
+    End Sub
+
     ' A selected DC whose other product quantities are blank, as a new site holds them, is counted
     ' when no product filter is set.
     <Test>
