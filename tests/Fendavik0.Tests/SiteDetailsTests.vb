@@ -74,6 +74,26 @@ Public Class SiteDetailsTests
         Assert.That(row("Latitude").ToString.Trim, [Is].EqualTo("39.7589"))
     End Sub
 
+    <Test>
+    Public Sub CopySite_StopWithAPurchaseOrderOnly_FillsTheRouteData()
+        ' A delivery stop's NewSiteName1 holds "order//purchase order"; this one has no order number.
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        Dim delivery As Database1DataSet.SiteLocationRow = SiteRow(sites, 1, "Dayton Stop", 39.7589, -84.1916, 32, "100", "OH", imported:=True)
+        delivery.NewSiteName1 = "//PO3" : delivery.NewSiteName2 = "delivery"
+        Call New Database1DataSetTableAdapters.SiteLocationTableAdapter().Update(sites)
+        ShowMain()
+        Item("TSBShow").PerformClick()
+        Dim list As SiteList = Ctl(Of SiteList)("objSiteList")
+        Ctl(Of ListBox)(list, "lstSites").SetSelected(0, True)
+        AnswerMessageBoxes(DialogResult.OK)
+
+        Item("CopyToolStripMenuItem").PerformClick()
+
+        Dim panel As SiteDetails = DetailsPanel()
+        Assert.That(Find(Of TextBox)(panel, "txtOrderNumber").Text, [Is].Empty)
+        Assert.That(Find(Of TextBox)(panel, "txtPurchaseOrder").Text, [Is].EqualTo("PO3"))
+    End Sub
+
     ' Add Site on the main window, as TSBAdd ends up clicking it.
     Private Function OpenNewSite() As SiteDetails
         Click(CType(GetType(frmMainForm).GetProperty("btnAddSites", Flags).GetValue(main), Button))
