@@ -72,6 +72,24 @@ Public Class MenuTests
         Assert.That(GetType(frmMainForm).GetField("mTargetSvcLvl", Flags).GetValue(main), [Is].EqualTo("100.0"))
     End Sub
 
+    ' Yes on the two-site prompt locks every site from the first selected to the last: the DC
+    ' (LSZipLocID + 100) as well as the customer (NewSiteName "1").
+    <Test>
+    Public Sub Edit_LockSitesInTheRange_LocksTheDCAndTheCustomer()
+        Item("siteListToolStripMenuItem").PerformClick()
+        Dim sites As ListBox = Ctl(Of ListBox)(Ctl(Of SiteList)("objSiteList"), "lstSites")
+        sites.SetSelected(0, True)
+        sites.SetSelected(1, True)
+        AnswerMessageBox("Lock Site Notification", DialogResult.Yes)
+        AnswerMessageBox("", DialogResult.OK)
+        Item("LockSitesToolStripMenuItem").PerformClick()
+
+        Dim dc As Integer = sites.Items.Cast(Of Sites).First(Function(s) s.SiteName.Trim = "Chicago DC").ID
+        Dim customer As Integer = sites.Items.Cast(Of Sites).First(Function(s) s.SiteName.Trim = "Dayton Customer").ID
+        Assert.That(ReadSite(dc)("LSZipLocID"), [Is].EqualTo(100))
+        Assert.That(ReadSite(customer)("NewSiteName"), [Is].EqualTo("1"))
+    End Sub
+
     <Test>
     Public Sub Solve_ViewSelectedSites_ModelsOnlyTheSelectedSites()
         Item("SelectedSitesToolStripMenuItem1").PerformClick()
