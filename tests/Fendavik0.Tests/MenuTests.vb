@@ -55,6 +55,21 @@ Public Class MenuTests
     End Sub
 
     <Test>
+    Public Sub Data_ExportCustomers_HidingNoDemand_CountsOnlyTheWrittenCustomers()
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        SiteRow(sites, ReadSite(1)("LSUserID"), "Idle Customer", 39.1, -84.5, 32, "0", "OH", True)
+        Call New SiteLocationTableAdapter().Update(sites)
+        Dim options As CheckedListBox = Ctl(Of CheckedListBox)("cbxDisplayOptions")
+        options.SetItemChecked(0, True)
+        options.SelectedIndex = 0
+
+        Item("tsmCustomersDataFile").PerformClick()
+
+        Assert.That(IO.File.ReadAllText(Path.Combine(work, "c:/LSTemp/CustomerFile.txt")), Does.Not.Contain("Idle Customer"))
+        Assert.That(Item("tsCurrentSolution").Text, Does.EndWith("records exported: 1"))
+    End Sub
+
+    <Test>
     Public Sub Solve_ServiceLevelIterationsAndModel_ReachTheSolverInputs()
         Ctl(Of TextBox)("txtTargetSvcLvl").Text = "95.5"
         Ctl(Of TextBox)("txtOptIterations").Text = "250"
