@@ -70,6 +70,20 @@ Public Class MenuTests
     End Sub
 
     <Test>
+    Public Sub Reports_ExportModelSolution_RateWithFirstLaneOff_KeepsTheOtherLaneFlags()
+        ' Lane flags 0,1,1,0,1 are stored as the number 1101.
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        SiteRow(sites, ReadSite(1)("LSUserID"), "Dayton Rate", 39.76, -84.19, 1, "10", "OH", True).LSZipLocID = 1101
+        Call New SiteLocationTableAdapter().Update(sites)
+
+        Item("DistributionModelSolutionToolStripMenuItem").PerformClick()
+
+        Dim rate As String = IO.File.ReadAllLines(Path.Combine(work, "c:/LSTemp/RateFile_Non_LTL.txt"))(1)
+        Dim fields() As String = rate.Split(","c)
+        Assert.That({fields(12), fields(17), fields(22), fields(27), fields(32)}, [Is].EqualTo({"0", "1", "1", "0", "1"}))
+    End Sub
+
+    <Test>
     Public Sub Solve_ServiceLevelIterationsAndModel_ReachTheSolverInputs()
         Ctl(Of TextBox)("txtTargetSvcLvl").Text = "95.5"
         Ctl(Of TextBox)("txtOptIterations").Text = "250"
