@@ -143,6 +143,28 @@ Public Class MenuTests
     End Sub
 
     <Test>
+    Public Sub Solve_DispatchHighlightedStops_DispatchesThoseStopsOnly()
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        For Each name As String In {"Stop A", "Stop B", "Stop C"}
+            Dim stopRow As Database1DataSet.SiteLocationRow = SiteRow(sites, ReadSite(1)("LSUserID"), name, 39.7, -84.2, 32, "5", "OH", True)
+            stopRow.SiteName1 = "R1" : stopRow.NewSiteName2 = "delivery"
+        Next
+        Call New SiteLocationTableAdapter().Update(sites)
+        Item("TSBShow").PerformClick()
+        Dim list As SiteList = Ctl(Of SiteList)("objSiteList")
+        Dim lst As ListBox = CType(GetType(SiteList).GetProperty("lstSites", Flags).GetValue(list), ListBox)
+        For i As Integer = 0 To lst.Items.Count - 1
+            lst.SetSelected(i, CType(lst.Items(i), Sites).SiteName.Trim Like "Stop [AC]")
+        Next
+
+        AnswerMessageBox("STEP TWO      Dispatch Routes/Stops ... Transport Optimization", DialogResult.No)
+        Item("DispatchRoutesToolStripMenuItem1").PerformClick()
+
+        Dim labels = sites.Select(Function(r) ReadSite(r.ID)("NewSiteName2").ToString.Trim).ToList()
+        Assert.That(labels, [Is].EqualTo({"Dispatched-DX", "delivery", "Dispatched-DX"}))
+    End Sub
+
+    <Test>
     Public Sub Geocode_DatabaseRadio_IsTheFileGeocodingReads()
         WriteZips("Data\ZipLoc3.xml", "11.1", "-22.2")
         WriteZips("Data\ZipLoc5.xml", "39.7589", "-84.1916")
