@@ -165,6 +165,16 @@ Public Class MenuTests
     End Sub
 
     <Test>
+    Public Sub Solve_RateOptimizationOutsideRateEditions_TurnsTheBoundedAreaSearchOn()
+        ' Without a rate edition the item switches the bounded-area search; the radius option is its state.
+        Item("RateOptimizationToolStripMenuItem").PerformClick()
+
+        Assert.That(Ctl(Of RadioButton)("radBoundedAreaRadius").Checked, [Is].True)
+        Assert.That(Ctl(Of CheckBox)("cbxBoundary").Checked, [Is].True)
+        Assert.That(Ctl(Of Panel)("pnlBoundedArea").Visible, [Is].True)
+    End Sub
+
+    <Test>
     Public Sub Geocode_DatabaseRadio_IsTheFileGeocodingReads()
         WriteZips("Data\ZipLoc3.xml", "11.1", "-22.2")
         WriteZips("Data\ZipLoc5.xml", "39.7589", "-84.1916")
