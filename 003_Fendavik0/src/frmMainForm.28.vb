@@ -105,6 +105,7 @@ Partial Public Class frmMainForm
             GeneralFunctions.mZipLocDB = strFileName
         ElseIf radGeocodeDB_France.Checked = True Then
             strFileName = "France Geocode Database.xml"
+            GeneralFunctions.mZipLocDB = strFileName
         ElseIf radGeocodeDB_Germany.Checked = True Then
             strFileName = "Germany Geocode Database.xml"
             GeneralFunctions.mZipLocDB = strFileName
@@ -139,14 +140,24 @@ Partial Public Class frmMainForm
             strFileName = strInstallFolder1 + "Data\" + strFileName
         End If
 
-        ' The flag is cleared, and a missing ZipLoc5.xml gives way to the install folder's
-        ' ZipLoc3.xml. With the flag off, the ZipLoc table scan runs unless the table is empty
-        ' or a regional file was chosen.
+        ' The flag is cleared, and a missing ZipLoc5.xml gives way to ZipLoc3.xml, resolved in
+        ' the same folder order. With the flag off, the ZipLoc table scan runs unless the table
+        ' is empty or a regional or country file was chosen.
         If GeneralFunctions.mZipLoc5 = True Then
             If Not (My.Computer.FileSystem.FileExists(strFileName)) Then
                 MessageBox.Show("5-Digit Zip Database not found. Switching to 3-Digit Zip Database.")
                 GeneralFunctions.mZipLoc5 = False
-                If strFileName.Contains("ZipLoc5.xml") Then strFileName = strInstallFolder1 + "Data\ZipLoc3.xml"
+                If strFileName.Contains("ZipLoc5.xml") Then
+                    strFileName = "ZipLoc3.xml"
+                    GeneralFunctions.mZipLocDB = strFileName
+                    If My.Computer.FileSystem.FileExists(strInstallFolderNonWow64 + FilePathFolder + "Data\" + strFileName) = True Then
+                        strFileName = strInstallFolderNonWow64 + FilePathFolder + "Data\" + strFileName
+                    ElseIf My.Computer.FileSystem.FileExists(strInstallFolderWow64 + FilePathFolder + "Data\" + strFileName) = True Then
+                        strFileName = strInstallFolderWow64 + FilePathFolder + "Data\" + strFileName
+                    ElseIf My.Computer.FileSystem.FileExists(strInstallFolder1 + "Data\" + strFileName) = True Then
+                        strFileName = strInstallFolder1 + "Data\" + strFileName
+                    End If
+                End If
             End If
 
         End If
@@ -283,9 +294,9 @@ Partial Public Class frmMainForm
 
             ' These are case-sensitive tokens matched against the resolved path, so folder
             ' names count too. A hit sends every site through the XML-file scan even when the
-            ' ZipLoc table has rows. Of the names chosen above, the Canada, Mexico,
-            ' single-country and ZipLoc files contain none of these tokens.
-            If strFileName.Contains("AUS") Or strFileName.Contains("CHINA") Or strFileName.Contains("EUROPE") Or strFileName.Contains("ASIA") Or strFileName.Contains("AFRICA") Or strFileName.Contains("OCEANIA") Or strFileName.Contains("OTHER") Or strFileName.Contains("SYD") Or strFileName.Contains("AMERICA") Then
+            ' ZipLoc table has rows. Of the names chosen above, only the ZipLoc files
+            ' contain none of these tokens.
+            If strFileName.Contains("AUS") Or strFileName.Contains("CHINA") Or strFileName.Contains("EUROPE") Or strFileName.Contains("ASIA") Or strFileName.Contains("AFRICA") Or strFileName.Contains("OCEANIA") Or strFileName.Contains("OTHER") Or strFileName.Contains("SYD") Or strFileName.Contains("AMERICA") Or strFileName.Contains("Geocode Database") Then
                 SuppressGeocodeParms = True
             End If
 
@@ -515,7 +526,8 @@ Partial Public Class frmMainForm
 
                         ' Exactly one of the two scans runs per site. This one scans the XML
                         ' file when the 5-digit flag is set, the ZipLoc table is empty, or a
-                        ' regional file was chosen; the GoTo after it skips the table scan.
+                        ' regional or country file was chosen; the GoTo after it skips the
+                        ' table scan.
                         If GeneralFunctions.mZipLoc5 = True Or intCountrycentroidRes = 0 Or SuppressGeocodeParms = True Then
                             intDupCount = 0
                             Row = 0
@@ -837,18 +849,18 @@ Partial Public Class frmMainForm
 
                                             If strAZipLocZipCode = "" Or strAZipLocZipCode = "0" Or strAZipLocZipCode = "000" Or strAZipLocZipCode = "00000" Or strAZipLocZipCode = "000000" Then
                                                 If GeneralFunctions.mZipLoc5 = False And Len(drSiteTemp.ZipCode) = 3 Then
-                                                    drSiteTemp.ZipCode = strZArchZipCode.Trim() + "00"
+                                                    drSiteTemp.ZipCode = strFoundTemp3DigitZipCode.Trim() + "00"
                                                 Else
-                                                    drSiteTemp.ZipCode = strZArchZipCode.Trim()
+                                                    drSiteTemp.ZipCode = strFoundTemp3DigitZipCode.Trim()
                                                 End If
                                             ElseIf GeneralFunctions.mZipLoc5 = False And Len(strAZipLocZipCode) > 3 Then
                                                 drSiteTemp.ZipCode = strAZipLocZipCode
 
                                             Else
                                                 If GeneralFunctions.mZipLoc5 = False And Len(drSiteTemp.ZipCode) = 3 Then
-                                                    drSiteTemp.ZipCode = strZArchZipCode.Trim() + "00"
+                                                    drSiteTemp.ZipCode = strFoundTemp3DigitZipCode.Trim() + "00"
                                                 Else
-                                                    drSiteTemp.ZipCode = strZArchZipCode.Trim()
+                                                    drSiteTemp.ZipCode = strFoundTemp3DigitZipCode.Trim()
                                                 End If
                                             End If
 
@@ -939,7 +951,7 @@ Partial Public Class frmMainForm
                                 intGeocodeLoccountErrors = 3
 
                             ElseIf strCity = drZip3.CityLoc.ToString.ToLower And strState = drZip3.StateLoc.ToLower Or strCity = drZip3.CityLoc.ToLower And strState = drZip3.StateLoc.ToLower Or strSaintSecondVariable = drZip3.CityLoc.ToLower And strSaintSecondVariable <> "" And strState = drZip3.StateLoc.ToLower Then
-                                If strCountry = drZip3.LongitudeDirectionLoc.ToLower Or (strCountry = "" Or strCountry.Trim = "0") Or (strCity = "" Or strCity = "0") And (strState.Trim = "" Or strState.Trim = "0" Or strState = drZip3.StateLoc.ToLower) And (strCountry = drZip3.LongitudeDirectionLoc.ToLower And strCountry <> "" And strCountry <> "0") _
+                                If (strCountry = drZip3.LongitudeDirectionLoc.ToLower Or (strCountry = "" Or strCountry.Trim = "0") Or (strCity = "" Or strCity = "0") And (strState.Trim = "" Or strState.Trim = "0" Or strState = drZip3.StateLoc.ToLower) And (strCountry = drZip3.LongitudeDirectionLoc.ToLower And strCountry <> "" And strCountry <> "0")) _
                                  And intGeocodeLoccountErrors <= 2 Then
                                     strZArchLat = drZip3.LatitudeLoc.Trim()
                                     strZArchLong = drZip3.LongitudeLoc.Trim()
@@ -1010,6 +1022,7 @@ Partial Public Class frmMainForm
                                     TotalGeocoded = TotalGeocoded + 1
                                     intGeocodeLoccount = 1
                                     ZipMatched = True
+                                    GoTo Next_Iteration_Restore_Ready
                                 End If
 
                                 If strFoundTemp3DigitZipCode.Trim.Length > 0 Then
@@ -1018,18 +1031,18 @@ Partial Public Class frmMainForm
 
                                     If strAZipLocZipCode = "" Or strAZipLocZipCode = "0" Or strAZipLocZipCode = "000" Or strAZipLocZipCode = "00000" Or strAZipLocZipCode = "000000" Then
                                         If GeneralFunctions.mZipLoc5 = False And Len(drSiteTemp.ZipCode.Trim) = 3 Then
-                                            drSiteTemp.ZipCode = strZArchZipCode.Trim() + "00"
+                                            drSiteTemp.ZipCode = strFoundTemp3DigitZipCode.Trim() + "00"
                                         Else
-                                            drSiteTemp.ZipCode = strZArchZipCode.Trim()
+                                            drSiteTemp.ZipCode = strFoundTemp3DigitZipCode.Trim()
                                         End If
                                     ElseIf GeneralFunctions.mZipLoc5 = False And Len(strAZipLocZipCode) > 3 Then
                                         drSiteTemp.ZipCode = strAZipLocZipCode
 
                                     Else
                                         If GeneralFunctions.mZipLoc5 = False And Len(drSiteTemp.ZipCode.Trim) = 3 Then
-                                            drSiteTemp.ZipCode = strZArchZipCode.Trim() + "00"
+                                            drSiteTemp.ZipCode = strFoundTemp3DigitZipCode.Trim() + "00"
                                         Else
-                                            drSiteTemp.ZipCode = strZArchZipCode.Trim()
+                                            drSiteTemp.ZipCode = strFoundTemp3DigitZipCode.Trim()
                                         End If
                                     End If
 
@@ -1190,8 +1203,8 @@ LABELDONO:
             GeoCodeProgressBar.Visible = False
             If TotalNotGeocoded > 0 Then
                 ' TotalGeocoded is raised at several points for the same site, so it counts
-                ' match events rather than sites. It is capped here only when some sites were
-                ' not geocoded.
+                ' match events rather than sites. It is capped here and again in the branch
+                ' below.
                 If TotalGeocoded > TotalGeocodeRecs - TotalNotGeocoded Then TotalGeocoded = TotalGeocodeRecs - TotalNotGeocoded
 
                 tsCurrentSolution.ForeColor = System.Drawing.Color.White
@@ -1205,6 +1218,7 @@ LABELDONO:
                 MessageBox.Show("DONE . . . " + vbCrLf + vbCrLf + "Total Records " + TotalGeocodeRecs.ToString + " ... number geocoded " + TotalGeocoded.ToString + " ... number not geocoded " + TotalNotGeocoded.ToString(), "Geocoding Incomplete . . . ", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             Else
+                If TotalGeocoded > TotalGeocodeRecs - TotalNotGeocoded Then TotalGeocoded = TotalGeocodeRecs - TotalNotGeocoded
                 MessageBox.Show("DONE . . . " + vbCrLf + vbCrLf + "Total Records " + TotalGeocodeRecs.ToString + " ... number geocoded " + TotalGeocoded.ToString + " ... number not geocoded " + TotalNotGeocoded.ToString(), "Geocoding Completed . . . ", MessageBoxButtons.OK)
                 If AnyDupListings = True Then
                     tsCurrentSolutionText("Alert", "                                                  Alert:  > > >   SEVERAL SITES MAY HAVE HAD A PROBLEM.    > > >  Go to Parameters/Geocoding to see list of possible geocoding errors.")
