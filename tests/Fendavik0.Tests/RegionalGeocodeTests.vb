@@ -29,6 +29,26 @@ Public Class RegionalGeocodeTests
     End Sub
 
     <Test>
+    Public Sub Geocode_FranceDatabase_WhileTheZipLocTableHasRows_StoresTheCoordinatesOfTheFile()
+        CopyShippedData("", "France Geocode Database.xml")
+        ' Imported 5-digit data fills the ZipLoc table.
+        Dim zips As New Database1DataSet.ZipLocDataTable
+        zips.AddZipLocRow(0, "Dayton", "OH", "45402", "39.7589", "N", "-84.1916", "USA")
+        Call New ZipLocTableAdapter().Update(zips)
+        Ctl(Of RadioButton)("radGeocodeDB_France").Checked = True
+        ' Open leaves the 5-digit flag as it was (off after a 3-digit project) when it picks France.
+        SetModuleField("mZipLoc5", False)
+        Item("TSBShow").PerformClick()
+        AnswerForms(Function(f) f.Text.StartsWith("Geocoding"), Sub(f) f.DialogResult = DialogResult.OK, once:=True)
+        Item("TSBGeocode").PerformClick()
+
+        Dim dt As New Database1DataSet.SiteLocationDataTable
+        Call New SiteLocationTableAdapter().Fill(dt)
+        Assert.That(dt.Select(Function(r) r.SiteName & " " & r.Latitude.Trim & " " & r.Longitude.Trim),
+                    [Is].EquivalentTo({"Paris DC 48.8625 2.3364", "Berlin Cust 00000 000000", "Lyon Cust 45.7676 4.8344"}))
+    End Sub
+
+    <Test>
     Public Sub Geocode_EuropeDatabase_StoresTheCoordinatesOfTheFile()
         Ctl(Of RadioButton)("radGeocodeDB_Europe").Checked = True
         Item("TSBShow").PerformClick()
