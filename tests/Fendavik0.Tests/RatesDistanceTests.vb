@@ -79,6 +79,33 @@ Public Class RatesDistanceTests
     End Sub
 
     <Test>
+    Public Sub Geocode_5DigitFile_ZipOnlySharingItsPrefix_KeepsAZipCode()
+        Start(16, 32)
+        ' Dayton Customer's 45402 is not in the file; 45401 shares its prefix, and 46001 sorts past it.
+        Dim zips As New GarlaNex_Excel_Data_CustomersDataSet.Sheet1DataTable
+        For Each z In {New With {.City = "Oakwood", .Zip = "45401", .Lat = "39.72", .Lng = "-84.17"},
+                       New With {.City = "Alexandria", .Zip = "46001", .Lat = "40.26", .Lng = "-85.68"}}
+            Dim r As System.Data.DataRow = zips.NewRow()
+            For Each c As System.Data.DataColumn In zips.Columns
+                If c.DataType Is GetType(String) Then r(c) = ""
+            Next
+            r("SiteName") = z.City : r("City") = z.City : r("State") = "IN" : r("ZipCode") = z.Zip
+            r("A") = z.Lat : r("B") = "USA" : r("C") = z.Lng : r("D") = "US"
+            zips.Rows.Add(r)
+        Next
+        zips.WriteXml(Path.Combine(work, "ZipLoc5.xml"))
+        Ctl(Of RadioButton)("radGeocodeDB_Zip5").Checked = True
+        Item("TSBShow").PerformClick()
+        Answer()
+        Item("TSBGeocode").PerformClick()
+
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        Call New SiteLocationTableAdapter().Fill(sites)
+        Dim site As Database1DataSet.SiteLocationRow = sites.First(Function(x) x.SiteName = "Dayton Customer")
+        Assert.That(site.Latitude.Trim & " " & site.Longitude.Trim & " " & site.ZipCode.Trim, [Is].EqualTo("39.72 -84.17 45401"))
+    End Sub
+
+    <Test>
     Public Sub Distance_GetDistance_WritesTheRequestPageForTheSelectedSites()
         ' The DC and the customer are the selected ones (17, 33) the request is built from.
         Start(17, 33)
