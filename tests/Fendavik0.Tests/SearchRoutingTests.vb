@@ -73,6 +73,32 @@ Public Class SearchRoutingTests
     End Sub
 
     <Test>
+    Public Sub ClearSelectedRoutes_DispatchedTransfer_GoesBackToTransferCode4()
+        ' A dispatched transfer stop holds "Dispatched-XX" and type code 8 (transfer 4 + 4).
+        StoreSites({Site("Atlanta DC", "Atlanta", 33.749, -84.388, 17, "1000"),
+                    Site("Marietta", "Marietta", 33.9526, -84.5499, 32, "40")})
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        Dim ta As New SiteLocationTableAdapter : ta.Fill(sites)
+        Dim stop1 As Database1DataSet.SiteLocationRow = sites.First(Function(x) x.SiteName = "Marietta")
+        stop1.NewSiteName2 = "Dispatched-XX" : stop1.NewSiteName5 = "8000000000000000000" : stop1.SiteName1 = "Rte 1-1"
+        ta.Update(sites)
+        ShowMain()
+        Item("TSBShow").PerformClick()
+        Dim lst As ListBox = SiteListBox()
+        lst.SetSelected(lst.Items.Cast(Of Sites).ToList.FindIndex(Function(s) s.ID = stop1.ID), True)
+        Click(lst)
+
+        AnswerMessageBox("CLEAR ROUTES ... Transportation Optimization", DialogResult.Yes)
+        AnswerMessageBox("", DialogResult.OK)
+        Item("ClearSelectedRoutesToolStripMenuItem").PerformClick()
+
+        Dim row As System.Data.DataRow = ReadSite(stop1.ID)
+        Assert.That(row("NewSiteName2"), [Is].EqualTo("Transfer"))
+        Assert.That(row("NewSiteName5"), [Is].EqualTo("4000000000000000000"))
+        Assert.That(row("SiteName1"), [Is].EqualTo(""))
+    End Sub
+
+    <Test>
     Public Sub Routing_WithoutThePackage_IsRefused()
         StoreSites({Site("Atlanta DC", "Atlanta", 33.749, -84.388, 17, "1000")})
         ShowMain()
