@@ -2,7 +2,7 @@ Imports Fendavik._0
 Imports Fendavik._0.Database1DataSetTableAdapters
 
 ''' <summary>
-''' The rate and postal-code imports, the distance request and the From/To pathway block, run on
+''' The rate, item master and postal-code imports, the distance request and the From/To pathway block, run on
 ''' the main window as the program shows it, on a stored project with a DC and a customer.
 ''' </summary>
 <TestFixture>
@@ -52,6 +52,28 @@ Public Class RatesDistanceTests
 
         Dim rates As New Database1DataSet.RatesDataTable
         Assert.That(New RatesTableAdapter().Fill(rates), [Is].EqualTo(1))
+    End Sub
+
+    <Test>
+    Public Sub ItemMaster_ImportMasterData_AsksForTheFileOnceAndImportsIt()
+        Start(16, 32)
+        WriteZips("items.xml", "39.7589", "-84.1916")
+        ' The edition check stays: the test sets the edition it reads.
+        GetType(frmMainForm).GetField("mPremiumVersion", Flags).SetValue(main, True)
+        Ctl(Of CheckBox)("cbxItemMaster").Checked = True
+        Dim dialogs As Integer = 0
+        AnswerForms(Function(f) f.Visible, Sub(f)
+                                               If IsMessageBox(f) Then f.DialogResult = DialogResult.OK
+                                               Dim dialog As FileDialog = FileDialogOf(f)
+                                               If dialog Is Nothing Then Exit Sub
+                                               dialogs += 1
+                                               OpenFile(dialog, Path.Combine(work, "items.xml"))
+                                           End Sub)
+        Click(Ctl(Of Control)("ImportMasterDataTable"))
+
+        Assert.That(dialogs, [Is].EqualTo(1))
+        Assert.That(New ZipLocTableAdapter().Fill(New Database1DataSet.ZipLocDataTable), [Is].EqualTo(1))
+        Assert.That(Ctl(Of CheckBox)("cbxItemMaster").Text, [Is].EqualTo("Item Master ON"))
     End Sub
 
     <Test>
