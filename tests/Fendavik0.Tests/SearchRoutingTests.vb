@@ -109,6 +109,28 @@ Public Class SearchRoutingTests
         Assert.That(IO.File.Exists(Path.Combine(work, "c:/LSTemp/LS_OptRoutes.txt")), [Is].False)
     End Sub
 
+    ' Continuous Moves Update with a plain region in the filter (no '?' before it) has no primary
+    ' depot region to compare with: it asks for one and leaves the stops as they are.
+    <Test>
+    Public Sub ContinuousMovesUpdate_PlainRegionInTheFilter_KeepsTheStops()
+        StoreSites({Site("Atlanta Depot", "Atlanta", 33.749, -84.388, 17, "1000"),
+                    Site("Marietta", "Marietta", 33.9526, -84.5499, 33, "40")})
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        Dim ta As New SiteLocationTableAdapter : ta.Fill(sites)
+        For Each r As Database1DataSet.SiteLocationRow In sites
+            r._Region = "ATL" : r.NewSiteName2 = "Delivery"
+        Next
+        ta.Update(sites)
+        ShowMain()
+        Item("TSBShow").PerformClick()
+        Ctl(Of TextBox)("txtDisplayRegion").Text = "ATL"
+        AnswerMessageBoxes(DialogResult.No)
+        Item("ContinuousMovesUpdateToolStripMenuItem").PerformClick()
+
+        sites.Clear() : ta.Fill(sites)
+        Assert.That(sites.First(Function(x) x.SiteName.Trim = "Marietta").NewSiteName2.Trim, [Is].EqualTo("Delivery"))
+    End Sub
+
     <Test>
     Public Sub Search_ListsOnlyTheSitesThatMatch_AndStarListsAll()
         StoreSites({Site("Atlanta DC", "Atlanta", 33.749, -84.388, 16, "1000"),
