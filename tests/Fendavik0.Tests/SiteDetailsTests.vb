@@ -53,6 +53,18 @@ Public Class SiteDetailsTests
         Assert.That(row("Longitude").ToString.Trim, [Is].EqualTo("0000000"))
     End Sub
 
+    ' The Ports label of the modeler panel opens Add Site for a port, as the other type labels do.
+    <Test>
+    Public Sub AddSite_FromThePortsLabel_OpensANewPort()
+        ShowMain()
+        Item("TSBModeler").PerformClick()
+        Click(Ctl(Of Label)("lblPorts"))
+
+        Assert.That(DetailsPanel(), [Is].Not.Null)
+        Assert.That(DetailsPanel().AddMode, [Is].True)
+        Assert.That(CType(Item("PortsInTransitToolStripMenuItem"), ToolStripMenuItem).Checked, [Is].True)
+    End Sub
+
     <Test>
     Public Sub EditSite_ChangeIsWrittenBack()
         Dim panel As SiteDetails = OpenNewSite()
