@@ -26,7 +26,7 @@ Partial Class LSWebBrowser
     Private Sub InitializeComponent()
         Me.pnlTop = New System.Windows.Forms.Panel()
         Me.btnClose = New System.Windows.Forms.Button()
-        Me.MyWebBrowser = New System.Windows.Forms.WebBrowser()
+        Me.MyWebBrowser = New BlankUrlWebBrowser()
         Me.pnlTop.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -72,6 +72,6 @@ Partial Class LSWebBrowser
     End Sub
     Friend WithEvents pnlTop As System.Windows.Forms.Panel
     Friend WithEvents btnClose As System.Windows.Forms.Button
-    Friend WithEvents MyWebBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents MyWebBrowser As BlankUrlWebBrowser
 
 End Class

@@ -214,6 +214,13 @@ Public Class MenuTests
     End Sub
 
     <Test>
+    Public Sub Help_ViewATrainingVideo_ShowsTheBrowserPanel()
+        Item("ViewATrainingVideoToolStripMenuItem").PerformClick()
+
+        Assert.That(Ctl(Of Panel)("pnlMain").Controls.OfType(Of LSWebBrowser).Count, [Is].EqualTo(1))
+    End Sub
+
+    <Test>
     Public Sub View_ModelerButton_ShowsTheModelerPanel()
         ' The button sizes the panel and clicks View / Supply Chain Modeler, which shows it.
         Item("TSBModeler").PerformClick()
