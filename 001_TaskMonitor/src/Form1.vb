@@ -132,15 +132,14 @@ Public Class Form1
 
         Try
 
-            Dim R_as As String = My.Computer.FileSystem.ReadAllText("c:\LSTemp\LS_taskmonitor.txt") ' reads the current status file
-            Dim fromFile As String = R_as
+            Dim fromFile As String = My.Computer.FileSystem.ReadAllText("c:\LSTemp\LS_taskmonitor.txt") ' reads the current status file
 
             ' A successful read clears an earlier Retry.
             If btnRefresh.Text <> "Refresh" Then
                 btnRefresh.Text = "Refresh"
             End If
 
-            taskStart = R_as
+            taskStart = fromFile
 
             ' reset array to strings
 
