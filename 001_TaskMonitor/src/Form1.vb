@@ -276,7 +276,7 @@ Public Class Form1
                             ListBox2.Items.Add(strLine)
                             Exit For
                         Else
-                            TextBox1.Text = strLine.ToString()
+                            TextBox1.Text = strLine
                             ' TextBox2 still holds the previous reading's total here, because the
                             ' total is the next field. ProgressBar requires Value to stay within
                             ' Maximum.
@@ -285,7 +285,7 @@ Public Class Form1
                             End If
                         End If
                     ElseIf loopCount = 2 Then
-                        TextBox2.Text = strLine.ToString()
+                        TextBox2.Text = strLine
                         If ProgressBar1.Maximum <> TextBox2.Text Then
                             ProgressBar1.Maximum = CInt(TextBox2.Text)
                         End If
