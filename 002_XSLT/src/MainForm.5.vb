@@ -44,7 +44,7 @@ Partial Public Class MainForm
             errListBox.Items.Add(" ")
             errListBox.Items.Add("see Documentation for Demo Format")
             ' This matches the 32 commas of the v3.1 customer header in initCounters.
-            maxcounter = 32
+            maxCounter = 32
         End If
 
         ' This resets every field to included and discards any column mapping the user made.
