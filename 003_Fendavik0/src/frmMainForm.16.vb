@@ -12,9 +12,9 @@ Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 Partial Public Class frmMainForm
     Inherits System.Windows.Forms.Form
 
-    'Public Property Sourcing As Boolean ' duplicate: full property in frmMainForm.2.vb
-    'Public Property InbProximity As Boolean ' duplicate: full property in frmMainForm.2.vb
-    'Public Property MatchCaseON As Boolean ' duplicate: full property in frmMainForm.2.vb
+    'Public Property Sourcing As Boolean ' duplicate: the full property is declared with the other form properties
+    'Public Property InbProximity As Boolean ' duplicate: the full property is declared with the other form properties
+    'Public Property MatchCaseON As Boolean ' duplicate: the full property is declared with the other form properties
 
     ''' <summary>
     ''' One of four quick-open handlers that show the display-settings panel on a given tab. All
