@@ -154,7 +154,7 @@ Partial Public Class frmMainForm
             End If
             If objSiteList IsNot Nothing Then
                 If objSiteList.scapViolationON Then
-                    ' The warning sound only plays when the data-quality display option is ticked.
+                    ' The warning sound only plays when display option 6 (item text "Mute sound") is ticked.
                     If Me.cbxDisplayOptions.GetItemChecked(DisplayOptions.DataQualityIssues) Then My.Computer.Audio.PlaySystemSound(Media.SystemSounds.Exclamation)
                     tsCurrentSolutionText("Msg", "                                                  Msg:  'CAPACITY LIMITS' IS ON AND NO 'SIZE' DATA HAS BEEN ENTERED ... Enter 'SIZE' for each Customer/Demand record or Enter 'Size/Q' Conversion Factor in the Default Record.")
                 Else
