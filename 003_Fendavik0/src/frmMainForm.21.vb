@@ -360,15 +360,11 @@ Partial Public Class frmMainForm
     ''' The marker takes whichever `image` was declared last.
     ''' </summary>
     Friend Function WebOptImageInsert(ByVal wbLat As String, ByVal wbLong As String, ByVal DC_Counter As Integer) As String
-        Dim TextLine As String = ""
-
-        TextLine = TextLine & "var DC" & DC_Counter & " = new google.maps.Marker({" & vbCrLf & _
+        Return "var DC" & DC_Counter & " = new google.maps.Marker({" & vbCrLf & _
                     "position: new google.maps.LatLng(" & wbLat & "," & wbLong & ")," & vbCrLf & _
                     "map: map," & vbCrLf & _
                     "icon: image" & vbCrLf & _
                     "});" & vbCrLf & vbCrLf
-
-        Return TextLine
     End Function
 
     ''' <summary>

@@ -178,25 +178,20 @@ Partial Public Class frmMainForm
             WebColor = "yellow"
         End If
 
-        Dim WebText1 As String
-        WebText1 = "// Add Selected location on the map" & vbCrLf & _
+        Return "// Add Selected location on the map" & vbCrLf & _
                        " var imageSelected = new google.maps.MarkerImage(""" & ImagePath & WebColor & ".png" & """, null, null, null, new google.maps.Size(60,60));" & vbCrLf
-        Return WebText1
     End Function
     ''' <summary>
     ''' Adds a marker that uses imageSelected. The variable is named Selected plus the counter.
     ''' </summary>
     Private Function WebSelectedImageInsert(ByVal wbLat As String, ByVal wbLong As String, ByVal RowQuantity As Double, ByVal RowMarker As Integer, ByVal Selected_Counter As Integer) As String
         'Creates the string that will set the selected image
-        Dim WebSelectedImage As String = ""
         'Creates string to insert into the WebBrowser file to add marker for selected location
-        WebSelectedImage = ""
-        WebSelectedImage = WebSelectedImage & "var Selected" & CStr(Selected_Counter) & " = new google.maps.Marker({" & vbCrLf & _
+        Return "var Selected" & CStr(Selected_Counter) & " = new google.maps.Marker({" & vbCrLf & _
                                     "position: new google.maps.LatLng(" & wbLat & "," & wbLong & ")," & vbCrLf & _
                                     "map: map," & vbCrLf & _
                                     "icon: imageSelected" & vbCrLf & _
                                     "});" & vbCrLf & vbCrLf
-        Return WebSelectedImage
     End Function
     ''' <summary>
     ''' Each call defines its own image variable just before its marker. The marker takes the image

@@ -180,36 +180,24 @@ Partial Public Class frmMainForm
     ''' must come after every marker, line, info window and circle snippet.
     ''' </summary>
     Friend Function WebFooterInsert1() As String
-        Dim snippet As String
-
-        snippet = ""
-        snippet = snippet & "  " & vbCrLf &
+        Return "  " & vbCrLf &
   "   }" & vbCrLf &
   "google.maps.event.addDomListener(window, 'load', initialize);" & vbCrLf & "  </script>" & vbCrLf & vbCrLf
 
-        Return snippet
-
     End Function
     Private Function WebFooterInsert2() As String
-        Dim snippet As String
-        snippet = " </head>" & vbCrLf &
+        Return " </head>" & vbCrLf &
 " <body>" & vbCrLf &
 "  <div id=" & Chr(34) & "map-canvas" & Chr(34) & "></div>" & vbCrLf &
 " </body>" & vbCrLf &
 "</html>" & vbCrLf
-        Return snippet
     End Function
     ''' <summary>
     ''' Opens the citymap object literal that WebCircleCitiesInsert fills and WebCircleFooter
     ''' closes.
     ''' </summary>
     Private Function WebCircleHeader() As String
-        Dim snippet As String
-
-        snippet = ""
-        snippet = snippet & "var citymap = {" & vbCrLf
-
-        Return snippet
+        Return "var citymap = {" & vbCrLf
     End Function
     Private Function WebCircleCitiesInsert(ByVal wbSitename As String, ByVal wbLat As String, ByVal wbLong As String, ByVal wbSvcRadius As String) As String
         Dim snippet, cleansedSitename As String
@@ -317,13 +305,11 @@ Partial Public Class frmMainForm
 
     End Function
     Private Function WebFooterInsert3() As String
-        Dim snippet As String
-        snippet = " </head>" & vbCrLf &
+        Return " </head>" & vbCrLf &
 " <body>" & vbCrLf &
 "  <div id=" & Chr(34) & "map-canvas" & Chr(34) & "></div>" & vbCrLf &
 " </body>" & vbCrLf &
 "</html>" & vbCrLf
-        Return snippet
     End Function
 
     ''' <summary>
