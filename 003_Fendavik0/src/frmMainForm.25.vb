@@ -25,7 +25,7 @@ Partial Public Class frmMainForm
         Dim SiteCategory As Integer, PostedStateFromCategory As Integer
         Dim StartID As Integer, EndID As Integer, DisplayMsg As String
         Dim tempDispatchedString As String, NumberSites As Integer
-        Dim ansStep1 As DialogResult, eclasSite As Sites
+        Dim ansStep1 As DialogResult, selectedSite As Sites
         Dim DispatchedRegionFlag As Boolean, RegionAndDiagnosticsString As String = "", DefRegion As String = ""
 
         Dim daDispatchedLocations As New Database1DataSetTableAdapters.SiteLocationTableAdapter
@@ -48,11 +48,11 @@ Partial Public Class frmMainForm
             ' ends of the range, and its category decides the region check below.
             If objSiteList.lstSites.SelectedItems.Count = 1 And mCurrentSolution = 0 Then
                 SiteCategory = 0
-                For Each eclasSite In objSiteList.lstSites.SelectedItems
-                    If StartID <> 0 Then EndID = eclasSite.ID
+                For Each selectedSite In objSiteList.lstSites.SelectedItems
+                    If StartID <> 0 Then EndID = selectedSite.ID
                     If StartID = 0 Then
-                        StartID = eclasSite.ID
-                        SiteCategory = ReadSiteCategory(eclasSite.SiteCategories, "SiteCategories")
+                        StartID = selectedSite.ID
+                        SiteCategory = ReadSiteCategory(selectedSite.SiteCategories, "SiteCategories")
                         If objSiteList.lstSites.SelectedItems.Count = 1 Then EndID = StartID : Exit For
                     End If
                 Next
@@ -209,11 +209,11 @@ Partial Public Class frmMainForm
                 ' StartID is the first highlighted ID and EndID the last, with 0 meaning not yet
                 ' set. When the pre-scan above already set StartID, this loop only moves EndID.
                 SiteCategory = 0
-                For Each eclasSite In objSiteList.lstSites.SelectedItems
-                    If StartID <> 0 Then EndID = eclasSite.ID
+                For Each selectedSite In objSiteList.lstSites.SelectedItems
+                    If StartID <> 0 Then EndID = selectedSite.ID
                     If StartID = 0 Then
-                        StartID = eclasSite.ID
-                        SiteCategory = ReadSiteCategory(eclasSite.SiteCategories, "SiteCategories")
+                        StartID = selectedSite.ID
+                        SiteCategory = ReadSiteCategory(selectedSite.SiteCategories, "SiteCategories")
                         If objSiteList.lstSites.SelectedItems.Count = 1 Then EndID = StartID : Exit For
                     End If
                 Next
@@ -332,9 +332,9 @@ Partial Public Class frmMainForm
     ''' Returns True when siteID matches a highlighted stop in the site list.
     ''' </summary>
     Private Function IsHighlightedSite(ByVal siteID As Integer) As Boolean
-        Dim eclasSite As Sites
-        For Each eclasSite In objSiteList.lstSites.SelectedItems
-            If eclasSite.ID = siteID Then Return True
+        Dim selectedSite As Sites
+        For Each selectedSite In objSiteList.lstSites.SelectedItems
+            If selectedSite.ID = siteID Then Return True
         Next
         Return False
     End Function

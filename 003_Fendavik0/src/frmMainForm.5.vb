@@ -69,7 +69,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
             End If
         End If
 
-        Dim myCIAM As Microsoft.VisualBasic.Devices.ComputerInfo = My.Computer.Info
+        Dim computerInfo As Microsoft.VisualBasic.Devices.ComputerInfo = My.Computer.Info
 
         ' Bring forward subMarket statistics
         cbxDiagnostics.BringToFront()
@@ -80,7 +80,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
         ' Bytes are divided by 1048576 to get MiB, and the label divides by 1000 again. For
         ' example, 8 GiB free gives 8192, shown as "8.2 Gb". Below 1 the "##.#" format drops the
         ' leading zero, so the label reads ".9".
-        Dim Memory As Double = myCIAM.AvailablePhysicalMemory / 1048576 '1,000,000
+        Dim Memory As Double = computerInfo.AvailablePhysicalMemory / 1048576 '1,000,000
         lblAvailableMemory.Text = "Memory (" & (Memory / 1000).ToString("##.#") & " Gb)"
 
         ' Below 1000 MiB is critical (red), 1000 to under 1100 is low (yellow), and anything more
