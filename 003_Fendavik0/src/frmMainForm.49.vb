@@ -423,7 +423,7 @@ Partial Public Class frmMainForm
                                         1).PadRight(30) +
                                                               originxyshifta(2).PadRight(30) +
                                                               originxyshifta(3).PadRight(15) +
-                                                              (CStr(timehours) + " Hrs  " + CStr(timeminutes) + " Mns").PadRight(20) +
+                                                              (timehours + " Hrs  " + timeminutes + " Mns").PadRight(20) +
                                                               originxyshifta(5).PadRight(15) +
                                                               vbNewLine)
                                 Else
