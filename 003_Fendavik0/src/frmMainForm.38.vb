@@ -342,7 +342,6 @@ Partial Public Class frmMainForm
                                ByVal strRowLatitude As String, ByVal strRowLongitude As String) As Single
         'Distance function calculates the distance between a Candidate site and an existing DC
         Dim GPSY, RowGPSY, GPSX, RowGPSX As Decimal
-        Dim DistanceTemp As Single
 
         'test to o if dc lat/long values are numeric
         If IsNumeric(strRowLongitude) Then RowGPSX = CDec(strRowLongitude) Else Distance = 99999 : Exit Function
@@ -351,9 +350,7 @@ Partial Public Class frmMainForm
         If IsNumeric(strOptLatitude) Then GPSY = CDec(strOptLatitude) Else Distance = 99999 : Exit Function
 
         ' GreatCircleDistance takes longitude before latitude for each point.
-        DistanceTemp = GreatCircleDistance(GPSX, GPSY, RowGPSX, RowGPSY)
-
-        Distance = DistanceTemp
+        Distance = GreatCircleDistance(GPSX, GPSY, RowGPSX, RowGPSY)
         Exit Function
 
     End Function
