@@ -5,9 +5,9 @@ Imports System.Drawing.Printing
 
 ''' <summary>
 ''' Handlers of the main window's menus, tool strip, start page and design-centre tiles, and of the
-''' option controls and hover hints, that the other pieces leave unhandled. Each one runs the
-''' routine that the same job already has elsewhere in frmMainForm (tool strip twins, the
-''' design-centre tools, the import and export engines of GeneralFunctions).
+''' option controls and hover hints. Each one runs the routine that the same job already has
+''' elsewhere in frmMainForm (tool strip twins, the design-centre tools, the import and export
+''' engines of GeneralFunctions).
 ''' </summary>
 Partial Public Class frmMainForm
     Inherits System.Windows.Forms.Form
