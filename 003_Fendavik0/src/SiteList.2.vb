@@ -14,7 +14,7 @@ Partial Public Class SiteList
 
     'Required by the Windows Form Designer
 
-    'Public Property Diagnostics() As Boolean  ' duplicate: full property in SiteList.4.vb
+    'Public Property Diagnostics() As Boolean  ' duplicate: the full property is in the Properties region
 
     Dim mRegionBlank As Boolean = True
     Dim mProductBlank As Boolean = True

@@ -7,7 +7,7 @@ Partial Public Class SiteList
 #Region " --- GLOBAL VARIABLES --- "
 
     'Declares a Variable to determine whether or not to run diagnostics mode.
-    'Public Property Diagnostics As Boolean  ' duplicate: full property in SiteList.4.vb
+    'Public Property Diagnostics As Boolean  ' duplicate: the full property is in the Properties region
 
 #End Region
 
