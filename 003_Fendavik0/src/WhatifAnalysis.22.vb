@@ -576,9 +576,8 @@ Partial Public Class WhatifAnalysis
             MikmIndexVal = 1.6
         End If
 
-        ' In this band, short distances get low speeds: 12 mi gives 15 mph, and 12 km gives 16
-        ' km/h because 12 exceeds 10 * 1.6 = 16? No, 12 is below 16, so it gives 10 * 1.6 = 16
-        ' km/h.
+        ' In this band, short distances get low speeds: 12 mi gives 15 mph, and 12 km gives
+        ' 10 * 1.6 = 16 km/h, since 12 is below 16.
         If VSDistance <= 25 Then
             If VSDistance <= 0.5 * MikmIndexVal Then
                 Vspeed = 2 * MikmIndexVal
