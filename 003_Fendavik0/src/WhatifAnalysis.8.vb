@@ -515,7 +515,7 @@ Partial Public Class WhatifAnalysis
 
         ' PadRight never truncates, so a value longer than its width pushes the later columns
         ' right.
-        lbxGeocodeData.Items.Add(CStr(txtDisplay1.PadRight(30) & txtDisplay2.PadRight(20) & txtDisplay3.PadRight(15) & txtDisplay4.PadRight(15) & txtDisplay5.PadRight(15) & txtDisplay6.PadRight(15) & Chr(13) & Chr(10)))
+        lbxGeocodeData.Items.Add(txtDisplay1.PadRight(30) & txtDisplay2.PadRight(20) & txtDisplay3.PadRight(15) & txtDisplay4.PadRight(15) & txtDisplay5.PadRight(15) & txtDisplay6.PadRight(15) & Chr(13) & Chr(10))
 
     End Sub
 
