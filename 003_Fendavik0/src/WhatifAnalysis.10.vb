@@ -77,21 +77,21 @@ Partial Public Class WhatifAnalysis
                                     ' the site category. For example, site category 12 moved to
                                     ' group 3 is written as 312.
                                     If cbxTo2.Checked Then
-                                        row.SiteCategories = CInt(200 + SiteCat)
+                                        row.SiteCategories = 200 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo3.Checked Then
-                                        row.SiteCategories = CInt(300 + SiteCat)
+                                        row.SiteCategories = 300 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo4.Checked Then
-                                        row.SiteCategories = CInt(400 + SiteCat)
+                                        row.SiteCategories = 400 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo5.Checked Then
-                                        row.SiteCategories = CInt(500 + SiteCat)
+                                        row.SiteCategories = 500 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo0.Checked Then
                                         ' Group 0 is written as the bare site category, so site
                                         ' category 12 becomes 12.
-                                        row.SiteCategories = CInt(SiteCat)
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                     If value = 3 Then
@@ -100,19 +100,19 @@ Partial Public Class WhatifAnalysis
                                     End If
                                 ElseIf cbxFrom2.Checked And ProductCat = 2 Then
                                     If cbxTo1.Checked Then
-                                        row.SiteCategories = CInt(100 + SiteCat)
+                                        row.SiteCategories = 100 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo3.Checked Then
-                                        row.SiteCategories = CInt(300 + SiteCat)
+                                        row.SiteCategories = 300 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo4.Checked Then
-                                        row.SiteCategories = CInt(400 + SiteCat)
+                                        row.SiteCategories = 400 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo5.Checked Then
-                                        row.SiteCategories = CInt(500 + SiteCat)
+                                        row.SiteCategories = 500 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo0.Checked Then
-                                        row.SiteCategories = CInt(SiteCat)
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                     If value = 3 Then
@@ -121,19 +121,19 @@ Partial Public Class WhatifAnalysis
                                     End If
                                 ElseIf cbxFrom3.Checked And ProductCat = 3 Then
                                     If cbxTo1.Checked Then
-                                        row.SiteCategories = CInt(100 + SiteCat)
+                                        row.SiteCategories = 100 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo2.Checked Then
-                                        row.SiteCategories = CInt(200 + SiteCat)
+                                        row.SiteCategories = 200 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo4.Checked Then
-                                        row.SiteCategories = CInt(400 + SiteCat)
+                                        row.SiteCategories = 400 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo5.Checked Then
-                                        row.SiteCategories = CInt(500 + SiteCat)
+                                        row.SiteCategories = 500 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo0.Checked Then
-                                        row.SiteCategories = CInt(SiteCat)
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                     If value = 3 Then
@@ -142,19 +142,19 @@ Partial Public Class WhatifAnalysis
                                     End If
                                 ElseIf cbxFrom4.Checked And ProductCat = 4 Then
                                     If cbxTo1.Checked Then
-                                        row.SiteCategories = CInt(100 + SiteCat)
+                                        row.SiteCategories = 100 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo2.Checked Then
-                                        row.SiteCategories = CInt(200 + SiteCat)
+                                        row.SiteCategories = 200 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo3.Checked Then
-                                        row.SiteCategories = CInt(300 + SiteCat)
+                                        row.SiteCategories = 300 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo5.Checked Then
-                                        row.SiteCategories = CInt(500 + SiteCat)
+                                        row.SiteCategories = 500 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo0.Checked Then
-                                        row.SiteCategories = CInt(SiteCat)
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                     If value = 3 Then
@@ -163,19 +163,19 @@ Partial Public Class WhatifAnalysis
                                     End If
                                 ElseIf cbxFrom5.Checked And ProductCat = 5 Then
                                     If cbxTo1.Checked Then
-                                        row.SiteCategories = CInt(100 + SiteCat)
+                                        row.SiteCategories = 100 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo2.Checked Then
-                                        row.SiteCategories = CInt(200 + SiteCat)
+                                        row.SiteCategories = 200 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo3.Checked Then
-                                        row.SiteCategories = CInt(300 + SiteCat)
+                                        row.SiteCategories = 300 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo4.Checked Then
-                                        row.SiteCategories = CInt(400 + SiteCat)
+                                        row.SiteCategories = 400 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo0.Checked Then
-                                        row.SiteCategories = CInt(SiteCat)
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                     If value = 3 Then
@@ -187,19 +187,19 @@ Partial Public Class WhatifAnalysis
                                     ' product category reads as 8. There is no To0 case here, so
                                     ' with only To0 checked these rows stay as they are.
                                     If cbxTo1.Checked Then
-                                        row.SiteCategories = CInt(100 + SiteCat)
+                                        row.SiteCategories = 100 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo2.Checked Then
-                                        row.SiteCategories = CInt(200 + SiteCat)
+                                        row.SiteCategories = 200 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo3.Checked Then
-                                        row.SiteCategories = CInt(300 + SiteCat)
+                                        row.SiteCategories = 300 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo4.Checked Then
-                                        row.SiteCategories = CInt(400 + SiteCat)
+                                        row.SiteCategories = 400 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo5.Checked Then
-                                        row.SiteCategories = CInt(500 + SiteCat)
+                                        row.SiteCategories = 500 + SiteCat
                                         Counter += 1
                                     End If
                                 End If
@@ -215,19 +215,19 @@ Partial Public Class WhatifAnalysis
                                     If cbxTo2.Checked Then
                                         ' Same encoding as the ascending branch: target group
                                         ' times 100 plus the site category.
-                                        row.SiteCategories = CInt(200 + SiteCat)
+                                        row.SiteCategories = 200 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo3.Checked Then
-                                        row.SiteCategories = CInt(300 + SiteCat)
+                                        row.SiteCategories = 300 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo4.Checked Then
-                                        row.SiteCategories = CInt(400 + SiteCat)
+                                        row.SiteCategories = 400 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo5.Checked Then
-                                        row.SiteCategories = CInt(500 + SiteCat)
+                                        row.SiteCategories = 500 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo0.Checked Then
-                                        row.SiteCategories = CInt(SiteCat)
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                     If value = 3 Then
@@ -236,19 +236,19 @@ Partial Public Class WhatifAnalysis
                                     End If
                                 ElseIf cbxFrom2.Checked And ProductCat = 2 Then
                                     If cbxTo1.Checked Then
-                                        row.SiteCategories = CInt(100 + SiteCat)
+                                        row.SiteCategories = 100 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo3.Checked Then
-                                        row.SiteCategories = CInt(300 + SiteCat)
+                                        row.SiteCategories = 300 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo4.Checked Then
-                                        row.SiteCategories = CInt(400 + SiteCat)
+                                        row.SiteCategories = 400 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo5.Checked Then
-                                        row.SiteCategories = CInt(500 + SiteCat)
+                                        row.SiteCategories = 500 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo0.Checked Then
-                                        row.SiteCategories = CInt(SiteCat)
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                     If value = 3 Then
@@ -257,36 +257,36 @@ Partial Public Class WhatifAnalysis
                                     End If
                                 ElseIf cbxFrom3.Checked And ProductCat = 3 Then
                                     If cbxTo1.Checked Then
-                                        row.SiteCategories = CInt(100 + SiteCat)
+                                        row.SiteCategories = 100 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo2.Checked Then
-                                        row.SiteCategories = CInt(200 + SiteCat)
+                                        row.SiteCategories = 200 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo4.Checked Then
-                                        row.SiteCategories = CInt(400 + SiteCat)
+                                        row.SiteCategories = 400 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo5.Checked Then
-                                        row.SiteCategories = CInt(500 + SiteCat)
+                                        row.SiteCategories = 500 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo0.Checked Then
-                                        row.SiteCategories = CInt(SiteCat)
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                 ElseIf cbxFrom4.Checked And ProductCat = 4 Then
                                     If cbxTo1.Checked Then
-                                        row.SiteCategories = CInt(100 + SiteCat)
+                                        row.SiteCategories = 100 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo2.Checked Then
-                                        row.SiteCategories = CInt(200 + SiteCat)
+                                        row.SiteCategories = 200 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo3.Checked Then
-                                        row.SiteCategories = CInt(300 + SiteCat)
+                                        row.SiteCategories = 300 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo5.Checked Then
-                                        row.SiteCategories = CInt(500 + SiteCat)
+                                        row.SiteCategories = 500 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo0.Checked Then
-                                        row.SiteCategories = CInt(SiteCat)
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                     If value = 3 Then
@@ -295,19 +295,19 @@ Partial Public Class WhatifAnalysis
                                     End If
                                 ElseIf cbxFrom5.Checked And ProductCat = 5 Then
                                     If cbxTo1.Checked Then
-                                        row.SiteCategories = CInt(100 + SiteCat)
+                                        row.SiteCategories = 100 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo2.Checked Then
-                                        row.SiteCategories = CInt(200 + SiteCat)
+                                        row.SiteCategories = 200 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo3.Checked Then
-                                        row.SiteCategories = CInt(300 + SiteCat)
+                                        row.SiteCategories = 300 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo4.Checked Then
-                                        row.SiteCategories = CInt(400 + SiteCat)
+                                        row.SiteCategories = 400 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo0.Checked Then
-                                        row.SiteCategories = CInt(SiteCat)
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                     If value = 3 Then
@@ -318,19 +318,19 @@ Partial Public Class WhatifAnalysis
                                     ' Source group 0 again matches product category 0 or 8, and
                                     ' has no To0 case.
                                     If cbxTo1.Checked Then
-                                        row.SiteCategories = CInt(100 + SiteCat)
+                                        row.SiteCategories = 100 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo2.Checked Then
-                                        row.SiteCategories = CInt(200 + SiteCat)
+                                        row.SiteCategories = 200 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo3.Checked Then
-                                        row.SiteCategories = CInt(300 + SiteCat)
+                                        row.SiteCategories = 300 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo4.Checked Then
-                                        row.SiteCategories = CInt(400 + SiteCat)
+                                        row.SiteCategories = 400 + SiteCat
                                         Counter += 1
                                     ElseIf cbxTo5.Checked Then
-                                        row.SiteCategories = CInt(500 + SiteCat)
+                                        row.SiteCategories = 500 + SiteCat
                                         Counter += 1
                                     End If
                                     If value = 3 Then
