@@ -408,7 +408,7 @@ Partial Public Class WhatifAnalysis
         ' The marker is placed up and to the left of the click. A click at (500, 400) puts
         ' PictureBox0 at (338, 264) and CheckBox0 five pixels lower, at (338, 269).
         Dim pointPictureBox0 As New System.Drawing.Point(xCursor - 162, yCursor - 136)
-        Dim pointCheckBox0 As New System.Drawing.Point(xCursor - 162, yCursor - Int(131))
+        Dim pointCheckBox0 As New System.Drawing.Point(xCursor - 162, yCursor - 131)
         PictureBox0.Location = pointPictureBox0
         PictureBox0.Visible = True
         CheckBox0.Visible = True
@@ -444,7 +444,7 @@ Partial Public Class WhatifAnalysis
         Dim pointPictureBox200 As New System.Drawing.Point(xCursor - xSpacing, yCursor - ySpacing)
         ' Unlike the US site, the check box uses the same offset as the picture box, so both sit
         ' at the same point.
-        Dim pointCheckBox200 As New System.Drawing.Point(xCursor - xSpacing, yCursor - Int(ySpacing))
+        Dim pointCheckBox200 As New System.Drawing.Point(xCursor - xSpacing, yCursor - ySpacing)
         PictureBox200.Location = pointPictureBox200
         PictureBox200.Visible = True
         CheckBox200.Visible = True
