@@ -140,7 +140,7 @@ Data269:
                 ' This column mapping is shared with SaveDCs: capacity goes in Quantity1-5 (and
                 ' Cost here), variable cost in Prdt1-5, fixed cost in Notes and labour rate in
                 ' AddSiteName1-5.
-                .SiteCategories = 16
+                .SiteCategories = SiteType.DC
                 .Quantity1 = "999999999" '<<< Capacity
                 .Quantity2 = "999999999"
                 .Quantity3 = "999999999"
