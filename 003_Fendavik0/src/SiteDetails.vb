@@ -52,7 +52,7 @@ Partial Public Class SiteDetails
         End Set
     End Property
 
-    ' Site type radios and the category pair (even code) each stands for, as frmMainForm.8.vb
+    ' Site type radios and the category pair (even code) each stands for, as frmMainForm's CopySites
     ' reads them: 0/1 rates, 2/3 supplier, 4/5 cross dock, 8/9 port, 10/11 intermodal,
     ' 14/15 warehouse, 16/17 DC, 24/25 vehicles, 32/33 customer.
     Private Function SiteTypeRadios() As RadioButton()
