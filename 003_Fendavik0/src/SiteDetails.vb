@@ -83,7 +83,7 @@ Partial Public Class SiteDetails
         If mSites Is Nothing Then Exit Sub
         Dim cat As Integer = mSites.SiteCategories Mod 100
         Dim pair As Integer = cat - (cat Mod 2)
-        If mSites.ID = 0 AndAlso String.IsNullOrEmpty(mSites.SiteName) Then pair = 16
+        If mSites.ID = 0 AndAlso String.IsNullOrEmpty(mSites.SiteName) Then pair = SiteType.DC
 
         For Each rb As RadioButton In SiteTypeRadios()
             rb.Checked = False
@@ -106,7 +106,7 @@ Partial Public Class SiteDetails
         Dim cost As String = Nz(mSites.Cost)
         txtSourceID.Text = ""
         tbxFxCost2.Text = cost
-        If pair = 16 Then
+        If pair = SiteType.DC Then
             If IsNumeric(cost) Then
                 txtSourceID.Text = cost
                 tbxFxCost2.Text = ""
@@ -137,7 +137,7 @@ Partial Public Class SiteDetails
         Next
         Dim mode As String = ""
         If pair = 0 Then mode = Nz(mSites.NewSiteName)
-        If pair = 32 Then mode = Nz(mSites.NewSiteName1)
+        If pair = SiteType.Demand Then mode = Nz(mSites.NewSiteName1)
         If mode = "Sea" Or mode = "LCL" Or mode = "FCL" Then mode = "Port"
         If mode = "Transit" Then mode = "Intermodal"
         For Each rb As RadioButton In LinkRadios()
@@ -153,8 +153,8 @@ Partial Public Class SiteDetails
         txtCloseTm.Text = ""
         txtLatestDate.Text = ""
         cbxLocked.Checked = False
-        gbxTimeWindows.Visible = (pair = 32)
-        If pair = 32 Then
+        gbxTimeWindows.Visible = (pair = SiteType.Demand)
+        If pair = SiteType.Demand Then
             cbxLocked.Checked = (Nz(mSites.NewSiteName) = "1")
             Dim tw As String = Nz(mSites.NewSiteName5)
             If tw.Length >= 19 And tw.Length <= 21 Then
@@ -199,7 +199,7 @@ Partial Public Class SiteDetails
     ''' </summary>
     Private Sub WriteSite()
         If mSites Is Nothing Then mSites = New Sites
-        Dim pair As Integer = 16
+        Dim pair As Integer = SiteType.DC
         For i As Integer = 0 To SiteTypeCodes.Length - 1
             If SiteTypeRadios()(i).Checked Then pair = SiteTypeCodes(i)
         Next
@@ -219,7 +219,7 @@ Partial Public Class SiteDetails
         mSites.Longitude = txtLongitude.Text.Trim
         mSites.Notes = tbxFxCost1.Text.Trim
         mSites.NewSiteName = txtNewSiteName.Text.Trim
-        If pair = 16 And txtSourceID.Text.Trim <> "" Then
+        If pair = SiteType.DC And txtSourceID.Text.Trim <> "" Then
             If tbxFxCost2.Text.Trim = "" Then
                 mSites.Cost = txtSourceID.Text.Trim
             Else
@@ -251,7 +251,7 @@ Partial Public Class SiteDetails
         Next
         If pair = 0 And mode <> "" Then mSites.NewSiteName = mode
 
-        If pair = 32 Then
+        If pair = SiteType.Demand Then
             If cbxLocked.Checked Then
                 mSites.NewSiteName = "1"
             ElseIf mSites.NewSiteName = "1" Then
