@@ -11,7 +11,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
     Public MustInherit Class Shape
         Inherits Component
         Public Property Name As String
-        Friend Container As ShapeContainer
         Friend MustOverride Sub Draw(g As Graphics)
     End Class
 
@@ -23,7 +22,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
         End Sub
         Public Sub AddRange(shapes As Shape())
             For Each s As Shape In shapes
-                s.Container = owner
                 items.Add(s)
             Next
             owner.Invalidate()
