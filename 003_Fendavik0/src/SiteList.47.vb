@@ -402,12 +402,12 @@ Partial Public Class SiteList
             minradius = 0
         End If
     End Sub
-    'Public Property MaxDriveHours As Integer  ' duplicate: full property in SiteList.4.vb
-    'Public Property time As Integer  ' duplicate: full property in SiteList.4.vb
-    'Public Property LatMin As String  ' duplicate: full property in SiteList.4.vb
-    'Public Property LatMax As String  ' duplicate: full property in SiteList.4.vb
-    'Public Property LongMin As String  ' duplicate: full property in SiteList.4.vb
-    'Public Property LongMax As String  ' duplicate: full property in SiteList.4.vb
+    'Public Property MaxDriveHours As Integer  ' duplicate: the full property is in the Properties region
+    'Public Property time As Integer  ' duplicate: the full property is in the Properties region
+    'Public Property LatMin As String  ' duplicate: the full property is in the Properties region
+    'Public Property LatMax As String  ' duplicate: the full property is in the Properties region
+    'Public Property LongMin As String  ' duplicate: the full property is in the Properties region
+    'Public Property LongMax As String  ' duplicate: the full property is in the Properties region
     ''' <summary>
     ''' A bare number is returned as given and is not divided by MaxDriveHours; CInt rounds it, so
     ''' "12.6" gives "13". The "D'H:M" form counts D as whole units, then divides the H:M minutes by

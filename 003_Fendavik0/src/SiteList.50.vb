@@ -1,5 +1,5 @@
 ' The freight and product cost rules. OutboundTransCost, OutboundRndTrip and the six-argument LTLCost
-' are called both from GeneralFunctions.GetCost (GeneralFunctions.5.vb) and from SiteList, so they
+' are called both from GeneralFunctions.GetCost and from SiteList, so they
 ' live in the GeneralFunctions module, where both reach them; SiteList's own forms of the rules
 ' (InboundTransCost, PrdtCost and the sourcing LTLCost) hand on to them.
 Partial Module GeneralFunctions
