@@ -397,7 +397,7 @@ Partial Public Class SiteList
                         If RowSitenamei = RowSitenamej Then
                             dThroughProfit = 0
                         Else
-                            dThroughProfit = CType(FxStopTm, Integer)
+                            dThroughProfit = FxStopTm
                         End If
 
                         ' The backhaul and first hot-shot calls pass zeroed load figures and 9999
@@ -1090,7 +1090,7 @@ Partial Public Class SiteList
                             If RowSitenamei = RowSitenamej Then
                                 dThroughProfit = 0
                             Else
-                                dThroughProfit = CType(FxStopTm, Integer)
+                                dThroughProfit = FxStopTm
                             End If
 
                             '2222 through stop
@@ -1455,7 +1455,7 @@ Partial Public Class SiteList
                         If RowSitenamei = RowSitenamej Then
                             dThroughProfit = 0
                         Else
-                            dThroughProfit = CType(FxStopTm, Integer)
+                            dThroughProfit = FxStopTm
                         End If
 
                         ' Load figures here come from the route totals in CWRoutes row 0, not the
@@ -2006,7 +2006,7 @@ Partial Public Class SiteList
                         If RowSitenamei = RowSitenamej Then
                             dThroughProfit = 0
                         Else
-                            dThroughProfit = CType(FxStopTm, Integer)
+                            dThroughProfit = FxStopTm
                         End If
 
                         rank = CWRoutes(8, 0)
