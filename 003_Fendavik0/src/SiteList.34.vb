@@ -1052,11 +1052,11 @@ Partial Public Class SiteList
                     ' skip: 36 for these text boxes, 33 for the simulated labels.
                     ' mCurrentSolutionCost takes decDummy right after the last call, and decDummy
                     ' is then zeroed so the next block starts from 0. Keep this order.
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptTransCost, TextBox).ToString(), lblOptTrans.Text, 36, 11, CurrentTransCost, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptWhsFx, TextBox).ToString(), lblOptWhs.Text, 36, 11, CurrentWhsFixedCost, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptWhsVr, TextBox).ToString(), lblOptInv.Text, 36, 11, CurrentWhsVarCost, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptPrdtCost, TextBox).ToString(), lblOptPrdt.Text, 36, 11, decTotalLoads, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptCost, TextBox).ToString(), lblOptSolutionCost.Text, 36, 11, decDummy, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptTransCost.ToString(), lblOptTrans.Text, 36, 11, CurrentTransCost, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptWhsFx.ToString(), lblOptWhs.Text, 36, 11, CurrentWhsFixedCost, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptWhsVr.ToString(), lblOptInv.Text, 36, 11, CurrentWhsVarCost, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptPrdtCost.ToString(), lblOptPrdt.Text, 36, 11, decTotalLoads, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptCost.ToString(), lblOptSolutionCost.Text, 36, 11, decDummy, 0)
                     mCurrentSolutionCost = decDummy
                     decDummy = 0
 
@@ -1100,11 +1100,11 @@ Partial Public Class SiteList
                     frmMainForm.lblGettingStarted.Text = "Stops (Fleet Optimization)"
 
 
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptTransCost, TextBox).ToString(), lblOptTrans.Text, 36, 11, CurrentTransCost, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptWhsFx, TextBox).ToString(), lblOptWhs.Text, 36, 11, CurrentWhsFixedCost, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptWhsVr, TextBox).ToString(), lblOptInv.Text, 36, 11, CurrentWhsVarCost, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptPrdtCost, TextBox).ToString(), lblOptPrdt.Text, 36, 11, decTotalLoads, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptCost, TextBox).ToString(), lblOptSolutionCost.Text, 36, 11, decDummy, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptTransCost.ToString(), lblOptTrans.Text, 36, 11, CurrentTransCost, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptWhsFx.ToString(), lblOptWhs.Text, 36, 11, CurrentWhsFixedCost, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptWhsVr.ToString(), lblOptInv.Text, 36, 11, CurrentWhsVarCost, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptPrdtCost.ToString(), lblOptPrdt.Text, 36, 11, decTotalLoads, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptCost.ToString(), lblOptSolutionCost.Text, 36, 11, decDummy, 0)
                     mCurrentSolutionCost = decDummy
                     decDummy = 0
 
@@ -1172,11 +1172,11 @@ Partial Public Class SiteList
 
                     ' In the general branch the same validation sequence runs for both sides, with
                     ' offset 36 for the optimized text boxes and 33 for the simulated labels.
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptTransCost, TextBox).ToString(), lblOptTrans.Text, 36, 11, CurrentTransCost, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptWhsFx, TextBox).ToString(), lblOptWhs.Text, 36, 11, CurrentWhsFixedCost, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptWhsVr, TextBox).ToString(), lblOptInv.Text, 36, 11, CurrentWhsVarCost, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptPrdtCost, TextBox).ToString(), lblOptPrdt.Text, 36, 11, decTotalLoads, 0)
-                    DisplayMonitorValidation(CType(frmMainForm.txtOptCost, TextBox).ToString(), lblOptSolutionCost.Text, 36, 11, decDummy, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptTransCost.ToString(), lblOptTrans.Text, 36, 11, CurrentTransCost, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptWhsFx.ToString(), lblOptWhs.Text, 36, 11, CurrentWhsFixedCost, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptWhsVr.ToString(), lblOptInv.Text, 36, 11, CurrentWhsVarCost, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptPrdtCost.ToString(), lblOptPrdt.Text, 36, 11, decTotalLoads, 0)
+                    DisplayMonitorValidation(frmMainForm.txtOptCost.ToString(), lblOptSolutionCost.Text, 36, 11, decDummy, 0)
                     mCurrentSolutionCost = decDummy
                     decDummy = 0
 
