@@ -30,7 +30,7 @@ Partial Public Class SiteList
         Dim CWStartj As Decimal
         Dim CWStartij As Decimal
         Dim cw3FxStopTmi As Integer
-        Dim Kommons3CommTime As Integer
+        Dim cw3AddedStops As Integer
         Dim iEndWindowi As Integer
         Dim iEndWindowj As Integer
         Dim cwEndWindowi As Integer
@@ -1336,16 +1336,16 @@ Partial Public Class SiteList
                 End If
                 'Will already have a dock if it is added to an route add only if it will not have an already assigned route
                 If RowSitenamei = RowSitenamej Then
-                    ' Kommons3CommTime adds one to route w's CWRoutes(6) count unless both rows
+                    ' cw3AddedStops adds one to route w's CWRoutes(6) count unless both rows
                     ' name the same site: 4 + 1 = 5 passes a cwDay of 5 and fails a cwDay of 4.
-                    Kommons3CommTime = 0
+                    cw3AddedStops = 0
                 Else
-                    Kommons3CommTime = 1
+                    cw3AddedStops = 1
                 End If
                 ' Stop i's m bucket must fit on route w by quantity and cube, within the cwDay
                 ' cap, with the same mode 7 and double code 10 exemption. On this path the result
                 ' is 1 unless mode 8 finds a failure, even if pNewStop was set earlier.
-                If CWQuantity(3, w) + Math.Max(0, CWQuantity(5, w)) + Row3Quantityim <= opt3Quantity And CWQuantity(6, w) + Math.Max(0, CWQuantity(1, w)) + Row3Prdtim <= dblcw3TotalMaxCube And New Decimal(CWRoutes(6, w) + Kommons3CommTime) <= cwDay Or (mCurrentSolutionID = 7 And mRouting Or CWTime(0, maxCW3i) = 10 And CWTime(0, maxCW3j) = 10) Then
+                If CWQuantity(3, w) + Math.Max(0, CWQuantity(5, w)) + Row3Quantityim <= opt3Quantity And CWQuantity(6, w) + Math.Max(0, CWQuantity(1, w)) + Row3Prdtim <= dblcw3TotalMaxCube And New Decimal(CWRoutes(6, w) + cw3AddedStops) <= cwDay Or (mCurrentSolutionID = 7 And mRouting Or CWTime(0, maxCW3i) = 10 And CWTime(0, maxCW3j) = 10) Then
                     If Not (CWTime(0, maxCW3i) = 10 And CWTime(0, maxCW3j) = 10) Then
                         ' Stop i's c bucket is also checked against route w's rows 3 and 5, and
                         ' failing it matters only in mode 8.
@@ -1409,11 +1409,11 @@ Partial Public Class SiteList
                 'Will already have a dock if it is added to an route add only if it will not have an already assigned route
                 If Not (CWTime(0, maxCW3i) = 10 And CWTime(0, maxCW3j) = 10) Then
                     If RowSitenamei = RowSitenamej Then
-                        Kommons3CommTime = 0
+                        cw3AddedStops = 0
                     Else
-                        Kommons3CommTime = 1
+                        cw3AddedStops = 1
                     End If
-                    If New Decimal(CWRoutes(6, w) + Kommons3CommTime) > cwDay Then
+                    If New Decimal(CWRoutes(6, w) + cw3AddedStops) > cwDay Then
                         pNewStop = -1
                         If mCurrentSolutionID = 8 And mRouting = True Then '9.9
                             RoutingStep3Test = -1
@@ -1595,13 +1595,13 @@ Partial Public Class SiteList
                     End If
                 End If
                 If RowSitenamei = RowSitenamej Then
-                    Kommons3CommTime = 0
+                    cw3AddedStops = 0
                 Else
-                    Kommons3CommTime = 1
+                    cw3AddedStops = 1
                 End If
                 ' Mirror of the route w capacity test: stop j's m bucket must fit on route k
                 ' within the cwDay cap.
-                If CWQuantity(3, k) + Math.Max(0, CWQuantity(5, k)) + Row3Quantityjm <= opt3Quantity And CWQuantity(6, k) + Math.Max(0, CWQuantity(1, k)) + Row3Prdtjm <= dblcw3TotalMaxCube And New Decimal(CWRoutes(6, k) + Kommons3CommTime) <= cwDay Or (mCurrentSolutionID = 7 And mRouting Or CWTime(0, maxCW3i) = 10 And CWTime(0, maxCW3j) = 10) Then 'added So that vehicles currently assigned the same stop are not added 9.9
+                If CWQuantity(3, k) + Math.Max(0, CWQuantity(5, k)) + Row3Quantityjm <= opt3Quantity And CWQuantity(6, k) + Math.Max(0, CWQuantity(1, k)) + Row3Prdtjm <= dblcw3TotalMaxCube And New Decimal(CWRoutes(6, k) + cw3AddedStops) <= cwDay Or (mCurrentSolutionID = 7 And mRouting Or CWTime(0, maxCW3i) = 10 And CWTime(0, maxCW3j) = 10) Then 'added So that vehicles currently assigned the same stop are not added 9.9
                     If Not (CWTime(0, maxCW3i) = 10 And CWTime(0, maxCW3j) = 10) Then
                         ' The c buckets are checked against route k's other rows: stop i's against
                         ' rows 5 and 1, and stop j's against rows 4 and 2.
@@ -1668,13 +1668,13 @@ Partial Public Class SiteList
                     'Check and see if current stop has room on current route
                     If Not (CWTime(0, maxCW3i) = 10 And CWTime(0, maxCW3j) = 10) Then
                         If RowSitenamei = RowSitenamej Then
-                            Kommons3CommTime = 0
+                            cw3AddedStops = 0
                         Else
-                            Kommons3CommTime = 1
+                            cw3AddedStops = 1
                         End If
                         ' The stop cap applies even when capacity failed, before any split is
                         ' considered.
-                        If New Decimal(CWRoutes(6, k) + Kommons3CommTime) > cwDay Then
+                        If New Decimal(CWRoutes(6, k) + cw3AddedStops) > cwDay Then
                             pNewStop = -1
                             If mCurrentSolutionID = 8 And mRouting = True Then '9.9
                                 RoutingStep3Test = -1
