@@ -148,38 +148,38 @@ Partial Public Class SiteList
             End If
         End If
 #Region "Service value"
-        Dim strSOpticalSimOptSrv0 As String
+        Dim strOptSrv0 As String
         ' A share is read by dropping the leading characters of the label's ToString result. For
         ' a Label, ToString puts the type name and ", Text: " in front of the text, so the cut
         ' depends on that exact prefix and moves if the control type changes.
-        strSOpticalSimOptSrv0 = frmMainForm.lblOptSvc0.ToString
-        If strSOpticalSimOptSrv0.Length > 34 Then
-            strSOpticalSimOptSrv0 = strSOpticalSimOptSrv0.Substring(34)
-            OptPieChartSrv(0) = strSOpticalSimOptSrv0
+        strOptSrv0 = frmMainForm.lblOptSvc0.ToString
+        If strOptSrv0.Length > 34 Then
+            strOptSrv0 = strOptSrv0.Substring(34)
+            OptPieChartSrv(0) = strOptSrv0
         Else
             OptPieChartSrv(0) = 0
         End If
-        Dim strSOpticalSimOptSrv1 As String
-        strSOpticalSimOptSrv1 = frmMainForm.lblOptSvc1.ToString
-        If strSOpticalSimOptSrv1.Length > 34 Then
-            strSOpticalSimOptSrv1 = strSOpticalSimOptSrv1.Substring(34)
-            OptPieChartSrv(1) = strSOpticalSimOptSrv1
+        Dim strOptSrv1 As String
+        strOptSrv1 = frmMainForm.lblOptSvc1.ToString
+        If strOptSrv1.Length > 34 Then
+            strOptSrv1 = strOptSrv1.Substring(34)
+            OptPieChartSrv(1) = strOptSrv1
         Else
             OptPieChartSrv(1) = 0
         End If
-        Dim strSOpticalSimOptSrv2 As String
-        strSOpticalSimOptSrv2 = frmMainForm.lblOptSvc2.ToString
-        If strSOpticalSimOptSrv2.Length > 34 Then
-            strSOpticalSimOptSrv2 = strSOpticalSimOptSrv2.Substring(34)
-            OptPieChartSrv(2) = strSOpticalSimOptSrv2
+        Dim strOptSrv2 As String
+        strOptSrv2 = frmMainForm.lblOptSvc2.ToString
+        If strOptSrv2.Length > 34 Then
+            strOptSrv2 = strOptSrv2.Substring(34)
+            OptPieChartSrv(2) = strOptSrv2
         Else
             OptPieChartSrv(2) = 0
         End If
-        Dim strSOpticalSimOptSrv3 As String
-        strSOpticalSimOptSrv3 = frmMainForm.lblOptSvc3.ToString
-        If strSOpticalSimOptSrv3.Length > 34 Then
-            strSOpticalSimOptSrv3 = strSOpticalSimOptSrv3.Substring(34)
-            OptPieChartSrv(3) = strSOpticalSimOptSrv3
+        Dim strOptSrv3 As String
+        strOptSrv3 = frmMainForm.lblOptSvc3.ToString
+        If strOptSrv3.Length > 34 Then
+            strOptSrv3 = strOptSrv3.Substring(34)
+            OptPieChartSrv(3) = strOptSrv3
         Else
             OptPieChartSrv(3) = 0
         End If
@@ -278,37 +278,37 @@ Partial Public Class SiteList
             End If
         End If
 #Region "Service value"
-        Dim strSSimulationSimOptSrv0 As String
+        Dim strSimSrv0 As String
         ' Same prefix cut as on the optimized side. Simulated shares fill SimPieChartSrv in
         ' the same order, from "< 1 day" to "> 3 days".
-        strSSimulationSimOptSrv0 = frmMainForm.lblSimSvc0.ToString
-        If strSSimulationSimOptSrv0.Length > 34 Then
-            strSSimulationSimOptSrv0 = strSSimulationSimOptSrv0.Substring(34)
-            SimPieChartSrv(0) = strSSimulationSimOptSrv0
+        strSimSrv0 = frmMainForm.lblSimSvc0.ToString
+        If strSimSrv0.Length > 34 Then
+            strSimSrv0 = strSimSrv0.Substring(34)
+            SimPieChartSrv(0) = strSimSrv0
         Else
             SimPieChartSrv(0) = 0
         End If
-        Dim strSSimulationSimOptSrv1 As String
-        strSSimulationSimOptSrv1 = frmMainForm.lblSimSvc1.ToString
-        If strSSimulationSimOptSrv1.Length > 34 Then
-            strSSimulationSimOptSrv1 = strSSimulationSimOptSrv1.Substring(34)
-            SimPieChartSrv(1) = strSSimulationSimOptSrv1
+        Dim strSimSrv1 As String
+        strSimSrv1 = frmMainForm.lblSimSvc1.ToString
+        If strSimSrv1.Length > 34 Then
+            strSimSrv1 = strSimSrv1.Substring(34)
+            SimPieChartSrv(1) = strSimSrv1
         Else
             SimPieChartSrv(1) = 0
         End If
-        Dim strSSimulationSimOptSrv2 As String
-        strSSimulationSimOptSrv2 = frmMainForm.lblSimSvc2.ToString
-        If strSSimulationSimOptSrv2.Length > 34 Then
-            strSSimulationSimOptSrv2 = strSSimulationSimOptSrv2.Substring(34)
-            SimPieChartSrv(2) = strSSimulationSimOptSrv2
+        Dim strSimSrv2 As String
+        strSimSrv2 = frmMainForm.lblSimSvc2.ToString
+        If strSimSrv2.Length > 34 Then
+            strSimSrv2 = strSimSrv2.Substring(34)
+            SimPieChartSrv(2) = strSimSrv2
         Else
             SimPieChartSrv(2) = 0
         End If
-        Dim strSSimulationSimOptSrv3 As String
-        strSSimulationSimOptSrv3 = frmMainForm.lblSimSvc3.ToString
-        If strSSimulationSimOptSrv3.Length > 34 Then
-            strSSimulationSimOptSrv3 = strSSimulationSimOptSrv3.Substring(34)
-            SimPieChartSrv(3) = strSSimulationSimOptSrv3
+        Dim strSimSrv3 As String
+        strSimSrv3 = frmMainForm.lblSimSvc3.ToString
+        If strSimSrv3.Length > 34 Then
+            strSimSrv3 = strSimSrv3.Substring(34)
+            SimPieChartSrv(3) = strSimSrv3
         Else
             SimPieChartSrv(3) = 0
         End If
