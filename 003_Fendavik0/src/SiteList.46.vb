@@ -426,7 +426,6 @@ compare_site1:
                 End If
             Next
         End If
-        Dim tempbool12 As Boolean = RndTrip
         ' The per-row pass needs a loaded solution. MapKey 32 instead draws a single point in the
         ' branch below.
         If mCurrentSolutionID > 0 And MapKey <> 32 Then
