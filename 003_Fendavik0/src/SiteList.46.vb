@@ -417,7 +417,7 @@ compare_site1:
                     MapStringStart = WebRowImageInsert(row.Latitude, row.Longitude, 0, 0)
                     BoundedAreaLat = row.Latitude
                     BoundedAreaLong = row.Longitude
-                    If ReadSiteCategory(row.SiteCategories, "SiteCategories") >= 32 Then
+                    If ReadSiteCategory(row.SiteCategories, "SiteCategories") >= SiteType.Demand Then
                         MapStringDCsOpt = MapStringDCsOpt & WebRowTextInsert(MapString(1), OptRouting) & MapStringStart
                     Else
                         MapStringDCs = MapStringDCs & WebOptTextInsert(MapString(1)) & MapStringStart
