@@ -100,7 +100,7 @@ Partial Public Class SiteList
                 ' Marks the original site in intStopTest.
                 intStopTest(rowindex) = 1
                 newsite.SiteName = SiteLocationRow.SiteName
-                SiteLocationRow.Addsitename5 = Ordersplitting7(SiteLocationRow.Addsitename5)
+                SiteLocationRow.AddSiteName5 = OrderSplitting7(SiteLocationRow.AddSiteName5)
                 newsite.City = SiteLocationRow.City
                 newsite.State = SiteLocationRow.State
                 newsite.Region = SiteLocationRow._Region

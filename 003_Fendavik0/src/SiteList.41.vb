@@ -281,7 +281,7 @@ Partial Public Class SiteList
         Return SplitName
     End Function
 
-    Private Function Ordersplitting7(ByVal SplitName As String) As String
+    Private Function OrderSplitting7(ByVal SplitName As String) As String
 
         If IsNothing(SplitName) Or SplitName = "0" Or SplitName = "" Then
             SplitName = "Split"
