@@ -14,7 +14,7 @@ Partial Public Class frmMainForm
     'Commune with frmSelectSites:___________________________________________
     'Commune with frmDataManagement:___________________________________________
 
-    'Public Property Routing As Boolean ' duplicate: full property in frmMainForm.2.vb
+    'Public Property Routing As Boolean ' duplicate: the full property is declared with the other form properties
 
 
     Private Sub radFleetDeploy_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radFleetDeploy.CheckedChanged

@@ -14,9 +14,9 @@ Imports Microsoft.VisualBasic.FileIO
 Partial Public Class frmMainForm
     Inherits System.Windows.Forms.Form
 
-    'Public Property strfile As String ' duplicate: full property in frmMainForm.2.vb
-    'Public Property Proximity As Boolean ' duplicate: full property in frmMainForm.2.vb
-    'Public Property BoundaryOn As Boolean ' duplicate: full property in frmMainForm.2.vb
+    'Public Property strfile As String ' duplicate: the full property is declared with the other form properties
+    'Public Property Proximity As Boolean ' duplicate: the full property is declared with the other form properties
+    'Public Property BoundaryOn As Boolean ' duplicate: the full property is declared with the other form properties
 
     Friend Function CandidateSites(ByRef strMaxLatitude As String, ByRef strMinLatitude As String, _
              ByRef strMaxLongitude As String, ByRef strMinLongitude As String, ByRef MileageFactor As Decimal) As Decimal

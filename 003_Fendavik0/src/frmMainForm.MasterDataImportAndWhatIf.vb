@@ -6,7 +6,7 @@ Partial Public Class frmMainForm
     Inherits System.Windows.Forms.Form
 
     'PROPERTIES
-    'Public Property Analytics As Integer ' duplicate: full property in frmMainForm.2.vb
+    'Public Property Analytics As Integer ' duplicate: the full property is declared with the other form properties
     ''' <summary>
     ''' This imports one master data source, chosen by the ticked checkbox and allowed by the
     ''' edition shown in the menu text.

@@ -6,7 +6,7 @@ Imports Microsoft.Win32
 Partial Public Class frmMainForm
     Inherits System.Windows.Forms.Form
 
-    'Public Property Routing As Boolean ' duplicate: full property in frmMainForm.2.vb
+    'Public Property Routing As Boolean ' duplicate: the full property is declared with the other form properties
 
     Private Sub DeleteOrdersToolStripMenuItem(ByVal strItem As String)
 

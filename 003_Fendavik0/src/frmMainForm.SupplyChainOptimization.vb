@@ -18,7 +18,7 @@ Partial Public Class frmMainForm
 
     'Background colors
 
-    'Public Property Sourcing As Boolean ' duplicate: full property in frmMainForm.2.vb
+    'Public Property Sourcing As Boolean ' duplicate: the full property is declared with the other form properties
 
 #End Region
 

@@ -1,4 +1,0 @@
-Partial Public Class frmMainForm
-    Inherits System.Windows.Forms.Form
-
-End Class
