@@ -135,9 +135,9 @@ Partial Public Class SiteList
 
             ' intSiteCategory4 keeps the raw SiteCategories value so it can be written back after
             ' a merge.
-            intSiteCategory1 = ReadSiteCategory(DirectCast(row, Database1DataSet.SiteLocationRow).SiteCategories, "SiteCategories")
-            intProductCategory3 = ReadSiteCategory(DirectCast(row, Database1DataSet.SiteLocationRow).SiteCategories, "ProductCategory")
-            intSiteCategory4 = DirectCast(row, Database1DataSet.SiteLocationRow).SiteCategories
+            intSiteCategory1 = ReadSiteCategory(row.SiteCategories, "SiteCategories")
+            intProductCategory3 = ReadSiteCategory(row.SiteCategories, "ProductCategory")
+            intSiteCategory4 = row.SiteCategories
 
             ' The keyword flag, match flag and name parts must start clean for every outer row,
             ' since the inner loop reads them for each partner.
@@ -174,68 +174,68 @@ Partial Public Class SiteList
             ' mRegionID of "0" selects nothing.
             If ((intSiteCategory1 >= 32 And ModelOnlySelectedSitesOn = False) Or _
                             (intSiteCategory1 >= 33 And ModelOnlySelectedSitesOn = True)) And _
-                (mRegionID.Trim = "" Or mRegionID.Trim = "*" Or (DirectCast(row, Database1DataSet.SiteLocationRow)._Region.Trim() = mRegionID.Trim _
-                                Or mRegionID.Contains("*") = True And DirectCast(row, Database1DataSet.SiteLocationRow)._Region.Trim().StartsWith(mRegionID.Trim().TrimEnd("*"c)) _
+                (mRegionID.Trim = "" Or mRegionID.Trim = "*" Or (row._Region.Trim() = mRegionID.Trim _
+                                Or mRegionID.Contains("*") = True And row._Region.Trim().StartsWith(mRegionID.Trim().TrimEnd("*"c)) _
                                 And mRegionID.Contains("*") = True And mRegionID.Trim <> "*") And (mRegionID.Trim <> "" And mRegionID.Trim <> "0")) Then
 
-                If String.IsNullOrEmpty(DirectCast(row, Database1DataSet.SiteLocationRow).ZipCode) = True Then
+                If String.IsNullOrEmpty(row.ZipCode) = True Then
                     If intConsolidationLevel = 5 Then
                         strZip0 = "00000"
                     Else
                         strZip0 = "000"
                     End If
                 ElseIf (mZipLoc5 = True And intConsolidationLevel = 0) Or intConsolidationLevel = 5 Then
-                    strZip0 = DirectCast(row, Database1DataSet.SiteLocationRow).ZipCode.Trim
+                    strZip0 = row.ZipCode.Trim
                 ElseIf (mZipLoc5 = False And intConsolidationLevel = 0) Or intConsolidationLevel = 3 Then
-                    If VB.Len(DirectCast(row, Database1DataSet.SiteLocationRow).ZipCode.Trim) >= 3 Then
-                        strZip0 = DirectCast(row, Database1DataSet.SiteLocationRow).ZipCode(0) + DirectCast(row, Database1DataSet.SiteLocationRow).ZipCode(1) + DirectCast(row, Database1DataSet.SiteLocationRow).ZipCode(2)
+                    If VB.Len(row.ZipCode.Trim) >= 3 Then
+                        strZip0 = row.ZipCode(0) + row.ZipCode(1) + row.ZipCode(2)
                     Else
-                        strZip0 = DirectCast(row, Database1DataSet.SiteLocationRow).ZipCode
+                        strZip0 = row.ZipCode
                     End If
                 Else
-                    strZip0 = DirectCast(row, Database1DataSet.SiteLocationRow).ZipCode.Trim
+                    strZip0 = row.ZipCode.Trim
                 End If
 
 
                 ' A blank NewSiteName2 is stored as "" so the keyword tests below can call ToLower
                 ' on it.
-                If String.IsNullOrEmpty(DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2) Then _
-                    DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2 = ""
+                If String.IsNullOrEmpty(row.NewSiteName2) Then _
+                    row.NewSiteName2 = ""
 
                 ' This is a case-insensitive substring test on NewSiteName2, so short tokens such
                 ' as "del", "dis", "bh" or "xx" also fire inside longer words. A hit switches this
                 ' row from zip matching to matching on NewSiteName1 and brings in the day window
                 ' and the capacity checks.
-                If (DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("cpu") Or DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("delivery") Or _
-                    DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("pickup") Or _
-                    DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("backhaul") Or DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("dispatch") Or _
-                    DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("dis") Or DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("del") Or _
-                    DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("pkup") Or DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("bh") Or _
-                    DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("transfer") Or DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("xd") Or _
-                    DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("dx") Or DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("px") Or _
-                    DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("bx") Or DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("xx") Or _
-                    DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.ToLower.Contains("no routes")) Then
+                If (row.NewSiteName2.ToLower.Contains("cpu") Or row.NewSiteName2.ToLower.Contains("delivery") Or _
+                    row.NewSiteName2.ToLower.Contains("pickup") Or _
+                    row.NewSiteName2.ToLower.Contains("backhaul") Or row.NewSiteName2.ToLower.Contains("dispatch") Or _
+                    row.NewSiteName2.ToLower.Contains("dis") Or row.NewSiteName2.ToLower.Contains("del") Or _
+                    row.NewSiteName2.ToLower.Contains("pkup") Or row.NewSiteName2.ToLower.Contains("bh") Or _
+                    row.NewSiteName2.ToLower.Contains("transfer") Or row.NewSiteName2.ToLower.Contains("xd") Or _
+                    row.NewSiteName2.ToLower.Contains("dx") Or row.NewSiteName2.ToLower.Contains("px") Or _
+                    row.NewSiteName2.ToLower.Contains("bx") Or row.NewSiteName2.ToLower.Contains("xx") Or _
+                    row.NewSiteName2.ToLower.Contains("no routes")) Then
 
                     bolConsolidate = True
-                    If DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1.Contains("//") Then
+                    If row.NewSiteName1.Contains("//") Then
                         intPosition = 0
-                        For intCounter1 = 0 To VB.Len(DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1) - 1
+                        For intCounter1 = 0 To VB.Len(row.NewSiteName1) - 1
                             ' Contains("//") guarantees the pair is found before the last
                             ' character, so the look-ahead by one character never runs past the
                             ' end. Text before "//" collects in strTemp1 and text after it becomes
                             ' TempName, so "AB//PO9" gives "AB" and "PO9". A name starting with
                             ' "//" leaves TempName empty.
-                            If DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1(intCounter1) = DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1(intCounter1 + 1) And DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1(intCounter1) = "/" Then
+                            If row.NewSiteName1(intCounter1) = row.NewSiteName1(intCounter1 + 1) And row.NewSiteName1(intCounter1) = "/" Then
                                 intPosition = intCounter1
                                 Exit For
                             Else
-                                strTemp1 = strTemp1 + DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1(intCounter1)
+                                strTemp1 = strTemp1 + row.NewSiteName1(intCounter1)
                             End If
                         Next intCounter1
                         If intPosition > 0 Then
-                            TempName = DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1.Remove(intPosition)
-                            If VB.Len(DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1) > intPosition + 2 Then
-                                TempName = DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1.Substring(intPosition + 2)
+                            TempName = row.NewSiteName1.Remove(intPosition)
+                            If VB.Len(row.NewSiteName1) > intPosition + 2 Then
+                                TempName = row.NewSiteName1.Substring(intPosition + 2)
                             Else
                                 TempName = ""
                             End If
@@ -243,17 +243,17 @@ Partial Public Class SiteList
                             TempName = ""
                         End If
                     Else
-                        TempName = DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1
+                        TempName = row.NewSiteName1
                     End If
 
 
                     ' Day counts are read only when NewSiteName5 is 19 to 21 characters long,
                     ' taken from its twelfth character on, with Notes giving the second count.
                     ' Otherwise both stay 0.
-                    If DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName5.Length = 19 Or DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName5.Length = 20 Or _
-                                    DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName5.Length = 21 Then
-                        intNumDays0 = DetermineNumberofDays(DirectCast(row, Database1DataSet.SiteLocationRow).Notes)
-                        intNumDays1 = DetermineNumberofDays(DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName5.Substring(11))
+                    If row.NewSiteName5.Length = 19 Or row.NewSiteName5.Length = 20 Or _
+                                    row.NewSiteName5.Length = 21 Then
+                        intNumDays0 = DetermineNumberofDays(row.Notes)
+                        intNumDays1 = DetermineNumberofDays(row.NewSiteName5.Substring(11))
                     Else
                         intNumDays0 = 0
                         intNumDays1 = 0
@@ -268,36 +268,36 @@ Partial Public Class SiteList
                 For Each row2 As Database1DataSet.SiteLocationRow In SiteLocationTable1.Rows
 
                     intCounter2 = intCounter2 + 1
-                    intSiteCategory = ReadSiteCategory(DirectCast(row2, Database1DataSet.SiteLocationRow).SiteCategories, "SiteCategories")
-                    intProductCategory4 = ReadSiteCategory(DirectCast(row2, Database1DataSet.SiteLocationRow).SiteCategories, "ProductCategory")
-                    intSiteCategory0 = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteCategories
+                    intSiteCategory = ReadSiteCategory(row2.SiteCategories, "SiteCategories")
+                    intProductCategory4 = ReadSiteCategory(row2.SiteCategories, "ProductCategory")
+                    intSiteCategory0 = row2.SiteCategories
 
                     ' The inner row must pass its own category and region test before it can be
                     ' paired, so unselected rows are never merged into or zeroed.
                     If ((intSiteCategory >= 32 And ModelOnlySelectedSitesOn = False) Or _
                         (intSiteCategory >= 33 And ModelOnlySelectedSitesOn = True)) And _
-                        (mRegionID.Trim = "" Or mRegionID.Trim = "*" Or (DirectCast(row2, Database1DataSet.SiteLocationRow)._Region.Trim() = mRegionID.Trim _
-                            Or DirectCast(row2, Database1DataSet.SiteLocationRow)._Region.Trim().StartsWith(mRegionID.Trim().TrimEnd("*"c)) And mRegionID.Contains("*") = True And mRegionID.Trim() <> "*") _
+                        (mRegionID.Trim = "" Or mRegionID.Trim = "*" Or (row2._Region.Trim() = mRegionID.Trim _
+                            Or row2._Region.Trim().StartsWith(mRegionID.Trim().TrimEnd("*"c)) And mRegionID.Contains("*") = True And mRegionID.Trim() <> "*") _
                             And (mRegionID.Trim() <> "" And mRegionID.Trim() <> "0")) Then
 
                         ' The inner row's key follows the same level rules as the outer row's, so
                         ' keys compare like with like.
-                        If String.IsNullOrEmpty(DirectCast(row2, Database1DataSet.SiteLocationRow).ZipCode) = True Then
+                        If String.IsNullOrEmpty(row2.ZipCode) = True Then
                             If intConsolidationLevel = 5 Then
                                 strZip1 = "00000"
                             Else
                                 strZip1 = "000"
                             End If
                         ElseIf (mZipLoc5 = True And intConsolidationLevel = 0) Or intConsolidationLevel = 5 Then
-                            strZip1 = DirectCast(row2, Database1DataSet.SiteLocationRow).ZipCode.Trim
+                            strZip1 = row2.ZipCode.Trim
                         ElseIf (mZipLoc5 = False And intConsolidationLevel = 0) Or intConsolidationLevel = 3 Then
-                            If VB.Len(DirectCast(row2, Database1DataSet.SiteLocationRow).ZipCode.Trim) >= 3 Then
-                                strZip1 = DirectCast(row2, Database1DataSet.SiteLocationRow).ZipCode(0) + DirectCast(row2, Database1DataSet.SiteLocationRow).ZipCode(1) + DirectCast(row2, Database1DataSet.SiteLocationRow).ZipCode(2)
+                            If VB.Len(row2.ZipCode.Trim) >= 3 Then
+                                strZip1 = row2.ZipCode(0) + row2.ZipCode(1) + row2.ZipCode(2)
                             Else
-                                strZip1 = DirectCast(row2, Database1DataSet.SiteLocationRow).ZipCode
+                                strZip1 = row2.ZipCode
                             End If
                         Else
-                            strZip1 = DirectCast(row2, Database1DataSet.SiteLocationRow).ZipCode.Trim
+                            strZip1 = row2.ZipCode.Trim
                         End If
 
                         ' A pair matches in three cases: equal trimmed SiteName; equal zip key
@@ -305,8 +305,8 @@ Partial Public Class SiteList
                         ' has one. A row never pairs with one of the same ID, and product
                         ' categories must be equal or be 0 and 1. Levels other than 0, 1, 3 and 5
                         ' never match, so every row stays unmatched.
-                        If ((DirectCast(row, Database1DataSet.SiteLocationRow).SiteName.Trim = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName.Trim Or (bolConsolidate = False And strZip0 = strZip1) Or (bolConsolidate = True And DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1.Trim = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1.Trim)) And _
-                        Not DirectCast(row, Database1DataSet.SiteLocationRow).ID = DirectCast(row2, Database1DataSet.SiteLocationRow).ID _
+                        If ((row.SiteName.Trim = row2.SiteName.Trim Or (bolConsolidate = False And strZip0 = strZip1) Or (bolConsolidate = True And row.NewSiteName1.Trim = row2.NewSiteName1.Trim)) And _
+                        Not row.ID = row2.ID _
                         And (intProductCategory3 = intProductCategory4 Or (intProductCategory3 = 1 And intProductCategory4 = 0) Or (intProductCategory3 = 0 And intProductCategory4 = 1))) _
                         AndAlso (intConsolidationLevel = 5 Or (mZipLoc5 = True And intConsolidationLevel = 0) Or (intConsolidationLevel = 3 Or (mZipLoc5 = False And intConsolidationLevel = 0)) _
                         Or intConsolidationLevel = 1) Then
@@ -317,9 +317,9 @@ Partial Public Class SiteList
                             ' 12 gives 10. Without a fixed ship date the Notes count is used, and
                             ' with no allowance the tail count is. A NewSiteName5 of any other
                             ' length sets both counts to 0.
-                            If DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName5.Length = 19 Or DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName5.Length = 20 Or DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName5.Length = 21 Then
-                                intNumDays2 = DetermineNumberofDays(DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName5.Substring(11))
-                                intdummy = DetermineNumberofDays(DirectCast(row2, Database1DataSet.SiteLocationRow).Notes)
+                            If row2.NewSiteName5.Length = 19 Or row2.NewSiteName5.Length = 20 Or row2.NewSiteName5.Length = 21 Then
+                                intNumDays2 = DetermineNumberofDays(row2.NewSiteName5.Substring(11))
+                                intdummy = DetermineNumberofDays(row2.Notes)
                                 If sFixedShipDateON = True Then
                                     If mPupDeliveryAllowance > 0 Then
                                         If intNumDays2 - mPupDeliveryAllowance >= intdummy Then
@@ -339,25 +339,25 @@ Partial Public Class SiteList
                                 intNumDays2 = 0
                             End If
 
-                            strName0 = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1
+                            strName0 = row2.NewSiteName1
                             strTemp2 = ""
 
-                            If DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1.Contains("//") Then
+                            If row2.NewSiteName1.Contains("//") Then
                                 intPosition = 0
-                                For intCounter1 = 0 To VB.Len(DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1) - 1
-                                    If (DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1(intCounter1) = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1(intCounter1 + 1)) _
-                                    And DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1(intCounter1) = "/" Then
+                                For intCounter1 = 0 To VB.Len(row2.NewSiteName1) - 1
+                                    If (row2.NewSiteName1(intCounter1) = row2.NewSiteName1(intCounter1 + 1)) _
+                                    And row2.NewSiteName1(intCounter1) = "/" Then
                                         intPosition = intCounter1
                                         Exit For
                                     Else
-                                        strTemp2 = strTemp2 + DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1(intCounter1)
+                                        strTemp2 = strTemp2 + row2.NewSiteName1(intCounter1)
                                     End If
                                 Next intCounter1
 
                                 If intPosition > 0 Then
-                                    strName0 = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1.Remove(intPosition)
-                                    If VB.Len(DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1) > intPosition + 2 Then
-                                        strName0 = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1.Substring(intPosition + 2)
+                                    strName0 = row2.NewSiteName1.Remove(intPosition)
+                                    If VB.Len(row2.NewSiteName1) > intPosition + 2 Then
+                                        strName0 = row2.NewSiteName1.Substring(intPosition + 2)
                                     Else
                                         strName0 = ""
                                     End If
@@ -366,7 +366,7 @@ Partial Public Class SiteList
                                 End If
 
                             Else
-                                strName0 = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1
+                                strName0 = row2.NewSiteName1
                             End If
 
                             ' Records that this outer row found at least one partner; rows that
@@ -383,14 +383,14 @@ Partial Public Class SiteList
                             ' Mode 2 acts only on keyword rows with the same NewSiteName2 and the
                             ' same text after "//". Other matched pairs are left as they are.
                             If intValue = 2 Then
-                                If bolConsolidate = True And DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.Trim = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName2.Trim _
+                                If bolConsolidate = True And row.NewSiteName2.Trim = row2.NewSiteName2.Trim _
                                 And TempName.Trim = strName0.Trim Then
 
                                     ' A region mismatch is only logged; the pair is still resolved
                                     ' below.
-                                    If DirectCast(row, Database1DataSet.SiteLocationRow)._Region.Trim <> DirectCast(row2, Database1DataSet.SiteLocationRow)._Region.Trim And DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1.Trim = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1.Trim Then
-                                        lbxDiagnostics.Items.Add("Error ... " + DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName.Trim + "   Order No/PO No: " + DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1.Trim + _
-                                        "   Mismatched Region codes:  " + DirectCast(row2, Database1DataSet.SiteLocationRow)._Region.Trim + vbCrLf)
+                                    If row._Region.Trim <> row2._Region.Trim And row.NewSiteName1.Trim = row2.NewSiteName1.Trim Then
+                                        lbxDiagnostics.Items.Add("Error ... " + row2.SiteName.Trim + "   Order No/PO No: " + row2.NewSiteName1.Trim + _
+                                        "   Mismatched Region codes:  " + row2._Region.Trim + vbCrLf)
                                     End If
                                     ' Only one row of the pair keeps its quantities, and nothing
                                     ' is summed. When the outer ID is positive the higher ID
@@ -398,30 +398,30 @@ Partial Public Class SiteList
                                     ' IDs 7 and 4, row 4 is zeroed and row 7 takes its SiteName1
                                     ' to SiteName5. The zeroed row then holds five "0" quantities
                                     ' and is deleted in the second pass.
-                                    If (DirectCast(row, Database1DataSet.SiteLocationRow).ID > 0 And DirectCast(row, Database1DataSet.SiteLocationRow).ID > DirectCast(row2, Database1DataSet.SiteLocationRow).ID) Or _
-                                    (DirectCast(row, Database1DataSet.SiteLocationRow).ID < 0 And DirectCast(row, Database1DataSet.SiteLocationRow).ID < DirectCast(row2, Database1DataSet.SiteLocationRow).ID) Then
-                                        DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1 = "0"
-                                        DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2 = "0"
-                                        DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3 = "0"
-                                        DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4 = "0"
-                                        DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5 = "0"
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).SiteName1 = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName1
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).SiteName2 = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName2
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).SiteName3 = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName3
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).SiteName4 = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName4
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).SiteName5 = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName5
+                                    If (row.ID > 0 And row.ID > row2.ID) Or _
+                                    (row.ID < 0 And row.ID < row2.ID) Then
+                                        row2.Quantity1 = "0"
+                                        row2.Quantity2 = "0"
+                                        row2.Quantity3 = "0"
+                                        row2.Quantity4 = "0"
+                                        row2.Quantity5 = "0"
+                                        row.SiteName1 = row2.SiteName1
+                                        row.SiteName2 = row2.SiteName2
+                                        row.SiteName3 = row2.SiteName3
+                                        row.SiteName4 = row2.SiteName4
+                                        row.SiteName5 = row2.SiteName5
                                         intConsolDiff1 = 1
                                     Else
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1 = "0"
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2 = "0"
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3 = "0"
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4 = "0"
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5 = "0"
-                                        DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName1 = DirectCast(row, Database1DataSet.SiteLocationRow).SiteName1
-                                        DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName2 = DirectCast(row, Database1DataSet.SiteLocationRow).SiteName2
-                                        DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName3 = DirectCast(row, Database1DataSet.SiteLocationRow).SiteName3
-                                        DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName4 = DirectCast(row, Database1DataSet.SiteLocationRow).SiteName4
-                                        DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName5 = DirectCast(row, Database1DataSet.SiteLocationRow).SiteName5
+                                        row.Quantity1 = "0"
+                                        row.Quantity2 = "0"
+                                        row.Quantity3 = "0"
+                                        row.Quantity4 = "0"
+                                        row.Quantity5 = "0"
+                                        row2.SiteName1 = row.SiteName1
+                                        row2.SiteName2 = row.SiteName2
+                                        row2.SiteName3 = row.SiteName3
+                                        row2.SiteName4 = row.SiteName4
+                                        row2.SiteName5 = row.SiteName5
                                         intConsolDiff1 = 1
                                     End If
 
@@ -432,11 +432,11 @@ Partial Public Class SiteList
                                 ' the compared value neither blank nor "0".
                                 If bolConsolidate = True Then
 
-                                    If DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName2.Trim = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName2.Trim _
-                                    And DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName3.Trim = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName3.Trim _
-                                    And DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName4.Trim = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName4.Trim _
-                                    And (DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1.Trim = DirectCast(row2, Database1DataSet.SiteLocationRow).NewSiteName1.Trim And _
-                                    Not DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1.Trim = "" And Not DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1.Trim = "0" _
+                                    If row.NewSiteName2.Trim = row2.NewSiteName2.Trim _
+                                    And row.NewSiteName3.Trim = row2.NewSiteName3.Trim _
+                                    And row.NewSiteName4.Trim = row2.NewSiteName4.Trim _
+                                    And (row.NewSiteName1.Trim = row2.NewSiteName1.Trim And _
+                                    Not row.NewSiteName1.Trim = "" And Not row.NewSiteName1.Trim = "0" _
                                     Or (TempName = strName0 And Not TempName.Trim = "" And Not TempName = "0")) Then
 
                                         ' Every branch of this day window needs both outer day
@@ -478,15 +478,15 @@ Partial Public Class SiteList
                                             ' is not a number, so all five quantities of both rows
                                             ' must be numeric by this point.
                                             intMaxPrdts = 0
-                                            If (CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1) > 0 Or CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1) > 0) _
+                                            If (CDec(row.Quantity1) > 0 Or CDec(row2.Quantity1) > 0) _
                                                     And intMaxPrdts < 1 Then intMaxPrdts = 1
-                                            If (CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2) > 0 Or CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2) > 0) _
+                                            If (CDec(row.Quantity2) > 0 Or CDec(row2.Quantity2) > 0) _
                                                     And intMaxPrdts < 2 Then intMaxPrdts = 2
-                                            If (CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3) > 0 Or CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3) > 0) _
+                                            If (CDec(row.Quantity3) > 0 Or CDec(row2.Quantity3) > 0) _
                                                     And intMaxPrdts < 3 Then intMaxPrdts = 3
-                                            If (CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4) > 0 Or CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4) > 0) _
+                                            If (CDec(row.Quantity4) > 0 Or CDec(row2.Quantity4) > 0) _
                                                     And intMaxPrdts < 4 Then intMaxPrdts = 4
-                                            If (CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5) > 0 Or CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5) > 0) _
+                                            If (CDec(row.Quantity5) > 0 Or CDec(row2.Quantity5) > 0) _
                                                     And intMaxPrdts < 5 Then intMaxPrdts = 5
                                             intTypeLimit = intMaxPrdts
 
@@ -500,7 +500,7 @@ Partial Public Class SiteList
                                                     ' A slot is merged here only when both rows hold a
                                                     ' quantity other than "0" or "" in it. A slot filled
                                                     ' in only one row stays where it is.
-                                                    If intCounter1 = 1 And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1 = "0" And DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1 <> "" And Not DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1 = "0" And DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1 <> "" Then
+                                                    If intCounter1 = 1 And Not row2.Quantity1 = "0" And row2.Quantity1 <> "" And Not row.Quantity1 = "0" And row.Quantity1 <> "" Then
                                                         ' Capacity is checked per product slot, not across
                                                         ' slots, and only on this keyword path; the
                                                         ' site-name and zip merge below has no limit. Volume
@@ -509,73 +509,73 @@ Partial Public Class SiteList
                                                         ' 42000 pass, while weights 1200 + 1200 = 2400 stop
                                                         ' the merge. A pair that fails leaves both rows
                                                         ' unchanged for that slot.
-                                                        If CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1) <= MaxCube And CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt1) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt1) < MaxWeight Then
-                                                            DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1)
-                                                            DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1 = "0"
-                                                            DirectCast(row, Database1DataSet.SiteLocationRow).Prdt1 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt1) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt1)
-                                                            DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt1 = "0"
+                                                        If CDec(row.Quantity1) + CDec(row2.Quantity1) <= MaxCube And CDec(row.Prdt1) + CDec(row2.Prdt1) < MaxWeight Then
+                                                            row.Quantity1 = CDec(row.Quantity1) + CDec(row2.Quantity1)
+                                                            row2.Quantity1 = "0"
+                                                            row.Prdt1 = CDec(row.Prdt1) + CDec(row2.Prdt1)
+                                                            row2.Prdt1 = "0"
                                                             ' Trans values are summed only when both are
                                                             ' numeric; otherwise both keep their values while
                                                             ' the quantity and Prdt still move.
-                                                            If IsNumeric(DirectCast(row, Database1DataSet.SiteLocationRow).Trans1) = True And IsNumeric(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans1) = True Then
-                                                                DirectCast(row, Database1DataSet.SiteLocationRow).Trans1 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Trans1) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans1)
-                                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Trans1 = "0"
+                                                            If IsNumeric(row.Trans1) = True And IsNumeric(row2.Trans1) = True Then
+                                                                row.Trans1 = CDec(row.Trans1) + CDec(row2.Trans1)
+                                                                row2.Trans1 = "0"
                                                             End If
                                                             intBSNum2 = 1
                                                             intConsolDiff1 = 1
                                                         End If
 
-                                                    ElseIf intCounter1 = 2 And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2 = "0" And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2 = "" And Not DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2 = "0" And Not DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2 = "" Then
-                                                        If CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2) <= MaxCube And CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt2) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt2) < MaxWeight Then
-                                                            DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2)
-                                                            DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2 = "0"
-                                                            DirectCast(row, Database1DataSet.SiteLocationRow).Prdt2 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt2) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt2)
-                                                            DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt2 = "0"
-                                                            If IsNumeric(DirectCast(row, Database1DataSet.SiteLocationRow).Trans2) = True And IsNumeric(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans2) = True Then
-                                                                DirectCast(row, Database1DataSet.SiteLocationRow).Trans2 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Trans2) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans2)
-                                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Trans2 = "0"
+                                                    ElseIf intCounter1 = 2 And Not row2.Quantity2 = "0" And Not row2.Quantity2 = "" And Not row.Quantity2 = "0" And Not row.Quantity2 = "" Then
+                                                        If CDec(row.Quantity2) + CDec(row2.Quantity2) <= MaxCube And CDec(row.Prdt2) + CDec(row2.Prdt2) < MaxWeight Then
+                                                            row.Quantity2 = CDec(row.Quantity2) + CDec(row2.Quantity2)
+                                                            row2.Quantity2 = "0"
+                                                            row.Prdt2 = CDec(row.Prdt2) + CDec(row2.Prdt2)
+                                                            row2.Prdt2 = "0"
+                                                            If IsNumeric(row.Trans2) = True And IsNumeric(row2.Trans2) = True Then
+                                                                row.Trans2 = CDec(row.Trans2) + CDec(row2.Trans2)
+                                                                row2.Trans2 = "0"
                                                             End If
                                                             intBSNum2 = 1
                                                             intConsolDiff1 = 1
                                                         End If
 
-                                                    ElseIf intCounter1 = 3 And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3 = "0" And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3 = "" And Not DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3 = "0" And Not DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3 = "" Then
-                                                        If CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3) <= MaxCube And CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt3) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt3) < MaxWeight Then
-                                                            DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3)
-                                                            DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3 = "0"
-                                                            DirectCast(row, Database1DataSet.SiteLocationRow).Prdt3 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt3) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt3)
-                                                            DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt3 = "0"
-                                                            If IsNumeric(DirectCast(row, Database1DataSet.SiteLocationRow).Trans3) = True And IsNumeric(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans3) = True Then
-                                                                DirectCast(row, Database1DataSet.SiteLocationRow).Trans3 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Trans3) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans3)
-                                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Trans3 = "0"
+                                                    ElseIf intCounter1 = 3 And Not row2.Quantity3 = "0" And Not row2.Quantity3 = "" And Not row.Quantity3 = "0" And Not row.Quantity3 = "" Then
+                                                        If CDec(row.Quantity3) + CDec(row2.Quantity3) <= MaxCube And CDec(row.Prdt3) + CDec(row2.Prdt3) < MaxWeight Then
+                                                            row.Quantity3 = CDec(row.Quantity3) + CDec(row2.Quantity3)
+                                                            row2.Quantity3 = "0"
+                                                            row.Prdt3 = CDec(row.Prdt3) + CDec(row2.Prdt3)
+                                                            row2.Prdt3 = "0"
+                                                            If IsNumeric(row.Trans3) = True And IsNumeric(row2.Trans3) = True Then
+                                                                row.Trans3 = CDec(row.Trans3) + CDec(row2.Trans3)
+                                                                row2.Trans3 = "0"
                                                             End If
                                                             intBSNum2 = 1
                                                             intConsolDiff1 = 1
                                                         End If
 
-                                                    ElseIf intCounter1 = 4 And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4 = "0" And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4 = "" And Not DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4 = "0" And Not DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4 = "" Then
-                                                        If CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4) <= MaxCube And CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt4) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt4) < MaxWeight Then
-                                                            DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4)
-                                                            DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4 = "0"
-                                                            DirectCast(row, Database1DataSet.SiteLocationRow).Prdt4 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt4) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt4)
-                                                            DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt4 = "0"
-                                                            If IsNumeric(DirectCast(row, Database1DataSet.SiteLocationRow).Trans4) = True And IsNumeric(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans4) = True Then
-                                                                DirectCast(row, Database1DataSet.SiteLocationRow).Trans4 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Trans4) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans4)
-                                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Trans4 = "0"
+                                                    ElseIf intCounter1 = 4 And Not row2.Quantity4 = "0" And Not row2.Quantity4 = "" And Not row.Quantity4 = "0" And Not row.Quantity4 = "" Then
+                                                        If CDec(row.Quantity4) + CDec(row2.Quantity4) <= MaxCube And CDec(row.Prdt4) + CDec(row2.Prdt4) < MaxWeight Then
+                                                            row.Quantity4 = CDec(row.Quantity4) + CDec(row2.Quantity4)
+                                                            row2.Quantity4 = "0"
+                                                            row.Prdt4 = CDec(row.Prdt4) + CDec(row2.Prdt4)
+                                                            row2.Prdt4 = "0"
+                                                            If IsNumeric(row.Trans4) = True And IsNumeric(row2.Trans4) = True Then
+                                                                row.Trans4 = CDec(row.Trans4) + CDec(row2.Trans4)
+                                                                row2.Trans4 = "0"
                                                             End If
                                                             intBSNum2 = 1
                                                             intConsolDiff1 = 1
                                                         End If
 
-                                                    ElseIf intCounter1 = 5 And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5 = "0" And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5 = "" And Not DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5 = "0" And Not DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5 = "" Then
-                                                        If CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5) <= MaxCube And CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt5) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt5) < MaxWeight Then
-                                                            DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5)
-                                                            DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5 = "0"
-                                                            DirectCast(row, Database1DataSet.SiteLocationRow).Prdt5 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt5) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt5)
-                                                            DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt5 = "0"
-                                                            If IsNumeric(DirectCast(row, Database1DataSet.SiteLocationRow).Trans5) = True And IsNumeric(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans5) = True Then
-                                                                DirectCast(row, Database1DataSet.SiteLocationRow).Trans5 = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Trans5) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans5)
-                                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Trans5 = "0"
+                                                    ElseIf intCounter1 = 5 And Not row2.Quantity5 = "0" And Not row2.Quantity5 = "" And Not row.Quantity5 = "0" And Not row.Quantity5 = "" Then
+                                                        If CDec(row.Quantity5) + CDec(row2.Quantity5) <= MaxCube And CDec(row.Prdt5) + CDec(row2.Prdt5) < MaxWeight Then
+                                                            row.Quantity5 = CDec(row.Quantity5) + CDec(row2.Quantity5)
+                                                            row2.Quantity5 = "0"
+                                                            row.Prdt5 = CDec(row.Prdt5) + CDec(row2.Prdt5)
+                                                            row2.Prdt5 = "0"
+                                                            If IsNumeric(row.Trans5) = True And IsNumeric(row2.Trans5) = True Then
+                                                                row.Trans5 = CDec(row.Trans5) + CDec(row2.Trans5)
+                                                                row2.Trans5 = "0"
                                                             End If
                                                             intBSNum2 = 1
                                                             intConsolDiff1 = 1
@@ -593,11 +593,11 @@ Partial Public Class SiteList
                                             ' characters.
                                             If intBSNum2 = 1 Then
                                                 If strTemp1 = "xxx" Then
-                                                    If (DirectCast(row, Database1DataSet.SiteLocationRow).Address + vbCr + strTemp2).Length < 256 Then DirectCast(row, Database1DataSet.SiteLocationRow).Address = DirectCast(row, Database1DataSet.SiteLocationRow).Address + vbCr + strTemp2
+                                                    If (row.Address + vbCr + strTemp2).Length < 256 Then row.Address = row.Address + vbCr + strTemp2
                                                 Else
-                                                    If (DirectCast(row, Database1DataSet.SiteLocationRow).Address + vbCr + strTemp1 + vbCr + strTemp2).Length < 256 Then DirectCast(row, Database1DataSet.SiteLocationRow).Address = DirectCast(row, Database1DataSet.SiteLocationRow).Address + vbCr + strTemp1 + vbCr + strTemp2
+                                                    If (row.Address + vbCr + strTemp1 + vbCr + strTemp2).Length < 256 Then row.Address = row.Address + vbCr + strTemp1 + vbCr + strTemp2
                                                 End If
-                                                DirectCast(row, Database1DataSet.SiteLocationRow).NewSiteName1 = "xxx//" + TempName
+                                                row.NewSiteName1 = "xxx//" + TempName
                                                 strTemp1 = "xxx"
                                             End If
 
@@ -614,15 +614,15 @@ Partial Public Class SiteList
                                     ' whether or not the outer row had that slot.
                                     intMatched = 1
                                     intMaxPrdts = 0
-                                    If (CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1) > 0 Or CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1) > 0) _
+                                    If (CDec(row.Quantity1) > 0 Or CDec(row2.Quantity1) > 0) _
                                             And intMaxPrdts < 1 Then intMaxPrdts = 1
-                                    If (CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2) > 0 Or CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2) > 0) _
+                                    If (CDec(row.Quantity2) > 0 Or CDec(row2.Quantity2) > 0) _
                                             And intMaxPrdts < 2 Then intMaxPrdts = 2
-                                    If (CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3) > 0 Or CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3) > 0) _
+                                    If (CDec(row.Quantity3) > 0 Or CDec(row2.Quantity3) > 0) _
                                             And intMaxPrdts < 3 Then intMaxPrdts = 3
-                                    If (CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4) > 0 Or CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4) > 0) _
+                                    If (CDec(row.Quantity4) > 0 Or CDec(row2.Quantity4) > 0) _
                                             And intMaxPrdts < 4 Then intMaxPrdts = 4
-                                    If (CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5) > 0 Or CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5) > 0) _
+                                    If (CDec(row.Quantity5) > 0 Or CDec(row2.Quantity5) > 0) _
                                             And intMaxPrdts < 5 Then intMaxPrdts = 5
                                     intTypeLimit = intMaxPrdts
 
@@ -632,7 +632,7 @@ Partial Public Class SiteList
                                         If mProductID.Trim = "" Or (intCounter1 = 1 And A = True) Or (intCounter1 = 2 And B = True) Or _
                                         (intCounter1 = 3 And C = True) Or (intCounter1 = 4 And D = True) Or (intCounter1 = 5 And E = True) Then
 
-                                            If intCounter1 = 1 And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1 = "0" And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1 = "" Then
+                                            If intCounter1 = 1 And Not row2.Quantity1 = "0" And Not row2.Quantity1 = "" Then
 
                                                 ' Sums are written back as text. Once that text is
                                                 ' longer than ten characters, the value is rounded
@@ -640,137 +640,137 @@ Partial Public Class SiteList
                                                 ' to even. For example 1234.567891 (11 characters)
                                                 ' becomes 1235, while 12345.6789 (10 characters) is
                                                 ' kept as is.
-                                                DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1)
+                                                DecDummy = CDec(row.Quantity1) + CDec(row2.Quantity1)
                                                 If CStr(DecDummy).Length > 10 Then
                                                     DecDummy = CDec(CLng(DecDummy))
                                                 End If
-                                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1 = DecDummy
-                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity1 = "0"
-                                                DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt1) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt1)
+                                                row.Quantity1 = DecDummy
+                                                row2.Quantity1 = "0"
+                                                DecDummy = CDec(row.Prdt1) + CDec(row2.Prdt1)
                                                 If CStr(DecDummy).Length > 10 Then
                                                     DecDummy = CDec(CLng(DecDummy))
                                                 End If
-                                                DirectCast(row, Database1DataSet.SiteLocationRow).Prdt1 = DecDummy
-                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt1 = "0"
-                                                If IsNumeric(DirectCast(row, Database1DataSet.SiteLocationRow).Trans1) = True And IsNumeric(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans1) = True Then
-                                                    DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Trans1) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans1)
+                                                row.Prdt1 = DecDummy
+                                                row2.Prdt1 = "0"
+                                                If IsNumeric(row.Trans1) = True And IsNumeric(row2.Trans1) = True Then
+                                                    DecDummy = CDec(row.Trans1) + CDec(row2.Trans1)
                                                     If CStr(DecDummy).Length > 10 Then
                                                         DecDummy = CDec(CLng(DecDummy))
                                                     End If
-                                                    DirectCast(row, Database1DataSet.SiteLocationRow).Trans1 = DecDummy
-                                                    DirectCast(row2, Database1DataSet.SiteLocationRow).Trans1 = "0"
+                                                    row.Trans1 = DecDummy
+                                                    row2.Trans1 = "0"
                                                 End If
 
                                                 ' The inner row's SiteName1 replaces the outer one's
                                                 ' unless it is "" or "0".
-                                                If DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName1 <> "" And DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName1 <> "0" Then DirectCast(row, Database1DataSet.SiteLocationRow).SiteName1 = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName1
+                                                If row2.SiteName1 <> "" And row2.SiteName1 <> "0" Then row.SiteName1 = row2.SiteName1
                                                 intConsolDiff1 = 1
 
-                                            ElseIf intCounter1 = 2 And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2 = "0" And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2 = "" Then
+                                            ElseIf intCounter1 = 2 And Not row2.Quantity2 = "0" And Not row2.Quantity2 = "" Then
 
-                                                DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2)
+                                                DecDummy = CDec(row.Quantity2) + CDec(row2.Quantity2)
                                                 If CStr(DecDummy).Length > 10 Then
                                                     DecDummy = CDec(CLng(DecDummy))
                                                 End If
-                                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2 = DecDummy
-                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity2 = "0"
-                                                DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt2) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt2)
+                                                row.Quantity2 = DecDummy
+                                                row2.Quantity2 = "0"
+                                                DecDummy = CDec(row.Prdt2) + CDec(row2.Prdt2)
                                                 If CStr(DecDummy).Length > 10 Then
                                                     DecDummy = CDec(CLng(DecDummy))
                                                 End If
-                                                DirectCast(row, Database1DataSet.SiteLocationRow).Prdt2 = DecDummy
-                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt2 = "0"
-                                                If IsNumeric(DirectCast(row, Database1DataSet.SiteLocationRow).Trans2) = True And IsNumeric(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans2) = True Then
-                                                    DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Trans2) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans2)
+                                                row.Prdt2 = DecDummy
+                                                row2.Prdt2 = "0"
+                                                If IsNumeric(row.Trans2) = True And IsNumeric(row2.Trans2) = True Then
+                                                    DecDummy = CDec(row.Trans2) + CDec(row2.Trans2)
                                                     If CStr(DecDummy).Length > 10 Then
                                                         DecDummy = CDec(CLng(DecDummy))
                                                     End If
-                                                    DirectCast(row, Database1DataSet.SiteLocationRow).Trans2 = DecDummy
-                                                    DirectCast(row2, Database1DataSet.SiteLocationRow).Trans2 = "0"
+                                                    row.Trans2 = DecDummy
+                                                    row2.Trans2 = "0"
                                                 End If
 
-                                                If DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName2 <> "" And DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName2 <> "0" Then DirectCast(row, Database1DataSet.SiteLocationRow).SiteName2 = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName2
+                                                If row2.SiteName2 <> "" And row2.SiteName2 <> "0" Then row.SiteName2 = row2.SiteName2
                                                 intConsolDiff1 = 1
 
 
-                                            ElseIf intCounter1 = 3 And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3 = "0" And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3 = "" Then
+                                            ElseIf intCounter1 = 3 And Not row2.Quantity3 = "0" And Not row2.Quantity3 = "" Then
 
-                                                DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3)
+                                                DecDummy = CDec(row.Quantity3) + CDec(row2.Quantity3)
                                                 If CStr(DecDummy).Length > 10 Then
                                                     DecDummy = CDec(CLng(DecDummy))
                                                 End If
-                                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3 = DecDummy
-                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity3 = "0"
-                                                DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt3) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt3)
+                                                row.Quantity3 = DecDummy
+                                                row2.Quantity3 = "0"
+                                                DecDummy = CDec(row.Prdt3) + CDec(row2.Prdt3)
                                                 If CStr(DecDummy).Length > 10 Then
                                                     DecDummy = CDec(CLng(DecDummy))
                                                 End If
-                                                DirectCast(row, Database1DataSet.SiteLocationRow).Prdt3 = DecDummy
-                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt3 = "0"
-                                                If IsNumeric(DirectCast(row, Database1DataSet.SiteLocationRow).Trans3) = True And IsNumeric(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans3) = True Then
-                                                    DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Trans3) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans3)
+                                                row.Prdt3 = DecDummy
+                                                row2.Prdt3 = "0"
+                                                If IsNumeric(row.Trans3) = True And IsNumeric(row2.Trans3) = True Then
+                                                    DecDummy = CDec(row.Trans3) + CDec(row2.Trans3)
                                                     If CStr(DecDummy).Length > 10 Then
                                                         DecDummy = CDec(CLng(DecDummy))
                                                     End If
-                                                    DirectCast(row, Database1DataSet.SiteLocationRow).Trans3 = DecDummy
-                                                    DirectCast(row2, Database1DataSet.SiteLocationRow).Trans3 = "0"
+                                                    row.Trans3 = DecDummy
+                                                    row2.Trans3 = "0"
                                                 End If
 
-                                                If DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName3 <> "" And DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName3 <> "0" Then DirectCast(row, Database1DataSet.SiteLocationRow).SiteName3 = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName3
+                                                If row2.SiteName3 <> "" And row2.SiteName3 <> "0" Then row.SiteName3 = row2.SiteName3
                                                 intConsolDiff1 = 1
 
 
-                                            ElseIf intCounter1 = 4 And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4 = "0" And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4 = "" Then
+                                            ElseIf intCounter1 = 4 And Not row2.Quantity4 = "0" And Not row2.Quantity4 = "" Then
 
-                                                DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4)
+                                                DecDummy = CDec(row.Quantity4) + CDec(row2.Quantity4)
                                                 If CStr(DecDummy).Length > 10 Then
                                                     DecDummy = CDec(CLng(DecDummy))
                                                 End If
-                                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4 = DecDummy
-                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity4 = "0"
-                                                DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt4) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt4)
+                                                row.Quantity4 = DecDummy
+                                                row2.Quantity4 = "0"
+                                                DecDummy = CDec(row.Prdt4) + CDec(row2.Prdt4)
                                                 If CStr(DecDummy).Length > 10 Then
                                                     DecDummy = CDec(CLng(DecDummy))
                                                 End If
-                                                DirectCast(row, Database1DataSet.SiteLocationRow).Prdt4 = DecDummy
-                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt4 = "0"
-                                                If IsNumeric(DirectCast(row, Database1DataSet.SiteLocationRow).Trans4) = True And IsNumeric(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans4) = True Then
-                                                    DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Trans4) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans4)
+                                                row.Prdt4 = DecDummy
+                                                row2.Prdt4 = "0"
+                                                If IsNumeric(row.Trans4) = True And IsNumeric(row2.Trans4) = True Then
+                                                    DecDummy = CDec(row.Trans4) + CDec(row2.Trans4)
                                                     If CStr(DecDummy).Length > 10 Then
                                                         DecDummy = CDec(CLng(DecDummy))
                                                     End If
-                                                    DirectCast(row, Database1DataSet.SiteLocationRow).Trans4 = DecDummy
-                                                    DirectCast(row2, Database1DataSet.SiteLocationRow).Trans4 = "0"
+                                                    row.Trans4 = DecDummy
+                                                    row2.Trans4 = "0"
                                                 End If
 
-                                                If DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName4 <> "" And DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName4 <> "0" Then DirectCast(row, Database1DataSet.SiteLocationRow).SiteName4 = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName4
+                                                If row2.SiteName4 <> "" And row2.SiteName4 <> "0" Then row.SiteName4 = row2.SiteName4
                                                 intConsolDiff1 = 1
 
 
-                                            ElseIf intCounter1 = 5 And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5 = "0" And Not DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5 = "" Then
+                                            ElseIf intCounter1 = 5 And Not row2.Quantity5 = "0" And Not row2.Quantity5 = "" Then
 
-                                                DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5)
+                                                DecDummy = CDec(row.Quantity5) + CDec(row2.Quantity5)
                                                 If CStr(DecDummy).Length > 10 Then
                                                     DecDummy = CDec(CLng(DecDummy))
                                                 End If
-                                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5 = DecDummy
-                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Quantity5 = "0"
-                                                DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Prdt5) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt5)
+                                                row.Quantity5 = DecDummy
+                                                row2.Quantity5 = "0"
+                                                DecDummy = CDec(row.Prdt5) + CDec(row2.Prdt5)
                                                 If CStr(DecDummy).Length > 10 Then
                                                     DecDummy = CDec(CLng(DecDummy))
                                                 End If
-                                                DirectCast(row, Database1DataSet.SiteLocationRow).Prdt5 = DecDummy
-                                                DirectCast(row2, Database1DataSet.SiteLocationRow).Prdt5 = "0"
-                                                If IsNumeric(DirectCast(row, Database1DataSet.SiteLocationRow).Trans5) = True And IsNumeric(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans5) = True Then
-                                                    DecDummy = CDec(DirectCast(row, Database1DataSet.SiteLocationRow).Trans5) + CDec(DirectCast(row2, Database1DataSet.SiteLocationRow).Trans5)
+                                                row.Prdt5 = DecDummy
+                                                row2.Prdt5 = "0"
+                                                If IsNumeric(row.Trans5) = True And IsNumeric(row2.Trans5) = True Then
+                                                    DecDummy = CDec(row.Trans5) + CDec(row2.Trans5)
                                                     If CStr(DecDummy).Length > 10 Then
                                                         DecDummy = CDec(CLng(DecDummy))
                                                     End If
-                                                    DirectCast(row, Database1DataSet.SiteLocationRow).Trans5 = DecDummy
-                                                    DirectCast(row2, Database1DataSet.SiteLocationRow).Trans5 = "0"
+                                                    row.Trans5 = DecDummy
+                                                    row2.Trans5 = "0"
                                                 End If
 
-                                                If DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName5 <> "" And DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName5 <> "0" Then DirectCast(row, Database1DataSet.SiteLocationRow).SiteName5 = DirectCast(row2, Database1DataSet.SiteLocationRow).SiteName5
+                                                If row2.SiteName5 <> "" And row2.SiteName5 <> "0" Then row.SiteName5 = row2.SiteName5
                                                 intConsolDiff1 = 1
                                             End If
                                         End If
@@ -781,8 +781,8 @@ Partial Public Class SiteList
                                     ' before the inner loop. Any row whose SiteName is that same
                                     ' key then matches it by name, even on the NewSiteName1 path.
                                     If (intConsolidationLevel = 3) Or (mZipLoc5 = False And intConsolidationLevel = 0) Or (mZipLoc5 = True And intConsolidationLevel = 0) Or (intConsolidationLevel = 5) Then
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).SiteName = strZip0
-                                        DirectCast(row, Database1DataSet.SiteLocationRow).SiteCategories = intSiteCategory4
+                                        row.SiteName = strZip0
+                                        row.SiteCategories = intSiteCategory4
                                     End If
 
                                     intTypeLimit = intMaxPrdts
@@ -804,28 +804,28 @@ Partial Public Class SiteList
                 If intMatched = 0 Then
                     If intValue = 2 And Not mCurrentNumberSites = 0 Then
                         If mCurrentNumberSites > 0 Then
-                            If DirectCast(row, Database1DataSet.SiteLocationRow).ID <= mCurrentNumberSites Then
+                            If row.ID <= mCurrentNumberSites Then
                                 intConsolDiff0 = intConsolDiff0 + 1
-                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1 = "0"
-                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2 = "0"
-                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3 = "0"
-                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4 = "0"
-                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5 = "0"
+                                row.Quantity1 = "0"
+                                row.Quantity2 = "0"
+                                row.Quantity3 = "0"
+                                row.Quantity4 = "0"
+                                row.Quantity5 = "0"
                             End If
                         Else
-                            If DirectCast(row, Database1DataSet.SiteLocationRow).ID >= mCurrentNumberSites Then
+                            If row.ID >= mCurrentNumberSites Then
                                 intConsolDiff0 = intConsolDiff0 + 1
-                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity1 = "0"
-                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity2 = "0"
-                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity3 = "0"
-                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity4 = "0"
-                                DirectCast(row, Database1DataSet.SiteLocationRow).Quantity5 = "0"
+                                row.Quantity1 = "0"
+                                row.Quantity2 = "0"
+                                row.Quantity3 = "0"
+                                row.Quantity4 = "0"
+                                row.Quantity5 = "0"
                             End If
                         End If
                     End If
 
                     If intConsolidationLevel = 3 Or intConsolidationLevel = 5 Then
-                        DirectCast(row, Database1DataSet.SiteLocationRow).SiteName = strZip0
+                        row.SiteName = strZip0
                     End If
                 End If
             End If
@@ -840,44 +840,44 @@ Partial Public Class SiteList
         For Each row3 As Database1DataSet.SiteLocationRow In SiteLocationTable1.Rows
             intRecordNo = intRecordNo + 1
 
-            intSiteCategory1 = ReadSiteCategory(DirectCast(row3, Database1DataSet.SiteLocationRow).SiteCategories, "SiteCategories")
+            intSiteCategory1 = ReadSiteCategory(row3.SiteCategories, "SiteCategories")
 
             If ((intSiteCategory1 >= 32 And ModelOnlySelectedSitesOn = False) Or _
                             (intSiteCategory1 >= 33 And ModelOnlySelectedSitesOn = True)) And _
-                (mRegionID.Trim = "" Or mRegionID.Trim = "*" Or (DirectCast(row3, Database1DataSet.SiteLocationRow)._Region.Trim() = mRegionID.Trim _
-                        Or mRegionID.Contains("*") = True And DirectCast(row3, Database1DataSet.SiteLocationRow)._Region.Trim().StartsWith(mRegionID.Trim().TrimEnd("*"c)) _
+                (mRegionID.Trim = "" Or mRegionID.Trim = "*" Or (row3._Region.Trim() = mRegionID.Trim _
+                        Or mRegionID.Contains("*") = True And row3._Region.Trim().StartsWith(mRegionID.Trim().TrimEnd("*"c)) _
                         And mRegionID.Contains("*") = True And mRegionID.Trim <> "*") And (mRegionID.Trim <> "" And mRegionID.Trim <> "0")) Then
 
 
-                If DirectCast(row3, Database1DataSet.SiteLocationRow).Quantity1 = "0" And DirectCast(row3, Database1DataSet.SiteLocationRow).Quantity2 = "0" And _
-                    DirectCast(row3, Database1DataSet.SiteLocationRow).Quantity3 = "0" And DirectCast(row3, Database1DataSet.SiteLocationRow).Quantity4 = "0" And _
-                        DirectCast(row3, Database1DataSet.SiteLocationRow).Quantity5 = "0" Then
-                    lbxDiagnostics.Items.Add(DirectCast(row3, Database1DataSet.SiteLocationRow).SiteName.Trim + vbCrLf)
+                If row3.Quantity1 = "0" And row3.Quantity2 = "0" And _
+                    row3.Quantity3 = "0" And row3.Quantity4 = "0" And _
+                        row3.Quantity5 = "0" Then
+                    lbxDiagnostics.Items.Add(row3.SiteName.Trim + vbCrLf)
                     ' Rows loaded by Fill are not in the Added state, so Delete only marks them
                     ' and Rows keeps its length during this loop. A row counts as empty only when
                     ' all five quantities are exactly the text "0". Its place in sNewSiteName0 is
                     ' the row's 1-based position in the table.
-                    DirectCast(row3, Database1DataSet.SiteLocationRow).Delete()
+                    row3.Delete()
                     sNewSiteName0(intRecordNo) = "Delete"
                     intConsolDiff0 = intConsolDiff0 + 1
                 ElseIf intConsolidationLevel = 3 Then
                     ' Level 3 renames every kept row to "City [zip3]", cutting cities longer than
                     ' 30 characters to 29. City "Lakeside" with zip "60614" becomes "Lakeside
                     ' [606]", and a zip shorter than three characters gives "Lakeside []".
-                    If DirectCast(row3, Database1DataSet.SiteLocationRow).City.Length <= 30 Then
-                        If DirectCast(row3, Database1DataSet.SiteLocationRow).ZipCode.Length >= 3 Then
-                            strZip0 = DirectCast(row3, Database1DataSet.SiteLocationRow).ZipCode(0) + DirectCast(row3, Database1DataSet.SiteLocationRow).ZipCode(1) + DirectCast(row3, Database1DataSet.SiteLocationRow).ZipCode(2)
+                    If row3.City.Length <= 30 Then
+                        If row3.ZipCode.Length >= 3 Then
+                            strZip0 = row3.ZipCode(0) + row3.ZipCode(1) + row3.ZipCode(2)
                         Else
                             strZip0 = ""
                         End If
-                        DirectCast(row3, Database1DataSet.SiteLocationRow).SiteName = DirectCast(row3, Database1DataSet.SiteLocationRow).City + " [" + strZip0 + "]"
+                        row3.SiteName = row3.City + " [" + strZip0 + "]"
                     Else
-                        If DirectCast(row3, Database1DataSet.SiteLocationRow).ZipCode.Length >= 3 Then
-                            strZip0 = DirectCast(row3, Database1DataSet.SiteLocationRow).ZipCode(0) + DirectCast(row3, Database1DataSet.SiteLocationRow).ZipCode(1) + DirectCast(row3, Database1DataSet.SiteLocationRow).ZipCode(2)
+                        If row3.ZipCode.Length >= 3 Then
+                            strZip0 = row3.ZipCode(0) + row3.ZipCode(1) + row3.ZipCode(2)
                         Else
                             strZip0 = ""
                         End If
-                        DirectCast(row3, Database1DataSet.SiteLocationRow).SiteName = DirectCast(row3, Database1DataSet.SiteLocationRow).City.Remove(29) + " [" + strZip0 + "]"
+                        row3.SiteName = row3.City.Remove(29) + " [" + strZip0 + "]"
                     End If
                 End If
             End If
