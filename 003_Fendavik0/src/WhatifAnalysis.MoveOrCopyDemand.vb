@@ -5,8 +5,8 @@ Partial Public Class WhatifAnalysis
 
 #Region "Move Or Copy Producing Delivery Stops"
     ''' <summary>
-    ''' Applies the checked options to the SiteLocation rows. value selects the mode. Modes 2 and 3
-    ''' clear each source slot after use, and mode 3 also unchecks every destination box first. Any
+    ''' Applies the checked options to the SiteLocation rows. value selects the mode. Modes replace and eraseonlyfromX
+    ''' clear each source slot after use, and eraseonlyfromX also unchecks every destination box first. Any
     ''' other value leaves the source slot in place, so demand is copied and not moved.
     ''' </summary>
     Private Sub MoveOrCopyDemand(ByVal value As Integer)
@@ -33,7 +33,7 @@ Partial Public Class WhatifAnalysis
         ' Mode 3 unchecks every destination box before any row is touched. In demand mode this
         ' means no MoveORCopy call runs in mode 3. Only the clearing of the source slot runs, so
         ' the source demand is zeroed and not moved or copied.
-        If value = 3 Then
+        If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
             cbxMoveToA.Checked = False
             cbxMovetoB.Checked = False
             cbxMoveToC.Checked = False
@@ -94,7 +94,7 @@ Partial Public Class WhatifAnalysis
                                         row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
-                                    If value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Delete()
                                         Counter += 1
                                     End If
@@ -115,7 +115,7 @@ Partial Public Class WhatifAnalysis
                                         row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
-                                    If value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Delete()
                                         Counter += 1
                                     End If
@@ -136,7 +136,7 @@ Partial Public Class WhatifAnalysis
                                         row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
-                                    If value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Delete()
                                         Counter += 1
                                     End If
@@ -157,7 +157,7 @@ Partial Public Class WhatifAnalysis
                                         row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
-                                    If value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Delete()
                                         Counter += 1
                                     End If
@@ -178,7 +178,7 @@ Partial Public Class WhatifAnalysis
                                         row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
-                                    If value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Delete()
                                         Counter += 1
                                     End If
@@ -230,7 +230,7 @@ Partial Public Class WhatifAnalysis
                                         row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
-                                    If value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Delete()
                                         Counter += 1
                                     End If
@@ -251,7 +251,7 @@ Partial Public Class WhatifAnalysis
                                         row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
-                                    If value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Delete()
                                         Counter += 1
                                     End If
@@ -289,7 +289,7 @@ Partial Public Class WhatifAnalysis
                                         row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
-                                    If value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Delete()
                                         Counter += 1
                                     End If
@@ -310,7 +310,7 @@ Partial Public Class WhatifAnalysis
                                         row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
-                                    If value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Delete()
                                         Counter += 1
                                     End If
@@ -333,7 +333,7 @@ Partial Public Class WhatifAnalysis
                                         row.SiteCategories = 500 + SiteCat
                                         Counter += 1
                                     End If
-                                    If value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Delete()
                                         Counter += 1
                                     End If
@@ -388,7 +388,7 @@ Partial Public Class WhatifAnalysis
                                     ' Modes 2 and 3 clear the source slot only after every
                                     ' destination has been handled. If the clearing ran first, the
                                     ' calls above would be handed the cleared values.
-                                    If value = 2 Or value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         ' Cleared fields hold the text "0" in quantity, product,
                                         ' transport and site name.
                                         row.Quantity1 = "0"
@@ -398,7 +398,7 @@ Partial Public Class WhatifAnalysis
                                         ' Mode 3 counts the clearing itself as one record. Mode 2
                                         ' does not, so in mode 2 the count is just the number of
                                         ' MoveORCopy calls.
-                                        If value = 3 Then Counter += 1
+                                        If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                     End If
                                 ElseIf cbxMoveB.Checked Then
                                     If cbxMoveToA.Checked Then
@@ -419,12 +419,12 @@ Partial Public Class WhatifAnalysis
                                         MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity2, row.Prdt2, row.Trans2, row.AddSiteName2, row.SiteName2, row.NewSiteName2)
                                         Counter += 1
                                     End If
-                                    If value = 2 Or value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Quantity2 = "0"
                                         row.Prdt2 = "0"
                                         row.Trans2 = "0"
                                         row.SiteName2 = "0"
-                                        If value = 3 Then Counter += 1
+                                        If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                     End If
                                 ElseIf cbxMoveC.Checked Then
                                     If cbxMoveToA.Checked Then
@@ -443,12 +443,12 @@ Partial Public Class WhatifAnalysis
                                         MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity3, row.Prdt3, row.Trans3, row.AddSiteName3, row.SiteName3, row.NewSiteName3)
                                         Counter += 1
                                     End If
-                                    If value = 2 Or value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Quantity3 = "0"
                                         row.Prdt3 = "0"
                                         row.Trans3 = "0"
                                         row.SiteName3 = "0"
-                                        If value = 3 Then Counter += 1
+                                        If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                     End If
                                 ElseIf cbxMoveD.Checked Then
                                     If cbxMoveToA.Checked Then
@@ -467,12 +467,12 @@ Partial Public Class WhatifAnalysis
                                         MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity4, row.Prdt4, row.Trans4, row.AddSiteName4, row.SiteName4, row.NewSiteName4)
                                         Counter += 1
                                     End If
-                                    If value = 2 Or value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Quantity4 = "0"
                                         row.Prdt4 = "0"
                                         row.Trans4 = "0"
                                         row.SiteName4 = "0"
-                                        If value = 3 Then Counter += 1
+                                        If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                     End If
                                 ElseIf cbxMoveE.Checked Then
                                     If cbxMoveToA.Checked Then
@@ -491,12 +491,12 @@ Partial Public Class WhatifAnalysis
                                         MoveORCopy(row.Quantity4, row.Prdt4, row.Trans4, row.AddSiteName4, row.SiteName4, row.NewSiteName4, row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5)
                                         Counter += 1
                                     End If
-                                    If value = 2 Or value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Quantity5 = "0"
                                         row.Prdt5 = "0"
                                         row.Trans5 = "0"
                                         row.SiteName5 = "0"
-                                        If value = 3 Then Counter += 1
+                                        If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                     End If
                                 End If
                             End If
@@ -532,12 +532,12 @@ Partial Public Class WhatifAnalysis
                                     End If
                                     ' Clears the source only after its destinations are filled, as
                                     ' in the ascending branch.
-                                    If value = 2 Or value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Quantity1 = "0"
                                         row.Prdt1 = "0"
                                         row.Trans1 = "0"
                                         row.SiteName1 = "0"
-                                        If value = 3 Then Counter += 1
+                                        If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                     End If
                                 ElseIf cbxMoveB.Checked Then
                                     If cbxMoveToA.Checked Then
@@ -556,12 +556,12 @@ Partial Public Class WhatifAnalysis
                                         MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity2, row.Prdt2, row.Trans2, row.AddSiteName2, row.SiteName2, row.NewSiteName2)
                                         Counter += 1
                                     End If
-                                    If value = 2 Or value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Quantity2 = "0"
                                         row.Prdt2 = "0"
                                         row.Trans2 = "0"
                                         row.SiteName2 = "0"
-                                        If value = 3 Then Counter += 1
+                                        If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                     End If
                                 ElseIf cbxMoveC.Checked Then
                                     If cbxMoveToA.Checked Then
@@ -580,12 +580,12 @@ Partial Public Class WhatifAnalysis
                                         MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity3, row.Prdt3, row.Trans3, row.AddSiteName3, row.SiteName3, row.NewSiteName3)
                                         Counter += 1
                                     End If
-                                    If value = 2 Or value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Quantity3 = "0"
                                         row.Prdt3 = "0"
                                         row.Trans3 = "0"
                                         row.SiteName3 = "0"
-                                        If value = 3 Then Counter += 1
+                                        If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                     End If
                                 ElseIf cbxMoveD.Checked Then
                                     If cbxMoveToA.Checked Then
@@ -604,12 +604,12 @@ Partial Public Class WhatifAnalysis
                                         MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity4, row.Prdt4, row.Trans4, row.AddSiteName4, row.SiteName4, row.NewSiteName4)
                                         Counter += 1
                                     End If
-                                    If value = 2 Or value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Quantity4 = "0"
                                         row.Prdt4 = "0"
                                         row.Trans4 = "0"
                                         row.SiteName4 = "0"
-                                        If value = 3 Then Counter += 1
+                                        If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                     End If
                                 ElseIf cbxMoveE.Checked Then
                                     If cbxMoveToA.Checked Then
@@ -628,12 +628,12 @@ Partial Public Class WhatifAnalysis
                                         MoveORCopy(row.Quantity4, row.Prdt4, row.Trans4, row.AddSiteName4, row.SiteName4, row.NewSiteName4, row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5)
                                         Counter += 1
                                     End If
-                                    If value = 2 Or value = 3 Then
+                                    If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                         row.Quantity5 = "0"
                                         row.Prdt5 = "0"
                                         row.Trans5 = "0"
                                         row.SiteName5 = "0"
-                                        If value = 3 Then Counter += 1
+                                        If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                     End If
                                 End If
                             End If
@@ -681,12 +681,12 @@ Partial Public Class WhatifAnalysis
                                 End If
                                 ' Same ordering rule: the source slot is cleared only after all
                                 ' destinations have received from it.
-                                If value = 2 Or value = 3 Then
+                                If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                     row.Quantity1 = "0"
                                     row.Prdt1 = "0"
                                     row.Trans1 = "0"
                                     row.SiteName1 = "0"
-                                    If value = 3 Then Counter += 1
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                 End If
                             ElseIf cbxMoveB.Checked Then
                                 If cbxMoveToA.Checked Then
@@ -705,12 +705,12 @@ Partial Public Class WhatifAnalysis
                                     MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity2, row.Prdt2, row.Trans2, row.AddSiteName2, row.SiteName2, row.NewSiteName2)
                                     Counter += 1
                                 End If
-                                If value = 2 Or value = 3 Then
+                                If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                     row.Quantity2 = "0"
                                     row.Prdt2 = "0"
                                     row.Trans2 = "0"
                                     row.SiteName2 = "0"
-                                    If value = 3 Then Counter += 1
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                 End If
                             ElseIf cbxMoveC.Checked Then
                                 If cbxMoveToA.Checked Then
@@ -729,12 +729,12 @@ Partial Public Class WhatifAnalysis
                                     MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity3, row.Prdt3, row.Trans3, row.AddSiteName3, row.SiteName3, row.NewSiteName3)
                                     Counter += 1
                                 End If
-                                If value = 2 Or value = 3 Then
+                                If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                     row.Quantity3 = "0"
                                     row.Prdt3 = "0"
                                     row.Trans3 = "0"
                                     row.SiteName3 = "0"
-                                    If value = 3 Then Counter += 1
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                 End If
                             ElseIf cbxMoveD.Checked Then
                                 If cbxMoveToA.Checked Then
@@ -753,12 +753,12 @@ Partial Public Class WhatifAnalysis
                                     MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity4, row.Prdt4, row.Trans4, row.AddSiteName4, row.SiteName4, row.NewSiteName4)
                                     Counter += 1
                                 End If
-                                If value = 2 Or value = 3 Then
+                                If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                     row.Quantity4 = "0"
                                     row.Prdt4 = "0"
                                     row.Trans4 = "0"
                                     row.SiteName4 = "0"
-                                    If value = 3 Then Counter += 1
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                 End If
                             ElseIf cbxMoveE.Checked Then
                                 If cbxMoveToA.Checked Then
@@ -777,12 +777,12 @@ Partial Public Class WhatifAnalysis
                                     MoveORCopy(row.Quantity4, row.Prdt4, row.Trans4, row.AddSiteName4, row.SiteName4, row.NewSiteName4, row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5)
                                     Counter += 1
                                 End If
-                                If value = 2 Or value = 3 Then
+                                If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                     row.Quantity5 = "0"
                                     row.Prdt5 = "0"
                                     row.Trans5 = "0"
                                     row.SiteName5 = "0"
-                                    If value = 3 Then Counter += 1
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                 End If
                             End If
                         End If
@@ -815,12 +815,12 @@ Partial Public Class WhatifAnalysis
                                 End If
                                 ' Modes 2 and 3 clear the selected stop's source slot after its
                                 ' destinations are filled.
-                                If value = 2 Or value = 3 Then
+                                If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                     row.Quantity1 = "0"
                                     row.Prdt1 = "0"
                                     row.Trans1 = "0"
                                     row.SiteName1 = "0"
-                                    If value = 3 Then Counter += 1
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                 End If
                             ElseIf cbxMoveB.Checked Then
                                 If cbxMoveToA.Checked Then
@@ -839,12 +839,12 @@ Partial Public Class WhatifAnalysis
                                     MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity2, row.Prdt2, row.Trans2, row.AddSiteName2, row.SiteName2, row.NewSiteName2)
                                     Counter += 1
                                 End If
-                                If value = 2 Or value = 3 Then
+                                If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                     row.Quantity2 = "0"
                                     row.Prdt2 = "0"
                                     row.Trans2 = "0"
                                     row.SiteName2 = "0"
-                                    If value = 3 Then Counter += 1
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                 End If
                             ElseIf cbxMoveC.Checked Then
                                 If cbxMoveToA.Checked Then
@@ -863,12 +863,12 @@ Partial Public Class WhatifAnalysis
                                     MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity3, row.Prdt3, row.Trans3, row.AddSiteName3, row.SiteName3, row.NewSiteName3)
                                     Counter += 1
                                 End If
-                                If value = 2 Or value = 3 Then
+                                If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                     row.Quantity3 = "0"
                                     row.Prdt3 = "0"
                                     row.Trans3 = "0"
                                     row.SiteName3 = "0"
-                                    If value = 3 Then Counter += 1
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                 End If
                             ElseIf cbxMoveD.Checked Then
                                 If cbxMoveToA.Checked Then
@@ -887,12 +887,12 @@ Partial Public Class WhatifAnalysis
                                     MoveORCopy(row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5, row.Quantity4, row.Prdt4, row.Trans4, row.AddSiteName4, row.SiteName4, row.NewSiteName4)
                                     Counter += 1
                                 End If
-                                If value = 2 Or value = 3 Then
+                                If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                     row.Quantity4 = "0"
                                     row.Prdt4 = "0"
                                     row.Trans4 = "0"
                                     row.SiteName4 = "0"
-                                    If value = 3 Then Counter += 1
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                 End If
                             ElseIf cbxMoveE.Checked Then
                                 If cbxMoveToA.Checked Then
@@ -911,12 +911,12 @@ Partial Public Class WhatifAnalysis
                                     MoveORCopy(row.Quantity4, row.Prdt4, row.Trans4, row.AddSiteName4, row.SiteName4, row.NewSiteName4, row.Quantity5, row.Prdt5, row.Trans5, row.AddSiteName5, row.SiteName5, row.NewSiteName5)
                                     Counter += 1
                                 End If
-                                If value = 2 Or value = 3 Then
+                                If value = clsGeoWhatIf.MoveOrCopy.replace Or value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
                                     row.Quantity5 = "0"
                                     row.Prdt5 = "0"
                                     row.Trans5 = "0"
                                     row.SiteName5 = "0"
-                                    If value = 3 Then Counter += 1
+                                    If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then Counter += 1
                                 End If
                             End If
                         End If
