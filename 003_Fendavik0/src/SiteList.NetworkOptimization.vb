@@ -77,7 +77,7 @@ Partial Public Class SiteList
     ''' <summary>
     ''' Cost of serving customer c from DC d: the outbound transport of each product (default ship
     ''' unit, outbound and fixed transport rates, minimum charge) plus the warehouse variable rate
-    ''' (world_Leaders) on each unit handled.
+    ''' (WhsVarRate) on each unit handled.
     ''' </summary>
     Private Function ServeCost(ByVal d As NetworkSite, ByVal c As NetworkSite, ByRef dist As Single, ByRef whsVar As Double) As Double
         If d Is c Then
@@ -91,7 +91,7 @@ Partial Public Class SiteList
         For k As Integer = 1 To 5
             If c.Quantity(k) > 0 Then
                 trans += ProductTransCost(k, c, dist)
-                whsVar += CDbl(c.Quantity(k) * mworld_Leaders(k))
+                whsVar += CDbl(c.Quantity(k) * mWhsVarRate(k))
             End If
         Next
         Return trans + whsVar
@@ -370,7 +370,7 @@ Partial Public Class SiteList
             For k As Integer = 1 To 5
                 If cu.Quantity(k) <= 0 Then Continue For
                 names(k)(RowNo(cu)) = dcName
-                whs(k)(RowNo(cu)) = CDbl(cu.Quantity(k) * mworld_Leaders(k))
+                whs(k)(RowNo(cu)) = CDbl(cu.Quantity(k) * mWhsVarRate(k))
                 trans(k)(RowNo(cu)) = ProductTransCost(k, cu, r.Dist(c))
             Next
         Next

@@ -55,17 +55,17 @@ Partial Public Class SiteList
 
 #Region "Warehouse variable rate"
 
-    Dim mworld_Leaders(5) As Decimal
+    Dim mWhsVarRate(5) As Decimal
     ''' <summary>
     ''' Warehouse variable rate (cost per unit handled) of products A to E in slots 1 to 5, set and
     ''' read by the main window beside OutTransRate and InTransRate.
     ''' </summary>
-    Public Property world_Leaders(ByVal index As Integer) As Decimal
+    Public Property WhsVarRate(ByVal index As Integer) As Decimal
         Get
-            Return mworld_Leaders(index)
+            Return mWhsVarRate(index)
         End Get
         Set(ByVal value As Decimal)
-            mworld_Leaders(index) = value
+            mWhsVarRate(index) = value
         End Set
     End Property
 

@@ -1830,10 +1830,10 @@ Partial Public Class frmMainForm ' Logix_MainForm
                     strCostMinimized = txtOptWhsVr.Text
                     If Not String.IsNullOrWhiteSpace(strCostMinimized) Then
                         mWhsVr(intTmp) = Convert.ToDecimal(strCostMinimized)
-                        objSiteList.world_Leaders(intTmp) = mWhsVr(intTmp)
+                        objSiteList.WhsVarRate(intTmp) = mWhsVr(intTmp)
                     Else
                         ' Show in txtCost_TextChanged procedure
-                        mWhsVr(intTmp) = objSiteList.world_Leaders(intTmp)
+                        mWhsVr(intTmp) = objSiteList.WhsVarRate(intTmp)
                         txtOptWhsVr.Text = mWhsVr(intTmp).ToString
                     End If
 
@@ -1986,8 +1986,8 @@ Partial Public Class frmMainForm ' Logix_MainForm
 
                     mIMRate(intTmp) = objSiteList.InTransRate(intTmp)
                     txtOptPrdtCost.Text = (objSiteList.InTransRate(intTmp).ToString("#,###.###"))
-                    mWhsVr(intTmp) = objSiteList.world_Leaders(intTmp)
-                    txtOptWhsVr.Text = (objSiteList.world_Leaders(intTmp).ToString("#,###.###"))
+                    mWhsVr(intTmp) = objSiteList.WhsVarRate(intTmp)
+                    txtOptWhsVr.Text = (objSiteList.WhsVarRate(intTmp).ToString("#,###.###"))
                     mWhsFx = objSiteList.WhsFixedRate
                     txtOptWhsFx.Text = objSiteList.WhsFixedRate.ToString("###,###,###")
 

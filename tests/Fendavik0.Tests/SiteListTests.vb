@@ -82,7 +82,7 @@ Public Class SiteListTests
         list.RegionID = ""
         list.NumberSites = 2
         list.OutTransRate(1) = 0.5D
-        list.world_Leaders(1) = 1D
+        list.WhsVarRate(1) = 1D
         list.WhsFixedRate = 1000D
         SetField(list, "DisplayOn", True)
         Invoke(list, "OptimumSolution")
