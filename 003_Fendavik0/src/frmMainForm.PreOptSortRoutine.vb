@@ -155,7 +155,7 @@ Partial Public Class frmMainForm
         Dim IsFactoryPort As Boolean = False
         Dim GetSelectRegion As String = ""
         Dim GetSelectSubRegion As String = ""
-        Dim GetUseSelectedNEOZONEs As String = ""
+        Dim GetUseSelectedRegion As String = ""
 
         ' PurgeData is taken from the value passed in, before IntIterations is overwritten by the
         ' estimate below. Only a call with 0 reorders and saves the table.
@@ -549,7 +549,7 @@ Partial Public Class frmMainForm
                         Else
                             GetSelectRegion = FindSite._Region.Trim.TrimEnd("*"c)
                             GetSelectSubRegion = Me.mCurrentDisplayRegion.Trim.TrimEnd("*"c)
-                            GetUseSelectedNEOZONEs = Me.mCurrentDisplayRegion.Trim.TrimStart("*"c)
+                            GetUseSelectedRegion = Me.mCurrentDisplayRegion.Trim.TrimStart("*"c)
                             ' A site passes when its region equals the display region. It also
                             ' passes when the display region starts with '*' and the site region
                             ' contains the rest, so "*EU" matches "WEST-EU". It passes when the
@@ -559,7 +559,7 @@ Partial Public Class frmMainForm
                             ' Finally, any non-blank NewSiteName1 to NewSiteName5, minus a
                             ' trailing '*', passes if it starts with the display region minus a
                             ' trailing '*'.
-                            If (GetSelectSubRegion.Contains("*") And GetSelectRegion.StartsWith(GetSelectSubRegion)) Or FindSite._Region.Trim = Me.mCurrentDisplayRegion.Trim Or (Me.mCurrentDisplayRegion.Trim.StartsWith("*") And FindSite._Region.Trim.Contains(GetUseSelectedNEOZONEs)) Or
+                            If (GetSelectSubRegion.Contains("*") And GetSelectRegion.StartsWith(GetSelectSubRegion)) Or FindSite._Region.Trim = Me.mCurrentDisplayRegion.Trim Or (Me.mCurrentDisplayRegion.Trim.StartsWith("*") And FindSite._Region.Trim.Contains(GetUseSelectedRegion)) Or
                                 Me.mCurrentDisplayRegion.Trim = "*" Or
                                 Me.mCurrentDisplayRegion.Trim = "" Or FindSite._Region.Trim = "" Or FindSite._Region.Trim = "*" Or
                                 FindSite._Region.Trim.ToLower = "all" Or
