@@ -147,10 +147,10 @@ Partial Public Class frmMainForm
         Dim WkLatMin As String = "000000"
         Dim WkLongMax As String = "0000000"
         Dim WkLongMin As String = "0000000"
-        ' Distance scale: one degree counts 60 * FlightSpeed * 1.15 units, which is 84.87 at 1.23.
+        ' Distance scale: one degree counts 60 * MileageFactor * 1.15 units, which is 84.87 at 1.23.
         ' The margin and every distance below use the same factor, so changing it rescales both
         ' together.
-        Dim FlightSpeed As Decimal = 1.23D
+        Dim MileageFactor As Decimal = 1.23D
         Dim IsVendor As Boolean = False
         Dim IsFactoryPort As Boolean = False
         Dim GetSelectRegion As String = ""
@@ -177,7 +177,7 @@ Partial Public Class frmMainForm
         ' would prefer the nearest. Only 1 is set here.
         MinSortMethod = 1
         MinSortCategory = 16
-        CurrLeg = CInt(CandidateSites(WkLatMax, WkLatMin, WkLongMax, WkLongMin, FlightSpeed))
+        CurrLeg = CInt(CandidateSites(WkLatMax, WkLatMin, WkLongMax, WkLongMin, MileageFactor))
         intMaxSites = maxsites
 
         If Me.radGMD_2.Checked Then
@@ -355,9 +355,9 @@ Partial Public Class frmMainForm
         If Me.radNWCorner.Checked = True And MinMaxNextMinLaunch = False Then
             NewMinLaunchCandLatlng = 999999
         ElseIf Me.mSrvMiles <> 9999999 Then
-            NewMinLaunchCandLatlng = CDec(Math.Min(Me.minGreenfieldDistance, Me.mSrvMiles) / (60 * FlightSpeed * 1.15))
+            NewMinLaunchCandLatlng = CDec(Math.Min(Me.minGreenfieldDistance, Me.mSrvMiles) / (60 * MileageFactor * 1.15))
         Else
-            NewMinLaunchCandLatlng = CDec(Me.minGreenfieldDistance / (60 * FlightSpeed * 1.15))
+            NewMinLaunchCandLatlng = CDec(Me.minGreenfieldDistance / (60 * MileageFactor * 1.15))
         End If
 
         ' In next-min mode the array has a slot for every row position from 1 to x, the row count.
@@ -986,13 +986,13 @@ Partial Public Class frmMainForm
                                             If (LogsMethodLaunch = 7 And (SiteRowID = 16 Or SiteRowID = 17 Or SiteRowID = 18 Or (SiteRowID = 33 And Me.UseSelectedSitesAsCandidateDCs))) Or
                                                 (LogsMethodLaunch = 6 And (SiteRowID = 17 Or SiteRowID = 18 Or (SiteRowID = 33 And Me.UseSelectedSitesAsCandidateDCs))) Then
                                                 ' Distance in the tool's units: each degree of
-                                                ' latitude or longitude counts 60 * FlightSpeed *
+                                                ' latitude or longitude counts 60 * MileageFactor *
                                                 ' 1.15. With the default 1.23 that is 84.87 per
                                                 ' degree. So 1 degree of latitude plus 2 of
                                                 ' longitude gives 3 * 84.87 = 254.61, before the
                                                 ' quantity weight.
-                                                CurrMinCandLg = CDec((Math.Abs(CDec(TestedSite.Latitude.Trim) - CDec(FindCandidates.Latitude.Trim)) * 60 * FlightSpeed) * 1.15 +
-                                                                (Math.Abs(CDec(TestedSite.Longitude.Trim) - CDec(FindCandidates.Longitude.Trim)) * 60 * FlightSpeed) * 1.15)
+                                                CurrMinCandLg = CDec((Math.Abs(CDec(TestedSite.Latitude.Trim) - CDec(FindCandidates.Latitude.Trim)) * 60 * MileageFactor) * 1.15 +
+                                                                (Math.Abs(CDec(TestedSite.Longitude.Trim) - CDec(FindCandidates.Longitude.Trim)) * 60 * MileageFactor) * 1.15)
 
                                                 CurrMinCandLg = UseQuantity * CurrMinCandLg
                                                 If CurrMinCandLg <= LowestDist Then
@@ -1010,19 +1010,19 @@ Partial Public Class frmMainForm
                                             ' MinDistBetween stays 0 and no fallback score is
                                             ' taken.
                                             If MinDistBetween = 1 Then
-                                                CurrMinCandLg = CDec((Math.Abs(CDec(TestedSite.Latitude.Trim) - CDec(WkLatMax.Trim)) * 60 * FlightSpeed) * 1.15 +
-                                                                (Math.Abs(CDec(TestedSite.Longitude.Trim) - CDec(WkLongMin.Trim)) * 60 * FlightSpeed) * 1.15)
+                                                CurrMinCandLg = CDec((Math.Abs(CDec(TestedSite.Latitude.Trim) - CDec(WkLatMax.Trim)) * 60 * MileageFactor) * 1.15 +
+                                                                (Math.Abs(CDec(TestedSite.Longitude.Trim) - CDec(WkLongMin.Trim)) * 60 * MileageFactor) * 1.15)
                                                 If CurrMinCandLg <= LowestDist Then LowestDist = CurrMinCandLg : ClosestSiteID = x1
                                             ElseIf MinDistBetween = 3 Then
-                                                CurrMinCandLg = CDec((Math.Abs(CDec(TestedSite.Latitude.Trim) - CDec(WkLatMax.Trim)) * 60 * FlightSpeed) * 1.15 +
-                                                                (Math.Abs(CDec(TestedSite.Longitude.Trim) - CDec(WkLongMin.Trim)) * 60 * FlightSpeed) * 1.15)
+                                                CurrMinCandLg = CDec((Math.Abs(CDec(TestedSite.Latitude.Trim) - CDec(WkLatMax.Trim)) * 60 * MileageFactor) * 1.15 +
+                                                                (Math.Abs(CDec(TestedSite.Longitude.Trim) - CDec(WkLongMin.Trim)) * 60 * MileageFactor) * 1.15)
                                                 CurrMinCandLg = UseQuantity * CurrMinCandLg
                                                 If CurrMinCandLg <= LowestDist Then LowestDist = CurrMinCandLg : ClosestSiteID = x1
                                             ElseIf MinDistBetween = 2 Then
                                                 ' The centre is max - (max - min) / 2, so latitudes
                                                 ' 40 to 44 give 42.
-                                                CurrMinCandLg = CDec((Math.Abs(CDec(TestedSite.Latitude.Trim) - (CDec(WkLatMax.Trim) - ((CDec(WkLatMax.Trim) - CDec(WkLatMin.Trim)) / 2))) * 60 * FlightSpeed) * 1.15 +
-                                                                (Math.Abs(CDec(TestedSite.Longitude.Trim) - (CDec(WkLongMax.Trim) - ((CDec(WkLongMax.Trim) - CDec(WkLongMin.Trim)) / 2))) * 60 * FlightSpeed) * 1.15)
+                                                CurrMinCandLg = CDec((Math.Abs(CDec(TestedSite.Latitude.Trim) - (CDec(WkLatMax.Trim) - ((CDec(WkLatMax.Trim) - CDec(WkLatMin.Trim)) / 2))) * 60 * MileageFactor) * 1.15 +
+                                                                (Math.Abs(CDec(TestedSite.Longitude.Trim) - (CDec(WkLongMax.Trim) - ((CDec(WkLongMax.Trim) - CDec(WkLongMin.Trim)) / 2))) * 60 * MileageFactor) * 1.15)
                                                 CurrMinCandLg = UseQuantity * CurrMinCandLg
                                                 If CurrMinCandLg <= LowestDist Then LowestDist = CurrMinCandLg : ClosestSiteID = x1
                                             End If
@@ -1145,8 +1145,8 @@ Partial Public Class frmMainForm
                                     ' round pushes the next pick away from it. The suppliers end
                                     ' up in farthest-point order.
                                     If CandRowID = 17 Or CandRowID = 18 Or CandRowID = 19 Then
-                                        CurrMinCandLg = CDec((Math.Abs(CDec(FindSite.Latitude.Trim) - CDec(TestedSite.Latitude.Trim)) * 60 * FlightSpeed) * 1.15 +
-                                                   (Math.Abs(CDec(FindSite.Longitude.Trim) - CDec(TestedSite.Longitude.Trim)) * 60 * FlightSpeed) * 1.15)
+                                        CurrMinCandLg = CDec((Math.Abs(CDec(FindSite.Latitude.Trim) - CDec(TestedSite.Latitude.Trim)) * 60 * MileageFactor) * 1.15 +
+                                                   (Math.Abs(CDec(FindSite.Longitude.Trim) - CDec(TestedSite.Longitude.Trim)) * 60 * MileageFactor) * 1.15)
 
                                         If CurrMinCandLg < LowestDist Then LowestDist = CurrMinCandLg
                                     End If
