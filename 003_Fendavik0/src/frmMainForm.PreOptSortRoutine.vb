@@ -79,8 +79,8 @@ Partial Public Class frmMainForm
         Dim SiteRowID As Integer
         Dim CandRowID As Integer
         Dim BoundBoxTest As Integer
-        Dim FtrSiteTraitID As Integer
-        Dim FtrSiteTraitCat As Integer
+        Dim CurrMinCandID As Integer
+        Dim CurrMinCandZipLocID As Integer
         Dim CurrMinCandNm As String
         Dim CurrMinCandCty As String
         Dim CurrMinCandSt As String
@@ -1087,8 +1087,8 @@ Partial Public Class frmMainForm
                             CurrMinCandEa = 999999999
                         End If
 
-                        FtrSiteTraitID = 0
-                        FtrSiteTraitCat = 0
+                        CurrMinCandID = 0
+                        CurrMinCandZipLocID = 0
                         CurrMinCandNm = ""
                         CurrMinCandCty = ""
                         CurrMinCandSt = ""
@@ -1157,7 +1157,7 @@ Partial Public Class frmMainForm
                                 ' round ends with ClosestSiteID 0, which stops the loop.
                                 If (MinSortMethod = 1 And LowestDist > CurrMinCandEa And LowestDist <> 0 And LowestDist <> 999999999) Or
                                     MinSortMethod = 2 And LowestDist < CurrMinCandEa And LowestDist <> 0 And LowestDist <> 999999999 Then
-                                    CurrMinCandEa = LowestDist : ClosestSiteID = x : FtrSiteTraitID = FindSite.ID : FtrSiteTraitCat = FindSite.LSZipLocID : CurrMinCandNm = FindSite.SiteName : CurrMinCandCty = FindSite.City : CurrMinCandSt = FindSite.State : CurrMinCandZip = FindSite.ZipCode : CurrMinCandRgn = FindSite._Region : CurrMinCandLat = FindSite.Latitude : CurrMinCandLag = FindSite.Longitude : CurrMinCandCat = FindSite.SiteCategories : CurrMinCandAddr = FindSite.Address : CurrMinCandNote = FindSite.Notes : CurrMinCandNmNew = FindSite.NewSiteName : CurrMinCandQty = FindSite.Quantity1 : CurrMinCandTrans = FindSite.Trans1 : CurrMinCandProd = FindSite.Prdt1 : CurrMinCandNmNm = FindSite.NewSiteName1 : CurrMinCandQty2 = FindSite.Quantity2 : CurrMinCandTrans2 = FindSite.Trans2 : CurrMinCandProd2 = FindSite.Prdt2 : CurrMinCandNmNm2 = FindSite.NewSiteName2 : CurrMinCandQty3 = FindSite.Quantity3 : CurrMinCandTrans3 = FindSite.Trans3 : CurrMinCandProd3 = FindSite.Prdt3 : CurrMinCandNmNm3 = FindSite.NewSiteName3 : CurrMinCandQty4 = FindSite.Quantity4 : CurrMinCandTrans4 = FindSite.Trans4 : CurrMinCandProd4 = FindSite.Prdt4 : CurrMinCandNmNm4 = FindSite.NewSiteName4 : CurrMinCandQty5 = FindSite.Quantity5 : CurrMinCandTrans5 = FindSite.Trans5 : CurrMinCandProd5 = FindSite.Prdt5 : CurrMinCandNmNm5 = FindSite.NewSiteName5 : SiteName1 = FindSite.SiteName1 : SiteName2 = FindSite.SiteName2 : SiteName3 = FindSite.SiteName3 : SiteName4 = FindSite.SiteName4 : SiteName5 = FindSite.SiteName5 : AddSiteName1 = FindSite.AddSiteName1 : AddSiteName2 = FindSite.AddSiteName2 : AddSiteName3 = FindSite.AddSiteName3 : AddSiteName4 = FindSite.AddSiteName4 : AddSiteName5 = FindSite.AddSiteName5 : CurrMinCandCountry = FindSite.Country
+                                    CurrMinCandEa = LowestDist : ClosestSiteID = x : CurrMinCandID = FindSite.ID : CurrMinCandZipLocID = FindSite.LSZipLocID : CurrMinCandNm = FindSite.SiteName : CurrMinCandCty = FindSite.City : CurrMinCandSt = FindSite.State : CurrMinCandZip = FindSite.ZipCode : CurrMinCandRgn = FindSite._Region : CurrMinCandLat = FindSite.Latitude : CurrMinCandLag = FindSite.Longitude : CurrMinCandCat = FindSite.SiteCategories : CurrMinCandAddr = FindSite.Address : CurrMinCandNote = FindSite.Notes : CurrMinCandNmNew = FindSite.NewSiteName : CurrMinCandQty = FindSite.Quantity1 : CurrMinCandTrans = FindSite.Trans1 : CurrMinCandProd = FindSite.Prdt1 : CurrMinCandNmNm = FindSite.NewSiteName1 : CurrMinCandQty2 = FindSite.Quantity2 : CurrMinCandTrans2 = FindSite.Trans2 : CurrMinCandProd2 = FindSite.Prdt2 : CurrMinCandNmNm2 = FindSite.NewSiteName2 : CurrMinCandQty3 = FindSite.Quantity3 : CurrMinCandTrans3 = FindSite.Trans3 : CurrMinCandProd3 = FindSite.Prdt3 : CurrMinCandNmNm3 = FindSite.NewSiteName3 : CurrMinCandQty4 = FindSite.Quantity4 : CurrMinCandTrans4 = FindSite.Trans4 : CurrMinCandProd4 = FindSite.Prdt4 : CurrMinCandNmNm4 = FindSite.NewSiteName4 : CurrMinCandQty5 = FindSite.Quantity5 : CurrMinCandTrans5 = FindSite.Trans5 : CurrMinCandProd5 = FindSite.Prdt5 : CurrMinCandNmNm5 = FindSite.NewSiteName5 : SiteName1 = FindSite.SiteName1 : SiteName2 = FindSite.SiteName2 : SiteName3 = FindSite.SiteName3 : SiteName4 = FindSite.SiteName4 : SiteName5 = FindSite.SiteName5 : AddSiteName1 = FindSite.AddSiteName1 : AddSiteName2 = FindSite.AddSiteName2 : AddSiteName3 = FindSite.AddSiteName3 : AddSiteName4 = FindSite.AddSiteName4 : AddSiteName5 = FindSite.AddSiteName5 : CurrMinCandCountry = FindSite.Country
                                 End If
                             End If
                         Next
@@ -1173,15 +1173,15 @@ Partial Public Class frmMainForm
                                 ' 19. Its own data is parked in the CurrMinCand variables. ID is
                                 ' never exchanged, so row IDs stay with their positions while
                                 ' every other column moves.
-                                If SiteRowID = 16 And FindSite.ID <> FtrSiteTraitID And CurrMinSiteYes = 0 Then
+                                If SiteRowID = 16 And FindSite.ID <> CurrMinCandID And CurrMinSiteYes = 0 Then
                                     CurrMinSiteYes = 1
                                     'modify location to new data.
                                     CurrLeg = FindSite.LSZipLocID
                                     ' CurrLeg serves as the swap temporary here and for
                                     ' SiteCategories. Its earlier value is only read when setting
                                     ' the greenfield distance.
-                                    FindSite.LSZipLocID = FtrSiteTraitCat
-                                    FtrSiteTraitCat = CurrLeg
+                                    FindSite.LSZipLocID = CurrMinCandZipLocID
+                                    CurrMinCandZipLocID = CurrLeg
                                     If DiagnosticsOn = True Then
                                         If mcheckSiteName.ToLower = "sort" Then lstbxMasterData.Items.Add("Found = 0 ... CurrentSite.SiteName = " + FindSite.SiteName + "  tempSiteName = " + CurrMinCandNm)
                                     End If
@@ -1311,7 +1311,7 @@ Partial Public Class frmMainForm
                                     CurrMinCandNmNewx = FindSite.Country
                                     FindSite.Country = CurrMinCandCountry
                                     CurrMinCandCountry = CurrMinCandNmNewx
-                                ElseIf SiteRowID = 16 And FindSite.ID = FtrSiteTraitID Then
+                                ElseIf SiteRowID = 16 And FindSite.ID = CurrMinCandID Then
                                     ' This is the chosen row. If no earlier 16 row took its data,
                                     ' it is only marked 19 and stays where it is. Otherwise it
                                     ' receives the parked data of the displaced row, with that
@@ -1324,7 +1324,7 @@ Partial Public Class frmMainForm
                                         Exit For
                                     Else
                                         'set the original row data back to current row data in site location read table
-                                        FindSite.LSZipLocID = FtrSiteTraitCat
+                                        FindSite.LSZipLocID = CurrMinCandZipLocID
                                         If DiagnosticsOn = True Then
                                             If mcheckSiteName.ToLower = "sort" Then lstbxMasterData.Items.Add("Found = " + CurrMinSiteYes.ToString + " ... CurrentSite.SiteName = " + FindSite.SiteName + "  tempSiteName = " + CurrMinCandNm)
                                         End If
