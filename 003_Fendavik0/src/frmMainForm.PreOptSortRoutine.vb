@@ -87,7 +87,7 @@ Partial Public Class frmMainForm
         Dim CurrMinCandZip As String
         Dim CurrMinCandRgn As String
         Dim CurrMinCandLat As String
-        Dim CurrMinCandLag As String
+        Dim CurrMinCandLng As String
         Dim CurrMinCandAddr As String
         Dim CurrMinCandNote As String
         Dim CurrMinCandNmNew As String
@@ -1095,7 +1095,7 @@ Partial Public Class frmMainForm
                         CurrMinCandZip = ""
                         CurrMinCandRgn = ""
                         CurrMinCandLat = ""
-                        CurrMinCandLag = ""
+                        CurrMinCandLng = ""
                         CurrMinCandAddr = ""
                         CurrMinCandNote = ""
                         CurrMinCandNmNew = ""
@@ -1157,7 +1157,7 @@ Partial Public Class frmMainForm
                                 ' round ends with ClosestSiteID 0, which stops the loop.
                                 If (MinSortMethod = 1 And LowestDist > CurrMinCandEa And LowestDist <> 0 And LowestDist <> 999999999) Or
                                     MinSortMethod = 2 And LowestDist < CurrMinCandEa And LowestDist <> 0 And LowestDist <> 999999999 Then
-                                    CurrMinCandEa = LowestDist : ClosestSiteID = x : CurrMinCandID = FindSite.ID : CurrMinCandZipLocID = FindSite.LSZipLocID : CurrMinCandNm = FindSite.SiteName : CurrMinCandCty = FindSite.City : CurrMinCandSt = FindSite.State : CurrMinCandZip = FindSite.ZipCode : CurrMinCandRgn = FindSite._Region : CurrMinCandLat = FindSite.Latitude : CurrMinCandLag = FindSite.Longitude : CurrMinCandCat = FindSite.SiteCategories : CurrMinCandAddr = FindSite.Address : CurrMinCandNote = FindSite.Notes : CurrMinCandNmNew = FindSite.NewSiteName : CurrMinCandQty = FindSite.Quantity1 : CurrMinCandTrans = FindSite.Trans1 : CurrMinCandProd = FindSite.Prdt1 : CurrMinCandNmNm = FindSite.NewSiteName1 : CurrMinCandQty2 = FindSite.Quantity2 : CurrMinCandTrans2 = FindSite.Trans2 : CurrMinCandProd2 = FindSite.Prdt2 : CurrMinCandNmNm2 = FindSite.NewSiteName2 : CurrMinCandQty3 = FindSite.Quantity3 : CurrMinCandTrans3 = FindSite.Trans3 : CurrMinCandProd3 = FindSite.Prdt3 : CurrMinCandNmNm3 = FindSite.NewSiteName3 : CurrMinCandQty4 = FindSite.Quantity4 : CurrMinCandTrans4 = FindSite.Trans4 : CurrMinCandProd4 = FindSite.Prdt4 : CurrMinCandNmNm4 = FindSite.NewSiteName4 : CurrMinCandQty5 = FindSite.Quantity5 : CurrMinCandTrans5 = FindSite.Trans5 : CurrMinCandProd5 = FindSite.Prdt5 : CurrMinCandNmNm5 = FindSite.NewSiteName5 : SiteName1 = FindSite.SiteName1 : SiteName2 = FindSite.SiteName2 : SiteName3 = FindSite.SiteName3 : SiteName4 = FindSite.SiteName4 : SiteName5 = FindSite.SiteName5 : AddSiteName1 = FindSite.AddSiteName1 : AddSiteName2 = FindSite.AddSiteName2 : AddSiteName3 = FindSite.AddSiteName3 : AddSiteName4 = FindSite.AddSiteName4 : AddSiteName5 = FindSite.AddSiteName5 : CurrMinCandCountry = FindSite.Country
+                                    CurrMinCandEa = LowestDist : ClosestSiteID = x : CurrMinCandID = FindSite.ID : CurrMinCandZipLocID = FindSite.LSZipLocID : CurrMinCandNm = FindSite.SiteName : CurrMinCandCty = FindSite.City : CurrMinCandSt = FindSite.State : CurrMinCandZip = FindSite.ZipCode : CurrMinCandRgn = FindSite._Region : CurrMinCandLat = FindSite.Latitude : CurrMinCandLng = FindSite.Longitude : CurrMinCandCat = FindSite.SiteCategories : CurrMinCandAddr = FindSite.Address : CurrMinCandNote = FindSite.Notes : CurrMinCandNmNew = FindSite.NewSiteName : CurrMinCandQty = FindSite.Quantity1 : CurrMinCandTrans = FindSite.Trans1 : CurrMinCandProd = FindSite.Prdt1 : CurrMinCandNmNm = FindSite.NewSiteName1 : CurrMinCandQty2 = FindSite.Quantity2 : CurrMinCandTrans2 = FindSite.Trans2 : CurrMinCandProd2 = FindSite.Prdt2 : CurrMinCandNmNm2 = FindSite.NewSiteName2 : CurrMinCandQty3 = FindSite.Quantity3 : CurrMinCandTrans3 = FindSite.Trans3 : CurrMinCandProd3 = FindSite.Prdt3 : CurrMinCandNmNm3 = FindSite.NewSiteName3 : CurrMinCandQty4 = FindSite.Quantity4 : CurrMinCandTrans4 = FindSite.Trans4 : CurrMinCandProd4 = FindSite.Prdt4 : CurrMinCandNmNm4 = FindSite.NewSiteName4 : CurrMinCandQty5 = FindSite.Quantity5 : CurrMinCandTrans5 = FindSite.Trans5 : CurrMinCandProd5 = FindSite.Prdt5 : CurrMinCandNmNm5 = FindSite.NewSiteName5 : SiteName1 = FindSite.SiteName1 : SiteName2 = FindSite.SiteName2 : SiteName3 = FindSite.SiteName3 : SiteName4 = FindSite.SiteName4 : SiteName5 = FindSite.SiteName5 : AddSiteName1 = FindSite.AddSiteName1 : AddSiteName2 = FindSite.AddSiteName2 : AddSiteName3 = FindSite.AddSiteName3 : AddSiteName4 = FindSite.AddSiteName4 : AddSiteName5 = FindSite.AddSiteName5 : CurrMinCandCountry = FindSite.Country
                                 End If
                             End If
                         Next
@@ -1204,8 +1204,8 @@ Partial Public Class frmMainForm
                                     FindSite.Latitude = CurrMinCandLat
                                     CurrMinCandLat = CurrMinCandNmNewx
                                     CurrMinCandNmNewx = FindSite.Longitude
-                                    FindSite.Longitude = CurrMinCandLag
-                                    CurrMinCandLag = CurrMinCandNmNewx
+                                    FindSite.Longitude = CurrMinCandLng
+                                    CurrMinCandLng = CurrMinCandNmNewx
                                     CurrMinCandNmNewx = FindSite.Address
                                     FindSite.Address = CurrMinCandAddr
                                     CurrMinCandAddr = CurrMinCandNmNewx
@@ -1334,7 +1334,7 @@ Partial Public Class frmMainForm
                                         FindSite.ZipCode = CurrMinCandZip
                                         FindSite._Region = CurrMinCandRgn
                                         FindSite.Latitude = CurrMinCandLat
-                                        FindSite.Longitude = CurrMinCandLag
+                                        FindSite.Longitude = CurrMinCandLng
                                         FindSite.Address = CurrMinCandAddr
                                         FindSite.SiteCategories = CurrMinCandCat
                                         FindSite.Notes = CurrMinCandNote
