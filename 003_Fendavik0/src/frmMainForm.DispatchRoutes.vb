@@ -22,7 +22,7 @@ Partial Public Class frmMainForm
         Dim tblSiteLocation As New Database1DataSet.SiteLocationDataTable
         Dim rowSiteLocation As Database1DataSet.SiteLocationRow
         Dim i As Integer, eqFlag As Integer, fqFlag As Integer
-        Dim SiteCategory As Integer, PostedStateFromCategory As Integer
+        Dim SiteCategory As Integer, RowSiteCategory As Integer
         Dim StartID As Integer, EndID As Integer, DisplayMsg As String
         Dim tempDispatchedString As String, NumberSites As Integer
         Dim ansStep1 As DialogResult, selectedSite As Sites
@@ -71,11 +71,11 @@ Partial Public Class frmMainForm
                     End If
                 End If
 
-                PostedStateFromCategory = ReadSiteCategory(rowSiteLocation.SiteCategories, "SiteCategories")
-                If PostedStateFromCategory = 17 And Not DispatchedRegionFlag Then ' Sales Locations
+                RowSiteCategory = ReadSiteCategory(rowSiteLocation.SiteCategories, "SiteCategories")
+                If RowSiteCategory = 17 And Not DispatchedRegionFlag Then ' Sales Locations
                     RegionAndDiagnosticsString = rowSiteLocation._Region
                     NumberSites += 1
-                ElseIf PostedStateFromCategory = 33 Then ' Locations Removed
+                ElseIf RowSiteCategory = 33 Then ' Locations Removed
                     DispatchStopCategoryCount += 1
                 End If
 
