@@ -28,7 +28,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
         Dim intEnterprisePorts As Integer
         Dim intDevelopmentRates As Integer
         Dim intCategory As Integer
-        Dim intJointZip3 As Integer
+        Dim intSelectedCustomers As Integer
         Dim intProduct As Integer
         Dim tintTmp As Long
 
@@ -53,7 +53,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
         intEnterprisePorts = 0
         intDevelopmentRates = 0
         intModelerZip3 = 0
-        intJointZip3 = 0
+        intSelectedCustomers = 0
         ClearAllRoutes = False
 
         pnlDisplayParameters.Visible = False
@@ -963,7 +963,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
                             End If
                         Else
                             ' Categories 32 and 33 are counted as customers, and 33 is also
-                            ' counted in intJointZip3. mMaxPrdts ends as the highest product slot,
+                            ' counted in intSelectedCustomers. mMaxPrdts ends as the highest product slot,
                             ' from 1 to 5, with a positive quantity on any customer row.
                             If sCategory = 32 Then
                                 intDevelopmentZip3 += 1
@@ -979,7 +979,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
                                 If CDec(Row1.Quantity3.Trim) > 0 And mMaxPrdts < 3 Then mMaxPrdts = 3
                                 If CDec(Row1.Quantity4.Trim) > 0 And mMaxPrdts < 4 Then mMaxPrdts = 4
                                 If CDec(Row1.Quantity5.Trim) > 0 And mMaxPrdts < 5 Then mMaxPrdts = 5
-                                intJointZip3 += 1
+                                intSelectedCustomers += 1
                             ElseIf sCategory = 16 Or sCategory = 17 Then
                                 intEnterprisePorts += 1
                             ElseIf sCategory <= 1 And Not Row1.NewSiteName.Contains("DEFAULTS") Then
@@ -1276,7 +1276,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
                                 If CDec(Row1.Quantity3.Trim) > 0 And mMaxPrdts < 3 Then mMaxPrdts = 3
                                 If CDec(Row1.Quantity4.Trim) > 0 And mMaxPrdts < 4 Then mMaxPrdts = 4
                                 If CDec(Row1.Quantity5.Trim) > 0 And mMaxPrdts < 5 Then mMaxPrdts = 5
-                                intJointZip3 += 1
+                                intSelectedCustomers += 1
                             ElseIf sCategory = 16 Or sCategory = 17 Then
                                 intEnterprisePorts += 1
                                 ' A region counts as assigned only when it is not blank, "0", "*"
@@ -1361,7 +1361,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
                 ' Any category 33 row switches modelling to selected sites only. Otherwise the
                 ' label spells the A to E selections by position, for example A and C checked
                 ' gives "A_C__".
-                If intJointZip3 > 0 Then
+                If intSelectedCustomers > 0 Then
 
                     If cbxA.Checked Or cbxB.Checked Or cbxC.Checked Or cbxD.Checked Or cbxE.Checked Then
                         lblSelected.Text = "Selected *"
