@@ -22,7 +22,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
         Dim strFileLocationName As String
         Dim intTmp As Integer
         Dim intShowData As Integer
-        Dim intDevelopmentSuppliers As Integer
+        Dim intCandidateSites As Integer
         Dim intModelerZip3 As Integer
         Dim intDevelopmentZip3 As Integer
         Dim intEnterprisePorts As Integer
@@ -33,7 +33,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
         Dim tintTmp As Long
 
         Dim strPctOmittedDemand As String = "a  "
-        Dim strDevelopmentZip3 As String = ""
+        Dim strNumberSites As String = ""
         Dim strZipLocDB As String = ""
         Dim boolMaxSites As Boolean = False
         Dim strProLogix As String
@@ -48,7 +48,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
 
         ' default to display customer and sub-market totals for inbound or outbound.
         intShowData = 2
-        intDevelopmentSuppliers = 0
+        intCandidateSites = 0
         intDevelopmentZip3 = 0
         intEnterprisePorts = 0
         intDevelopmentRates = 0
@@ -1540,29 +1540,29 @@ Partial Public Class frmMainForm ' Logix_MainForm
                                 ' qualifying row counts.
                                 If (IsNothing(mRegionID)) Then
                                     mRegionID = ""
-                                    intDevelopmentSuppliers += 1
+                                    intCandidateSites += 1
                                 ElseIf (row1._Region = mRegionID And mRegionID <> "" And mRegionID <> " " And mRegionID <> "All" And mRegionID <> "*") Or
                                        ((mRegionID = "" Or mRegionID = " " Or mRegionID = "ALL" Or mRegionID = "*") Or
                                         row1._Region.Trim.TrimEnd("*"c).StartsWith(mRegionID.Trim.TrimEnd("*"c))) Then
-                                    intDevelopmentSuppliers += 1
+                                    intCandidateSites += 1
                                 End If
                             End If
 
                             If ReadSiteCategory(row1.SiteCategories, "SiteCategories") = 5 And mHubandSpokeSolution Then
-                                intDevelopmentSuppliers += 1
+                                intCandidateSites += 1
                             End If
 
                             If mCurrentSolution = 4 And ReadSiteCategory(row1.SiteCategories, "SiteCategories") = 33 Then
-                                intDevelopmentSuppliers += 1
+                                intCandidateSites += 1
                             End If
                         Next
 
                         ' txtNumberSites temporarily holds the counted candidate sites for the
-                        ' run. The user's own entry is kept in strDevelopmentZip3 and written back
+                        ' run. The user's own entry is kept in strNumberSites and written back
                         ' after the solution is read.
-                        If intDevelopmentSuppliers > 0 Then
-                            strDevelopmentZip3 = txtNumberSites.Text
-                            txtNumberSites.Text = intDevelopmentSuppliers
+                        If intCandidateSites > 0 Then
+                            strNumberSites = txtNumberSites.Text
+                            txtNumberSites.Text = intCandidateSites
                             intShowData = 2
                         Else
                             MessageBox.Show("Select one Or more 'Sites' or enter 'Number of Sites' for optimization.", "Number of Selected Sites is equal to zero.", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -1602,15 +1602,15 @@ Partial Public Class frmMainForm ' Logix_MainForm
                             For Each row1 As Database1DataSet.SiteLocationRow In dtRoutes.Rows
                                 If ReadSiteCategory(row1.SiteCategories, "SiteCategories") = 17 Or
                               (ReadSiteCategory(row1.SiteCategories, "SiteCategories") = 3 And DirectshipOn) Then
-                                    intDevelopmentSuppliers += 1
+                                    intCandidateSites += 1
                                 End If
                                 If mCurrentSolution = 4 And ReadSiteCategory(row1.SiteCategories, "SiteCategories") = 33 Then
-                                    intDevelopmentSuppliers += 1
+                                    intCandidateSites += 1
                                 End If
                             Next
-                            If intDevelopmentSuppliers > 0 Then
-                                strDevelopmentZip3 = txtNumberSites.Text
-                                txtNumberSites.Text = intDevelopmentSuppliers
+                            If intCandidateSites > 0 Then
+                                strNumberSites = txtNumberSites.Text
+                                txtNumberSites.Text = intCandidateSites
                                 intShowData = 2
                             Else
                                 MessageBox.Show("Select one or more 'Sites' or enter 'Number of Sites' for optimization.",
@@ -1640,7 +1640,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
                         End If
                     End If
                 Else
-                    strDevelopmentZip3 = txtNumberSites.Text
+                    strNumberSites = txtNumberSites.Text
                 End If
 
 
@@ -2195,7 +2195,7 @@ Partial Public Class frmMainForm ' Logix_MainForm
                     ' This restores the entry saved before the run. "0" shows as blank. Any value
                     ' is kept only while mNumberSites is between 1 and 1998, and otherwise the box
                     ' is cleared.
-                    txtNumberSites.Text = strDevelopmentZip3 ' leaves existing value
+                    txtNumberSites.Text = strNumberSites ' leaves existing value
                     ' "0" is shown as blank.
                     If txtNumberSites.Text = "0" Then
                         txtNumberSites.Text = ""
