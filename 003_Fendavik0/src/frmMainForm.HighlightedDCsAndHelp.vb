@@ -147,7 +147,7 @@ Partial Public Class frmMainForm
         Dim contin As Boolean = False
         Dim mValue As Integer = 0
         Dim RegionCheck As Integer
-        Dim selectlack As Boolean = False
+        Dim selectFound As Boolean = False
         Dim numbercurrentDCs0 As Integer
 
         If pnlMain.Controls.Contains(objSiteList) Then
@@ -194,8 +194,8 @@ Partial Public Class frmMainForm
 
                 numbercurrentDCs = 0
 
-                ' Every 32 is moved to 34 for now, and selectlack records whether any customer was
-                ' already 33. The later passes use this to choose the result. If selectlack is
+                ' Every 32 is moved to 34 for now, and selectFound records whether any customer was
+                ' already 33. The later passes use this to choose the result. If selectFound is
                 ' False, linked customers return to 32 and the rest become 33. If it is True, all
                 ' 34 rows return to 32, linked 33 rows return to 32, and unlinked 33 rows stay and
                 ' are counted.
@@ -210,7 +210,7 @@ Partial Public Class frmMainForm
                         End If
 
                         If SiteCategoryValueOriginal = 33 Then
-                            selectlack = True
+                            selectFound = True
                         End If
                     Next
 
@@ -320,10 +320,10 @@ Partial Public Class frmMainForm
                                     End If
 
                                     If value = 2 Then
-                                        If Not selectlack And SiteCategoryValue = 34 Then
+                                        If Not selectFound And SiteCategoryValue = 34 Then
                                             SiteLocationRow0.SiteCategories = SiteLocationRow0.SiteCategories - 2 'change value of selected (highlighted) customer SC from 34 to 32
                                         End If
-                                        If selectlack And SiteCategoryValue = 33 Then
+                                        If selectFound And SiteCategoryValue = 33 Then
                                             SiteLocationRow0.SiteCategories = SiteLocationRow0.SiteCategories - 1 'change value of selected (highlighted) customer SC from 33 to 32
                                         End If
                                     End If
@@ -428,8 +428,8 @@ Partial Public Class frmMainForm
                         numbercurrentDCs += 1
                         SiteCategoryValueOriginal = ReadSiteCategory(SiteLocationRow.SiteCategories, "SiteCategories") ' check for marked optimal DCs to revert back to original site category
                         ' in this case optimal DC = 34
-                        If selectlack Then
-                            ' With selectlack set, the temporary 34 returns to the 32 it had
+                        If selectFound Then
+                            ' With selectFound set, the temporary 34 returns to the 32 it had
                             ' before. Without it, 34 becomes 33.
                             If SiteCategoryValueOriginal = 34 Then
                                 SiteLocationRow.SiteCategories = SiteLocationRow.SiteCategories - 2
