@@ -19,7 +19,7 @@ Partial Public Class frmMainForm
         Dim starta, enda, ramp As Integer
         ' Slots used per pair: 1 origin, 2 destination, 3 distance text, 4 duration text, 5
         ' status, 6 duration in seconds. Index 0 and 7 to 9 are not used.
-        Dim originxyshifta(9) As String
+        Dim pairFields(9) As String
 
         ' Slots 1 to 100 are used; index 0 stays empty.
         Dim origin(100) As String
@@ -195,17 +195,17 @@ Partial Public Class frmMainForm
                         If origin(originindex) = "" Or origin(originindex) = Nothing Then
                             Exit For
                         End If
-                        originxyshifta(1) = origin(originindex)
+                        pairFields(1) = origin(originindex)
 
                         For destinationindex = 1 To 100
                             If destination(destinationindex) = "" Or destination(destinationindex) = Nothing Then
                                 Exit For
                             End If
-                            originxyshifta(2) = destination(destinationindex)
-                            originxyshifta(3) = ""
-                            originxyshifta(4) = ""
-                            originxyshifta(5) = ""
-                            originxyshifta(6) = ""
+                            pairFields(2) = destination(destinationindex)
+                            pairFields(3) = ""
+                            pairFields(4) = ""
+                            pairFields(5) = ""
+                            pairFields(6) = ""
 
                             'reset
 
@@ -257,7 +257,7 @@ Partial Public Class frmMainForm
                                 If ramp = 0 Or ramp = 3 Then
                                     If txtString = "ZERO_RESULTS" Or txtString = "INVALID_REQUEST" Or txtString = "NOT_FOUND" Then
 
-                                        originxyshifta(5) = txtString
+                                        pairFields(5) = txtString
 
                                         'select end of record
                                         txtReport = txtReport.Substring(marker1 + marker2 + 2)
@@ -271,32 +271,32 @@ Partial Public Class frmMainForm
                                         ' from the raw text after the value key up to the next
                                         ' closing brace instead of between quotes. IsNumeric later
                                         ' accepts the surrounding spaces.
-                                        originxyshifta(6) = txtReport.Substring(marker1 + 9).Remove(txtReport.IndexOf("}") - (marker1 + 9))
+                                        pairFields(6) = txtReport.Substring(marker1 + 9).Remove(txtReport.IndexOf("}") - (marker1 + 9))
                                     End If
                                     If ramp = 4 Then
-                                        originxyshifta(3) = txtString
+                                        pairFields(3) = txtString
                                     End If
                                     If ramp = 8 Then
-                                        originxyshifta(4) = txtString
+                                        pairFields(4) = txtString
                                     End If
 
                                     If ramp = 11 Then
-                                        originxyshifta(5) = txtString
+                                        pairFields(5) = txtString
                                     End If
                                 End If
 
                                 If destinationindex > 1 Then
                                     If ramp = 8 Then
-                                        originxyshifta(6) = txtReport.Substring(marker1 + 9).Remove(txtReport.IndexOf("}") - (marker1 + 9))
+                                        pairFields(6) = txtReport.Substring(marker1 + 9).Remove(txtReport.IndexOf("}") - (marker1 + 9))
                                     End If
                                     If ramp = 3 Then
-                                        originxyshifta(3) = txtString
+                                        pairFields(3) = txtString
                                     End If
                                     If ramp = 7 Then
-                                        originxyshifta(4) = txtString
+                                        pairFields(4) = txtString
                                     End If
                                     If ramp = 10 Then
-                                        originxyshifta(5) = txtString
+                                        pairFields(5) = txtString
                                     End If
 
 
@@ -321,11 +321,11 @@ Partial Public Class frmMainForm
                             ' with no more than four characters after the comma stay as they are.
                             If lblDataAvailable.Text = "Importing Data ..." Then
                                 includeline = 1
-                                If (originxyshifta(1).Contains(",")) Then
-                                    commaplace = originxyshifta(1).IndexOf(",")
-                                    xchar = originxyshifta(1).Remove(commaplace)
-                                    If originxyshifta(1).Length > commaplace + 4 Then
-                                        originxyshifta(1) = xchar + ", " + originxyshifta(1)(commaplace + 2) + originxyshifta(1)(commaplace + 3)
+                                If (pairFields(1).Contains(",")) Then
+                                    commaplace = pairFields(1).IndexOf(",")
+                                    xchar = pairFields(1).Remove(commaplace)
+                                    If pairFields(1).Length > commaplace + 4 Then
+                                        pairFields(1) = xchar + ", " + pairFields(1)(commaplace + 2) + pairFields(1)(commaplace + 3)
                                     End If
                                 End If
                             Else
@@ -338,9 +338,9 @@ Partial Public Class frmMainForm
                             ' least 101 entries here.
                             For i = 1 To 100
                                 If (strOrigin(i) <> Nothing) Then
-                                    If originxyshifta(1).Contains(strOrigin(i)) Then
+                                    If pairFields(1).Contains(strOrigin(i)) Then
                                         includeline = 1
-                                        originxyshifta(1) = strOrigin(i)
+                                        pairFields(1) = strOrigin(i)
                                         Exit For
                                     End If
                                 End If
@@ -349,11 +349,11 @@ Partial Public Class frmMainForm
 
                             If lblDataAvailable.Text = "Importing Data ..." Then
                                 minimuminclude = 1
-                                If (originxyshifta(2).Contains(",")) Then
-                                    commaplace = originxyshifta(2).IndexOf(",")
-                                    xchar = originxyshifta(2).Remove(commaplace)
-                                    If originxyshifta(2).Length > commaplace + 4 Then
-                                        originxyshifta(2) = xchar + ", " + originxyshifta(2)(commaplace + 2) + originxyshifta(2)(commaplace + 3)
+                                If (pairFields(2).Contains(",")) Then
+                                    commaplace = pairFields(2).IndexOf(",")
+                                    xchar = pairFields(2).Remove(commaplace)
+                                    If pairFields(2).Length > commaplace + 4 Then
+                                        pairFields(2) = xchar + ", " + pairFields(2)(commaplace + 2) + pairFields(2)(commaplace + 3)
                                     End If
                                 End If
                             Else
@@ -362,9 +362,9 @@ Partial Public Class frmMainForm
                             minimuminclude = 0
                                 For i = 1 To 100
                                     If (strDestination(i) <> Nothing) Then
-                                        If originxyshifta(2).Contains(strDestination(i)) Then
+                                        If pairFields(2).Contains(strDestination(i)) Then
                                             minimuminclude = 1
-                                            originxyshifta(2) = strDestination(i)
+                                            pairFields(2) = strDestination(i)
                                             Exit For
                                         End If
                                     End If
@@ -375,33 +375,33 @@ Partial Public Class frmMainForm
                             ' Unmatched pairs are listed by their position in the stored lists
                             ' with zero values and NO_MATCH. They are not written to the database.
                             If includeline = 0 Or minimuminclude = 0 Then
-                                originxyshifta(1) = strOrigin(originindex)
-                                originxyshifta(2) = strDestination(destinationindex)
-                                originxyshifta(3) = "0"
-                                originxyshifta(4) = "0"
-                                originxyshifta(5) = "NO_MATCH"
+                                pairFields(1) = strOrigin(originindex)
+                                pairFields(2) = strDestination(destinationindex)
+                                pairFields(3) = "0"
+                                pairFields(4) = "0"
+                                pairFields(5) = "NO_MATCH"
 
                                 'alternate records
-                                lstbxMasterData.Items.Add(originxyshifta(
+                                lstbxMasterData.Items.Add(pairFields(
                                     1).PadRight(30) +
-                                                      originxyshifta(2).PadRight(30) +
-                                                      originxyshifta(3).PadRight(15) +
-                                                      originxyshifta(4).PadRight(20) +
-                                                      originxyshifta(5).PadRight(15) +
+                                                      pairFields(2).PadRight(30) +
+                                                      pairFields(3).PadRight(15) +
+                                                      pairFields(4).PadRight(20) +
+                                                      pairFields(5).PadRight(15) +
                                                       vbNewLine)
                             Else
 
 
                                 'GetTime
-                                If IsNumeric(originxyshifta(6)) Then
+                                If IsNumeric(pairFields(6)) Then
                                     ' CLng rounds to nearest (banker's rounding), so subtracting
                                     ' just under one half makes it round down for positive values.
                                     ' Example: 5400 s gives 1.5 - 0.4999999999 = 1.0000000001, so
                                     ' 1 hour and (1.5 - 1) * 60 = 30 minutes. 7200 s gives 2
                                     ' hours, and 0 s gives 0. Minutes are rounded and 60 carries
                                     ' into the hours, so 3599 s gives 1 hour 0 minutes.
-                                    timehours = CStr(CLng(CDec(originxyshifta(6)) / 3600 - 0.4999999999))
-                                    timeminutes = CStr(CLng((CDec(originxyshifta(6)) / 3600 - CLng(timehours)) * 60))
+                                    timehours = CStr(CLng(CDec(pairFields(6)) / 3600 - 0.4999999999))
+                                    timeminutes = CStr(CLng((CDec(pairFields(6)) / 3600 - CLng(timehours)) * 60))
                                     If timeminutes = "60" Then
                                         timehours = CStr(CLng(timehours) + 1)
                                         timeminutes = "0"
@@ -419,22 +419,22 @@ Partial Public Class frmMainForm
                                 If cbxReportDisplay.GetItemChecked(1) = True Or cbxReportDisplay.GetItemChecked(2) = True Then
 
                                     'Write the results to listbox
-                                    lstbxMasterData.Items.Add(originxyshifta(
+                                    lstbxMasterData.Items.Add(pairFields(
                                         1).PadRight(30) +
-                                                              originxyshifta(2).PadRight(30) +
-                                                              originxyshifta(3).PadRight(15) +
+                                                              pairFields(2).PadRight(30) +
+                                                              pairFields(3).PadRight(15) +
                                                               (timehours + " Hrs  " + timeminutes + " Mns").PadRight(20) +
-                                                              originxyshifta(5).PadRight(15) +
+                                                              pairFields(5).PadRight(15) +
                                                               vbNewLine)
                                 Else
 
                                     'Write the results to listbox
-                                    lstbxMasterData.Items.Add(originxyshifta(
+                                    lstbxMasterData.Items.Add(pairFields(
                                         1).PadRight(30) +
-                                                              originxyshifta(2).PadRight(30) +
-                                                              originxyshifta(3).PadRight(15) +
-                                                              originxyshifta(4).PadRight(20) +
-                                                              originxyshifta(5).PadRight(15) +
+                                                              pairFields(2).PadRight(30) +
+                                                              pairFields(3).PadRight(15) +
+                                                              pairFields(4).PadRight(20) +
+                                                              pairFields(5).PadRight(15) +
                                                               vbNewLine)
                                 End If
                             End If
@@ -443,9 +443,9 @@ Partial Public Class frmMainForm
                             ' Only pairs with a real result are written. Newsite counts them, so
                             ' new IDs run from the loaded row count + 1. Example: 40 existing rows
                             ' give IDs 41, 42 and so on.
-                            If originxyshifta(5) <> "NO_MATCH" And originxyshifta(
-                                5) <> "ZERO_RESULTS" And originxyshifta(
-                                5) <> "INVALID_REQUEST" And originxyshifta(
+                            If pairFields(5) <> "NO_MATCH" And pairFields(
+                                5) <> "ZERO_RESULTS" And pairFields(
+                                5) <> "INVALID_REQUEST" And pairFields(
                                 5) <> "NOT_FOUND" Then
                                 Newsite = Newsite + 1
 
@@ -453,7 +453,7 @@ Partial Public Class frmMainForm
                                 With objSite
 
                                     Try
-                                        .SiteName = originxyshifta(1)
+                                        .SiteName = pairFields(1)
                                         If String.IsNullOrEmpty(.SiteName) Then
                                             .SiteName = "Sitename is blank"
                                         End If
@@ -475,11 +475,11 @@ Partial Public Class frmMainForm
                                     ' name is the origin, so one row records the pair. Example:
                                     ' "Austin, TX" gives City "Austin" and State "TX".
                                     Try
-                                        If originxyshifta(
+                                        If pairFields(
                                             2).Contains(",") Then
-                                            .City = originxyshifta(2).Remove(originxyshifta(2).IndexOf(",")) 'truncate to comma
+                                            .City = pairFields(2).Remove(pairFields(2).IndexOf(",")) 'truncate to comma
                                         Else
-                                            .City = originxyshifta(2)
+                                            .City = pairFields(2)
                                         End If
                                         If String.IsNullOrEmpty(.City) Then
                                             .City = ""
@@ -494,13 +494,13 @@ Partial Public Class frmMainForm
                                     .City = .City.PadRight(35)
 
                                     Try
-                                        If originxyshifta(
+                                        If pairFields(
                                             2).Contains(",") Then
-                                            commaplace = originxyshifta(2).IndexOf(",")
-                                            If originxyshifta(2).Length > commaplace + 2 Then
+                                            commaplace = pairFields(2).IndexOf(",")
+                                            If pairFields(2).Length > commaplace + 2 Then
                                                 ' The state starts two characters after the comma,
                                                 ' skipping ", ".
-                                                .State = originxyshifta(2).Substring(commaplace + 2) 'truncate from + 2
+                                                .State = pairFields(2).Substring(commaplace + 2) 'truncate from + 2
                                             Else
                                                 .State = ""
                                             End If
@@ -528,22 +528,22 @@ Partial Public Class frmMainForm
                                         ' Notes holds the distance number with the unit cut off at
                                         ' its first letter. Example: "15.2 mi" gives "15.2 ". Text
                                         ' with none of these units stores "0".
-                                        If originxyshifta(3).Contains("Km") Then
-                                            .Notes = originxyshifta(3).Remove(originxyshifta(3).IndexOf("K"))
+                                        If pairFields(3).Contains("Km") Then
+                                            .Notes = pairFields(3).Remove(pairFields(3).IndexOf("K"))
                                         Else
-                                            If originxyshifta(3).Contains("Mi") Then
-                                                .Notes = originxyshifta(
-                                                    3).Remove(originxyshifta(
+                                            If pairFields(3).Contains("Mi") Then
+                                                .Notes = pairFields(
+                                                    3).Remove(pairFields(
                                                               3).IndexOf("M"))
                                             Else
-                                                If originxyshifta(3).Contains("ki") Or originxyshifta(3).Contains("km") Then
-                                                    .Notes = originxyshifta(
-                                                        3).Remove(originxyshifta(
+                                                If pairFields(3).Contains("ki") Or pairFields(3).Contains("km") Then
+                                                    .Notes = pairFields(
+                                                        3).Remove(pairFields(
                                                                   3).IndexOf("k"))
                                                 Else
-                                                    If originxyshifta(3).Contains("mi") Then
-                                                        .Notes = originxyshifta(
-                                                            3).Remove(originxyshifta(
+                                                    If pairFields(3).Contains("mi") Then
+                                                        .Notes = pairFields(
+                                                            3).Remove(pairFields(
                                                                       3).IndexOf("m"))
                                                     Else
                                                         .Notes = "0"
