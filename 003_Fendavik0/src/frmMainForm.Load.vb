@@ -512,7 +512,7 @@ Partial Public Class frmMainForm
         ' below.
         If Not String.IsNullOrWhiteSpace(txtOptTransCost.Text) Then
             CostperTrip = txtOptTransCost.Text
-            mTransVr(intDCIBTransactNum) = Convert.ToDecimal(CostperTrip.ToString)
+            mTransVr(intDCIBTransactNum) = Convert.ToDecimal(CostperTrip)
         Else
             mTransVr(intDCIBTransactNum) = 0
         End If
@@ -523,7 +523,7 @@ Partial Public Class frmMainForm
         Dim CostperPoD As String
         If Not String.IsNullOrWhiteSpace(txtOptPrdtCost.Text) Then
             CostperPoD = txtOptPrdtCost.Text
-            mIMRate(intDCIBTransactNum) = Convert.ToDecimal(CostperPoD.ToString)
+            mIMRate(intDCIBTransactNum) = Convert.ToDecimal(CostperPoD)
         Else
             mIMRate(intDCIBTransactNum) = 0
         End If
@@ -534,7 +534,7 @@ Partial Public Class frmMainForm
         Dim strFixed2 As String
         If Not String.IsNullOrWhiteSpace(txtOptWhsFx.Text) Then
             strFixed2 = txtOptWhsFx.Text
-            mWhsFx = Convert.ToDecimal(strFixed2.ToString)
+            mWhsFx = Convert.ToDecimal(strFixed2)
         Else
             mWhsFx = 0
         End If
@@ -545,7 +545,7 @@ Partial Public Class frmMainForm
         Dim strVariable2 As String
         If Not String.IsNullOrWhiteSpace(txtOptWhsVr.Text) Then
             strVariable2 = txtOptWhsVr.Text
-            mWhsVr(intDCIBTransactNum) = Convert.ToDecimal(strVariable2.ToString)
+            mWhsVr(intDCIBTransactNum) = Convert.ToDecimal(strVariable2)
         Else
             mWhsVr(intDCIBTransactNum) = 0
         End If
