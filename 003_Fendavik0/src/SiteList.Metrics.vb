@@ -12,7 +12,7 @@ Partial Public Class SiteList
         Dim SiteTableAdapter As New Fendavik._0.Database1DataSetTableAdapters.SiteLocationTableAdapter
         Dim SiteDatatable As New Database1DataSet.SiteLocationDataTable
         SiteTableAdapter.Fill(SiteDatatable)
-        Dim intmetricDC As Integer, strategyEndpt, maxrows As Integer
+        Dim intmetricDC As Integer, intPoint, maxrows As Integer
         ' The arrays run from 0 to intmaxDCs, but index 0 is never filled. Sites are numbered from
         ' 1.
         Dim decMetricquantity(intmaxDCs) As Decimal, decMetricper_Unit(intmaxDCs) As Decimal, decPercentageCost(intmaxDCs) As Decimal
@@ -240,14 +240,14 @@ Partial Public Class SiteList
         End If
 
         'Set correct Analysis lbx & label text and Title   
-        For strategyEndpt = 1 To 20
+        For intPoint = 1 To 20
             ' Each analytics chart is assumed to hold at least 20 points. Every point is zeroed
             ' first so that bars past the last site show empty. Point k shows site intDC + k - 1,
             ' so intDC is the first site in the visible window.
-            AnalyticsChart1.Series(0).Points(strategyEndpt - 1).SetValueY(0)
-            AnalyticsChart2.Series(0).Points(strategyEndpt - 1).SetValueY(0)
-            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).SetValueY(0)
-            intmetricDC = intDC + (strategyEndpt - 1)
+            AnalyticsChart1.Series(0).Points(intPoint - 1).SetValueY(0)
+            AnalyticsChart2.Series(0).Points(intPoint - 1).SetValueY(0)
+            AnalyticsChart3.Series(0).Points(intPoint - 1).SetValueY(0)
+            intmetricDC = intDC + (intPoint - 1)
             If intmetricDC <= intOptSites Then
                 ' Adds each visible site number padded to 4 characters, so the label reads as a
                 ' row of numbers under the bars. All three charts share the same text, and it
@@ -256,9 +256,9 @@ Partial Public Class SiteList
 
                 ' Heights are normalised to 0 to 1 against the column maximum. When the maximum is
                 ' 0, the bars stay at the 0 set above.
-                If decQtyMax > 0 Then AnalyticsChart1.Series(0).Points(strategyEndpt - 1).SetValueY(decMetricquantity(intmetricDC) / decQtyMax)
-                If decPUMetricMax > 0 Then AnalyticsChart2.Series(0).Points(strategyEndpt - 1).SetValueY(decMetricper_Unit(intmetricDC) / decPUMetricMax)
-                If decPercentageCostMax > 0 Then AnalyticsChart3.Series(0).Points(strategyEndpt - 1).SetValueY(decPercentageCost(intmetricDC) / decPercentageCostMax)
+                If decQtyMax > 0 Then AnalyticsChart1.Series(0).Points(intPoint - 1).SetValueY(decMetricquantity(intmetricDC) / decQtyMax)
+                If decPUMetricMax > 0 Then AnalyticsChart2.Series(0).Points(intPoint - 1).SetValueY(decMetricper_Unit(intmetricDC) / decPUMetricMax)
+                If decPercentageCostMax > 0 Then AnalyticsChart3.Series(0).Points(intPoint - 1).SetValueY(decPercentageCost(intmetricDC) / decPercentageCostMax)
 
                 'Set conditional color scheme
                 If CInt(TotalSitename(0)) = 0 Or CInt(TotalSitename(0)) = 1 Or CInt(TotalSitename(0)) = 2 Then
@@ -266,22 +266,22 @@ Partial Public Class SiteList
                     If ColorAnalyticsChart1 = True Then
                         ' The >= test highlights every site tied at the maximum, not just one.
                         If decMetricquantity(intmetricDC) >= decQtyMax Then
-                            AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = clrMaxQty
+                            AnalyticsChart1.Series(0).Points(intPoint - 1).Color = clrMaxQty
                         Else
-                            AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart1.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     Else
-                        AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                        AnalyticsChart1.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                     End If
 
                     If ColorAnalyticsChart2 = True Then
                         If decMetricper_Unit(intmetricDC) >= decPUMetricMax Then
-                            AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = clrMaxmetric
+                            AnalyticsChart2.Series(0).Points(intPoint - 1).Color = clrMaxmetric
                         Else
-                            AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart2.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     Else
-                        AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                        AnalyticsChart2.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                     End If
 
                     If ColorAnalyticsChart3 = True Then
@@ -289,73 +289,73 @@ Partial Public Class SiteList
                         ' leaves every bar plain when all sites are equal, since otherwise each
                         ' bar would match both tests.
                         If decPercentageCost(intmetricDC) >= decPercentageCostMax And decPercentageCostMax <> decPercentageCostMin Then
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.Red
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.Red
                         ElseIf decPercentageCost(intmetricDC) <= decPercentageCostMin And decPercentageCostMax <> decPercentageCostMin Then
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = clrMaxcostPercentage
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = clrMaxcostPercentage
                         Else
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     Else
-                        AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                        AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                     End If
 
                 ElseIf CInt(TotalSitename(0)) = 5 Then
                     If ColorAnalyticsChart1 = True Then
                         If decMetricquantity(intmetricDC) >= decQtyMax Then
-                            AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = clrMaxQty
+                            AnalyticsChart1.Series(0).Points(intPoint - 1).Color = clrMaxQty
                         Else
-                            AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart1.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     Else
-                        AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                        AnalyticsChart1.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                     End If
 
                     If ColorAnalyticsChart2 = True Then
                         If decMetricper_Unit(intmetricDC) >= decPUMetricMax Then
-                            AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = clrMaxmetric
+                            AnalyticsChart2.Series(0).Points(intPoint - 1).Color = clrMaxmetric
                         Else
-                            AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart2.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     Else
-                        AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                        AnalyticsChart2.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                     End If
 
                     If ColorAnalyticsChart3 = True Then
                         ' For utilisation, 100% or more is red and 90% up to 100% is yellow. Green
                         ' goes only to the maximum when it is below 90 and values differ.
                         If decPercentageCost(intmetricDC) >= 100 Then
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.Red
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.Red
                         ElseIf decPercentageCost(intmetricDC) >= 90 And decPercentageCost(intmetricDC) < 100 Then
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.Yellow
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.Yellow
                         ElseIf decPercentageCost(intmetricDC) >= decPercentageCostMax And decPercentageCostMax <> decPercentageCostMin Then
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = clrMaxcostPercentage
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = clrMaxcostPercentage
                         Else
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     Else
-                        AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                        AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                     End If
                 ElseIf CInt(TotalSitename(0)) = 3 Then 'Service Level Type
                     If ColorAnalyticsChart1 = True Then
                         If decMetricquantity(intmetricDC) >= decQtyMax Then
-                            AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = clrMaxQty
+                            AnalyticsChart1.Series(0).Points(intPoint - 1).Color = clrMaxQty
                         Else
-                            AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart1.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     Else
-                        AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                        AnalyticsChart1.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                     End If
 
                     If ColorAnalyticsChart2 = True Then
                         ' Chart 2 for this metric highlights every site within 10% of the maximum.
                         ' For example, with a maximum of 20, values of 18 or more turn green.
                         If decMetricper_Unit(intmetricDC) >= decPUMetricMax * 0.9 Then
-                            AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = clrMaxmetric
+                            AnalyticsChart2.Series(0).Points(intPoint - 1).Color = clrMaxmetric
                         Else
-                            AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart2.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     Else
-                        AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                        AnalyticsChart2.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                     End If
                     If IsNumeric(SrvRadius) = True Then
                         If ColorAnalyticsChart3 = True Then
@@ -363,36 +363,36 @@ Partial Public Class SiteList
                             ' bars are coloured by spread instead.
                             If SrvRadius <> 9999999 And SrvRadius <> 999999 And SrvRadius <> 99999 Then
                                 If decPercentageCost(intmetricDC) >= SrvRadius Then
-                                    AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.Red
+                                    AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.Red
                                 ElseIf decPercentageCost(intmetricDC) >= decPercentageCostMax And decPercentageCostMax <> decPercentageCostMin Then
-                                    AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = clrMaxcostPercentage
+                                    AnalyticsChart3.Series(0).Points(intPoint - 1).Color = clrMaxcostPercentage
                                 Else
-                                    AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                                    AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                                 End If
                             Else        'Get largest and smallest values if radius = "MIN" or "MAX"
                                 If decPercentageCost(intmetricDC) >= decPercentageCostMax And decPercentageCostMax <> decPercentageCostMin Then
-                                    AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.Red
+                                    AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.Red
                                 ElseIf decPercentageCost(intmetricDC) <= decPercentageCostMin And decPercentageCostMax <> decPercentageCostMin Then
-                                    AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = clrMaxcostPercentage
+                                    AnalyticsChart3.Series(0).Points(intPoint - 1).Color = clrMaxcostPercentage
                                 Else
-                                    AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                                    AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                                 End If
                             End If
                         Else
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
 
                     Else
                         If ColorAnalyticsChart3 = True Then
                             If decPercentageCost(intmetricDC) >= decPercentageCostMax And decPercentageCostMax <> decPercentageCostMin Then
-                                AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.Red
+                                AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.Red
                             ElseIf decPercentageCost(intmetricDC) <= decPercentageCostMin And decPercentageCostMax <> decPercentageCostMin Then
-                                AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = clrMaxcostPercentage
+                                AnalyticsChart3.Series(0).Points(intPoint - 1).Color = clrMaxcostPercentage
                             Else
-                                AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                                AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                             End If
                         Else
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     End If
 
@@ -400,22 +400,22 @@ Partial Public Class SiteList
                 ElseIf CInt(TotalSitename(0)) = 4 Then
                     If ColorAnalyticsChart1 = True Then
                         If decMetricquantity(intmetricDC) >= decQtyMax Then
-                            AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = clrMaxQty
+                            AnalyticsChart1.Series(0).Points(intPoint - 1).Color = clrMaxQty
                         Else
-                            AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart1.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     Else
-                        AnalyticsChart1.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                        AnalyticsChart1.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                     End If
 
                     If ColorAnalyticsChart2 = True Then
                         If decMetricper_Unit(intmetricDC) >= decPUMetricMax Then
-                            AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = clrMaxmetric
+                            AnalyticsChart2.Series(0).Points(intPoint - 1).Color = clrMaxmetric
                         Else
-                            AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart2.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     Else
-                        AnalyticsChart2.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                        AnalyticsChart2.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                     End If
 
                     If ColorAnalyticsChart3 = True Then
@@ -424,19 +424,19 @@ Partial Public Class SiteList
                         ' value is green and the lowest is red.
                         If IsNumeric(sTargetSvcLvl) And SrvRadius <> 99999 And SrvRadius <> 9999999 Then
                             If decPercentageCost(intmetricDC) < CDec(sTargetSvcLvl) Then
-                                AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.Red
+                                AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.Red
                             Else
-                                AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                                AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                             End If
                         ElseIf decPercentageCost(intmetricDC) >= decPercentageCostMax And decPercentageCostMax <> decPercentageCostMin Then
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = clrMaxcostPercentage
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = clrMaxcostPercentage
                         ElseIf decPercentageCost(intmetricDC) <= decPercentageCostMin And decPercentageCostMax <> decPercentageCostMin Then
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.Red
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.Red
                         Else
-                            AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                            AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                         End If
                     Else
-                        AnalyticsChart3.Series(0).Points(strategyEndpt - 1).Color = Color.SteelBlue
+                        AnalyticsChart3.Series(0).Points(intPoint - 1).Color = Color.SteelBlue
                     End If
                 End If
             End If
