@@ -12,7 +12,7 @@ Partial Public Class SiteList
         Dim dclosureDist As Integer
         Dim dclosureTime As Decimal
         Dim dStopTime As Decimal
-        Dim dThroughProfit As Integer
+        Dim dFxStopTm As Integer
         ' Captured once on entry, so every cross-dock check below compares against Stopi even
         ' while dclosureDist moves along the route during the hot-shot walk.
         Dim NxtStopDeptID As Integer = Stopi
@@ -395,9 +395,9 @@ Partial Public Class SiteList
                         ' When both rows name the same site, the fixed stop time FxStopTm is
                         ' dropped, so a second drop at one site adds only the variable part.
                         If RowSitenamei = RowSitenamej Then
-                            dThroughProfit = 0
+                            dFxStopTm = 0
                         Else
-                            dThroughProfit = FxStopTm
+                            dFxStopTm = FxStopTm
                         End If
 
                         ' The backhaul and first hot-shot calls pass zeroed load figures and 9999
@@ -428,8 +428,8 @@ Partial Public Class SiteList
                             If TimeWindows(iPrdts, CurrentOptPosition, depotname, intRoute, CurrentOptPosition, dclosureDist, dThroughDist, _
                             0, "", "", "", "", "", "", "", "", 0, _
                             dclosureTime, dThroughTime, dStopTime, 0, _
-                            dThroughProfit + CInt(CDec(TPCIStpTmi) * VrStopTm), _
-                            dThroughProfit + CInt(CDec(TPCIStpTmj) * VrStopTm), _
+                            dFxStopTm + CInt(CDec(TPCIStpTmi) * VrStopTm), _
+                            dFxStopTm + CInt(CDec(TPCIStpTmj) * VrStopTm), _
                              StartTime, HrsDay, DrvTm, Layover, rank, carton, weight, cube, SCFcube, _
                              SCFweight, 0, SCFrank, SCFcarton, "", TWWeight, TWCarton, 1111, boolOpenTime, "", "", 0) = -1 Then
 
@@ -450,8 +450,8 @@ Partial Public Class SiteList
 
                             If TimeWindows(iPrdts, CurrentOptPosition, depotname, intRoute, CurrentOptPosition, dclosureDist, dThroughDist, _
                                    0, "", "", "", "", "", "", "", "", 0, dclosureTime, dThroughTime, dStopTime, 0, _
-                                   dThroughProfit + CInt(CDec(NCIStpTmi) * VrStopTm), _
-                                   dThroughProfit + CInt(CDec(NCIStpTmj) * VrStopTm), _
+                                   dFxStopTm + CInt(CDec(NCIStpTmi) * VrStopTm), _
+                                   dFxStopTm + CInt(CDec(NCIStpTmj) * VrStopTm), _
                                     StartTime, HrsDay, DrvTm, Layover, rank, carton, weight, cube, SCFcube, SCFweight, 0, _
                                      SCFrank, SCFcarton, "", TWWeight, TWCarton, 1111, boolOpenTime, "", "", 0) = -1 Then
 
@@ -1088,15 +1088,15 @@ Partial Public Class SiteList
                             End If
 
                             If RowSitenamei = RowSitenamej Then
-                                dThroughProfit = 0
+                                dFxStopTm = 0
                             Else
-                                dThroughProfit = FxStopTm
+                                dFxStopTm = FxStopTm
                             End If
 
                             '2222 through stop
 
                             If TimeWindows(iPrdts, CurrentOptPosition, depotname, intRoute, CurrentOptPosition, dclosureDist, dThroughDist, 0, "", "", "", "", "", "", "", "", 0, dclosureTime, dThroughTime, dStopTime, 0, _
-                               dThroughProfit + CInt(StpTmi * VrStopTm), dThroughProfit + CInt(StpTmj * VrStopTm), StartTime, HrsDay, DrvTm, Layover, _
+                               dFxStopTm + CInt(StpTmi * VrStopTm), dFxStopTm + CInt(StpTmj * VrStopTm), StartTime, HrsDay, DrvTm, Layover, _
                                rank, carton, weight, cube, SCFcube, SCFweight, 0, SCFrank, SCFcarton, "", TWWeight, TWCarton, 2222, boolOpenTime, "", "", 0) = -1 Then
 
                                 If mDiagnostics = True Then
@@ -1453,9 +1453,9 @@ Partial Public Class SiteList
                         End If
 
                         If RowSitenamei = RowSitenamej Then
-                            dThroughProfit = 0
+                            dFxStopTm = 0
                         Else
-                            dThroughProfit = FxStopTm
+                            dFxStopTm = FxStopTm
                         End If
 
                         ' Load figures here come from the route totals in CWRoutes row 0, not the
@@ -1468,7 +1468,7 @@ Partial Public Class SiteList
                         ' the route total and the variable time added. For example, 100 - 15 + 10
                         ' = 95. Below that level, CWRoutes(4, 0) passes through unchanged.
                         If initialConfidenceLevel >= 99.9 Then
-                            weight = weight - dThroughProfit + CInt(StpTmi * VrStopTm)
+                            weight = weight - dFxStopTm + CInt(StpTmi * VrStopTm)
                         End If
 
                         cube = 0
@@ -1493,7 +1493,7 @@ Partial Public Class SiteList
                         '2222 through stop
 
                         If TimeWindows(iPrdts, CurrentOptPosition, depotname, intRoute, CurrentOptPosition, dclosureDist, dThroughDist, 0, "", "", "", "", "", "", "", "", 0, dclosureTime, dThroughTime, dStopTime, 0, _
-                           dThroughProfit + CInt(StpTmi * VrStopTm), dThroughProfit + CInt(StpTmj * VrStopTm), StartTime, HrsDay, DrvTm, Layover, _
+                           dFxStopTm + CInt(StpTmi * VrStopTm), dFxStopTm + CInt(StpTmj * VrStopTm), StartTime, HrsDay, DrvTm, Layover, _
                            rank, carton, weight, cube, SCFcube, SCFweight, 0, SCFrank, SCFcarton, "", TWWeight, TWCarton, 2222, boolOpenTime, "", "", 0) = -1 Then
 
                             ' This rejection returns without calling tmwindowdiagnostics, unlike
@@ -2004,9 +2004,9 @@ Partial Public Class SiteList
                         End If
 
                         If RowSitenamei = RowSitenamej Then
-                            dThroughProfit = 0
+                            dFxStopTm = 0
                         Else
-                            dThroughProfit = FxStopTm
+                            dFxStopTm = FxStopTm
                         End If
 
                         rank = CWRoutes(8, 0)
@@ -2015,7 +2015,7 @@ Partial Public Class SiteList
 
                         ' Unlike the last-stop case, the middle-stop case always applies this
                         ' adjustment, with no confidence-level check.
-                        weight = weight - dThroughProfit + CInt(StpTmi * VrStopTm)
+                        weight = weight - dFxStopTm + CInt(StpTmi * VrStopTm)
 
                         cube = 0
 
@@ -2031,7 +2031,7 @@ Partial Public Class SiteList
                         '2222 Through stop insertion 
 
                         If TimeWindows(iPrdts, CurrentOptPosition, depotname, intRoute, CurrentOptPosition, dclosureDist, dThroughDist, 0, "", "", "", "", "", "", "", "", 0, dclosureTime, dThroughTime, dStopTime, 0, _
-                           dThroughProfit + CInt(StpTmi * VrStopTm), dThroughProfit + CInt(StpTmj * VrStopTm), StartTime, HrsDay, DrvTm, Layover, _
+                           dFxStopTm + CInt(StpTmi * VrStopTm), dFxStopTm + CInt(StpTmj * VrStopTm), StartTime, HrsDay, DrvTm, Layover, _
                            rank, carton, weight, cube, SCFcube, SCFweight, 0, SCFrank, SCFcarton, "", TWWeight, TWCarton, 2222, boolOpenTime, "", "", 0) = -1 Then
 
                             If mDiagnostics = True Then
