@@ -26,7 +26,7 @@ Partial Public Class SiteList
                 ' pairs (0/1, 2/3, ... 24/25). When chboxSelectDemand is checked the even member
                 ' gains 1, and when it is unchecked the odd member loses 1, so a save never moves
                 ' a category out of its pair.
-                Dim intBehavior As Integer = ReadSiteCategory(row.SiteCategories, "SiteCategories")
+                Dim intSiteCategory As Integer = ReadSiteCategory(row.SiteCategories, "SiteCategories")
                 Try
                     ' The first pass reads the text boxes directly and exits before anything is
                     ' written to the row, so a rejected entry leaves the row untouched. Each limit
@@ -65,19 +65,19 @@ Partial Public Class SiteList
                     ' Site name fields are held to 10 characters only for categories below 32.
                     ' Higher categories get the 20 and 35 character limits checked later on the
                     ' row.
-                    If txtEditNewSiteName1.Text.Length > 10 And intBehavior < 32 Then
+                    If txtEditNewSiteName1.Text.Length > 10 And intSiteCategory < 32 Then
                         intErrorFlag = 3
                     End If
-                    If txtEditNewSiteName2.Text.Length > 10 And intBehavior < 32 Then
+                    If txtEditNewSiteName2.Text.Length > 10 And intSiteCategory < 32 Then
                         intErrorFlag = 3
                     End If
-                    If txtEditNewSiteName3.Text.Length > 10 And intBehavior < 32 Then
+                    If txtEditNewSiteName3.Text.Length > 10 And intSiteCategory < 32 Then
                         intErrorFlag = 3
                     End If
-                    If txtEditNewSiteName4.Text.Length > 10 And intBehavior < 32 Then
+                    If txtEditNewSiteName4.Text.Length > 10 And intSiteCategory < 32 Then
                         intErrorFlag = 3
                     End If
-                    If txtEditNewSiteName5.Text.Length > 10 And intBehavior < 32 Then
+                    If txtEditNewSiteName5.Text.Length > 10 And intSiteCategory < 32 Then
                         intErrorFlag = 3
                     End If
                     If txtEditPrdt1.Text.Length > 10 Then
@@ -138,13 +138,13 @@ Partial Public Class SiteList
                 ' Categories 1, 26 and 27 keep the stored region here; categories 0 and 1 set it
                 ' again further down. Categories 24 and 25 take the text as it is. All others take
                 ' the text, with a blank becoming an empty string.
-                If intBehavior <> 1 And intBehavior <> 24 And intBehavior <> 25 And intBehavior <> 26 And intBehavior <> 27 Then
+                If intSiteCategory <> 1 And intSiteCategory <> 24 And intSiteCategory <> 25 And intSiteCategory <> 26 And intSiteCategory <> 27 Then
                     If String.IsNullOrEmpty(tbxEditDemandRegion.Text) = False Then
                         row._Region = tbxEditDemandRegion.Text
                     Else
                         row._Region = ""
                     End If
-                ElseIf intBehavior = 24 Or intBehavior = 25 Then
+                ElseIf intSiteCategory = 24 Or intSiteCategory = 25 Then
                     row._Region = tbxEditDemandRegion.Text
                 End If
 
@@ -152,18 +152,18 @@ Partial Public Class SiteList
                 ' "DEFAULT" is not saved; instead, btnEditMore's handler runs in the middle of
                 ' this save, before the row is stored.
                 If String.IsNullOrEmpty(tbxEditDemandSiteName.Text) = False Then
-                    If intBehavior = 1 And tbxEditDemandSiteName.Text.Contains("DEFAULT") Then
+                    If intSiteCategory = 1 And tbxEditDemandSiteName.Text.Contains("DEFAULT") Then
                         btnEditMore.PerformClick()
                     Else
                         row.SiteName = tbxEditDemandSiteName.Text
                     End If
                 End If
 
-                ' This is the same test as intBehavior >= 32. It runs before the stop-type block
+                ' This is the same test as intSiteCategory >= 32. It runs before the stop-type block
                 ' below, so it sees NewSiteName2 as typed, not the normalised name. Only when
                 ' neither that name nor cbxStopType names a stop type is the mode text copied into
                 ' Address and into each NewSiteNameN whose quantity is in use.
-                If intBehavior = 32 Or intBehavior >= 33 Then
+                If intSiteCategory = 32 Or intSiteCategory >= 33 Then
                     ' Matching is by lower-cased substring, so short keys such as "del", "dis",
                     ' "bh" and "xd" also match inside longer words ("Model" contains "del"). The
                     ' "XX", "DX", "PX" and "BX" keys are case-sensitive.
@@ -218,7 +218,7 @@ Partial Public Class SiteList
                 ' stored value above 100 keeps a +100 offset: with 104 stored, "Air" gives 101,
                 ' and with 4 or exactly 100 stored, "Air" gives 1. Sea, LCL and FCL share code 2.
                 ' Mode text not listed leaves LSZipLocID unchanged.
-                If intBehavior = 16 Or intBehavior = 17 Then
+                If intSiteCategory = 16 Or intSiteCategory = 17 Then
                     If Not String.IsNullOrEmpty(txtEditDemandMode.Text) Then
                         If row.LSZipLocID > 100 Then
                             intdummy = 100
@@ -420,7 +420,7 @@ Partial Public Class SiteList
                     ' "A-1500" checks "1500". The same split is repeated below where the total is
                     ' stored, so keep the two in step.
                     If txtEditTotal.Text.Length > 10 Then
-                        If intBehavior = 16 Or intBehavior = 17 Then
+                        If intSiteCategory = 16 Or intSiteCategory = 17 Then
                             If txtEditTotal.Text.Contains("[") And txtEditTotal.Text.Contains("]") Then
                                 If txtEditTotal.Text.Remove(txtEditTotal.Text.IndexOf("[")).Length > 10 Then
                                     intErrorFlag = 1
@@ -462,46 +462,46 @@ Partial Public Class SiteList
                     End If
                     ' Categories below 32 keep each site name field within 10 characters and store
                     ' blanks as "0".
-                    If .NewSiteName1.Length > 10 And intBehavior < 32 Then
+                    If .NewSiteName1.Length > 10 And intSiteCategory < 32 Then
                         intErrorFlag = 3
                         .NewSiteName1 = "0"
                     End If
-                    If .NewSiteName2.Length > 10 And intBehavior < 32 Then
+                    If .NewSiteName2.Length > 10 And intSiteCategory < 32 Then
                         intErrorFlag = 3
                         .NewSiteName2 = "0"
                     End If
-                    If .NewSiteName3.Length > 10 And intBehavior < 32 Then
+                    If .NewSiteName3.Length > 10 And intSiteCategory < 32 Then
                         intErrorFlag = 3
                         .NewSiteName3 = "0"
                     End If
-                    If .NewSiteName4.Length > 10 And intBehavior < 32 Then
+                    If .NewSiteName4.Length > 10 And intSiteCategory < 32 Then
                         intErrorFlag = 3
                         .NewSiteName4 = "0"
                     End If
-                    If .NewSiteName5.Length > 10 And intBehavior < 32 Then
+                    If .NewSiteName5.Length > 10 And intSiteCategory < 32 Then
                         intErrorFlag = 3
                         .NewSiteName5 = "0"
                     End If
-                    If .NewSiteName1 = "" And intBehavior < 32 Then
+                    If .NewSiteName1 = "" And intSiteCategory < 32 Then
                         .NewSiteName1 = "0"
                     End If
-                    If .NewSiteName2 = "" And intBehavior < 32 Then
+                    If .NewSiteName2 = "" And intSiteCategory < 32 Then
                         .NewSiteName2 = "0"
                     End If
-                    If .NewSiteName3 = "" And intBehavior < 32 Then
+                    If .NewSiteName3 = "" And intSiteCategory < 32 Then
                         .NewSiteName3 = "0"
                     End If
-                    If .NewSiteName4 = "" And intBehavior < 32 Then
+                    If .NewSiteName4 = "" And intSiteCategory < 32 Then
                         .NewSiteName4 = "0"
                     End If
-                    If .NewSiteName5 = "" And intBehavior < 32 Then
+                    If .NewSiteName5 = "" And intSiteCategory < 32 Then
                         .NewSiteName5 = "0"
                     End If
                     ' For categories 32 and up, NewSiteName1, 3, 4 and 5 may hold 20 characters,
                     ' or 35 when NewSiteName2 names a stop type. NewSiteName2 is always held to
                     ' 20. These tests are case-sensitive and run after the normalisation above, so
                     ' they see the canonical names.
-                    If .NewSiteName1.Length > 20 And intBehavior >= 32 _
+                    If .NewSiteName1.Length > 20 And intSiteCategory >= 32 _
                         And Not .NewSiteName2.Contains("CPU") And Not .NewSiteName2.Contains("Backhaul") And Not .NewSiteName2.Contains("Transfer") _
                         And Not .NewSiteName2.Contains("Delivery") And Not .NewSiteName2.Contains("Dispatch") And Not .NewSiteName2.Contains("Pickup") _
                         And Not .NewSiteName2.Contains("XX") And Not .NewSiteName2.Contains("DX") And Not .NewSiteName2.Contains("PX") And Not .NewSiteName2.Contains("BX") _
@@ -509,7 +509,7 @@ Partial Public Class SiteList
                         intErrorFlag = 6
                         .NewSiteName1 = "0"
                     End If
-                    If .NewSiteName1.Length > 35 And intBehavior >= 32 _
+                    If .NewSiteName1.Length > 35 And intSiteCategory >= 32 _
                         And (.NewSiteName2.Contains("CPU") Or .NewSiteName2.Contains("Backhaul") Or .NewSiteName2.Contains("Transfer") _
                         Or .NewSiteName2.Contains("Delivery") Or .NewSiteName2.Contains("Dispatch") Or .NewSiteName2.Contains("Pickup") _
                         Or .NewSiteName2.Contains("DX") Or .NewSiteName2.Contains("PX") Or .NewSiteName2.Contains("BX") Or .NewSiteName2.Contains("XX") _
@@ -517,11 +517,11 @@ Partial Public Class SiteList
                         intErrorFlag = 9
                         .NewSiteName1 = "0"
                     End If
-                    If .NewSiteName2.Length > 20 And intBehavior >= 32 Then
+                    If .NewSiteName2.Length > 20 And intSiteCategory >= 32 Then
                         intErrorFlag = 6
                         .NewSiteName2 = "0"
                     End If
-                    If .NewSiteName3.Length > 20 And intBehavior >= 32 _
+                    If .NewSiteName3.Length > 20 And intSiteCategory >= 32 _
                         And Not .NewSiteName2.Contains("CPU") And Not .NewSiteName2.Contains("Backhaul") And Not .NewSiteName2.Contains("Transfer") _
                         And Not .NewSiteName2.Contains("Delivery") And Not .NewSiteName2.Contains("Dispatch") And Not .NewSiteName2.Contains("Pickup") _
                         And Not .NewSiteName2.Contains("XX") And Not .NewSiteName2.Contains("DX") And Not .NewSiteName2.Contains("PX") And Not .NewSiteName2.Contains("BX") _
@@ -529,7 +529,7 @@ Partial Public Class SiteList
                         intErrorFlag = 6
                         .NewSiteName3 = "0"
                     End If
-                    If .NewSiteName4.Length > 20 And intBehavior >= 32 _
+                    If .NewSiteName4.Length > 20 And intSiteCategory >= 32 _
                         And Not .NewSiteName2.Contains("CPU") And Not .NewSiteName2.Contains("Backhaul") And Not .NewSiteName2.Contains("Transfer") _
                         And Not .NewSiteName2.Contains("Delivery") And Not .NewSiteName2.Contains("Dispatch") And Not .NewSiteName2.Contains("Pickup") _
                         And Not .NewSiteName2.Contains("XX") And Not .NewSiteName2.Contains("DX") And Not .NewSiteName2.Contains("PX") And Not .NewSiteName2.Contains("BX") _
@@ -537,7 +537,7 @@ Partial Public Class SiteList
                         intErrorFlag = 6
                         .NewSiteName4 = "0"
                     End If
-                    If .NewSiteName5.Length > 20 And intBehavior >= 32 _
+                    If .NewSiteName5.Length > 20 And intSiteCategory >= 32 _
                         And Not .NewSiteName2.Contains("CPU") And Not .NewSiteName2.Contains("Backhaul") And Not .NewSiteName2.Contains("Transfer") _
                         And Not .NewSiteName2.Contains("Delivery") And Not .NewSiteName2.Contains("Dispatch") And Not .NewSiteName2.Contains("Pickup") _
                         And Not .NewSiteName2.Contains("XX") And Not .NewSiteName2.Contains("DX") And Not .NewSiteName2.Contains("PX") And Not .NewSiteName2.Contains("BX") _
@@ -545,7 +545,7 @@ Partial Public Class SiteList
                         intErrorFlag = 6
                         .NewSiteName5 = "0"
                     End If
-                    If .NewSiteName3.Length > 35 And intBehavior >= 32 _
+                    If .NewSiteName3.Length > 35 And intSiteCategory >= 32 _
                     And (.NewSiteName2.Contains("CPU") Or .NewSiteName2.Contains("Backhaul") Or .NewSiteName2.Contains("Transfer") _
                     Or .NewSiteName2.Contains("Delivery") Or .NewSiteName2.Contains("Dispatch") Or .NewSiteName2.Contains("Pickup") _
                     Or .NewSiteName2.Contains("DX") Or .NewSiteName2.Contains("PX") Or .NewSiteName2.Contains("BX") Or .NewSiteName2.Contains("XX") _
@@ -554,7 +554,7 @@ Partial Public Class SiteList
                         .NewSiteName3 = "0"
                     End If
 
-                    If .NewSiteName4.Length > 35 And intBehavior >= 32 _
+                    If .NewSiteName4.Length > 35 And intSiteCategory >= 32 _
                And (.NewSiteName2.Contains("CPU") Or .NewSiteName2.Contains("Backhaul") Or .NewSiteName2.Contains("Transfer") _
                Or .NewSiteName2.Contains("Delivery") Or .NewSiteName2.Contains("Dispatch") Or .NewSiteName2.Contains("Pickup") _
                     Or .NewSiteName2.Contains("DX") Or .NewSiteName2.Contains("PX") Or .NewSiteName2.Contains("BX") Or .NewSiteName2.Contains("XX") _
@@ -562,7 +562,7 @@ Partial Public Class SiteList
                         intErrorFlag = 10
                         .NewSiteName4 = "0"
                     End If
-                    If .NewSiteName5.Length > 35 And intBehavior >= 32 _
+                    If .NewSiteName5.Length > 35 And intSiteCategory >= 32 _
                    And (.NewSiteName2.Contains("CPU") Or .NewSiteName2.Contains("Backhaul") Or .NewSiteName2.Contains("Transfer") _
                    Or .NewSiteName2.Contains("Delivery") Or .NewSiteName2.Contains("Dispatch") Or .NewSiteName2.Contains("Pickup") _
                         Or .NewSiteName2.Contains("DX") Or .NewSiteName2.Contains("PX") Or .NewSiteName2.Contains("BX") Or .NewSiteName2.Contains("XX") _
@@ -633,13 +633,13 @@ Partial Public Class SiteList
 
                     ' Categories 32 and up save here and skip everything below. Checked adds 1
                     ' only at 32, while unchecked subtracts 1 at any value from 33 upward.
-                    If intBehavior >= 32 Then
+                    If intSiteCategory >= 32 Then
                         If chboxSelectDemand.Checked = True Then
-                            If intBehavior = 32 Then
+                            If intSiteCategory = 32 Then
                                 row.SiteCategories = row.SiteCategories + 1
                             End If
                         Else
-                            If intBehavior >= 33 Then
+                            If intSiteCategory >= 33 Then
                                 row.SiteCategories = row.SiteCategories - 1
                             End If
                         End If
@@ -656,15 +656,15 @@ Partial Public Class SiteList
                         Exit For
                     End If
                     ' These categories hold a capacity in Address, read from txtEditTotal.
-                    If intBehavior = 4 Or intBehavior = 5 _
-                    Or intBehavior = 14 Or intBehavior = 15 Or intBehavior = 16 Or intBehavior = 17 Then
+                    If intSiteCategory = 4 Or intSiteCategory = 5 _
+                    Or intSiteCategory = 14 Or intSiteCategory = 15 Or intSiteCategory = 16 Or intSiteCategory = 17 Then
 
                         Try
                             Dim sQty As String
                             If String.IsNullOrEmpty(txtEditTotal.Text.Trim) Then
                                 txtEditTotal.Text = "0"
                             End If
-                            If intBehavior = 16 Or intBehavior = 17 Then
+                            If intSiteCategory = 16 Or intSiteCategory = 17 Then
                                 If txtEditTotal.Text.Contains("[") And txtEditTotal.Text.Contains("]") Then
                                     sQty = txtEditTotal.Text.Remove(txtEditTotal.Text.IndexOf("["))
                                 ElseIf txtEditTotal.Text.Contains("-") Then
@@ -718,35 +718,35 @@ Partial Public Class SiteList
                             End If
                             If intErrorFlag = 0 Then
                                 row.Address = txtEditTotal.Text
-                                If intBehavior >= 16 And intBehavior <= 17 Then
+                                If intSiteCategory >= 16 And intSiteCategory <= 17 Then
                                     If chboxSelectDemand.Checked = True Then
-                                        If intBehavior = 16 Then
+                                        If intSiteCategory = 16 Then
                                             row.SiteCategories = row.SiteCategories + 1
                                         End If
                                     Else
-                                        If intBehavior = 17 Then
+                                        If intSiteCategory = 17 Then
                                             row.SiteCategories = row.SiteCategories - 1
                                         End If
                                     End If
                                 End If
-                                If intBehavior >= 4 And intBehavior <= 5 Then
+                                If intSiteCategory >= 4 And intSiteCategory <= 5 Then
                                     If chboxSelectDemand.Checked = True Then
-                                        If intBehavior = 4 Then
+                                        If intSiteCategory = 4 Then
                                             row.SiteCategories = row.SiteCategories + 1
                                         End If
                                     Else
-                                        If intBehavior = 5 Then
+                                        If intSiteCategory = 5 Then
                                             row.SiteCategories = row.SiteCategories - 1
                                         End If
                                     End If
                                 End If
-                                If intBehavior >= 14 And intBehavior <= 15 Then
+                                If intSiteCategory >= 14 And intSiteCategory <= 15 Then
                                     If chboxSelectDemand.Checked = True Then
-                                        If intBehavior = 14 Then
+                                        If intSiteCategory = 14 Then
                                             row.SiteCategories = row.SiteCategories + 1
                                         End If
                                     Else
-                                        If intBehavior = 15 Then
+                                        If intSiteCategory = 15 Then
                                             row.SiteCategories = row.SiteCategories - 1
                                         End If
                                     End If
@@ -772,7 +772,7 @@ Partial Public Class SiteList
                     ' Unlike the capacity group, a conversion failure here only shows a message,
                     ' and the save below still goes ahead. A non-numeric total is ignored
                     ' silently, and LSZipLocID keeps its value.
-                    If intBehavior = 24 Or intBehavior = 25 Then
+                    If intSiteCategory = 24 Or intSiteCategory = 25 Then
                         Try
                             row._Region = tbxEditDemandRegion.Text
                             If IsNumeric(txtEditTotal.Text) Then
@@ -782,11 +782,11 @@ Partial Public Class SiteList
                             MessageBox.Show("Minimum Delivery must be a numeric value.")
                         End Try
                         If chboxSelectDemand.Checked = True Then
-                            If intBehavior = 24 Then
+                            If intSiteCategory = 24 Then
                                 row.SiteCategories = row.SiteCategories + 1
                             End If
                         Else
-                            If intBehavior = 25 Then
+                            If intSiteCategory = 25 Then
                                 row.SiteCategories = row.SiteCategories - 1
                             End If
                         End If
@@ -794,7 +794,7 @@ Partial Public Class SiteList
                     ' Notes holds a transport code: Sea "1", Air "2". For any other mode, a stored
                     ' "1", "2" or "3" is kept. Otherwise the code comes from the site name: "2"
                     ' when it contains "airport", "1" when it does not.
-                    If intBehavior >= 8 And intBehavior <= 9 Then
+                    If intSiteCategory >= 8 And intSiteCategory <= 9 Then
                         If txtEditDemandMode.Text = "Sea" Then
                             row.Notes = "1"
                         ElseIf txtEditDemandMode.Text = "Air" Then
@@ -830,35 +830,35 @@ Partial Public Class SiteList
                             MessageBox.Show("Dwell Time must be between 0 and 999.")
                         End Try
                         If chboxSelectDemand.Checked = True Then
-                            If intBehavior = 8 Then
+                            If intSiteCategory = 8 Then
                                 row.SiteCategories = row.SiteCategories + 1
                             End If
                         Else
-                            If intBehavior = 9 Then
+                            If intSiteCategory = 9 Then
                                 row.SiteCategories = row.SiteCategories - 1
                             End If
                         End If
                     End If
-                    If intBehavior >= 10 And intBehavior <= 11 Then
+                    If intSiteCategory >= 10 And intSiteCategory <= 11 Then
                         If chboxSelectDemand.Checked = True Then
-                            If intBehavior = 10 Then
+                            If intSiteCategory = 10 Then
                                 row.SiteCategories = row.SiteCategories + 1
                             End If
                         Else
-                            If intBehavior = 11 Then
+                            If intSiteCategory = 11 Then
                                 row.SiteCategories = row.SiteCategories - 1
                             End If
                         End If
                     End If
                     ' Categories 2 and 3 store the total text in Notes without any numeric check.
-                    If intBehavior >= 2 And intBehavior <= 3 Then
+                    If intSiteCategory >= 2 And intSiteCategory <= 3 Then
                         row.Notes = txtEditTotal.Text
                         If chboxSelectDemand.Checked = True Then
-                            If intBehavior = 2 Then
+                            If intSiteCategory = 2 Then
                                 row.SiteCategories = row.SiteCategories + 1
                             End If
                         Else
-                            If intBehavior = 3 Then
+                            If intSiteCategory = 3 Then
                                 row.SiteCategories = row.SiteCategories - 1
                             End If
                         End If
@@ -866,20 +866,20 @@ Partial Public Class SiteList
                     ' Categories 0 and 1 split on whether NewSiteName contains "DEFAULTS". This
                     ' tests NewSiteName, while the rename check above looks at the typed site name
                     ' for "DEFAULT".
-                    If intBehavior >= 0 And intBehavior <= 1 And row.NewSiteName.Contains("DEFAULTS") = False Then
+                    If intSiteCategory >= 0 And intSiteCategory <= 1 And row.NewSiteName.Contains("DEFAULTS") = False Then
                         row.Notes = txtEditTotal.Text
                         row._Region = tbxEditDemandRegion.Text
                         If chboxSelectDemand.Checked = True Then
-                            If intBehavior = 0 Then
+                            If intSiteCategory = 0 Then
                                 row.SiteCategories = row.SiteCategories + 1
                             End If
                         Else
-                            If intBehavior = 1 Then
+                            If intSiteCategory = 1 Then
                                 row.SiteCategories = row.SiteCategories - 1
                             End If
                         End If
                     End If
-                    If intBehavior >= 0 And intBehavior <= 1 And row.NewSiteName.Contains("DEFAULTS") = True Then
+                    If intSiteCategory >= 0 And intSiteCategory <= 1 And row.NewSiteName.Contains("DEFAULTS") = True Then
                         Try
                             row._Region = tbxEditDemandRegion.Text
                             If IsNumeric(txtEditTotal.Text) Then
@@ -890,7 +890,7 @@ Partial Public Class SiteList
                         End Try
                         ' For "DEFAULTS" rows, category 0 always gains 1 whatever the checkbox
                         ' says, and category 1 never loses it.
-                        If intBehavior = 0 Then
+                        If intSiteCategory = 0 Then
                             row.SiteCategories = row.SiteCategories + 1
                         End If
                     End If
