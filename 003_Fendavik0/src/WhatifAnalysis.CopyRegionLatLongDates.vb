@@ -385,13 +385,13 @@ Partial Public Class WhatifAnalysis
                 Call CopyDates_Times(intStart, intFinish, "not a match", "Dates")
             End If
         Else
-            Dim Referral As Integer
+            Dim intRes As Integer
             ' Yes (6) and No (7) pass their mode strings with both bounds 0. Cancel does nothing.
-            Referral = MessageBox.Show(" Yes - Update ALL Stops?" & vbNewLine & " No - Update only 'Selected' Stops?" & vbNewLine & " Cancel", "No Stops have been highlighted", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+            intRes = MessageBox.Show(" Yes - Update ALL Stops?" & vbNewLine & " No - Update only 'Selected' Stops?" & vbNewLine & " Cancel", "No Stops have been highlighted", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
-            If Referral = 6 Then
+            If intRes = 6 Then
                 Call CopyDates_Times(0, 0, "modify All sites", "Dates")
-            ElseIf Referral = 7 Then
+            ElseIf intRes = 7 Then
                 Call CopyDates_Times(0, 0, "modify only selected sites", "Dates")
             End If
         End If
