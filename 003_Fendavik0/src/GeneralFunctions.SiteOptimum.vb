@@ -89,7 +89,7 @@ Partial Module GeneralFunctions
         Latitude1 = ""
         Longitude1 = ""
 
-        Dim Xinita As Decimal
+        Dim decTotalWt As Decimal
 
 
         Dim NewSiteRegion As String
@@ -463,11 +463,11 @@ Partial Module GeneralFunctions
         ' at 0.
         If totalWt > 0 Then
 
-            Xinita = CDec(totalWt)
+            decTotalWt = CDec(totalWt)
             ' This is the demand-weighted mean. Example: x 2400 with weight 1 and x 2460 with
             ' weight 3 give (2400 + 7380) / 4 = 2445.
-            txmin = txmin / Xinita
-            tymin = tymin / Xinita
+            txmin = txmin / decTotalWt
+            tymin = tymin / decTotalWt
 
             newXOpt = CInt(txmin)
             newYOpt = CInt(tymin)
