@@ -38,7 +38,7 @@ Partial Public Class WhatifAnalysis
         ' subtracts 2 before calling, so the net step back is one row: shown row 5, Previous sets
         ' 3, this makes 4.
         intNext += 1
-        Dim creI As Integer = 0
+        Dim intFirstMatchFlag As Integer = 0
 
         ' The header row is always item 0, so list indexes run one ahead of the matches.
         lbxGeocodeData.Items.Clear()
@@ -83,7 +83,7 @@ Partial Public Class WhatifAnalysis
 
                         ' Only the first match at or after the current position fills the detail
                         ' boxes. Every later match is only appended to the list.
-                        If creI = 0 Then
+                        If intFirstMatchFlag = 0 Then
                             txtGeocodeCity.Text = ZRow.CityLoc.Trim
                             txtGeocodeState.Text = ZRow.StateLoc.Trim
                             txtGeocodePostalCode.Text = ZRow.ZipCodeLoc.Trim
@@ -99,7 +99,7 @@ Partial Public Class WhatifAnalysis
                             ' matched.
                             test = True
 
-                            creI = 1
+                            intFirstMatchFlag = 1
 
                             WriteGeocodeList(ZRow.CityLoc.Trim, ZRow.StateLoc.Trim, ZRow.ZipCodeLoc.Trim, ZRow.LongitudeDirectionLoc.Trim, "", "")
 
@@ -117,7 +117,7 @@ Partial Public Class WhatifAnalysis
                         If ZRow.CityLoc.Trim.StartsWith(tempGeocodingCity.Remove((Len(tempGeocodingCity) - 1))) And tempGeocodingCity.Contains("*") And zipCount >= intNext Then
 
 
-                            If creI = 0 Then
+                            If intFirstMatchFlag = 0 Then
                                 txtGeocodeCity.Text = ZRow.CityLoc.Trim
                                 txtGeocodeState.Text = ZRow.StateLoc.Trim
                                 txtGeocodePostalCode.Text = ZRow.ZipCodeLoc.Trim
@@ -127,7 +127,7 @@ Partial Public Class WhatifAnalysis
                                 intNext = zipCount
                                 test = True
 
-                                creI = 1
+                                intFirstMatchFlag = 1
 
                                 WriteGeocodeList(ZRow.CityLoc.Trim, ZRow.StateLoc.Trim, ZRow.ZipCodeLoc.Trim, ZRow.LongitudeDirectionLoc.Trim, "", "")
                             Else
@@ -139,7 +139,7 @@ Partial Public Class WhatifAnalysis
 
                 ElseIf zipCount = intNext Then
 
-                    If creI = 0 Then
+                    If intFirstMatchFlag = 0 Then
 
                         txtGeocodeCity.Text = ZRow.CityLoc.Trim
                         txtGeocodeState.Text = ZRow.StateLoc.Trim
@@ -149,7 +149,7 @@ Partial Public Class WhatifAnalysis
                         txtGeocodeLongitude.Text = ZRow.LongitudeLoc.Trim
                         test = True
 
-                        creI = 1
+                        intFirstMatchFlag = 1
 
                         WriteGeocodeList(ZRow.CityLoc.Trim, ZRow.StateLoc.Trim, ZRow.ZipCodeLoc.Trim, ZRow.LongitudeDirectionLoc.Trim, "", "")
 
@@ -206,7 +206,7 @@ Partial Public Class WhatifAnalysis
                        Or GRow.SiteName.Trim.ToLower = tempGeocodingCity.ToLower And GRow._Region.Trim.ToLower = tempGeocodingState.ToLower) And _
                         zipCount >= intNext Then
 
-                        If creI = 0 Then
+                        If intFirstMatchFlag = 0 Then
 
                             txtGeocodeCity.Text = GRow.City.Trim
                             txtGeocodeState.Text = GRow.State.Trim
@@ -219,7 +219,7 @@ Partial Public Class WhatifAnalysis
                             test = True
 
                             WriteGeocodeList(GRow.City.Trim, GRow.State.Trim, GRow.ZipCode.Trim, GRow._Region.Trim, GRow.B.Trim, GRow.E.Trim)
-                            creI = 1
+                            intFirstMatchFlag = 1
 
                         Else
                             WriteGeocodeList(GRow.City.Trim, GRow.State.Trim, GRow.ZipCode.Trim, GRow._Region.Trim, GRow.B.Trim, GRow.E.Trim)
@@ -233,7 +233,7 @@ Partial Public Class WhatifAnalysis
                             Or GRow.SiteName.ToLower.Trim.StartsWith(tempGeocodingCity.ToLower.Remove((Len(tempGeocodingCity) - 1))) And tempGeocodingCity.Contains("*")) And zipCount >= intNext Then
 
 
-                            If creI = 0 Then
+                            If intFirstMatchFlag = 0 Then
 
                                 txtGeocodeCity.Text = GRow.City.Trim
                                 txtGeocodeState.Text = GRow.State.Trim
@@ -244,7 +244,7 @@ Partial Public Class WhatifAnalysis
                                 txtGeocodeCountry.Text = GRow.E.Trim
                                 intNext = zipCount
                                 test = True
-                                creI = 1
+                                intFirstMatchFlag = 1
 
                                 WriteGeocodeList(GRow.City.Trim, GRow.State.Trim, GRow.ZipCode.Trim, GRow._Region.Trim, GRow.B.Trim, GRow.E.Trim)
                             Else
@@ -257,7 +257,7 @@ Partial Public Class WhatifAnalysis
 
                 ElseIf zipCount = intNext Then
 
-                    If creI = 0 Then
+                    If intFirstMatchFlag = 0 Then
 
                         txtGeocodeCity.Text = GRow.City.Trim
                         txtGeocodeState.Text = GRow.State.Trim
@@ -267,7 +267,7 @@ Partial Public Class WhatifAnalysis
                         txtGeocodeLongitude.Text = GRow.C.Trim
                         txtGeocodeCountry.Text = GRow.E.Trim
                         test = True
-                        creI = 1
+                        intFirstMatchFlag = 1
                         WriteGeocodeList(GRow.City.Trim, GRow.State.Trim, GRow.ZipCode.Trim, GRow._Region.Trim, GRow.B.Trim, GRow.E.Trim)
                     Else
                         WriteGeocodeList(GRow.City.Trim, GRow.State.Trim, GRow.ZipCode.Trim, GRow._Region.Trim, GRow.B.Trim, GRow.E.Trim)
