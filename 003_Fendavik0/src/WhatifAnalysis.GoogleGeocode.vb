@@ -253,7 +253,6 @@ Partial Public Class WhatifAnalysis
         TableAdapter.Fill(Table)
         Table.BeginLoadData()
         intRowCount = Table.Count
-        Dim RateMiscClass As New Sites
 
 
         'Load the geocode file into a string
