@@ -1059,20 +1059,20 @@ Partial Public Class SiteList
             ' i is reset and incremented here but not read in this loop. It is restarted before
             ' each later loop.
             i = 0
-            For Each RowWeight As Database1DataSet.SiteLocationRow In MyData.Rows
+            For Each SiteRow As Database1DataSet.SiteLocationRow In MyData.Rows
                 i = i + 1
                 ' Only the first row with category 17 whose trimmed SiteName equals the primary
                 ' site name is used. Its region becomes the value copied to other rows. If none
                 ' matches, BoundeZONELocation stays empty and the copy steps are skipped. The
                 ' comparison trims only the stored name and not PrimarySiteName.
-                If ReadSiteCategory(RowWeight.SiteCategories, "SiteCategories") = 17 Then
+                If ReadSiteCategory(SiteRow.SiteCategories, "SiteCategories") = 17 Then
                     ' Trim is applied to the stored name only. Stored names with leading or
                     ' trailing spaces still match the button text.
-                    If RowWeight.SiteName.Trim = PrimarySiteName Then
+                    If SiteRow.SiteName.Trim = PrimarySiteName Then
                         ' The matched SiteName is kept in strdummy untrimmed, as it is stored in
                         ' the table.
-                        strdummy = RowWeight.SiteName
-                        BoundeZONELocation = RowWeight._Region
+                        strdummy = SiteRow.SiteName
+                        BoundeZONELocation = SiteRow._Region
                         Exit For
                     End If
                 End If
@@ -1082,39 +1082,39 @@ Partial Public Class SiteList
             ' row's region is changed.
             If Not String.IsNullOrEmpty(BoundeZONELocation) Then
                 i = 0
-                For Each RowWeight As Database1DataSet.SiteLocationRow In MyData.Rows
+                For Each SiteRow As Database1DataSet.SiteLocationRow In MyData.Rows
                     i = i + 1
                     ' This loop runs only when the first loop found a region. The counter i counts
                     ' every row in the table, including rows whose category is below 32. So
                     ' intRowPosition must be the row's position in the whole table, starting at 1.
                     ' If that row's category is below 32, no row matches and SitePrefix stays
                     ' empty.
-                    If ReadSiteCategory(RowWeight.SiteCategories, "SiteCategories") >= 32 Then
+                    If ReadSiteCategory(SiteRow.SiteCategories, "SiteCategories") >= 32 Then
                         ' Only the one row at intRowPosition gets the region directly and supplies
                         ' the prefix. The Exit For stops the scan there, so a later row at the
                         ' same index is never considered.
                         If i = intRowPosition Then
-                            RowWeight._Region = BoundeZONELocation
+                            SiteRow._Region = BoundeZONELocation
 
-                            If siteLetters = "A" And Not String.IsNullOrEmpty(RowWeight.SiteName1) And RowWeight.SiteName1.Contains("-") Then
+                            If siteLetters = "A" And Not String.IsNullOrEmpty(SiteRow.SiteName1) And SiteRow.SiteName1.Contains("-") Then
                                 ' The prefix is everything before the last hyphen. For example,
                                 ' "NORTH-07" gives "NORTH", and "A-B-3" gives "A-B". A name
                                 ' without a hyphen leaves SitePrefix unchanged. The column read
                                 ' here follows the letter taken from the checked button. Column A
                                 ' reads SiteName1, and E reads SiteName5.
-                                SitePrefix = RowWeight.SiteName1.Remove(RowWeight.SiteName1.LastIndexOf("-"))
+                                SitePrefix = SiteRow.SiteName1.Remove(SiteRow.SiteName1.LastIndexOf("-"))
                             End If
-                            If siteLetters = "B" And Not String.IsNullOrEmpty(RowWeight.SiteName2) And RowWeight.SiteName2.Contains("-") Then
-                                SitePrefix = RowWeight.SiteName2.Remove(RowWeight.SiteName2.LastIndexOf("-"))
+                            If siteLetters = "B" And Not String.IsNullOrEmpty(SiteRow.SiteName2) And SiteRow.SiteName2.Contains("-") Then
+                                SitePrefix = SiteRow.SiteName2.Remove(SiteRow.SiteName2.LastIndexOf("-"))
                             End If
-                            If siteLetters = "C" And Not String.IsNullOrEmpty(RowWeight.SiteName3) And RowWeight.SiteName3.Contains("-") Then
-                                SitePrefix = RowWeight.SiteName3.Remove(RowWeight.SiteName3.LastIndexOf("-"))
+                            If siteLetters = "C" And Not String.IsNullOrEmpty(SiteRow.SiteName3) And SiteRow.SiteName3.Contains("-") Then
+                                SitePrefix = SiteRow.SiteName3.Remove(SiteRow.SiteName3.LastIndexOf("-"))
                             End If
-                            If siteLetters = "D" And Not String.IsNullOrEmpty(RowWeight.SiteName4) And RowWeight.SiteName4.Contains("-") Then
-                                SitePrefix = RowWeight.SiteName4.Remove(RowWeight.SiteName4.LastIndexOf("-"))
+                            If siteLetters = "D" And Not String.IsNullOrEmpty(SiteRow.SiteName4) And SiteRow.SiteName4.Contains("-") Then
+                                SitePrefix = SiteRow.SiteName4.Remove(SiteRow.SiteName4.LastIndexOf("-"))
                             End If
-                            If siteLetters = "E" And Not String.IsNullOrEmpty(RowWeight.SiteName5) And RowWeight.SiteName5.Contains("-") Then
-                                SitePrefix = RowWeight.SiteName5.Remove(RowWeight.SiteName5.LastIndexOf("-"))
+                            If siteLetters = "E" And Not String.IsNullOrEmpty(SiteRow.SiteName5) And SiteRow.SiteName5.Contains("-") Then
+                                SitePrefix = SiteRow.SiteName5.Remove(SiteRow.SiteName5.LastIndexOf("-"))
                             End If
                             Exit For
                         End If
@@ -1125,36 +1125,36 @@ Partial Public Class SiteList
                 ' depends on it.
                 i = 0
 
-                For Each RowWeight As Database1DataSet.SiteLocationRow In MyData.Rows
+                For Each SiteRow As Database1DataSet.SiteLocationRow In MyData.Rows
                     i = i + 1
-                    If ReadSiteCategory(RowWeight.SiteCategories, "SiteCategories") >= 32 Then
+                    If ReadSiteCategory(SiteRow.SiteCategories, "SiteCategories") >= 32 Then
                         ' Each of the five name columns is checked on its own. A row gets the zone
                         ' region when any one of its names has the same prefix as SitePrefix. The
                         ' match is exact and case-sensitive. When SitePrefix is empty, this loop
                         ' changes nothing, so only the picked row's region is updated.
-                        If Not String.IsNullOrEmpty(RowWeight.SiteName1) And Not SitePrefix = "" And Not BoundeZONELocation = "" And RowWeight.SiteName1.Contains("-") Then
-                            If RowWeight.SiteName1.Remove(RowWeight.SiteName1.LastIndexOf("-")) = SitePrefix Then
-                                RowWeight._Region = BoundeZONELocation
+                        If Not String.IsNullOrEmpty(SiteRow.SiteName1) And Not SitePrefix = "" And Not BoundeZONELocation = "" And SiteRow.SiteName1.Contains("-") Then
+                            If SiteRow.SiteName1.Remove(SiteRow.SiteName1.LastIndexOf("-")) = SitePrefix Then
+                                SiteRow._Region = BoundeZONELocation
                             End If
                         End If
-                        If Not String.IsNullOrEmpty(RowWeight.SiteName2) And Not SitePrefix = "" And Not BoundeZONELocation = "" And RowWeight.SiteName2.Contains("-") Then
-                            If RowWeight.SiteName2.Remove(RowWeight.SiteName2.LastIndexOf("-")) = SitePrefix Then
-                                RowWeight._Region = BoundeZONELocation
+                        If Not String.IsNullOrEmpty(SiteRow.SiteName2) And Not SitePrefix = "" And Not BoundeZONELocation = "" And SiteRow.SiteName2.Contains("-") Then
+                            If SiteRow.SiteName2.Remove(SiteRow.SiteName2.LastIndexOf("-")) = SitePrefix Then
+                                SiteRow._Region = BoundeZONELocation
                             End If
                         End If
-                        If Not String.IsNullOrEmpty(RowWeight.SiteName3) And Not SitePrefix = "" And Not BoundeZONELocation = "" And RowWeight.SiteName3.Contains("-") Then
-                            If RowWeight.SiteName3.Remove(RowWeight.SiteName3.LastIndexOf("-")) = SitePrefix Then
-                                RowWeight._Region = BoundeZONELocation
+                        If Not String.IsNullOrEmpty(SiteRow.SiteName3) And Not SitePrefix = "" And Not BoundeZONELocation = "" And SiteRow.SiteName3.Contains("-") Then
+                            If SiteRow.SiteName3.Remove(SiteRow.SiteName3.LastIndexOf("-")) = SitePrefix Then
+                                SiteRow._Region = BoundeZONELocation
                             End If
                         End If
-                        If Not String.IsNullOrEmpty(RowWeight.SiteName4) And Not SitePrefix = "" And Not BoundeZONELocation = "" And RowWeight.SiteName4.Contains("-") Then
-                            If RowWeight.SiteName4.Remove(RowWeight.SiteName4.LastIndexOf("-")) = SitePrefix Then
-                                RowWeight._Region = BoundeZONELocation
+                        If Not String.IsNullOrEmpty(SiteRow.SiteName4) And Not SitePrefix = "" And Not BoundeZONELocation = "" And SiteRow.SiteName4.Contains("-") Then
+                            If SiteRow.SiteName4.Remove(SiteRow.SiteName4.LastIndexOf("-")) = SitePrefix Then
+                                SiteRow._Region = BoundeZONELocation
                             End If
                         End If
-                        If Not String.IsNullOrEmpty(RowWeight.SiteName5) And Not SitePrefix = "" And Not BoundeZONELocation = "" And RowWeight.SiteName5.Contains("-") Then
-                            If RowWeight.SiteName5.Remove(RowWeight.SiteName5.LastIndexOf("-")) = SitePrefix Then
-                                RowWeight._Region = BoundeZONELocation
+                        If Not String.IsNullOrEmpty(SiteRow.SiteName5) And Not SitePrefix = "" And Not BoundeZONELocation = "" And SiteRow.SiteName5.Contains("-") Then
+                            If SiteRow.SiteName5.Remove(SiteRow.SiteName5.LastIndexOf("-")) = SitePrefix Then
+                                SiteRow._Region = BoundeZONELocation
                             End If
                         End If
                     End If

@@ -61,10 +61,10 @@ Partial Public Class WhatifAnalysis
             ' A zero in either bound sends control to the modify-all prompt. Both bounds are
             ' inclusive, and this branch handles intStart not above intFinish.
             If intStart <= intFinish Then
-                Dim Row_STADT As Database1DataSet.SiteLocationRow
-                For Each Row_STADT In SiteDT.Rows
-                    SiteID = Row_STADT.ID
-                    SiteCategory = ReadSiteCategory(Row_STADT.SiteCategories, "SiteCategories")
+                Dim Row_SiteDT As Database1DataSet.SiteLocationRow
+                For Each Row_SiteDT In SiteDT.Rows
+                    SiteID = Row_SiteDT.ID
+                    SiteCategory = ReadSiteCategory(Row_SiteDT.SiteCategories, "SiteCategories")
                     If SiteID >= intStart And SiteID <= intFinish Then
                         'have two consecutive sites to compare
                         If CategoryID = 0 Then
@@ -90,7 +90,7 @@ Partial Public Class WhatifAnalysis
                         If SiteCategory = CategoryID Or SiteCategory = CategoryID + 1 Then
                             'two sites in same category have occurred 
                             If Not String.IsNullOrEmpty(tbxCopyRegion.Text) And Not String.IsNullOrWhiteSpace(tbxCopyRegion.Text) Then
-                                Row_STADT._Region = tbxCopyRegion.Text
+                                Row_SiteDT._Region = tbxCopyRegion.Text
                                 CountUpdates += 1
                             ElseIf Flag = 0 Then
                                 SiteYesNo = MessageBox.Show("Copy a blank 'Region' ID for all highlighted Sites?", strBlank & "Region Copy Notification", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
@@ -98,19 +98,19 @@ Partial Public Class WhatifAnalysis
                                 ' this point stay changed and are still saved by the Update after
                                 ' the loop.
                                 If SiteYesNo = 7 Then Exit For
-                                Row_STADT._Region = tbxCopyRegion.Text
+                                Row_SiteDT._Region = tbxCopyRegion.Text
                                 CountUpdates += 1
                                 ' Flag = 1 records that the blank copy was accepted, so the
                                 ' question is asked once per click.
                                 Flag = 1
                                 ' Blanking the region on a category 32 or 33 site also sets its
                                 ' NewSiteName to "0". A non-blank region leaves NewSiteName alone.
-                                If SiteCategory = 32 Or SiteCategory = 33 Then Row_STADT.NewSiteName = "0"
+                                If SiteCategory = 32 Or SiteCategory = 33 Then Row_SiteDT.NewSiteName = "0"
                             Else
-                                Row_STADT._Region = tbxCopyRegion.Text
+                                Row_SiteDT._Region = tbxCopyRegion.Text
                                 CountUpdates += 1
                                 Flag = 1
-                                If SiteCategory = 32 Or SiteCategory = 33 Then Row_STADT.NewSiteName = "0"
+                                If SiteCategory = 32 Or SiteCategory = 33 Then Row_SiteDT.NewSiteName = "0"
                             End If
 
 
@@ -121,10 +121,10 @@ Partial Public Class WhatifAnalysis
                     If SiteID > intFinish And CategoryID <> 0 Then Exit For
                 Next
             Else 'if intstart is BIGGER than intfinish
-                Dim Row_STADT As Database1DataSet.SiteLocationRow
-                For Each Row_STADT In SiteDT.Rows
-                    SiteID = Row_STADT.ID
-                    SiteCategory = ReadSiteCategory(Row_STADT.SiteCategories, "SiteCategories")
+                Dim Row_SiteDT As Database1DataSet.SiteLocationRow
+                For Each Row_SiteDT In SiteDT.Rows
+                    SiteID = Row_SiteDT.ID
+                    SiteCategory = ReadSiteCategory(Row_SiteDT.SiteCategories, "SiteCategories")
                     If SiteID <= intStart And SiteID >= intFinish Then
 
                         'have two consecutive sites to compare
@@ -141,20 +141,20 @@ Partial Public Class WhatifAnalysis
                         If SiteCategory = CategoryID Or SiteCategory = CategoryID + 1 Then
                             'two sites in same category have occurred 
                             If Not String.IsNullOrEmpty(tbxCopyRegion.Text) And Not String.IsNullOrWhiteSpace(tbxCopyRegion.Text) Then
-                                Row_STADT._Region = tbxCopyRegion.Text
+                                Row_SiteDT._Region = tbxCopyRegion.Text
                                 CountUpdates += 1
                             ElseIf Flag = 0 Then
                                 SiteYesNo = MessageBox.Show("Copy a blank 'Region' ID for all highlighted Sites?", strBlank & "Region Copy Notification", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
                                 If SiteYesNo = 7 Then Exit For
-                                Row_STADT._Region = tbxCopyRegion.Text
+                                Row_SiteDT._Region = tbxCopyRegion.Text
                                 CountUpdates += 1
                                 Flag = 1
-                                If SiteCategory = 32 Or SiteCategory = 33 Then Row_STADT.NewSiteName = "0"
+                                If SiteCategory = 32 Or SiteCategory = 33 Then Row_SiteDT.NewSiteName = "0"
                             Else
-                                Row_STADT._Region = tbxCopyRegion.Text
+                                Row_SiteDT._Region = tbxCopyRegion.Text
                                 CountUpdates += 1
                                 Flag = 1
-                                If SiteCategory = 32 Or SiteCategory = 33 Then Row_STADT.NewSiteName = "0"
+                                If SiteCategory = 32 Or SiteCategory = 33 Then Row_SiteDT.NewSiteName = "0"
                             End If
                         End If
                     End If
@@ -233,10 +233,10 @@ Partial Public Class WhatifAnalysis
         If Not (intStart = 0 Or intFinish = 0) Then
             Flag = 0
             If intStart <= intFinish Then
-                Dim Row_STADT As Database1DataSet.SiteLocationRow
-                For Each Row_STADT In SiteDT.Rows
-                    SiteID = Row_STADT.ID
-                    SiteCategory = ReadSiteCategory(Row_STADT.SiteCategories, "SiteCategories")
+                Dim Row_SiteDT As Database1DataSet.SiteLocationRow
+                For Each Row_SiteDT In SiteDT.Rows
+                    SiteID = Row_SiteDT.ID
+                    SiteCategory = ReadSiteCategory(Row_SiteDT.SiteCategories, "SiteCategories")
                     If SiteID >= intStart And SiteID <= intFinish Then
                         'have two consecutive sites to compare
                         If CategoryID = 0 Then
@@ -255,9 +255,9 @@ Partial Public Class WhatifAnalysis
                                 ' site counts as having none only when both latitude and longitude
                                 ' are in these empty or zero forms. Such sites are written without
                                 ' asking.
-                                If (Flag = 1 Or ((Row_STADT.Latitude = "" Or Row_STADT.Latitude = "0" Or Row_STADT.Latitude = "00000" Or Row_STADT.Latitude = "000000") And (Row_STADT.Longitude = "" Or Row_STADT.Longitude = "0" Or Row_STADT.Longitude = "000000" Or Row_STADT.Longitude = "0000000"))) Then
-                                    Row_STADT.Latitude = txtCopyLat.Text
-                                    Row_STADT.Longitude = txtCopyLong.Text
+                                If (Flag = 1 Or ((Row_SiteDT.Latitude = "" Or Row_SiteDT.Latitude = "0" Or Row_SiteDT.Latitude = "00000" Or Row_SiteDT.Latitude = "000000") And (Row_SiteDT.Longitude = "" Or Row_SiteDT.Longitude = "0" Or Row_SiteDT.Longitude = "000000" Or Row_SiteDT.Longitude = "0000000"))) Then
+                                    Row_SiteDT.Latitude = txtCopyLat.Text
+                                    Row_SiteDT.Longitude = txtCopyLong.Text
                                     CountUpdates += 1
                                 ElseIf Flag = 0 Then
                                     ' The question appears at the first matching site that already
@@ -267,8 +267,8 @@ Partial Public Class WhatifAnalysis
                                     If SiteYesNo = 7 Then
                                         Flag = 2
                                     Else
-                                        Row_STADT.Latitude = txtCopyLat.Text
-                                        Row_STADT.Longitude = txtCopyLong.Text
+                                        Row_SiteDT.Latitude = txtCopyLat.Text
+                                        Row_SiteDT.Longitude = txtCopyLong.Text
                                         CountUpdates += 1
                                         Flag = 1
                                     End If
@@ -279,10 +279,10 @@ Partial Public Class WhatifAnalysis
                     If SiteID > intFinish And CategoryID <> 0 Then Exit For
                 Next
             Else 'if intstart is BIGGER than intfinish
-                Dim Row_STADT As Database1DataSet.SiteLocationRow
-                For Each Row_STADT In SiteDT.Rows
-                    SiteID = Row_STADT.ID
-                    SiteCategory = ReadSiteCategory(Row_STADT.SiteCategories, "SiteCategories")
+                Dim Row_SiteDT As Database1DataSet.SiteLocationRow
+                For Each Row_SiteDT In SiteDT.Rows
+                    SiteID = Row_SiteDT.ID
+                    SiteCategory = ReadSiteCategory(Row_SiteDT.SiteCategories, "SiteCategories")
                     If SiteID <= intStart And SiteID >= intFinish Then
 
                         'have two consecutive sites to compare
@@ -299,17 +299,17 @@ Partial Public Class WhatifAnalysis
                         If SiteCategory = CategoryID Or SiteCategory = CategoryID + 1 Then
 
                             If (Not String.IsNullOrEmpty(txtCopyLat.Text) And Not String.IsNullOrWhiteSpace(txtCopyLat.Text) And Not String.IsNullOrEmpty(txtCopyLong.Text) And Not String.IsNullOrWhiteSpace(txtCopyLong.Text)) Then
-                                If (Flag = 1 Or ((Row_STADT.Latitude = "" Or Row_STADT.Latitude = "0" Or Row_STADT.Latitude = "00000" Or Row_STADT.Latitude = "000000") And (Row_STADT.Longitude = "" Or Row_STADT.Longitude = "0" Or Row_STADT.Longitude = "000000" Or Row_STADT.Longitude = "0000000"))) Then
-                                    Row_STADT.Latitude = txtCopyLat.Text
-                                    Row_STADT.Longitude = txtCopyLong.Text
+                                If (Flag = 1 Or ((Row_SiteDT.Latitude = "" Or Row_SiteDT.Latitude = "0" Or Row_SiteDT.Latitude = "00000" Or Row_SiteDT.Latitude = "000000") And (Row_SiteDT.Longitude = "" Or Row_SiteDT.Longitude = "0" Or Row_SiteDT.Longitude = "000000" Or Row_SiteDT.Longitude = "0000000"))) Then
+                                    Row_SiteDT.Latitude = txtCopyLat.Text
+                                    Row_SiteDT.Longitude = txtCopyLong.Text
                                     CountUpdates += 1
                                 ElseIf Flag = 0 Then
                                     SiteYesNo = MessageBox.Show("Yes - Copy Lat/Long for ALL Sites." & vbNewLine & "No - Copy Lat/Long only for Sites with NO Lat/Long.", "Lat/Long Notification", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
                                     If SiteYesNo = 7 Then
                                         Flag = 2
                                     Else
-                                        Row_STADT.Latitude = txtCopyLat.Text
-                                        Row_STADT.Longitude = txtCopyLong.Text
+                                        Row_SiteDT.Latitude = txtCopyLat.Text
+                                        Row_SiteDT.Longitude = txtCopyLong.Text
                                         CountUpdates += 1
                                         Flag = 1
                                     End If
