@@ -314,9 +314,9 @@ Public Class Form1
                 End If
             End If
 
-            ' A sample is taken only when more than one task finished since the last one.
-            ' Otherwise the task baseline moves while the stored tick stays.
-            If CInt(TextBox1.Text) - checkTasks > 1 Then  ' record speed for 1 task 
+            ' A sample is taken whenever at least one task finished since the last one.
+            ' Otherwise only the task baseline is updated.
+            If CInt(TextBox1.Text) - checkTasks > 0 Then  ' record speed for 1 task 
 
                 If speedTime > 0 Then
 

@@ -108,6 +108,18 @@ Public Class TaskMonitorTests
     End Sub
 
     <Test>
+    Public Sub Refresh_OneMoreTaskTakesASpeedSample()
+        Start()
+        Dim clock = Stopwatch.StartNew()
+        Refresh("2|50|working|")
+        Threading.Thread.Sleep(300)
+        Refresh("3|50|working|")
+        ' The second sample is the time of the one task finished between the two readings.
+        Dim perTask = Ctl(Of Chart)("chartSpeed").Series(0).Points(1).YValues(0)
+        Assert.That(perTask, [Is].GreaterThan(0.25).And.LessThanOrEqualTo(clock.Elapsed.TotalSeconds))
+    End Sub
+
+    <Test>
     Public Sub Refresh_MalformedCostAsksForRetry()
         Start()
         Refresh("5|10|cost $99|")
