@@ -137,8 +137,8 @@ Partial Public Class MainForm
 
                     ' The scan walks tempstrFile, which is not reassigned inside this loop, so j
                     ' always indexes the unedited text. All edits go into strRestOfFile, where
-                    ' positions are shifted by iCount (commas inserted), removei (characters
-                    ' removed) and addi.
+                    ' positions are shifted by iCount (commas inserted) and removei (characters
+                    ' removed).
                     For j = 0 To i8 - 1
                         i_removeChar += 1
                         ProgressBar1.Value += 1
@@ -153,7 +153,7 @@ Partial Public Class MainForm
                         ' This must run before strData_Processing. It reads counter for the field
                         ' being closed, and strData_Processing then advances counter on the same
                         ' comma.
-                        strRestOfFile = insertCommas(j, chrFile, tempstrFile, strRestOfFile) ''  inserts commas into empty import file fields -- does not insert 0 in numeric fields.
+                        strRestOfFile = insertCommas(j, chrFile, tempstrFile, strRestOfFile, removei) ''  inserts commas into empty import file fields -- does not insert 0 in numeric fields.
 
                         strRestOfFile = strData_Processing(j + iCount - removei, chrFile, strData, strRestOfFile, strTemp)    '' builds string 'strTemp" for each field and adds chr to temporary string
 
@@ -165,24 +165,25 @@ Partial Public Class MainForm
                             strTemp = ""
 
                             EndofLine = j
-                            StartofLine = iCount
                             addi = 0
                             intLineCount += 1
 
-                            strRestOfFile = addBlankFields(j, tempstrFile, strRestOfFile, removei, StartofLine, addi)   '' adds commas to end of line if not enough commas present
+                            strRestOfFile = addBlankFields(j, tempstrFile, strRestOfFile, removei, iCount, addi)   '' adds commas to end of line if not enough commas present
                             ' errorTooManyCommas must run before errorMissingMode. It clears
                             ' tempCount, so a line with too many commas is not also reported for a
                             ' missing mode.
                             errorTooManyCommas(tempCount)
                             errorMissingMode(tempCount)
-                            ' This runs after padding, so the span removed for an out-of-range
-                            ' line includes the commas just added to it.
-                            strRestOfFile = checkDateEntries(j, strData, strRestOfFile, removei, StartofLine, addi, EndofLine, StartofNextLine)
+                            ' This runs after padding. StartofLine holds iCount at the start of
+                            ' the line, so the span removed for an out-of-range line starts where
+                            ' the line starts and includes every comma inserted into it.
+                            strRestOfFile = checkDateEntries(j, strData, strRestOfFile, removei, StartofLine, iCount - StartofLine, EndofLine, StartofNextLine)
+                            StartofLine = iCount
                         End If
                         ' This runs on every character, not only at line ends. A final line that
                         ' ends in </ROOT> has no line feed, so the line-end block above never
                         ' filters it.
-                        strRestOfFile = checkRootEntry(j, strData, strRestOfFile, removei, StartofLine, addi, EndofLine, StartofNextLine)
+                        strRestOfFile = checkRootEntry(j, strData, strRestOfFile, removei, StartofLine, iCount - StartofLine, EndofLine, StartofNextLine)
                     Next j
 
                     strRestOfFile = updateFiles(tempstrFile, strRestOfFile)
@@ -409,21 +410,22 @@ Partial Public Class MainForm
     ''' For each consecutive "N" map entry at the current comma, this inserts one extra comma (an
     ''' empty column) and advances counter past it.
     ''' </summary>
-    Private Function insertCommas(ByVal index As Integer, ByVal chrFile As String, ByVal strFile As String, ByVal tempInput As String) As String
+    Private Function insertCommas(ByVal index As Integer, ByVal chrFile As String, ByVal strFile As String, ByVal tempInput As String, ByVal removei As Integer) As String
         Dim start1 As Integer
         Dim qq As Integer
 
         If counter < maxCommaCount And chrFile = "," Then
             Do While listboxDataMap(counter) = "N"
-                ' This finds the previous comma in the unedited text. Adding iCount maps it into
-                ' the edited text: a comma at 40 with 2 commas already inserted gives position 42.
+                ' This finds the previous comma in the unedited text. Adding iCount and taking off
+                ' removei maps it into the edited text: a comma at 40 with 2 commas already
+                ' inserted and 5 characters removed gives position 37.
                 For qq = index - 1 To 0 Step -1
                     If strFile.Substring(0)(qq) = ","c Then
                         start1 = qq
                         Exit For
                     End If
                 Next qq
-                tempInput = tempInput.Substring(0).Insert(start1 + iCount, ",")
+                tempInput = tempInput.Substring(0).Insert(start1 + iCount - removei, ",")
                 ProgressBar1.Maximum += 1
                 ProgressBar2.Maximum += 1
                 iCount = iCount + 1
@@ -681,9 +683,9 @@ Partial Public Class MainForm
             If IsDate(txtBeginDate.Text) And IsDate(txtEndDate.Text) Then
                 If (CDate(strData) < CDate(txtBeginDate.Text) Or CDate(strData) > CDate(txtEndDate.Text)) Then
                     If (EndofLine + newcount - StartofLine + 1) > 0 Then
-                        ' The span is the whole line, including its line feed and any padding
-                        ' commas. A line from 20 to 35 with 2 padded commas removes 18 characters,
-                        ' and removei grows by 18 so later positions shift back.
+                        ' The span is the whole line, including its line feed and any commas
+                        ' inserted into it. A line from 20 to 35 with 2 inserted commas removes 18
+                        ' characters, and removei grows by 18 so later positions shift back.
                         tempInput = tempInput.Substring(0).Remove(StartofLine - removei + addi, EndofLine + newcount - StartofLine + 1)
                         removei = removei + (EndofLine + newcount - StartofLine + 1)
                         strData = ""

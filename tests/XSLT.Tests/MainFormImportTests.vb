@@ -139,6 +139,37 @@ Public Class MainFormImportTests
     End Sub
 
     <Test>
+    Public Sub Import_DateFilterAndRemovedColumn_GiveTheRowsOfTheFileWithoutTheLine()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-GB")
+        Dim kept As String = "B2,Austin,TX,73301,South,15/01/2024" & vbLf & "C3,Dallas,TX,75201,South,20/01/2024" & vbLf
+        Dim results As New List(Of String)
+        For Each body As String In {"A1,Boston,MA,02110,East,10/01/2024" & vbLf & kept, kept}
+            If frm IsNot Nothing Then frm.Dispose()
+            NewImport("radCustomersLL", "Sitename,City,State,ZipCode,Region,Date" & vbLf & body)
+            Ctl(Of TextBox)(frm, "txtBeginDate").Text = "12/01/2024"
+            Ctl(Of TextBox)(frm, "txtEndDate").Text = "31/01/2024"
+            Ctl(Of ListBox)(frm, "lbFormat").SelectedIndex = 1 ' City
+            Ctl(Of Button)(frm, "btnRemove").PerformClick()
+            Assert.That(Import(), [Is].EqualTo({Done}))
+            results.Add(File.ReadAllText(Path.Combine(work, "in.xml")))
+        Next
+        Assert.That(results(0), [Is].EqualTo(results(1)))
+    End Sub
+
+    <Test>
+    Public Sub Import_DateFilterDropsTheLastLineOfARootFile_KeepsTheLineBefore()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-GB")
+        NewImport("radCustomersLL", "<ROOT>" & vbLf & "Sitename,City,Date" & vbLf &
+            "B2,Austin,15/01/2024" & vbLf & "C3,Dallas,20/02/2024</ROOT>")
+        Ctl(Of TextBox)(frm, "txtBeginDate").Text = "12/01/2024"
+        Ctl(Of TextBox)(frm, "txtEndDate").Text = "31/01/2024"
+        Assert.That(Import(), [Is].EqualTo({Done}))
+
+        Dim rs As List(Of XElement) = Rows(Path.Combine(work, "in.xml"))
+        Assert.That(rs.Select(Function(r) r.Element("Sitename").Value & " " & r.Element("Date")?.Value), [Is].EqualTo({"B2 15/01/2024"}))
+    End Sub
+
+    <Test>
     Public Sub Import_MissingInputFile_ShowsCodesMessage()
         NewImport("radCustomersLL", "")
         Ctl(Of TextBox)(frm, "txtInputCSVFile").Text = Path.Combine(work, "missing.csv")
