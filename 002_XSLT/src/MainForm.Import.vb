@@ -211,12 +211,12 @@ Partial Public Class MainForm
                         ''check if R header and R footer created correctly
                         '' if not add header and footer fields and save under "temp_CSV_File.csv
                         If strHeaders = "<ROOT>" Then
+                            ' The file already opens with the root tag, and its last line carries
+                            ' the closing tag, so neither is written again.
                             objReader.Close()
                             Dim Import_csv As StreamWriter = New StreamWriter(Me.mstrOutputCSVFile, False)
-                            Import_csv.WriteLine("<ROOT>")
                             Import_csv.WriteLine(strHeaders)
                             Import_csv.WriteLine(strRestOfFile)
-                            Import_csv.WriteLine("</ROOT>")
                             Import_csv.Close()
                             strRestOfFile = Nothing
 

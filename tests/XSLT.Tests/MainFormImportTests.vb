@@ -170,6 +170,15 @@ Public Class MainFormImportTests
     End Sub
 
     <Test>
+    Public Sub Import_FileOpeningWithTheRootTag_WritesItOnce()
+        NewImport("radCustomersLL", "<ROOT>" & vbLf & "Sitename,City,EOL" & vbLf & "Acme,Boston," & vbLf & "</ROOT>")
+        ' A missing output folder stops the run at the transform, so its input file stays.
+        Ctl(Of TextBox)(frm, "txtOutputXMLFile").Text = Path.Combine(work, "missing", "in.xml")
+        Import()
+        Assert.That(XDocument.Load(Path.Combine(work, "C:/LSTemp/TempCSVFile.csv")).Root.Elements(), [Is].Empty)
+    End Sub
+
+    <Test>
     Public Sub Import_MissingInputFile_ShowsCodesMessage()
         NewImport("radCustomersLL", "")
         Ctl(Of TextBox)(frm, "txtInputCSVFile").Text = Path.Combine(work, "missing.csv")
