@@ -36,6 +36,7 @@ Partial Public Class MainForm
                     Dim objReader As New System.IO.StreamReader(Me.mstrInputCSVFile)
                     Dim strHeaders As String = objReader.ReadLine()
                     Dim strRestOfFile As String = objReader.ReadToEnd()
+                    objReader.Close()
 
                     initCounters(strHeaders)
 

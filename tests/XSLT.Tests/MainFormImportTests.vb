@@ -139,6 +139,15 @@ Public Class MainFormImportTests
     End Sub
 
     <Test>
+    Public Sub Import_AutoCorrectOff_LeavesTheInputFileFreeToCorrect()
+        NewImport("radCustomersLL", DollarCsv)
+        Ctl(Of CheckBox)(frm, "cbxErrorCorrection").Checked = False
+        Import()
+        ' The user corrects the file and saves it over the original before trying again.
+        Assert.DoesNotThrow(Sub() File.WriteAllText(Path.Combine(work, "in.csv"), DollarCsv.Replace("$", "s")))
+    End Sub
+
+    <Test>
     Public Sub Import_DateFilterAndRemovedColumn_GiveTheRowsOfTheFileWithoutTheLine()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("en-GB")
         Dim kept As String = "B2,Austin,TX,73301,South,15/01/2024" & vbLf & "C3,Dallas,TX,75201,South,20/01/2024" & vbLf
