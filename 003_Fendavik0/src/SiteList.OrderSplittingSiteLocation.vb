@@ -272,7 +272,6 @@ Partial Public Class SiteList
                                 ' The split quantity uses the same ratio as the row. For example,
                                 ' a Prdt split of 100 at a ratio of 3 gives 300.
                                 Vehv1 = iFleet1v1 * NewDemandCycle(1) * Vehv1
-                                strLSPrdt1 = CDec(strLSPrdt1) - Ordv1
                                 LSrow2.AddSiteName5 = OrderSplitting6(LSrow2.AddSiteName5)
 
                                 P2xV1 = 1
@@ -307,8 +306,6 @@ Partial Public Class SiteList
 
                                 strLSPrdt2 = CDec(strLSPrdt2) - Ordv2
 
-                                strLSPrdt1 = CDec(strLSPrdt1) - Ordv1
-
                                 LSrow2.AddSiteName5 = OrderSplitting6(LSrow2.AddSiteName5)
                                 P2xV1 = 1
                                 P2xV2 = 1
@@ -324,8 +321,6 @@ Partial Public Class SiteList
                                 strLSPrdt2 = CDec(strLSPrdt2) - Ordv2
                                 strLSQty1 = CDec(strLSPrdt2) * Vehv2
                                 Vehv2 = iFleet1v2 * NewDemandCycle(2) * Vehv2
-
-                                strLSPrdt1 = CDec(strLSPrdt1) - Ordv1
 
                                 LSrow2.AddSiteName5 = OrderSplitting6(LSrow2.AddSiteName5)
 
@@ -361,8 +356,6 @@ Partial Public Class SiteList
 
                                 strLSPrdt3 = CDec(strLSPrdt3) - Ordv3
 
-                                strLSPrdt1 = CDec(strLSPrdt1) - Ordv1
-
                                 LSrow2.AddSiteName5 = OrderSplitting6(LSrow2.AddSiteName5)
                                 P2xV1 = 1
                                 P2xV2 = 1
@@ -378,8 +371,6 @@ Partial Public Class SiteList
                                 strLSPrdt3 = CDec(strLSPrdt3) - Ordv3
                                 strLSQty2 = CDec(strLSPrdt3) * Vehv3
                                 Vehv3 = iFleet1v3 * NewDemandCycle(3) * Vehv3
-
-                                strLSPrdt1 = CDec(strLSPrdt1) - Ordv1
 
                                 LSrow2.AddSiteName5 = OrderSplitting6(LSrow2.AddSiteName5)
 
@@ -415,8 +406,6 @@ Partial Public Class SiteList
 
                                 strLSPrdt4 = CDec(strLSPrdt4) - Ordv4
 
-                                strLSPrdt1 = CDec(strLSPrdt1) - Ordv1
-
                                 LSrow2.AddSiteName5 = OrderSplitting6(LSrow2.AddSiteName5)
                                 P2xV1 = 1
                                 P2xV2 = 1
@@ -432,8 +421,6 @@ Partial Public Class SiteList
                                 strLSPrdt4 = CDec(strLSPrdt4) - Ordv4
                                 strLSQty3 = CDec(strLSPrdt4) * Vehv4
                                 Vehv4 = iFleet1v4 * NewDemandCycle(4) * Vehv4
-
-                                strLSPrdt1 = CDec(strLSPrdt1) - Ordv1
 
                                 LSrow2.AddSiteName5 = OrderSplitting6(LSrow2.AddSiteName5)
 
@@ -469,8 +456,6 @@ Partial Public Class SiteList
 
                                 strLSPrdt5 = CDec(strLSPrdt5) - Ordv5
 
-                                strLSPrdt1 = CDec(strLSPrdt1) - Ordv1
-
                                 LSrow2.AddSiteName5 = OrderSplitting6(LSrow2.AddSiteName5)
 
                                 P2xV1 = 1
@@ -487,8 +472,6 @@ Partial Public Class SiteList
                                 strLSPrdt5 = CDec(strLSPrdt5) - Ordv5
                                 strLSQty4 = CDec(strLSPrdt5) * Vehv5
                                 Vehv5 = iFleet1v5 * NewDemandCycle(5) * Vehv5
-
-                                strLSPrdt1 = CDec(strLSPrdt1) - Ordv1
 
                                 LSrow2.AddSiteName5 = OrderSplitting6(LSrow2.AddSiteName5)
 

@@ -137,6 +137,32 @@ Public Class SiteListTests
         Assert.That(cost, [Is].EqualTo(625.0))
     End Sub
 
+    ' Product 1's Prdt per cycle is over its limit (300 against 200) and product 2's quantity over
+    ' the fleet (150 against 100): each splits once, and the original row keeps the rest of each.
+    <Test>
+    Public Sub OrderSplitting1_TwoProductsSplitInOneRow_OriginalKeepsTheRestOfEach()
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        Dim row As Database1DataSet.SiteLocationRow = SiteRow(sites, UserID(), "Plano", 33.02, -96.7, 32, "100", "TX", imported:=True)
+        row.Prdt1 = "300" : row.Quantity2 = "150" : row.Prdt2 = "150"
+        Call New SiteLocationTableAdapter().Update(sites)
+
+        SplitList("").OrderSplitting1(1, 5, "200", "100", "0", "0", "0", 0, 0, 0, 0, 0, 200, 1000, 0, 0, 0, {0, 1, 1, 1, 1, 1}, "Dallas DC", 0)
+
+        Assert.That(CDec(ReadSite(row.ID)("Prdt1")), [Is].EqualTo(100D))
+        Assert.That(CDec(ReadSite(row.ID)("Prdt2")), [Is].EqualTo(50D))
+    End Sub
+
+    ' A site list as a split run gets it: the user, the filters, and Dallas DC as the first row's DC
+    ' for every product.
+    Private Function SplitList(ByVal region As String) As SiteList
+        Dim list As New SiteList
+        list.UserID = UserID() : list.ProductID = "" : list.RegionID = region
+        For Each names As Array In {list.newsitename1, list.newsitename2, list.newsitename3, list.newsitename4, list.newsitename5}
+            names.SetValue("Dallas DC", 1)
+        Next
+        Return list
+    End Function
+
     Private Sub AddSite(sites As Database1DataSet.SiteLocationDataTable, name As String, lat As Double, lng As Double,
                                category As Integer, quantity As String)
         SiteRow(sites, UserID(), name, lat, lng, category, quantity, "TX")
