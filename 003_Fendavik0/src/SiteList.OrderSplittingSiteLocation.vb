@@ -231,8 +231,9 @@ Partial Public Class SiteList
                                 ' fleet load per cycle. For example, a fleet of 100, a cycle of 2
                                 ' and a ratio of 3 give a quantity of 200 and a Prdt of 66.67 when
                                 ' the limit is 80. With a limit of 50, the Prdt is capped at 50 ×
-                                ' 2 = 100 and the quantity becomes 100 × 3 = 300.
-                                If CDec((CDbl(Fleet1v1) * NewDemandCycle(1)) / Ordv1) <= iFleet1v1 Then
+                                ' 2 = 100 and the quantity becomes 100 × 3 = 300. A row without Prdt
+                                ' (Ordv1 = 0) takes the fleet load and splits no Prdt.
+                                If Ordv1 = 0 OrElse CDec((CDbl(Fleet1v1) * NewDemandCycle(1)) / Ordv1) <= iFleet1v1 Then
                                     Vehv1 = CDec(Fleet1v1) * NewDemandCycle(1)
                                     If Ordv1 > 0 Then
                                         Ordv1 = CDec(Fleet1v1) * NewDemandCycle(1) / Ordv1
@@ -292,7 +293,7 @@ Partial Public Class SiteList
                                     Ordv2 = CDec(strLSQty1) / CDec(strLSPrdt2)
                                 End If
 
-                                If CDec((CDbl(Fleet1v2) * NewDemandCycle(2)) / Ordv2) <= iFleet1v2 Then
+                                If Ordv2 = 0 OrElse CDec((CDbl(Fleet1v2) * NewDemandCycle(2)) / Ordv2) <= iFleet1v2 Then
                                     Vehv2 = CDbl(Fleet1v2) * NewDemandCycle(2)
                                     If Ordv2 > 0 Then
                                         Ordv2 = CDbl(Fleet1v2) * NewDemandCycle(2) / Ordv2
@@ -342,7 +343,7 @@ Partial Public Class SiteList
                                     Ordv3 = CDec(strLSQty2) / CDec(strLSPrdt3)
                                 End If
 
-                                If CDec((CDbl(Fleet1v3) * NewDemandCycle(3)) / Ordv3) <= iFleet1v3 Then
+                                If Ordv3 = 0 OrElse CDec((CDbl(Fleet1v3) * NewDemandCycle(3)) / Ordv3) <= iFleet1v3 Then
                                     Vehv3 = CDbl(Fleet1v3) * NewDemandCycle(3)
                                     If Ordv3 > 0 Then
                                         Ordv3 = CDbl(Fleet1v3) * NewDemandCycle(3) / Ordv3
@@ -392,7 +393,7 @@ Partial Public Class SiteList
                                     Ordv4 = CDec(strLSQty3) / CDec(strLSPrdt4)
                                 End If
 
-                                If CDec((CDbl(Fleet1v4) * NewDemandCycle(4)) / Ordv4) <= iFleet1v4 Then
+                                If Ordv4 = 0 OrElse CDec((CDbl(Fleet1v4) * NewDemandCycle(4)) / Ordv4) <= iFleet1v4 Then
                                     Vehv4 = CDbl(Fleet1v4) * NewDemandCycle(4)
                                     If Ordv4 > 0 Then
                                         Ordv4 = CDbl(Fleet1v4) * NewDemandCycle(4) / Ordv4
@@ -442,7 +443,7 @@ Partial Public Class SiteList
                                     Ordv5 = CDec(strLSQty4) / CDec(strLSPrdt5)
                                 End If
 
-                                If CDec((CDbl(Fleet1v5) * NewDemandCycle(5)) / Ordv5) <= iFleet1v5 Then
+                                If Ordv5 = 0 OrElse CDec((CDbl(Fleet1v5) * NewDemandCycle(5)) / Ordv5) <= iFleet1v5 Then
                                     Vehv5 = CDbl(Fleet1v5) * NewDemandCycle(5)
                                     If Ordv5 > 0 Then
                                         Ordv5 = CDbl(Fleet1v5) * NewDemandCycle(5) / Ordv5

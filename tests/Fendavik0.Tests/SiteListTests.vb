@@ -152,6 +152,18 @@ Public Class SiteListTests
         Assert.That(CDec(ReadSite(row.ID)("Prdt2")), [Is].EqualTo(50D))
     End Sub
 
+    ' A customer without Prdt (and no default size) over the fleet splits off one fleet load.
+    <Test>
+    Public Sub OrderSplitting1_NoPrdt_SplitsOffAFleetLoad()
+        Dim sites As New Database1DataSet.SiteLocationDataTable
+        Dim row As Database1DataSet.SiteLocationRow = SiteRow(sites, UserID(), "Plano", 33.02, -96.7, 32, "150", "TX", imported:=True)
+        Call New SiteLocationTableAdapter().Update(sites)
+
+        SplitList("").OrderSplitting1(1, 5, "100", "0", "0", "0", "0", 0, 0, 0, 0, 0, 1000, 0, 0, 0, 0, {0, 1, 1, 1, 1, 1}, "Dallas DC", 0)
+
+        Assert.That(CDec(ReadSite(row.ID)("Quantity1")), [Is].EqualTo(50D))
+    End Sub
+
     ' A site list as a split run gets it: the user, the filters, and Dallas DC as the first row's DC
     ' for every product.
     Private Function SplitList(ByVal region As String) As SiteList
