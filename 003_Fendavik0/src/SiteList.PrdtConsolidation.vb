@@ -513,13 +513,13 @@ Partial Public Class SiteList
             If CWPrdts = 1 AndAlso CurrentRowQuantity1 <> "" AndAlso CDec(CurrentRowQuantity1) > 0 Then
                 CWstrcheck = "100001"
             End If
-            ' This branch never merges and never divides by the demand cycle. It leaves CWRowCount
-            ' as the caller passed it and copies quantities as raw strings, blanks included.
+            ' This branch never merges and never divides by the demand cycle. It copies the
+            ' quantity, Prdt and row count as raw strings, blanks included.
             If CWPrdts = 1 Then
                 CWTarget = checkSitename(CurrentRowNewSiteName1)
                 CWRowQuantity = CurrentRowQuantity1
                 CWRowPrdt = CurrentRowPrdt1
-                CWRowPrdt = CurrentRowPrdt1
+                CWRowCount = CurrentRowCount1
                 CWOptTransRate = CurrentOptTrans1
                 CWOptPrdtRate = CurrentOptPrdt1
                 CWOptTransFixed = CurrentOptTransFixed1
@@ -529,7 +529,7 @@ Partial Public Class SiteList
                 CWTarget = checkSitename(CurrentRowNewSiteName2)
                 CWRowQuantity = CurrentRowQuantity2
                 CWRowPrdt = CurrentRowPrdt2
-                CWRowPrdt = CurrentRowPrdt2
+                CWRowCount = CurrentRowCount2
                 CWOptTransRate = CurrentOptTrans2
                 CWOptPrdtRate = CurrentOptPrdt2
                 CWOptTransFixed = CurrentOptTransFixed2
@@ -539,7 +539,7 @@ Partial Public Class SiteList
                 CWTarget = checkSitename(CurrentRowNewSiteName3)
                 CWRowQuantity = CurrentRowQuantity3
                 CWRowPrdt = CurrentRowPrdt3
-                CWRowPrdt = CurrentRowPrdt3
+                CWRowCount = CurrentRowCount3
                 CWOptTransRate = CurrentOptTrans3
                 CWOptPrdtRate = CurrentOptPrdt3
                 CWOptTransFixed = CurrentOptTransFixed3
@@ -549,7 +549,7 @@ Partial Public Class SiteList
                 CWTarget = checkSitename(CurrentRowNewSiteName4)
                 CWRowQuantity = CurrentRowQuantity4
                 CWRowPrdt = CurrentRowPrdt4
-                CWRowPrdt = CurrentRowPrdt4
+                CWRowCount = CurrentRowCount4
                 CWOptTransRate = CurrentOptTrans4
                 CWOptPrdtRate = CurrentOptPrdt4
                 CWOptTransFixed = CurrentOptTransFixed4
@@ -559,7 +559,7 @@ Partial Public Class SiteList
                 CWTarget = checkSitename(CurrentRowNewSiteName5)
                 CWRowQuantity = CurrentRowQuantity5
                 CWRowPrdt = CurrentRowPrdt5
-                CWRowPrdt = CurrentRowPrdt5
+                CWRowCount = CurrentRowCount5
                 CWOptTransRate = CurrentOptTrans5
                 CWOptPrdtRate = CurrentOptPrdt5
                 CWOptTransFixed = CurrentOptTransFixed5

@@ -164,6 +164,26 @@ Public Class SiteListTests
         Assert.That(CDec(ReadSite(row.ID)("Quantity1")), [Is].EqualTo(50D))
     End Sub
 
+    ' Outside the consolidating solutions the product's own row count is handed back too.
+    <Test>
+    Public Sub PrdtConsolidation_NotConsolidating_HandsBackTheRowCount()
+        Dim list As New SiteList
+        list.ProductID = ""
+        Dim m As Reflection.MethodInfo = GetType(SiteList).GetMethod("PrdtConsolidation")
+        Dim ps() As Reflection.ParameterInfo = m.GetParameters()
+        Dim args(ps.Length - 1) As Object
+        For i As Integer = 0 To ps.Length - 1
+            Dim t As Type = If(ps(i).ParameterType.IsByRef, ps(i).ParameterType.GetElementType(), ps(i).ParameterType)
+            args(i) = If(t Is GetType(String), "0", If(t.IsArray, New Integer(5) {}, Activator.CreateInstance(t)))
+        Next
+        Dim at As Func(Of String, Integer) = Function(n) Array.FindIndex(ps, Function(p) p.Name = n)
+        args(at("CWPrdts")) = 1 : args(at("CurrentRowCount1")) = "7"
+
+        m.Invoke(list, args)
+
+        Assert.That(args(at("CWRowCount")), [Is].EqualTo("7"))
+    End Sub
+
     ' A site list as a split run gets it: the user, the filters, and Dallas DC as the first row's DC
     ' for every product.
     Private Function SplitList(ByVal region As String) As SiteList
