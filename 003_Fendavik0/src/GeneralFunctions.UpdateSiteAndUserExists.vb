@@ -441,18 +441,20 @@ Partial Module GeneralFunctions
             End If
         End If
         If UserName2 = UsernameConvert1(UserName) And Password2 = UsernameConvert2(UserName) Then UserExists = True : Exit Function
-        If UserExists2(UserName) Then UserExists = True : Exit Function
+        If UserExists2(UserName, Password) Then UserExists = True : Exit Function
 
         UserExists = False
     End Function
-    Public Function UserExists2(ByVal UserName As String) As Boolean
+    Public Function UserExists2(ByVal UserName As String, ByVal Password As String) As Boolean
 
         Dim UserAdapter As New Database1DataSetTableAdapters.LSUserTableAdapter
         Dim UserTable As New Database1DataSet.LSUserDataTable
         UserAdapter.Fill(UserTable)
         Dim View1 As System.Data.DataView = UserTable.DefaultView
         View1.RowFilter = "Name = '" & Replace(UserName, "'", "''") & "'"
-        If View1.Count > 0 Then UserExists2 = True : Exit Function
+        For Each UserRow As System.Data.DataRowView In View1
+            If CStr(UserRow("Password")) = Password Then UserExists2 = True : Exit Function
+        Next
         UserExists2 = False
     End Function
 

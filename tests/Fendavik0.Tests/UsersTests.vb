@@ -105,6 +105,15 @@ Public Class UsersTests
         Assert.That(Stored().Count, [Is].EqualTo(11))
     End Sub
 
+    <Test>
+    Public Sub UserExists_StoredUser_OnlyWithItsOwnPassword()
+        StoreUser("planner", "secret", Today)
+        Assert.That(CallModule("UserExists", "planner", "secret", False, "", ""), [Is].True)
+        Assert.That(CallModule("UserExists", "planner", "wrong", False, "", ""), [Is].False)
+        ' The user the program starts as has no password.
+        Assert.That(CallModule("UserExists", "user", "", False, "", ""), [Is].True)
+    End Sub
+
     ' The five items that import a sheet into the sites, each given the same file.
     Private Sub ImportAll(ByVal file As String)
         For Each name As String In {"DCDataToolStripMenuItem", "SupplierDataToolStripMenuItem", "Import_LogixDataImportWizard", "UpdateOrdersToolStripMenuItem", "RatesToolStripMenuItem1"}
