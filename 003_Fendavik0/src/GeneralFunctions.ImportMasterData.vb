@@ -8,8 +8,8 @@ Imports Fendavik._0.GarlaNex_Excel_Data_CustomersDataSet
 Partial Module GeneralFunctions
 
     ''' <summary>
-    ''' Returns -1 when the file is missing and 1 otherwise. The existing ZipLoc rows are deleted
-    ''' and saved before the file is read, so if the read fails the table is left empty.
+    ''' Returns -1 when the file is missing and 1 otherwise. The file is read before the existing
+    ''' ZipLoc rows are deleted and saved, so a file that cannot be read leaves the table as it was.
     ''' </summary>
     Public Function ImportZipData(ByVal UserID As Integer, ByVal ImportDataLocation As String, ByVal intType As Integer) As Integer
 
@@ -31,6 +31,9 @@ Partial Module GeneralFunctions
         Dim ZipLocTableAdapter As New Fendavik._0.Database1DataSetTableAdapters.ZipLocTableAdapter
         Dim ZipLocDataTable As New Database1DataSet.ZipLocDataTable
 
+        Dim Sheet1DataTable As New GarlaNex_Excel_Data_CustomersDataSet.Sheet1DataTable
+        Sheet1DataTable.ReadXml(ImportDataLocation)
+
         ' Rows must be filled before they can be marked deleted; Update then sends the deletes to
         ' the database.
         ZipLocTableAdapter.Fill(ZipLocDataTable)
@@ -42,9 +45,6 @@ Partial Module GeneralFunctions
         ZipLocTableAdapter.Update(ZipLocDataTable)
 
         ZipLocDataTable.BeginLoadData()
-
-        Dim Sheet1DataTable As New GarlaNex_Excel_Data_CustomersDataSet.Sheet1DataTable
-        Sheet1DataTable.ReadXml(ImportDataLocation)
 
 
         intLoop = 0
@@ -123,6 +123,8 @@ Partial Module GeneralFunctions
         Dim ZipLocTableAdapter As New Fendavik._0.Database1DataSetTableAdapters.ZipLocTableAdapter
         Dim ZipLocDataTable As New Database1DataSet.ZipLocDataTable
 
+        Dim Sheet1DataTable As New GarlaNex_Excel_Data_CustomersDataSet.Sheet1DataTable
+        Sheet1DataTable.ReadXml(ImportDataLocation)
 
         ZipLocTableAdapter.Fill(ZipLocDataTable)
 
@@ -133,9 +135,6 @@ Partial Module GeneralFunctions
         ZipLocTableAdapter.Update(ZipLocDataTable)
 
         ZipLocDataTable.BeginLoadData()
-
-        Dim Sheet1DataTable As New GarlaNex_Excel_Data_CustomersDataSet.Sheet1DataTable
-        Sheet1DataTable.ReadXml(ImportDataLocation)
 
         intLoop = 0
         For Each Sheet1Row As GarlaNex_Excel_Data_CustomersDataSet.Sheet1Row In Sheet1DataTable
@@ -214,6 +213,8 @@ Partial Module GeneralFunctions
         Dim ZipLocTableAdapter As New Fendavik._0.Database1DataSetTableAdapters.ZipLocTableAdapter
         Dim ZipLocDataTable As New Database1DataSet.ZipLocDataTable
 
+        Dim Sheet1DataTable As New GarlaNex_Excel_Data_CustomersDataSet.Sheet1DataTable
+        Sheet1DataTable.ReadXml(ImportDataLocation)
 
         ZipLocTableAdapter.Fill(ZipLocDataTable)
 
@@ -224,9 +225,6 @@ Partial Module GeneralFunctions
         ZipLocTableAdapter.Update(ZipLocDataTable)
 
         ZipLocDataTable.BeginLoadData()
-
-        Dim Sheet1DataTable As New GarlaNex_Excel_Data_CustomersDataSet.Sheet1DataTable
-        Sheet1DataTable.ReadXml(ImportDataLocation)
 
         intLoop = 0
         For Each Sheet1Row As GarlaNex_Excel_Data_CustomersDataSet.Sheet1Row In Sheet1DataTable

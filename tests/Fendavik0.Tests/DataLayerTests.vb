@@ -102,6 +102,15 @@ Public Class DataLayerTests
         End Try
     End Sub
 
+    <Test>
+    Public Sub ZipCodes_ImportOfAFileCutShort_KeepsTheStoredRows()
+        WriteZips("zips.xml", "39.7589", "-84.1916")
+        Assert.That(CallModule("ImportZipData", 1, Path.Combine(work, "zips.xml"), 5), [Is].EqualTo(1))
+        File.WriteAllText(Path.Combine(work, "cut.xml"), "<NewDataSet><Sheet1><SiteName>Toledo")
+        Assert.Throws(Of Reflection.TargetInvocationException)(Sub() CallModule("ImportZipData", 1, Path.Combine(work, "cut.xml"), 5))
+        Assert.That(New ZipLocTableAdapter().Fill(New Database1DataSet.ZipLocDataTable), [Is].EqualTo(1))
+    End Sub
+
     ' A new, empty database Database1.db in a folder of its own.
     Private Sub UseDatabase(folder As String)
         AppDomain.CurrentDomain.SetData("DataDirectory", Directory.CreateDirectory(Path.Combine(work, folder)).FullName)
