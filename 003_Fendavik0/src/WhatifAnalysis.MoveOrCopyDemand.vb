@@ -94,8 +94,11 @@ Partial Public Class WhatifAnalysis
                                         row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
+                                    ' Mode 3 erases the site from its source group only: it goes
+                                    ' back to group 0, keeping its site category, whatever To box
+                                    ' is checked.
                                     If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
-                                        row.Delete()
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                 ElseIf cbxFrom2.Checked And ProductCat = 2 Then
@@ -116,7 +119,7 @@ Partial Public Class WhatifAnalysis
                                         Counter += 1
                                     End If
                                     If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
-                                        row.Delete()
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                 ElseIf cbxFrom3.Checked And ProductCat = 3 Then
@@ -137,7 +140,7 @@ Partial Public Class WhatifAnalysis
                                         Counter += 1
                                     End If
                                     If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
-                                        row.Delete()
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                 ElseIf cbxFrom4.Checked And ProductCat = 4 Then
@@ -158,7 +161,7 @@ Partial Public Class WhatifAnalysis
                                         Counter += 1
                                     End If
                                     If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
-                                        row.Delete()
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                 ElseIf cbxFrom5.Checked And ProductCat = 5 Then
@@ -179,7 +182,7 @@ Partial Public Class WhatifAnalysis
                                         Counter += 1
                                     End If
                                     If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
-                                        row.Delete()
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                 ElseIf cbxFrom0.Checked And (ProductCat = 0 Or ProductCat = 8) Then
@@ -231,7 +234,7 @@ Partial Public Class WhatifAnalysis
                                         Counter += 1
                                     End If
                                     If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
-                                        row.Delete()
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                 ElseIf cbxFrom2.Checked And ProductCat = 2 Then
@@ -252,7 +255,7 @@ Partial Public Class WhatifAnalysis
                                         Counter += 1
                                     End If
                                     If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
-                                        row.Delete()
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                 ElseIf cbxFrom3.Checked And ProductCat = 3 Then
@@ -290,7 +293,7 @@ Partial Public Class WhatifAnalysis
                                         Counter += 1
                                     End If
                                     If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
-                                        row.Delete()
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                 ElseIf cbxFrom5.Checked And ProductCat = 5 Then
@@ -311,7 +314,7 @@ Partial Public Class WhatifAnalysis
                                         Counter += 1
                                     End If
                                     If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
-                                        row.Delete()
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                 ElseIf cbxFrom0.Checked And (ProductCat = 0 Or ProductCat = 8) Then
@@ -334,7 +337,7 @@ Partial Public Class WhatifAnalysis
                                         Counter += 1
                                     End If
                                     If value = clsGeoWhatIf.MoveOrCopy.eraseonlyfromX Then
-                                        row.Delete()
+                                        row.SiteCategories = SiteCat
                                         Counter += 1
                                     End If
                                 End If
