@@ -7,7 +7,6 @@ Partial Public Class WhatifAnalysis
     Inherits System.Windows.Forms.UserControl
 
     Private Sub GeocodeList()
-        Dim i As Integer = 0
         Dim j As Integer
         '''''''''''''''' get data from originating Zip/Location table rather than use Excel file
         Dim ZipLocTA As New Database1DataSetTableAdapters.ZipLocTableAdapter
@@ -27,7 +26,7 @@ Partial Public Class WhatifAnalysis
         End If
         ''''''''''''''''''''''''''''''''
         intNext += 1 'next customer # in lstDatagrid
-        If i And ZipLocDT.Count > 0 Then 'get data from originating Zip/Location table rather than use Excel file
+        If ZipLocDT.Count > 0 Then 'get data from originating Zip/Location table rather than use Excel file
             If intNext > ZipLocDT.Count Or intNext < 1 Then intNext = 1
 
             j = 0

@@ -14,8 +14,6 @@ Partial Public Class WhatifAnalysis
 
     Private Sub GeocodingFind(ByRef test As Boolean)
 
-        Dim zipFound As Integer = 0
-
         Dim zipCount As Integer
 
         Dim zTableAdapter As Database1DataSetTableAdapters.ZipLocTableAdapter = New Database1DataSetTableAdapters.ZipLocTableAdapter
@@ -44,9 +42,9 @@ Partial Public Class WhatifAnalysis
         lbxGeocodeData.Items.Clear()
         WriteGeocodeList("City", "State", "P.Code", "Region", "Population", "Country")
 
-        ' The database table is filled above whichever branch runs here. The XML file is read only
-        ' when this test fails and the resolved file exists.
-        If zipFound And zDBTable.Count > 0 Then
+        ' The ZipLoc table, filled above, is searched whenever it holds rows (imported zip codes). The
+        ' XML file is read only when the table is empty and the resolved file exists.
+        If zDBTable.Count > 0 Then
 
             ' Wrap the position back to the first row when it falls outside the table. Previous
             ' from row 1 gives 1 - 2 + 1 = 0, which resets to 1.
