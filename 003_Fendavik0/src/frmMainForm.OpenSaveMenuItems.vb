@@ -3,6 +3,8 @@ Partial Public Class frmMainForm
     Inherits Form
 #Region " Menu Items "
 
+    ' True once the open handler's dialog was confirmed; False after it was cancelled.
+    Private fileOpened As Boolean
 
     Private Sub OpenToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBOpen.Click, pbRecentProject.Click
 
@@ -11,6 +13,8 @@ Partial Public Class frmMainForm
         Dim allow As Integer
 
         Dim AutoSaveBuffer As Boolean = False
+
+        fileOpened = False
 
         Try
 
@@ -106,6 +110,7 @@ Partial Public Class frmMainForm
                 .Filter = "LS files (*.per)|*.per|All Files (*.*)|*.*"
 
                 If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                    fileOpened = True
 
                     ' The result has three meanings: -1 resets the orig values, 9999 signals an
                     ' import error, and any other value becomes the current user ID.
@@ -174,8 +179,9 @@ Partial Public Class frmMainForm
             End If
             ' "EnterFileName" is the placeholder the Save handler puts in its dialog. When it
             ' comes back here, the title falls back to the project title, or to "Recent Project"
-            ' when that is empty.
-            If strFileName_Trimmed <> "EnterFileName" Then
+            ' when that is empty. After a cancelled dialog the title, the project title and
+            ' NewProject are not touched here.
+            If fileOpened And strFileName_Trimmed <> "EnterFileName" Then
                 If mPremiumVersion Or mProLogix > 0 Then
                     Me.Text = "ProLogix " & LogixVersion & " - Viewing " & strFileName_Trimmed
                 Else
@@ -206,7 +212,7 @@ Partial Public Class frmMainForm
                     strProjectName = Login.txtProjectName.Text
                 End If
                 NewProject = False
-            Else
+            ElseIf fileOpened Then
                 If mPremiumVersion Or mProLogix > 0 Then
                     If Not String.IsNullOrEmpty(tbxProjectTitle.Text) Then
                         Me.Text = "ProLogix " & LogixVersion & " - Viewing \ " & tbxProjectTitle.Text
@@ -341,10 +347,12 @@ Partial Public Class frmMainForm
 
 
     ''' <summary>
-    ''' The title and NewProject are set before the open handler runs. If no file is chosen, later
-    ''' saves still see a new project.
+    ''' The title and NewProject are set before the open handler runs. If its dialog is cancelled,
+    ''' both are given back as they were.
     ''' </summary>
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+        Dim oldTitle As String = Me.Text
+        Dim oldNewProject As Boolean = NewProject
         If mPremiumVersion Or mProLogix > 0 Then
             Me.Text = "ProLogix " & LogixVersion & " - Viewing \ " & "New Project"
         Else
@@ -352,6 +360,10 @@ Partial Public Class frmMainForm
         End If
         NewProject = True
         TSBOpen.PerformClick()
+        If Not fileOpened Then
+            Me.Text = oldTitle
+            NewProject = oldNewProject
+        End If
     End Sub
 
     Private Sub SaveToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBSave.Click
