@@ -440,9 +440,9 @@ Partial Public Class frmMainForm
                 webOrigins_text = webOrigins_text & work
             End If
         Next
-        ' marker1 counts the CRs seen, not the lines. "A", CR, LF, "B" gives i = 2 and marker1 =
-        ' 1, while the same text ending in CR LF gives marker1 = 2.
-        marker1 = i - 1
+        ' marker1 counts the entries: "A", CR, LF, "B" gives i = 2 and marker1 = 2, and the same
+        ' text ending in CR LF leaves the last slot empty and also gives marker1 = 2.
+        marker1 = If(strOrigin(i) = "", i - 1, i)
     End Sub
 
     Private Sub webHeader()
@@ -519,7 +519,7 @@ Partial Public Class frmMainForm
                 webDestinations_text = webDestinations_text & work
             End If
         Next
-        ' Counts CRs the same way as marker1, and is likewise left unchanged on empty input.
-        marker2 = i - 1
+        ' Counts entries the same way as marker1, and is likewise left unchanged on empty input.
+        marker2 = If(strDestination(i) = "", i - 1, i)
     End Sub
 End Class
