@@ -24,6 +24,33 @@ Public Class MenuTests
         Assert.That(main.Text, Does.EndWith("New Project"))
     End Sub
 
+    ' Open cancelled in its dialog, which still holds the file opened before, leaves the new project's title.
+    <Test>
+    Public Sub Project_OpenCancelled_KeepsTheNewProjectTitle()
+        AnswerMessageBox("New Project", DialogResult.Yes)
+        Item("NewToolStripMenuItem").PerformClick()
+        Ctl(Of OpenFileDialog)("ImportDataLocationDialog").FileName = "C:\Projects\Plant.per"
+
+        AnswerForms(Function(f) FileDialogOf(f) IsNot Nothing, Sub(f) f.DialogResult = DialogResult.Cancel, once:=True)
+        Item("TSBOpen").PerformClick()
+
+        Assert.That(main.Text, Does.EndWith("New Project"))
+        Assert.That(Ctl(Of TextBox)("tbxProjectTitle").Text, Does.Not.Contain("Plant"))
+    End Sub
+
+    ' File > Open cancelled, on a project not opened through the dialog, keeps its title and project title.
+    <Test>
+    Public Sub Project_OpenFromTheMenuCancelled_KeepsTheTitleAndTheProjectTitle()
+        main.Text = "Logix - Viewing \Plant"
+        Ctl(Of TextBox)("tbxProjectTitle").Text = "Plant"
+
+        AnswerForms(Function(f) FileDialogOf(f) IsNot Nothing, Sub(f) f.DialogResult = DialogResult.Cancel, once:=True)
+        Item("OpenToolStripMenuItem").PerformClick()
+
+        Assert.That(main.Text, [Is].EqualTo("Logix - Viewing \Plant"))
+        Assert.That(Ctl(Of TextBox)("tbxProjectTitle").Text, [Is].EqualTo("Plant"))
+    End Sub
+
     <Test>
     Public Sub PrintPreview_Closed_LeavesTheDocumentItsOwnPrintController()
         ' Print after a preview prints through the document's own controller, not the one the preview puts on it.

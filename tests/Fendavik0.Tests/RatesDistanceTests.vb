@@ -148,6 +148,24 @@ Public Class RatesDistanceTests
         Assert.That(page, Does.Contain("distancematrix/json?units=").And.Contain("&amp;origins=Chicago,IL|&amp;destinations=Dayton,OH|&amp;mode=driving"))
     End Sub
 
+    ' Typed origins without a closing line break count every line: 11 origins by 10 destinations are
+    ' 110 elements, over the limit of 100.
+    <Test>
+    Public Sub Distance_GetDistance_TypedOriginsWithoutALastLineBreak_CountEveryLine()
+        Start(17, 33)
+        Item("TSBShow").PerformClick()
+        GetType(frmMainForm).GetField("mPremiumVersion", Flags).SetValue(main, True)
+        GetType(frmMainForm).GetField("mProLogix", Flags).SetValue(main, 9)
+        Item("DisplayParametersToolStripMenuItem").PerformClick()
+        Ctl(Of TabControl)("DisplayParameters").SelectedIndex = 3
+        Ctl(Of TextBox)("tbxOrigins").Text = String.Join(vbCrLf, Enumerable.Range(1, 11).Select(Function(i) "Origin" & i & ", OH"))
+        Ctl(Of TextBox)("tbxDestinations").Text = String.Join(vbCrLf, Enumerable.Range(1, 10).Select(Function(i) "Dest" & i & ", OH")) & vbCrLf
+
+        Ctl(Of Button)("btnGetDistance").PerformClick()
+
+        Assert.That(Ctl(Of ListBox)("lstbxMasterData").Items.Cast(Of Object).Select(Function(i) i.ToString), Has.Some.StartsWith("Your total is 110 "))
+    End Sub
+
     <Test>
     Public Sub DistanceFromTo_DCAndCustomerPickedInTheList_BlocksBothWays()
         Start(16, 32)

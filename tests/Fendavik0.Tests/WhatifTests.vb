@@ -98,6 +98,37 @@ Public Class WhatifTests
         Assert.That(Find(Of CheckBox)(panel, "cbxMovetoB").Checked, [Is].False)
     End Sub
 
+    ' Erase with a From box checked takes the highlighted site out of its product group; the site stays.
+    <Test>
+    Public Sub EraseDemand_ProductGroup_KeepsTheSite()
+        Dim site As Integer = StoreSite("Cust 1", 132, "120", "")
+        Dim panel As WhatifAnalysis = OpenPanel()
+        panel.SelectedItems_Start = site
+        panel.SelectedItems_Finish = site
+        Find(Of CheckBox)(panel, "cbxFrom1").Checked = True
+
+        AnswerMessageBox("", DialogResult.OK)
+        Click(Find(Of Button)(panel, "btnEraseDemand"))
+
+        Assert.That(ReadSite(site)("SiteCategories"), [Is].EqualTo(32))
+        Assert.That(ReadSite(site)("Quantity1").ToString.Trim, [Is].EqualTo("120"))
+    End Sub
+
+    ' The geocoding search finds a city in the ZipLoc table that the 5-digit import filled.
+    <Test>
+    Public Sub GeocodingSearch_FindsTheCityInTheZipLocTable()
+        Dim zips As New Database1DataSet.ZipLocDataTable
+        zips.AddZipLocRow(0, "Dayton", "OH", "45402", "39.7589", "N", "-84.1916", "USA")
+        Call New ZipLocTableAdapter().Update(zips)
+        Dim panel As WhatifAnalysis = OpenPanel()
+        Find(Of TextBox)(panel, "txtGeocodeCity").Text = "Dayton"
+
+        AnswerMessageBox("", DialogResult.OK)
+        Click(Find(Of Button)(panel, "btnGeocodingFind"))
+
+        Assert.That(Find(Of TextBox)(panel, "txtGeocodeLatitude").Text, [Is].EqualTo("39.7589"))
+    End Sub
+
     <Test>
     Public Sub CloseButton_RemovesThePanelFromTheMainWindow()
         Dim panel As WhatifAnalysis = OpenPanel()
