@@ -114,9 +114,10 @@ Public Class TaskMonitorTests
         Refresh("2|50|working|")
         Threading.Thread.Sleep(300)
         Refresh("3|50|working|")
-        ' The second sample is the time of the one task finished between the two readings.
+        ' The second sample is the time of the one task finished between the two readings, read
+        ' from the tick count, whose coarser steps may pass the stopwatch by a few milliseconds.
         Dim perTask = Ctl(Of Chart)("chartSpeed").Series(0).Points(1).YValues(0)
-        Assert.That(perTask, [Is].GreaterThan(0.25).And.LessThanOrEqualTo(clock.Elapsed.TotalSeconds))
+        Assert.That(perTask, [Is].GreaterThan(0.25).And.LessThanOrEqualTo(clock.Elapsed.TotalSeconds + 0.05))
     End Sub
 
     <Test>
